@@ -1,0 +1,3 @@
+Partial Public Class dsPileInstallationRecord
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmKeypadAlpha
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,394 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPileAreaSummary
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim UltraExplorerBarGroup1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup
+        Dim UltraExplorerBarItem1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem
+        Dim Appearance1 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPileAreaSummary))
+        Dim Appearance2 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance3 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance6 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance8 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance9 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance13 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance14 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance15 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance4 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance5 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance7 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance10 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim Appearance11 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Me.UltraExplorerBar1 = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer
+        Me.SplitContainer2 = New System.Windows.Forms.SplitContainer
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.lblTotalRecord = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.cboPileDiameter = New System.Windows.Forms.ComboBox
+        Me.cboPileArea = New System.Windows.Forms.ComboBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.chkDate = New System.Windows.Forms.CheckBox
+        Me.dtpEndDate = New System.Windows.Forms.DateTimePicker
+        Me.dtpStartDate = New System.Windows.Forms.DateTimePicker
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.btnSearch = New Infragistics.Win.Misc.UltraButton
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.gridView = New Infragistics.Win.UltraWinGrid.UltraGrid
+        CType(Me.UltraExplorerBar1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainer1.Panel1.SuspendLayout()
+        Me.SplitContainer1.Panel2.SuspendLayout()
+        Me.SplitContainer1.SuspendLayout()
+        CType(Me.SplitContainer2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainer2.Panel1.SuspendLayout()
+        Me.SplitContainer2.Panel2.SuspendLayout()
+        Me.SplitContainer2.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.gridView, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'UltraExplorerBar1
+        '
+        Me.UltraExplorerBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.UltraExplorerBar1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        UltraExplorerBarItem1.Key = "Export Excel"
+        UltraExplorerBarItem1.Text = "Export Excel"
+        UltraExplorerBarGroup1.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem1})
+        UltraExplorerBarGroup1.ItemSettings.UseDefaultImage = Infragistics.Win.DefaultableBoolean.[False]
+        UltraExplorerBarGroup1.Text = "Pile Area Summary"
+        Me.UltraExplorerBar1.Groups.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup() {UltraExplorerBarGroup1})
+        Me.UltraExplorerBar1.GroupSettings.Style = Infragistics.Win.UltraWinExplorerBar.GroupStyle.LargeImagesWithText
+        Me.UltraExplorerBar1.ImageSizeLarge = New System.Drawing.Size(64, 64)
+        Appearance1.Image = CType(resources.GetObject("Appearance1.Image"), Object)
+        Me.UltraExplorerBar1.ItemSettings.AppearancesLarge.ActiveAppearance = Appearance1
+        Appearance2.Image = CType(resources.GetObject("Appearance2.Image"), Object)
+        Me.UltraExplorerBar1.ItemSettings.AppearancesLarge.Appearance = Appearance2
+        Me.UltraExplorerBar1.Location = New System.Drawing.Point(0, 0)
+        Me.UltraExplorerBar1.Margin = New System.Windows.Forms.Padding(4)
+        Me.UltraExplorerBar1.Name = "UltraExplorerBar1"
+        Me.UltraExplorerBar1.Size = New System.Drawing.Size(165, 598)
+        Me.UltraExplorerBar1.Style = Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle.ExplorerBar
+        Me.UltraExplorerBar1.TabIndex = 1
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.FixedPanel = System.Windows.Forms.FixedPanel.Panel2
+        Me.SplitContainer1.IsSplitterFixed = True
+        Me.SplitContainer1.Location = New System.Drawing.Point(0, 0)
+        Me.SplitContainer1.Margin = New System.Windows.Forms.Padding(4)
+        Me.SplitContainer1.Name = "SplitContainer1"
+        '
+        'SplitContainer1.Panel1
+        '
+        Me.SplitContainer1.Panel1.AutoScroll = True
+        Me.SplitContainer1.Panel1.Controls.Add(Me.SplitContainer2)
+        '
+        'SplitContainer1.Panel2
+        '
+        Me.SplitContainer1.Panel2.Controls.Add(Me.UltraExplorerBar1)
+        Me.SplitContainer1.Size = New System.Drawing.Size(946, 602)
+        Me.SplitContainer1.SplitterDistance = 774
+        Me.SplitContainer1.SplitterWidth = 3
+        Me.SplitContainer1.TabIndex = 1
+        '
+        'SplitContainer2
+        '
+        Me.SplitContainer2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.SplitContainer2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer2.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.SplitContainer2.Location = New System.Drawing.Point(0, 0)
+        Me.SplitContainer2.Margin = New System.Windows.Forms.Padding(4)
+        Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Orientation = System.Windows.Forms.Orientation.Horizontal
+        '
+        'SplitContainer2.Panel1
+        '
+        Me.SplitContainer2.Panel1.AutoScroll = True
+        Me.SplitContainer2.Panel1.Controls.Add(Me.GroupBox1)
+        '
+        'SplitContainer2.Panel2
+        '
+        Me.SplitContainer2.Panel2.Controls.Add(Me.gridView)
+        Me.SplitContainer2.Size = New System.Drawing.Size(774, 602)
+        Me.SplitContainer2.SplitterDistance = 150
+        Me.SplitContainer2.SplitterWidth = 6
+        Me.SplitContainer2.TabIndex = 0
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.lblTotalRecord)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.cboPileDiameter)
+        Me.GroupBox1.Controls.Add(Me.cboPileArea)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.chkDate)
+        Me.GroupBox1.Controls.Add(Me.dtpEndDate)
+        Me.GroupBox1.Controls.Add(Me.dtpStartDate)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.btnSearch)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Location = New System.Drawing.Point(17, 14)
+        Me.GroupBox1.Margin = New System.Windows.Forms.Padding(4)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Padding = New System.Windows.Forms.Padding(4)
+        Me.GroupBox1.Size = New System.Drawing.Size(740, 128)
+        Me.GroupBox1.TabIndex = 0
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Pile Area Summary"
+        '
+        'lblTotalRecord
+        '
+        Me.lblTotalRecord.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblTotalRecord.AutoSize = True
+        Me.lblTotalRecord.ForeColor = System.Drawing.Color.Red
+        Me.lblTotalRecord.Location = New System.Drawing.Point(690, 107)
+        Me.lblTotalRecord.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.lblTotalRecord.Name = "lblTotalRecord"
+        Me.lblTotalRecord.Size = New System.Drawing.Size(13, 13)
+        Me.lblTotalRecord.TabIndex = 33
+        Me.lblTotalRecord.Text = "0"
+        '
+        'Label4
+        '
+        Me.Label4.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(604, 107)
+        Me.Label4.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(78, 13)
+        Me.Label4.TabIndex = 34
+        Me.Label4.Text = "Total record(s):"
+        '
+        'cboPileDiameter
+        '
+        Me.cboPileDiameter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPileDiameter.FormattingEnabled = True
+        Me.cboPileDiameter.Items.AddRange(New Object() {""})
+        Me.cboPileDiameter.Location = New System.Drawing.Point(120, 52)
+        Me.cboPileDiameter.Margin = New System.Windows.Forms.Padding(2)
+        Me.cboPileDiameter.Name = "cboPileDiameter"
+        Me.cboPileDiameter.Size = New System.Drawing.Size(229, 21)
+        Me.cboPileDiameter.TabIndex = 15
+        '
+        'cboPileArea
+        '
+        Me.cboPileArea.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPileArea.FormattingEnabled = True
+        Me.cboPileArea.Items.AddRange(New Object() {""})
+        Me.cboPileArea.Location = New System.Drawing.Point(120, 27)
+        Me.cboPileArea.Margin = New System.Windows.Forms.Padding(2)
+        Me.cboPileArea.Name = "cboPileArea"
+        Me.cboPileArea.Size = New System.Drawing.Size(229, 21)
+        Me.cboPileArea.TabIndex = 15
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(234, 80)
+        Me.Label1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(49, 13)
+        Me.Label1.TabIndex = 14
+        Me.Label1.Text = "To Date:"
+        '
+        'chkDate
+        '
+        Me.chkDate.AutoSize = True
+        Me.chkDate.Location = New System.Drawing.Point(120, 79)
+        Me.chkDate.Margin = New System.Windows.Forms.Padding(2)
+        Me.chkDate.Name = "chkDate"
+        Me.chkDate.Size = New System.Drawing.Size(75, 17)
+        Me.chkDate.TabIndex = 13
+        Me.chkDate.Text = "From Date"
+        Me.chkDate.UseVisualStyleBackColor = True
+        '
+        'dtpEndDate
+        '
+        Me.dtpEndDate.Enabled = False
+        Me.dtpEndDate.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtpEndDate.Location = New System.Drawing.Point(236, 101)
+        Me.dtpEndDate.Margin = New System.Windows.Forms.Padding(2)
+        Me.dtpEndDate.Name = "dtpEndDate"
+        Me.dtpEndDate.Size = New System.Drawing.Size(113, 20)
+        Me.dtpEndDate.TabIndex = 12
+        '
+        'dtpStartDate
+        '
+        Me.dtpStartDate.Enabled = False
+        Me.dtpStartDate.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtpStartDate.Location = New System.Drawing.Point(120, 101)
+        Me.dtpStartDate.Margin = New System.Windows.Forms.Padding(2)
+        Me.dtpStartDate.Name = "dtpStartDate"
+        Me.dtpStartDate.Size = New System.Drawing.Size(113, 20)
+        Me.dtpStartDate.TabIndex = 10
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(32, 57)
+        Me.Label3.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(72, 13)
+        Me.Label3.TabIndex = 4
+        Me.Label3.Text = "Pile Diameter:"
+        '
+        'btnSearch
+        '
+        Me.btnSearch.Location = New System.Drawing.Point(368, 30)
+        Me.btnSearch.Name = "btnSearch"
+        Me.btnSearch.Size = New System.Drawing.Size(85, 34)
+        Me.btnSearch.TabIndex = 5
+        Me.btnSearch.Text = "Search"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(32, 32)
+        Me.Label2.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(52, 13)
+        Me.Label2.TabIndex = 4
+        Me.Label2.Text = "Pile Area:"
+        '
+        'gridView
+        '
+        Appearance3.BackColor = System.Drawing.SystemColors.Window
+        Appearance3.BorderColor = System.Drawing.SystemColors.InactiveCaption
+        Me.gridView.DisplayLayout.Appearance = Appearance3
+        Me.gridView.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ExtendLastColumn
+        Me.gridView.DisplayLayout.BorderStyle = Infragistics.Win.UIElementBorderStyle.Solid
+        Me.gridView.DisplayLayout.CaptionVisible = Infragistics.Win.DefaultableBoolean.[False]
+        Appearance6.BackColor = System.Drawing.SystemColors.ActiveBorder
+        Appearance6.BackColor2 = System.Drawing.SystemColors.ControlDark
+        Appearance6.BackGradientStyle = Infragistics.Win.GradientStyle.Vertical
+        Appearance6.BorderColor = System.Drawing.SystemColors.Window
+        Me.gridView.DisplayLayout.GroupByBox.Appearance = Appearance6
+        Appearance8.ForeColor = System.Drawing.SystemColors.GrayText
+        Me.gridView.DisplayLayout.GroupByBox.BandLabelAppearance = Appearance8
+        Me.gridView.DisplayLayout.GroupByBox.BorderStyle = Infragistics.Win.UIElementBorderStyle.Solid
+        Appearance9.BackColor = System.Drawing.SystemColors.ControlLightLight
+        Appearance9.BackColor2 = System.Drawing.SystemColors.Control
+        Appearance9.BackGradientStyle = Infragistics.Win.GradientStyle.Horizontal
+        Appearance9.ForeColor = System.Drawing.SystemColors.GrayText
+        Me.gridView.DisplayLayout.GroupByBox.PromptAppearance = Appearance9
+        Me.gridView.DisplayLayout.MaxColScrollRegions = 1
+        Me.gridView.DisplayLayout.MaxRowScrollRegions = 1
+        Appearance13.BackColor = System.Drawing.SystemColors.Window
+        Appearance13.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.gridView.DisplayLayout.Override.ActiveCellAppearance = Appearance13
+        Appearance14.BackColor = System.Drawing.SystemColors.Highlight
+        Appearance14.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.gridView.DisplayLayout.Override.ActiveRowAppearance = Appearance14
+        Me.gridView.DisplayLayout.Override.AllowAddNew = Infragistics.Win.UltraWinGrid.AllowAddNew.No
+        Me.gridView.DisplayLayout.Override.AllowDelete = Infragistics.Win.DefaultableBoolean.[False]
+        Me.gridView.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.[False]
+        Me.gridView.DisplayLayout.Override.BorderStyleCell = Infragistics.Win.UIElementBorderStyle.Dotted
+        Me.gridView.DisplayLayout.Override.BorderStyleRow = Infragistics.Win.UIElementBorderStyle.Dotted
+        Appearance15.BackColor = System.Drawing.SystemColors.Window
+        Me.gridView.DisplayLayout.Override.CardAreaAppearance = Appearance15
+        Appearance4.BorderColor = System.Drawing.Color.Silver
+        Appearance4.TextTrimming = Infragistics.Win.TextTrimming.EllipsisCharacter
+        Me.gridView.DisplayLayout.Override.CellAppearance = Appearance4
+        Me.gridView.DisplayLayout.Override.CellClickAction = Infragistics.Win.UltraWinGrid.CellClickAction.EditAndSelectText
+        Me.gridView.DisplayLayout.Override.CellPadding = 0
+        Appearance5.BackColor = System.Drawing.SystemColors.Control
+        Appearance5.BackColor2 = System.Drawing.SystemColors.ControlDark
+        Appearance5.BackGradientAlignment = Infragistics.Win.GradientAlignment.Element
+        Appearance5.BackGradientStyle = Infragistics.Win.GradientStyle.Horizontal
+        Appearance5.BorderColor = System.Drawing.SystemColors.Window
+        Me.gridView.DisplayLayout.Override.GroupByRowAppearance = Appearance5
+        Appearance7.TextHAlignAsString = "Left"
+        Me.gridView.DisplayLayout.Override.HeaderAppearance = Appearance7
+        Me.gridView.DisplayLayout.Override.HeaderClickAction = Infragistics.Win.UltraWinGrid.HeaderClickAction.SortSingle
+        Me.gridView.DisplayLayout.Override.HeaderStyle = Infragistics.Win.HeaderStyle.WindowsXPCommand
+        Me.gridView.DisplayLayout.Override.MergedCellContentArea = Infragistics.Win.UltraWinGrid.MergedCellContentArea.VisibleRect
+        Appearance10.BackColor = System.Drawing.SystemColors.Window
+        Appearance10.BorderColor = System.Drawing.Color.Silver
+        Me.gridView.DisplayLayout.Override.RowAppearance = Appearance10
+        Me.gridView.DisplayLayout.Override.RowSelectors = Infragistics.Win.DefaultableBoolean.[True]
+        Me.gridView.DisplayLayout.Override.SelectTypeCell = Infragistics.Win.UltraWinGrid.SelectType.None
+        Me.gridView.DisplayLayout.Override.SelectTypeCol = Infragistics.Win.UltraWinGrid.SelectType.None
+        Me.gridView.DisplayLayout.Override.SelectTypeRow = Infragistics.Win.UltraWinGrid.SelectType.Extended
+        Appearance11.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.gridView.DisplayLayout.Override.TemplateAddRowAppearance = Appearance11
+        Me.gridView.DisplayLayout.ScrollBounds = Infragistics.Win.UltraWinGrid.ScrollBounds.ScrollToFill
+        Me.gridView.DisplayLayout.ScrollStyle = Infragistics.Win.UltraWinGrid.ScrollStyle.Immediate
+        Me.gridView.DisplayLayout.ViewStyleBand = Infragistics.Win.UltraWinGrid.ViewStyleBand.OutlookGroupBy
+        Me.gridView.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.gridView.Location = New System.Drawing.Point(0, 0)
+        Me.gridView.Name = "gridView"
+        Me.gridView.Size = New System.Drawing.Size(770, 442)
+        Me.gridView.TabIndex = 0
+        Me.gridView.Text = "UltraGrid1"
+        '
+        'frmPileAreaSummary
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(946, 602)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmPileAreaSummary"
+        Me.ShowIcon = False
+        Me.Text = "Form1"
+        CType(Me.UltraExplorerBar1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer1.Panel1.ResumeLayout(False)
+        Me.SplitContainer1.Panel2.ResumeLayout(False)
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer1.ResumeLayout(False)
+        Me.SplitContainer2.Panel1.ResumeLayout(False)
+        Me.SplitContainer2.Panel2.ResumeLayout(False)
+        CType(Me.SplitContainer2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer2.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.gridView, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents UltraExplorerBar1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnSearch As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents gridView As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents dtpStartDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpEndDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents chkDate As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cboPileArea As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTotalRecord As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cboPileDiameter As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+End Class

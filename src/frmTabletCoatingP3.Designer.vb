@@ -1,0 +1,176 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmTabletCoatingP3
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim UltraExplorerBarGroup45 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup()
+        Dim UltraExplorerBarItem89 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem()
+        Dim UltraExplorerBarItem90 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem()
+        Dim Appearance1 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmTabletCoatingP3))
+        Dim Appearance2 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
+        Me.UltraExplorerBar1 = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar()
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
+        Me.lblFormTitle = New System.Windows.Forms.Label()
+        Me.pBody = New System.Windows.Forms.Panel()
+        Me.pMenu = New System.Windows.Forms.Panel()
+        Me.lblUserName = New System.Windows.Forms.Label()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        CType(Me.UltraExplorerBar1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainer1.Panel1.SuspendLayout()
+        Me.SplitContainer1.Panel2.SuspendLayout()
+        Me.SplitContainer1.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'UltraExplorerBar1
+        '
+        Me.UltraExplorerBar1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.UltraExplorerBar1.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        UltraExplorerBarItem89.Key = "Next Page"
+        UltraExplorerBarItem89.Text = "Next Page"
+        UltraExplorerBarItem90.Key = "Previous Page"
+        UltraExplorerBarItem90.Text = "Previous Page"
+        UltraExplorerBarGroup45.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem89, UltraExplorerBarItem90})
+        UltraExplorerBarGroup45.ItemSettings.UseDefaultImage = Infragistics.Win.DefaultableBoolean.[False]
+        UltraExplorerBarGroup45.Text = ""
+        Me.UltraExplorerBar1.Groups.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup() {UltraExplorerBarGroup45})
+        Me.UltraExplorerBar1.GroupSettings.Style = Infragistics.Win.UltraWinExplorerBar.GroupStyle.OutlookNavigationPane
+        Me.UltraExplorerBar1.ImageSizeLarge = New System.Drawing.Size(100, 100)
+        Appearance1.Image = CType(resources.GetObject("Appearance1.Image"), Object)
+        Me.UltraExplorerBar1.ItemSettings.AppearancesLarge.ActiveAppearance = Appearance1
+        Appearance2.Image = CType(resources.GetObject("Appearance2.Image"), Object)
+        Me.UltraExplorerBar1.ItemSettings.AppearancesLarge.Appearance = Appearance2
+        Me.UltraExplorerBar1.Location = New System.Drawing.Point(0, 98)
+        Me.UltraExplorerBar1.Name = "UltraExplorerBar1"
+        Me.UltraExplorerBar1.Size = New System.Drawing.Size(187, 482)
+        Me.UltraExplorerBar1.Style = Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle.Listbar
+        Me.UltraExplorerBar1.TabIndex = 0
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.FixedPanel = System.Windows.Forms.FixedPanel.Panel2
+        Me.SplitContainer1.Location = New System.Drawing.Point(0, 0)
+        Me.SplitContainer1.Name = "SplitContainer1"
+        '
+        'SplitContainer1.Panel1
+        '
+        Me.SplitContainer1.Panel1.Controls.Add(Me.lblFormTitle)
+        Me.SplitContainer1.Panel1.Controls.Add(Me.pBody)
+        Me.SplitContainer1.Panel1.Controls.Add(Me.pMenu)
+        Me.SplitContainer1.Panel1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        '
+        'SplitContainer1.Panel2
+        '
+        Me.SplitContainer1.Panel2.Controls.Add(Me.lblUserName)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.PictureBox1)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.UltraExplorerBar1)
+        Me.SplitContainer1.Size = New System.Drawing.Size(1108, 581)
+        Me.SplitContainer1.SplitterDistance = 915
+        Me.SplitContainer1.TabIndex = 0
+        '
+        'lblFormTitle
+        '
+        Me.lblFormTitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblFormTitle.Location = New System.Drawing.Point(17, 7)
+        Me.lblFormTitle.Name = "lblFormTitle"
+        Me.lblFormTitle.Size = New System.Drawing.Size(879, 31)
+        Me.lblFormTitle.TabIndex = 15
+        Me.lblFormTitle.Text = "Coating Touch Up : Coating Materials And Mixing"
+        Me.lblFormTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'pBody
+        '
+        Me.pBody.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.pBody.Location = New System.Drawing.Point(17, 147)
+        Me.pBody.Name = "pBody"
+        Me.pBody.Size = New System.Drawing.Size(879, 427)
+        Me.pBody.TabIndex = 22
+        '
+        'pMenu
+        '
+        Me.pMenu.Location = New System.Drawing.Point(17, 41)
+        Me.pMenu.Name = "pMenu"
+        Me.pMenu.Size = New System.Drawing.Size(879, 100)
+        Me.pMenu.TabIndex = 19
+        '
+        'lblUserName
+        '
+        Me.lblUserName.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.lblUserName.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblUserName.ForeColor = System.Drawing.Color.Blue
+        Me.lblUserName.Location = New System.Drawing.Point(4, 64)
+        Me.lblUserName.Name = "lblUserName"
+        Me.lblUserName.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.lblUserName.Size = New System.Drawing.Size(173, 28)
+        Me.lblUserName.TabIndex = 70
+        Me.lblUserName.Text = "Jane Doe"
+        Me.lblUserName.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.PictureBox1.Image = My.Resources.Resources.garviza_logo
+        Me.PictureBox1.Location = New System.Drawing.Point(43, 7)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(106, 54)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PictureBox1.TabIndex = 69
+        Me.PictureBox1.TabStop = False
+        '
+        'frmTabletCoatingP3
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.ClientSize = New System.Drawing.Size(1108, 581)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmTabletCoatingP3"
+        Me.ShowIcon = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Coating Inspection"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        CType(Me.UltraExplorerBar1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer1.Panel1.ResumeLayout(False)
+        Me.SplitContainer1.Panel2.ResumeLayout(False)
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer1.ResumeLayout(False)
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents UltraExplorerBar1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents pMenu As System.Windows.Forms.Panel
+    Friend WithEvents pBody As System.Windows.Forms.Panel
+    Friend WithEvents lblFormTitle As System.Windows.Forms.Label
+    Friend WithEvents lblUserName As System.Windows.Forms.Label
+End Class
