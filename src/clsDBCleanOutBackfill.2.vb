@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Inserts one CleanOutBackfill row and returns its new ID. The Guid is created here, before
     ''' the statement runs, so it is known without reading the row back.
     ''' </summary>
-    Public Shared Function Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal strPileNumber As String, ByVal guidLocationID As Nullable(Of Guid), ByVal strSpecifiedLength As String, ByVal strActualLength As String, ByVal dtProcessDate As Nullable(Of Date), ByVal strDrillRigNo As String, ByVal strSpoil As String, ByVal strOperatorName As String, ByVal dtCreatedDate As Nullable(Of Date), ByVal dtModifiedDate As Nullable(Of Date), ByVal strPlugDepthBefore As String, ByVal strPlugDepthAfter As String, ByVal strComment As String) As Guid
+    Public Shared Overloads Function Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal strPileNumber As String, ByVal guidLocationID As Nullable(Of Guid), ByVal strSpecifiedLength As String, ByVal strActualLength As String, ByVal dtProcessDate As Nullable(Of Date), ByVal strDrillRigNo As String, ByVal strSpoil As String, ByVal strOperatorName As String, ByVal dtCreatedDate As Nullable(Of Date), ByVal dtModifiedDate As Nullable(Of Date), ByVal strPlugDepthBefore As String, ByVal strPlugDepthAfter As String, ByVal strComment As String) As Guid
 
         Try
 
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Same insert as the function above, except the caller supplies CleanOutBackfillID and nothing
     ''' is returned. The Guid is written as given, with no check here.
     ''' </summary>
-    Public Shared Sub Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidCleanOutBackfillID As Guid, ByVal strPileNumber As String, ByVal guidLocationID As Nullable(Of Guid), ByVal strSpecifiedLength As String, ByVal strActualLength As String, ByVal dtProcessDate As Nullable(Of Date), ByVal strDrillRigNo As String, ByVal strSpoil As String, ByVal strOperatorName As String, ByVal dtCreatedDate As Nullable(Of Date), ByVal dtModifiedDate As Nullable(Of Date), ByVal strPlugDepthBefore As String, ByVal strPlugDepthAfter As String, ByVal strComment As String)
+    Public Shared Overloads Sub Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidCleanOutBackfillID As Guid, ByVal strPileNumber As String, ByVal guidLocationID As Nullable(Of Guid), ByVal strSpecifiedLength As String, ByVal strActualLength As String, ByVal dtProcessDate As Nullable(Of Date), ByVal strDrillRigNo As String, ByVal strSpoil As String, ByVal strOperatorName As String, ByVal dtCreatedDate As Nullable(Of Date), ByVal dtModifiedDate As Nullable(Of Date), ByVal strPlugDepthBefore As String, ByVal strPlugDepthAfter As String, ByVal strComment As String)
 
         Try
 

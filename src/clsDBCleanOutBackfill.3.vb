@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Returns rows matching every parameter exactly, sorted by strOrderBy. The sort text is
     ''' checked by OrderByClause before anything is sent to the server.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtCleanOutBackfill
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtCleanOutBackfill
         ' The ThreadAbortException handler must stay ahead of the general handler. Otherwise the
         ' abort would be caught there and wrapped like any other error.
         Try
@@ -121,7 +121,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Returns unsorted rows matching every parameter, using LIKE for string values and = for all
     ''' others.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtCleanOutBackfill
+    Public Shared Overloads Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtCleanOutBackfill
         Try
 
             ' Create the query statement and parameter lists
@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' Same filtering as GetDataTableLike, followed by the validated sort from strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtCleanOutBackfill
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtCleanOutBackfill
         Try
 
             ' Create the query statement and parameter lists
@@ -239,7 +239,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' Returns a table holding the row with this ID, or an empty table when no row has it.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal guidCleanOutBackfillID As System.Guid) As clsDtCleanOutBackfill
+    Public Shared Overloads Function GetDataTable(ByVal guidCleanOutBackfillID As System.Guid) As clsDtCleanOutBackfill
         Try
 
             ' Create the query statement
@@ -280,7 +280,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' The sort text is validated and applied here even though the key filter leaves at most the
     ''' rows with this one ID.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidCleanOutBackfillID As System.Guid) As clsDtCleanOutBackfill
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidCleanOutBackfillID As System.Guid) As clsDtCleanOutBackfill
         Try
 
             ' Create the query statement
@@ -318,7 +318,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' Returns every row, unfiltered and unsorted, in the typed dataset.
     ''' </summary>
-    Public Shared Function GetDataSet() As clsDsCleanOutBackfill
+    Public Shared Overloads Function GetDataSet() As clsDsCleanOutBackfill
         Try
 
             ' Create the query statement
@@ -359,7 +359,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Returns every row, sorted by strOrderBy. An invalid sort expression throws before any
     ''' connection is opened.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsCleanOutBackfill
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsCleanOutBackfill
         Try
 
             ' Create the query statement
@@ -397,7 +397,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Returns rows matching every parameter exactly. String values are compared with = here, not
     ''' LIKE.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsCleanOutBackfill
+    Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsCleanOutBackfill
         Try
 
             ' Create the query statement and parameter lists
@@ -448,7 +448,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' Returns rows matching every parameter exactly, then applies the validated sort.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsCleanOutBackfill
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsCleanOutBackfill
         Try
 
             ' Create the query statement and parameter lists
@@ -503,7 +503,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Dataset form of GetDataTableLike. String values are compared with LIKE and all other values
     ''' with =.
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsCleanOutBackfill
+    Public Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsCleanOutBackfill
         Try
 
             ' Create the query statement and parameter lists

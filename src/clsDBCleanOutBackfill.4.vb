@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' The returned data set's table is empty when no record has this id.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal guidCleanOutBackfillID As System.Guid) As clsDsCleanOutBackfill
+    Public Shared Overloads Function GetDataSet(ByVal guidCleanOutBackfillID As System.Guid) As clsDsCleanOutBackfill
 
         Dim dsDataSet As clsDsCleanOutBackfill
 
@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' The sort text is checked by BuildOrderBy while the SQL is built, before the connection
     ''' opens, so an invalid sort throws without touching the database.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                            ByVal guidCleanOutBackfillID As System.Guid) As clsDsCleanOutBackfill
 
         Dim dsDataSet As clsDsCleanOutBackfill
@@ -748,7 +748,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Loads the whole table with no filter or order. The caller owns both the connection and the
     ''' returned table.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtCleanOutBackfill
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtCleanOutBackfill
 
         Try
 

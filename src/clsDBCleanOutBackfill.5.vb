@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' ProcessDate" gives "[PileNumber] DESC, [ProcessDate]". A sort is required: an empty string,
     ''' a trailing comma or ",," leaves an empty item and throws. A Nothing argument fails on Split.
     ''' </summary>
-    Private Shared Function OrderByClause(ByVal strOrderBy As String) As String
+    Private Shared Function OrderByClause_P5(ByVal strOrderBy As String) As String
         Dim lstItems As New Generic.List(Of String)
         For Each strItem As String In strOrderBy.Split(","c)
             ' An empty separator array splits on any whitespace, so tabs or repeated spaces
@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' Filtered, sorted query. String parameter values are compared with LIKE, so the caller
     ''' supplies any % or _ wildcards; other values use "=". All conditions are ANDed, and with no
-    ''' parameters every row is returned. The sort expression is mandatory (see OrderByClause).
+    ''' parameters every row is returned. The sort expression is mandatory (see OrderByClause_P5).
     ''' </summary>
     Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                               ByVal scConnection As SqlClient.SqlConnection, _
@@ -139,9 +139,9 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
                 strSQL &= " WHERE " & Join(strWhere.ToArray, " AND ")
             End If
 
-            ' OrderByClause runs inside the Try, so a bad sort expression reaches the caller as
+            ' OrderByClause_P5 runs inside the Try, so a bad sort expression reaches the caller as
             ' the wrapped ApplicationException below.
-            strSQL &= " ORDER BY " & OrderByClause(strOrderBy)
+            strSQL &= " ORDER BY " & OrderByClause_P5(strOrderBy)
 
             ' This command has no transaction. SqlClient refuses it on a connection with a pending
             ' local transaction, so inside a transaction use the GetDataRow or GetDataTable
@@ -175,7 +175,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' Returns a dataset holding the record with this id, or an empty table when none matches.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
                                       ByVal guidCleanOutBackfillID As System.Guid) As clsDsCleanOutBackfill
         Try
             Dim strSQL As String
@@ -217,7 +217,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Same query as GetDataSet by id. strOrderBy is still validated, and an empty one throws
     ''' before the query runs.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                           ByVal scConnection As SqlClient.SqlConnection, _
                                           ByVal guidCleanOutBackfillID As System.Guid) As clsDsCleanOutBackfill
         Try
@@ -240,7 +240,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
                         "[Comment] " & _
                    "FROM [CleanOutBackfill]" & _
                    " WHERE [CleanOutBackfillID] = @CleanOutBackfillID" & _
-                   " ORDER BY " & OrderByClause(strOrderBy)
+                   " ORDER BY " & OrderByClause_P5(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddWithValue("@CleanOutBackfillID", guidCleanOutBackfillID)
@@ -670,7 +670,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' Loads the whole table inside the given transaction, in no defined order.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, _
                                         ByVal stTransaction As SqlClient.SqlTransaction) As clsDBCleanOutBackfill.clsDtCleanOutBackfill
         Try
             Dim strSQL As String
@@ -710,7 +710,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' Loads the whole table sorted by strOrderBy. An invalid or empty expression throws before any
     ''' query is sent.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlClient.SqlConnection, _
                                             ByVal stTransaction As SqlClient.SqlTransaction) As clsDBCleanOutBackfill.clsDtCleanOutBackfill
         Try
@@ -732,7 +732,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
                         "[PlugDepthAfter], " & _
                         "[Comment] " & _
                    "FROM [CleanOutBackfill]" & _
-                   " ORDER BY " & OrderByClause(strOrderBy)
+                   " ORDER BY " & OrderByClause_P5(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scCommand)

@@ -7,7 +7,7 @@ Imports System.Data.SqlClient
 Imports System.Text.RegularExpressions
 #End Region
 
-Partial Module clsDBCoating
+Partial Friend NotInheritable Class clsDBCoating
 
 #Region "Methods"
 
@@ -15,7 +15,7 @@ Partial Module clsDBCoating
     ''' <summary>Checks that a sort clause only holds column names, each
     '''     optionally followed by ASC or DESC, separated by commas.</summary>
     ''' -----------------------------------------------------------------------
-    Private Function CheckedCoatingOrderBy(ByVal strOrderBy As String) As String
+    Private Shared Function CheckedCoatingOrderBy(ByVal strOrderBy As String) As String
 
         ' Each sort item is a plain or bracketed word, optionally dotted (as in
         ' Coating.PileNumber), with an optional ASC or DESC. For example "[PileNumber] DESC,
@@ -44,7 +44,7 @@ Partial Module clsDBCoating
     ''' values with =, then sorts by the checked clause. With no parameters every row is
     ''' returned, sorted.
     ''' </summary>
-    Public Function GetDataTableLikeSort( _
+    Public Shared Function GetDataTableLikeSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams As SqlParameter()) _
@@ -130,7 +130,7 @@ Partial Module clsDBCoating
     '''     as a typed data table.</summary>
     ''' <returns>A typed data table of clsDBCoating.clsDtCoating.</returns>
     ''' -----------------------------------------------------------------------
-    Public Function GetDataTable( _
+    Public Shared Function GetDataTable( _
             ByVal scConnection As SqlConnection, _
             ByVal guidCoatingID As Guid) _
         As clsDtCoating
@@ -181,7 +181,7 @@ Partial Module clsDBCoating
     '''     as a typed data table.</summary>
     ''' <returns>A typed data table of clsDBCoating.clsDtCoating.</returns>
     ''' -----------------------------------------------------------------------
-    Public Function GetDataTableSort( _
+    Public Shared Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlConnection, _
             ByVal guidCoatingID As Guid) _
@@ -233,7 +233,7 @@ Partial Module clsDBCoating
     '''     and returns them as a strongly typed dataset.</summary>
     ''' <returns>A typed data set of clsDsCoating.</returns>
     ''' -----------------------------------------------------------------------
-    Public Function GetDataSet( _
+    Public Shared Function GetDataSet( _
         ByVal scConnection As SqlConnection) _
     As clsDsCoating
 
@@ -275,7 +275,7 @@ Partial Module clsDBCoating
     '''     in the given order and returns them as a strongly typed dataset.</summary>
     ''' <returns>A typed data set of clsDsCoating.</returns>
     ''' -----------------------------------------------------------------------
-    Public Function GetDataSetSort( _
+    Public Shared Function GetDataSetSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlConnection) _
         As clsDsCoating
@@ -317,7 +317,7 @@ Partial Module clsDBCoating
     '''     typed dataset.
     ''' </summary>
     ''' -----------------------------------------------------------------------
-    Public Function GetDataSet( _
+    Public Shared Function GetDataSet( _
         ByVal scConnection As SqlConnection, _
         ByVal ParamArray aspParams As SqlParameter()) _
     As clsDsCoating
@@ -383,7 +383,7 @@ Partial Module clsDBCoating
     '''     typed dataset.
     ''' </summary>
     ''' -----------------------------------------------------------------------
-    Public Function GetDataSetSort( _
+    Public Shared Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlConnection, _
         ByVal ParamArray aspParams As SqlParameter()) _
@@ -449,7 +449,7 @@ Partial Module clsDBCoating
     '''     typed dataset.
     ''' </summary>
     ''' -----------------------------------------------------------------------
-    Public Function GetDataSetLike( _
+    Public Shared Function GetDataSetLike( _
         ByVal scConnection As SqlConnection, _
         ByVal ParamArray aspParams As SqlParameter()) _
     As clsDsCoating
@@ -515,4 +515,4 @@ Partial Module clsDBCoating
 
 #End Region ' Methods
 
-End Module ' clsDBCoating
+End Class ' clsDBCoating

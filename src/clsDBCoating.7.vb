@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class clsDBCoating
     ''' <summary>
     ''' Updates an existing record in the Coating table.
     ''' </summary>
-    Public Shared Sub Update(ByVal guidCoatingID As System.Guid, _
+    Public Shared Overloads Sub Update(ByVal guidCoatingID As System.Guid, _
                              ByVal guidLocationID As System.Nullable(Of Guid), _
                              ByVal strPileNumber As String, _
                              ByVal dtCoatingDate As System.Nullable(Of DateTime), _
@@ -524,7 +524,7 @@ Partial Friend NotInheritable Class clsDBCoating
     ''' <summary>
     ''' Update from params.
     ''' </summary>
-    Public Shared Sub Update(ByVal guidCoatingID As System.Guid, ByVal ParamArray aspParams() As SqlParameter)
+    Public Shared Overloads Sub Update(ByVal guidCoatingID As System.Guid, ByVal ParamArray aspParams() As SqlParameter)
 
         ' Holds one "[Column] = @Column" clause per supplied parameter, in the order given.
         Dim lstClauses As New List(Of String)

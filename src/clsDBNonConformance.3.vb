@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' <param name="aspParams">For aspParams, a parameter is required. A parameter is a special kind of SQL object used for expressing Where clause filters and Update values. It guarantees that values are treated as a literal string and cannot be used to modify the SQL statement. For more information, see T:System.Data.SqlClient.SqlParameter. </param>
     ''' <returns>The function returns a custom strongly typed DataTable containing any rows that were found.</returns>
     ''' <remarks>Each condition is an exact match (=), so this function does not find NULL values.</remarks>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtNonConformance
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtNonConformance
         Try
             ' List of WHERE conditions and the base SQL command
             Dim strListCondition As New List(Of String)
@@ -208,7 +208,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' Returns the rows whose NCRID equals guidNCRID. An id with no match gives an empty table, not
     ''' an error.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal guidNCRID As Guid) As clsDtNonConformance
+    Public Shared Overloads Function GetDataTable(ByVal guidNCRID As Guid) As clsDtNonConformance
 
         Try
             Dim strSQL As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] WHERE [NCRID] = @NCRID"
@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' This is the same lookup as GetDataTable(Guid) plus an ORDER BY. strOrderBy is still
     ''' validated, so a bad sort text makes the whole call fail even though the filter is on NCRID.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidNCRID As Guid) As clsDtNonConformance
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidNCRID As Guid) As clsDtNonConformance
 
         Try
             ' The sort text is checked while this string is built, before a connection is opened.

@@ -423,7 +423,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' Uses the caller's connection and never opens or closes it itself. The statement has no WHERE
     ''' or ORDER BY, so the row returned is whichever one the server sends first.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDBNonConformance.clsDrNonConformance
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As clsDBNonConformance.clsDrNonConformance
 
         Dim drReturn As clsDBNonConformance.clsDrNonConformance = Nothing
 
@@ -475,7 +475,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' Like the connection-only overload, but filtered with equality on each parameter. The first
     ''' matching row is returned, in no defined order.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As clsDBNonConformance.clsDrNonConformance
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As clsDBNonConformance.clsDrNonConformance
 
         Dim drReturn As clsDBNonConformance.clsDrNonConformance = Nothing
 
@@ -537,7 +537,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' String values are matched with LIKE and others with equality. Only the first matching row is
     ''' returned, with no ORDER BY deciding which one.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As clsDBNonConformance.clsDrNonConformance
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As clsDBNonConformance.clsDrNonConformance
 
         Dim drReturn As clsDBNonConformance.clsDrNonConformance = Nothing
 
@@ -604,7 +604,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' <summary>
     ''' Finds the report with the given NCRID on the caller's connection.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidNCRID As Guid) As clsDBNonConformance.clsDrNonConformance
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidNCRID As Guid) As clsDBNonConformance.clsDrNonConformance
 
         Dim drReturn As clsDBNonConformance.clsDrNonConformance = Nothing
 
@@ -660,7 +660,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' Reads the whole table on the caller's connection. The table is returned undisposed, and the
     ''' caller owns it.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDBNonConformance.clsDtNonConformance
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As clsDBNonConformance.clsDtNonConformance
 
         Try
 

@@ -83,7 +83,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' before any SQL is built. Because that happens inside the Try, callers receive it as an
     ''' ApplicationException with the ArgumentException as InnerException.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) _
                     As clsDtNonConformance
         Try
             strOrderBy = BuildNonConformanceOrderBy(strOrderBy)
@@ -120,7 +120,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' <param name="scConnection">Connection object to be used when connecting to data store.</param>
     ''' <param name="aspParams">Defined values for SQL SELECT query.</param>
     ''' <returns>Collection of typed NonConformance objects.</returns>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) _
                     As clsDtNonConformance
         Try
             ' Create Instance of Connection and Command Object
@@ -175,7 +175,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' <summary>
     ''' Same filtering as GetDataTable(SqlConnection, SqlParameter()), plus a validated sort order.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlConnection, _
                                             ByVal ParamArray aspParams() As SqlParameter) _
                     As clsDtNonConformance
@@ -353,7 +353,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' Looks up rows by NCRID. AddWithValue infers the uniqueidentifier type from the Guid
     ''' argument.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                                         ByVal guidNCRID As System.Guid) _
                     As clsDtNonConformance
         Try
@@ -385,7 +385,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
     ''' <summary>
     ''' Same as the NCRID lookup above, with a validated sort order.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlConnection, _
                                             ByVal guidNCRID As System.Guid) _
                     As clsDtNonConformance

@@ -226,7 +226,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
 	''' With no WHERE and no ORDER BY, which row comes back first is up to the server. Nothing is
 	''' returned when the table is empty.
 	''' </summary>
-	Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+	Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
 			ByVal stTransaction As SqlTransaction) As clsDrNonConformance
 		Dim drDataRow As clsDrNonConformance = Nothing
 		Try
@@ -252,7 +252,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
 		Return drDataRow
 	End Function
 
-	Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+	Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
 			ByVal stTransaction As SqlTransaction, _
 			ByVal ParamArray aspParams() As SqlParameter) As clsDrNonConformance
 		Dim drDataRow As clsDrNonConformance = Nothing
@@ -296,7 +296,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
 		Return drDataRow
 	End Function
 
-	Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+	Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, _
 			ByVal stTransaction As SqlTransaction, _
 			ByVal ParamArray aspParams() As SqlParameter) As clsDrNonConformance
 		Dim drDataRow As clsDrNonConformance = Nothing
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
 		Return drDataRow
 	End Function
 
-	Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+	Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
 			ByVal stTransaction As SqlTransaction, _
 			ByVal guidNCRID As Guid) As clsDrNonConformance
 		Dim drDataRow As clsDrNonConformance = Nothing
@@ -377,7 +377,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
 	''' An empty table, not Nothing, is returned when [NonConformance] has no rows. Row order is
 	''' whatever the server returns.
 	''' </summary>
-	Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtNonConformance
+	Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtNonConformance
 		Try
 			Dim strSelect As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance]"
 
@@ -395,7 +395,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
 		End Try
 	End Function
 
-	Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtNonConformance
+	Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtNonConformance
 		Try
 			' The same character rule applies here; the sort text is added after the FROM clause
 			' with no filtering.

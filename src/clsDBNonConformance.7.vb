@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
    ''' WHERE clause uses equality operator (=) for all comparisons.
    ''' Optional parameters may be excluded from the parameter list.
    '''</remarks>
-   Public Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDtNonConformance
+   Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDtNonConformance
       Try
          Dim lstWhere As New List(Of String)
          Dim strSQL As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance]"
@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
    ''' WHERE clause uses equality operator (=) for all comparisons.
    ''' Optional parameters may be excluded from the parameter list.
    '''</remarks>
-   Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDtNonConformance
+   Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As System.Data.SqlClient.SqlParameter()) As clsDtNonConformance
       Try
          Dim lstWhere As New List(Of String)
          Dim strSQL As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance]"
@@ -223,7 +223,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
    '''<param name="stTransaction">Optional transaction. Set to Nothing if no transaction is required.</param> 
    '''<param name="guidNCRID">NCRID: Uniquely identifies a NCR.</param>
    '''<returns>clsDtNonConformance</returns>
-   Public Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidNCRID As Guid) As clsDtNonConformance
+   Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidNCRID As Guid) As clsDtNonConformance
       Try
          ' The NCRID is passed as a parameter rather than built into the SQL text, so no string
          ' formatting of the Guid is involved.
@@ -257,7 +257,7 @@ Partial Friend NotInheritable Class clsDBNonConformance
    '''<param name="stTransaction">Optional transaction. Set to Nothing if no transaction is required.</param> 
    '''<param name="guidNCRID">NCRID: Uniquely identifies a NCR.</param>
    '''<returns>clsDtNonConformance</returns>
-   Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidNCRID As Guid) As clsDtNonConformance
+   Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidNCRID As Guid) As clsDtNonConformance
       Try
          ' The sort text is checked before the SQL is built, so an invalid value never reaches the
          ' command.

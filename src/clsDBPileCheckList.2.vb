@@ -222,7 +222,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 	''' <summary>
 	''' Gets one record from table 'PileCheckList' into a strongly-typed DataRow
 	''' </summary>
-	Public Shared Function GetDataRow() As clsDrPileCheckList
+	Public Shared Overloads Function GetDataRow() As clsDrPileCheckList
 
 		Dim drPileCheckList As clsDrPileCheckList = Nothing
 
@@ -260,7 +260,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 	''' <summary>
 	''' Gets one record from table 'PileCheckList' into a strongly-typed DataRow
 	''' </summary>
-	Public Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrPileCheckList
+	Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrPileCheckList
 
 		Dim drPileCheckList As clsDrPileCheckList = Nothing
 
@@ -312,7 +312,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 	''' <summary>
 	''' Gets one record from table 'PileCheckList' into a strongly-typed DataRow
 	''' </summary>
-	Public Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrPileCheckList
+	Public Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrPileCheckList
 
 		Dim drPileCheckList As clsDrPileCheckList = Nothing
 
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 	''' <summary>
 	''' Gets one record from table 'PileCheckList' into a strongly-typed DataRow
 	''' </summary>
-	Public Shared Function GetDataRow(ByVal guidPileCheckListID As Guid) As clsDrPileCheckList
+	Public Shared Overloads Function GetDataRow(ByVal guidPileCheckListID As Guid) As clsDrPileCheckList
 
 		Dim drPileCheckList As clsDrPileCheckList = Nothing
 
@@ -406,7 +406,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 	''' <summary>
 	''' Gets all records from table 'PileCheckList' into a strongly-typed DataTable
 	''' </summary>
-	Public Shared Function GetDataTable() As clsDtPileCheckList
+	Public Shared Overloads Function GetDataTable() As clsDtPileCheckList
 
 		Dim dtPileCheckList As clsDtPileCheckList
 
@@ -440,7 +440,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 	''' <summary>
 	''' Gets all records from table 'PileCheckList' into a strongly-typed and sorted DataTable
 	''' </summary>
-	Public Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtPileCheckList
+	Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtPileCheckList
 
 		Dim dtPileCheckList As clsDtPileCheckList
 
@@ -475,7 +475,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 	''' <summary>
 	''' Gets records from table 'PileCheckList' into a strongly-typed DataTable
 	''' </summary>
-	Public Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtPileCheckList
+	Public Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtPileCheckList
 
 		Dim dtPileCheckList As clsDtPileCheckList
 

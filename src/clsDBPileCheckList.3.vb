@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' appended verbatim and must be a valid ORDER BY list, such as "[PileNumber] DESC". An empty
     ''' string makes the SQL invalid.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCheckList.clsDtPileCheckList
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCheckList.clsDtPileCheckList
         Try
             Dim lstWhereClauses As New List(Of String)
             Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList]"
@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 #End Region
 
     ' DataTable with a where clause
-    Public Shared Function GetDataTable(ByVal guidPileCheckListID As System.Guid) As clsDBPileCheckList.clsDtPileCheckList
+    Public Shared Overloads Function GetDataTable(ByVal guidPileCheckListID As System.Guid) As clsDBPileCheckList.clsDtPileCheckList
         ' Fetches by the PileCheckListID key. If no row has that id, the table comes back empty
         ' rather than raising an error.
         Try
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Filters by id like GetDataTable, then appends strOrderBy as it is after the fixed WHERE
     ''' clause.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidPileCheckListID As System.Guid) As clsDBPileCheckList.clsDtPileCheckList
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidPileCheckListID As System.Guid) As clsDBPileCheckList.clsDtPileCheckList
         Try
             Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList] WHERE [PileCheckListID] = @PileCheckListID ORDER BY " & strOrderBy
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
@@ -212,7 +212,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' <summary>
     ''' Returns every row without a filter or sort, in a typed data set.
     ''' </summary>
-    Public Shared Function GetDataSet() As clsDsPileCheckList
+    Public Shared Overloads Function GetDataSet() As clsDsPileCheckList
         Try
             Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList]"
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' <summary>
     ''' Unfiltered like GetDataSet, with strOrderBy appended verbatim.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPileCheckList
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPileCheckList
         Try
             Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList] ORDER BY " & strOrderBy
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Uses the same equality filter as GetDataTableSort but returns a data set and adds no ORDER
     ''' BY.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileCheckList
+    Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileCheckList
         Try
             Dim lstWhereClauses As New List(Of String)
             Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList]"
@@ -308,7 +308,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' <summary>
     ''' Equality filter plus a verbatim ORDER BY, returned as a data set.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileCheckList
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileCheckList
         Try
             Dim lstWhereClauses As New List(Of String)
             Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList]"

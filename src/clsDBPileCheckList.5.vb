@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
    ''' <parameter name="scConnection">Connected SqlConnection object.</parameter>
    ''' <parameter name="aspParams">Value(s) to use in the select statement where clause parameters, 
    ''' in Column Order as defined in PileCheckList table.</parameter>
-   Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, 
+   Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, 
                                        ByVal ParamArray aspParams As SqlParameter()) As clsDtPileCheckList
 
       ' Returns rows filtered by exact match on each given parameter, in table order as
@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
    ''' in Column Order as defined in PileCheckList table.</param>
    ''' <returns>DataTable</returns>
    ''' <remarks>For given set of Params returns DataTable</remarks>
-   Public Shared Function GetDataTableSort(ByVal strOrderBy As String, 
+   Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, 
                                            ByVal scConnection As SqlConnection, 
                                            ByVal ParamArray aspParams As SqlParameter()) As clsDtPileCheckList
 
@@ -294,7 +294,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
    ''' <parameter name="scConnection">Connected SqlConnection object.</parameter>
    ''' <parameter name="guidPileCheckListID">Guid: Value to use in the select statement where clause
    ''' parameter @PileCheckListID.</parameter>
-   Public Shared Function GetDataTable(ByVal scConnection As SqlConnection,
+   Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection,
                                        ByVal guidPileCheckListID As Guid) As clsDtPileCheckList
 
       ' Looks up a single PileCheckListID. The Guid is always sent as a parameter, never pasted
@@ -347,7 +347,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
    ''' <parameter name="scConnection">Connected SqlConnection object.</parameter>
    ''' <parameter name="guidPileCheckListID">Guid: Value to use in the select statement where clause
    ''' parameter @PileCheckListID.</parameter>
-   Public Shared Function GetDataTableSort(ByVal strOrderBy As String, 
+   Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, 
                                            ByVal scConnection As SqlConnection,
                                            ByVal guidPileCheckListID As Guid) As clsDtPileCheckList
 
@@ -395,7 +395,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
    ''' For No Params returns Datasets of all PileChecklists
    ''' </summary>
    ''' <parameter name="scConnection">Connected SqlConnection object.</parameter>
-   Public Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsPileCheckList
+   Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsPileCheckList
 
       Try
          ' Returns every row in the table, unfiltered and in the server's order.
@@ -442,7 +442,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
    ''' For No Params returns Datasets of all PileChecklists
    ''' </summary>
    ''' <parameter name="scConnection">Connected SqlConnection object.</parameter>
-   Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsPileCheckList
+   Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsPileCheckList
 
       Try
          ' Unfiltered like GetDataSet, but sorted by the checked ORDER BY list.
@@ -492,7 +492,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
    ''' <parameter name="scConnection">Connected SqlConnection object.</parameter>
    ''' <parameter name="aspParams">Value(s) to use in the select statement where clause parameters, 
    ''' in Column Order as defined in PileCheckList table.</parameter>
-   Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, 
+   Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, 
                                      ByVal ParamArray aspParams As SqlParameter()) As clsDsPileCheckList
 
       ' Uses the same exact-match filter rules as GetDataTable, but returns them in a dataset.
@@ -554,7 +554,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
    ''' <parameter name="scConnection">Connected SqlConnection object.</parameter>
    ''' <parameter name="aspParams">Value(s) to use in the select statement where clause parameters, 
    ''' in Column Order as defined in PileCheckList table.</parameter>
-   Public Shared Function GetDataSetSort(ByVal strOrderBy As String, 
+   Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, 
                                          ByVal scConnection As SqlConnection, 
                                          ByVal ParamArray aspParams As SqlParameter()) As clsDsPileCheckList
 

@@ -94,7 +94,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' Reads the checklist with the given id into a new typed data set. An id with no row gives an
   ''' empty result rather than Nothing.
   ''' </summary>
-  Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidPileCheckListID As System.Guid) As clsDsPileCheckList
+  Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidPileCheckListID As System.Guid) As clsDsPileCheckList
 
     'Automatically generated on 22/11/2006 10:37 AM
 
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' Same query as GetDataSet with a validated sort appended. The sort is checked before the
   ''' command is built, so no query is sent when it fails.
   ''' </summary>
-  Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidPileCheckListID As System.Guid) As clsDsPileCheckList
+  Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidPileCheckListID As System.Guid) As clsDsPileCheckList
 
     'Automatically generated on 22/11/2006 10:46 AM
 
@@ -171,7 +171,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' <summary>
   ''' Same query and result as GetDataSet for one id.
   ''' </summary>
-  Public Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal guidPileCheckListID As System.Guid) As clsDsPileCheckList
+  Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, ByVal guidPileCheckListID As System.Guid) As clsDsPileCheckList
 
     'Automatically generated on 7/07/2005
 
@@ -208,7 +208,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' <summary>
   ''' Exact-match filter: every parameter, strings included, is compared with =.
   ''' </summary>
-  Public Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
+  Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
 
     Try
       'Automatically generated on 13/10/2013 12:21:39 PM
@@ -255,7 +255,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' String parameters are matched with LIKE and all other parameters with =, as in
   ''' GetDataSetLikeSort but without sorting.
   ''' </summary>
-  Public Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
+  Public Shared Overloads Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
 
     Try
       'Automatically generated on 13/10/2013 12:21:39 PM
@@ -306,7 +306,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' connection has an open local transaction, SqlCommand requires that transaction here or the
   ''' query fails.
   ''' </summary>
-  Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBPileCheckList.clsDrPileCheckList
+  Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBPileCheckList.clsDrPileCheckList
 
     'Automatically generated on 7/07/2005
 
@@ -350,7 +350,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' Returns the first row where every parameter equals its column, or Nothing if none match. With
   ''' several matches and no ORDER BY, which row is returned is not fixed.
   ''' </summary>
-  Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPileCheckList.clsDrPileCheckList
+  Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPileCheckList.clsDrPileCheckList
 
     Dim drSelected As clsDBPileCheckList.clsDrPileCheckList = Nothing
 
@@ -403,7 +403,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' Single-row version of the LIKE filter. A pattern that matches many rows still returns just
   ''' one, with no set order.
   ''' </summary>
-  Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPileCheckList.clsDrPileCheckList
+  Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPileCheckList.clsDrPileCheckList
 
     Dim drSelected As clsDBPileCheckList.clsDrPileCheckList = Nothing
 
@@ -459,7 +459,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' <summary>
   ''' Returns the row with the given id, or Nothing if it does not exist.
   ''' </summary>
-  Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPileCheckListID As System.Guid) As clsDBPileCheckList.clsDrPileCheckList
+  Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPileCheckListID As System.Guid) As clsDBPileCheckList.clsDrPileCheckList
 
     'Automatically generated on 20/11/2006 3:15 PM
 
@@ -506,7 +506,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' Reads the whole table, unsorted, into a new typed table. An empty table is returned rather
   ''' than Nothing.
   ''' </summary>
-  Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBPileCheckList.clsDtPileCheckList
+  Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBPileCheckList.clsDtPileCheckList
 
     'Automatically generated on 7/07/2005
 
@@ -541,7 +541,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
   ''' Whole table sorted by strOrderBy. The sort is validated before the query is built, and a
   ''' rejected sort is reported as ApplicationException.
   ''' </summary>
-  Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBPileCheckList.clsDtPileCheckList
+  Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBPileCheckList.clsDtPileCheckList
 
     'Automatically generated on 7/07/2005
     Try

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 
 #Region " GetDataTable "
 
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtPileCheckList
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtPileCheckList
 
         Try
 
@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Same filter as GetDataTable, with strOrderBy appended after the WHERE clause. strOrderBy
     ''' goes into the SQL text as is, not as a parameter.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtPileCheckList
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtPileCheckList
 
         Try
 
@@ -214,7 +214,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Fetches by primary key value. A Guid argument selects this overload instead of the
     ''' ParamArray one. If no row has that ID, an empty table is returned.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPileCheckListID As System.Guid) As clsDtPileCheckList
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPileCheckListID As System.Guid) As clsDtPileCheckList
 
         Try
 
@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Same as the key lookup, with an ORDER BY appended. Here the clause is checked before the SQL
     ''' string is built.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPileCheckListID As System.Guid) As clsDtPileCheckList
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPileCheckListID As System.Guid) As clsDtPileCheckList
 
         Try
 
@@ -277,7 +277,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' <summary>
     ''' Loads every row of PileCheckList into a new typed dataset.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPileCheckList
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPileCheckList
 
         Try
 
@@ -306,7 +306,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Whole-table load sorted by strOrderBy. strOrderBy is subject to the same character check as
     ''' the table variants.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPileCheckList
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPileCheckList
 
         Try
 
@@ -336,7 +336,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Dataset form of the equality filter. The parameter name gives the column, conditions are
     ''' joined with AND, and with no parameters all rows are returned.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
 
         Try
 
@@ -378,7 +378,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Dataset form of the equality filter with an ORDER BY. The WHERE clause is built first, then
     ''' the sort text is checked and appended.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
 
         Try
 

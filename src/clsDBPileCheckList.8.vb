@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Gets a DataSet containing the PileCheckList record with the given ID
     ''' </summary>
     ''' 
-    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidPileCheckListID As Guid) As clsDsPileCheckList
+    Friend Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidPileCheckListID As Guid) As clsDsPileCheckList
 
         ' When no row has this ID, the returned dataset's table is empty.
         Try
@@ -138,7 +138,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Runs a query and returns the record with the given ID
     ''' </summary>
     ''' 
-    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidPileCheckListID As Guid) As clsDsPileCheckList
+    Friend Shared Overloads Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidPileCheckListID As Guid) As clsDsPileCheckList
 
         ' The query and result are the same as GetDataSet; only the method name in the error
         ' message differs.
@@ -178,7 +178,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Runs a query and returns all the records matching the given filter
     ''' </summary>
     ''' 
-    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
+    Friend Shared Overloads Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
 
         Try
 
@@ -237,7 +237,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
     ''' Runs a query and returns all the records matching the given filter
     ''' </summary>
     ''' 
-    Friend Shared Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
+    Friend Shared Overloads Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCheckList
 
         ' The filter rules are the same as in GetDataSetLikeSort, but there is no ORDER BY. Row
         ' order is whatever SQL Server returns and may differ between calls.

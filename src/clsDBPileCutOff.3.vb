@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' No filter is applied. This returns the first row in whatever order the server produces, or
     ''' Nothing when the table is empty.
     ''' </summary>
-    Public Shared Function GetDataRow() As clsDrPileCutOff
+    Public Shared Overloads Function GetDataRow() As clsDrPileCutOff
         Dim drReturn As clsDrPileCutOff = Nothing
         Dim strSQL As String
         Try
@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' parameters, this behaves like the overload without arguments. It returns Nothing when no row
     ''' matches.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDrPileCutOff
+    Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDrPileCutOff
         Dim drReturn As clsDrPileCutOff = Nothing
         Try
             Dim listWhere As New List(Of String)
@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' <summary>
     ''' Pattern lookup. It returns only the first matching row, or Nothing.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDrPileCutOff
+    Public Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDrPileCutOff
         Dim drReturn As clsDrPileCutOff = Nothing
         Try
             Dim listWhere As New List(Of String)
@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' <summary>
     ''' Lookup by key. It returns Nothing when the ID does not exist.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal guidPileCutOffID As Guid) As clsDrPileCutOff
+    Public Shared Overloads Function GetDataRow(ByVal guidPileCutOffID As Guid) As clsDrPileCutOff
         Dim drReturn As clsDrPileCutOff = Nothing
         Dim strSQL As String
         Try
@@ -277,7 +277,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Returns every row. When the table is empty, the result is an empty table rather than
     ''' Nothing.
     ''' </summary>
-    Public Shared Function GetDataTable() As clsDtPileCutOff
+    Public Shared Overloads Function GetDataTable() As clsDtPileCutOff
         Dim dtData As clsDtPileCutOff
         Dim strSQL As String
         Try
@@ -306,7 +306,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Every row, sorted. BuildOrderBy runs inside the Try, so a bad or missing sort string reaches
     ''' the caller wrapped in ApplicationException, not as ArgumentException.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtPileCutOff
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtPileCutOff
         Dim dtData As clsDtPileCutOff
         Dim strSQL As String
         Try
@@ -335,7 +335,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Every row where all parameters match exactly. It returns an empty table when nothing
     ''' matches.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDtPileCutOff
+    Public Shared Overloads Function GetDataTable(ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDtPileCutOff
         Dim dtData As clsDtPileCutOff
         Try
             Dim listWhere As New List(Of String)
@@ -375,7 +375,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' <summary>
     ''' A filtered and sorted list that combines the exact-match WHERE with the checked ORDER BY.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDtPileCutOff
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDtPileCutOff
         Dim dtData As clsDtPileCutOff
         Try
             Dim listWhere As New List(Of String)

@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Reads the record with this ID into a new typed data set. An unmatched ID gives an empty
     ''' table, not an error.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal guidPileCutOffID As System.Guid) As clsDsPileCutOff
+    Public Shared Overloads Function GetRecord(ByVal guidPileCutOffID As System.Guid) As clsDsPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim dsPileCutOff As clsDsPileCutOff
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Reads every record matching all given exact filters into a new data set. No filters returns
     ''' the whole table.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileCutOff
+    Public Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim dsPileCutOff As clsDsPileCutOff
@@ -120,7 +120,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' <summary>
     ''' Works like the exact-match overload, but string filters match by pattern.
     ''' </summary>
-    Public Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileCutOff
+    Public Shared Overloads Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim dsPileCutOff As clsDsPileCutOff
@@ -172,7 +172,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Returns only the first row the query yields, or Nothing when the table is empty. With no
     ''' ORDER BY, which row comes first is up to the server.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDBPileCutOff.clsDrPileCutOff
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As clsDBPileCutOff.clsDrPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim drPileCutOff As clsDBPileCutOff.clsDrPileCutOff = Nothing
@@ -204,7 +204,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Returns the first row matching every given exact filter, or Nothing when none match. With no
     ''' parameters it behaves like the overload above.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCutOff.clsDrPileCutOff
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCutOff.clsDrPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim drPileCutOff As clsDBPileCutOff.clsDrPileCutOff = Nothing
@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Returns the first row matching every filter, with string filters compared by LIKE. Returns
     ''' Nothing when none match.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCutOff.clsDrPileCutOff
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCutOff.clsDrPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim drPileCutOff As clsDBPileCutOff.clsDrPileCutOff = Nothing
@@ -283,7 +283,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' <summary>
     ''' Returns Nothing when no record has this ID.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidPileCutOffID As System.Guid) As clsDBPileCutOff.clsDrPileCutOff
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidPileCutOffID As System.Guid) As clsDBPileCutOff.clsDrPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim drPileCutOff As clsDBPileCutOff.clsDrPileCutOff = Nothing
@@ -318,7 +318,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' <summary>
     ''' Returns all rows, unordered, using the caller's connection.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDBPileCutOff.clsDtPileCutOff
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As clsDBPileCutOff.clsDtPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim dtPileCutOff As clsDBPileCutOff.clsDtPileCutOff
@@ -346,7 +346,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' strOrderBy is appended as SQL text, not as a parameter, so it must be a valid ORDER BY list
     ''' such as "[PileNumber] DESC". An empty string leaves a bare ORDER BY and the query fails.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDBPileCutOff.clsDtPileCutOff
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDBPileCutOff.clsDtPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim dtPileCutOff As clsDBPileCutOff.clsDtPileCutOff
@@ -375,7 +375,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Returns all rows matching every given exact filter, using the caller's connection. No
     ''' filters returns the whole table.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCutOff.clsDtPileCutOff
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCutOff.clsDtPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim dtPileCutOff As clsDBPileCutOff.clsDtPileCutOff
@@ -411,7 +411,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Combines the AND-ed exact filters with the sort. The same rules for parameter names and
     ''' strOrderBy apply.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCutOff.clsDtPileCutOff
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDBPileCutOff.clsDtPileCutOff
 
         'NOTE: Generated code does not use transactions.
         Dim dtPileCutOff As clsDBPileCutOff.clsDtPileCutOff

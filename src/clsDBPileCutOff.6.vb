@@ -126,7 +126,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 	''' <summary>
 	''' Retrieves the data from table "PileCutOff", using the specified query parameters.
 	''' </summary>
-	Public Shared Function GetDataTable(scConnection As SqlConnection, guidPileCutOffID As Guid) As clsDtPileCutOff
+	Public Shared Overloads Function GetDataTable(scConnection As SqlConnection, guidPileCutOffID As Guid) As clsDtPileCutOff
 
 		Try
 			Dim strSQL As String = "SELECT [PileCutOffID], [LocationID], [PileNumber], " & _
@@ -156,7 +156,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 	''' <summary>
 	''' Retrieves the data from table "PileCutOff", using the specified query parameters.
 	''' </summary>
-	Public Shared Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, guidPileCutOffID As Guid) As clsDtPileCutOff
+	Public Shared Overloads Function GetDataTableSort(strOrderBy As String, scConnection As SqlConnection, guidPileCutOffID As Guid) As clsDtPileCutOff
 
 		Try
 			' Sorting still applies even though the WHERE clause matches on the single ID column.

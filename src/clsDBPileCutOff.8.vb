@@ -158,7 +158,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' <param name="stTransaction">Current SqlTransaction or Nothing.</param>
     ''' <param name="guidPileCutOffID">Primary key row to return.</param>
     ''' -------------------------------------------------------------------------------- 
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                                         ByVal stTransaction As SqlTransaction, _
                                         ByVal guidPileCutOffID As Guid) _
                                         As clsDBPileCutOff.clsDtPileCutOff
@@ -196,7 +196,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' <param name="stTransaction">Current SqlTransaction or Nothing.</param>
     ''' <param name="guidPileCutOffID">Primary key row to return.</param>
     ''' -------------------------------------------------------------------------------- 
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlConnection, _
                                             ByVal stTransaction As SqlTransaction, _
                                             ByVal guidPileCutOffID As Guid) _

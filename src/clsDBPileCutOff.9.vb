@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
     ''' Returns the dataset with no PileCutOff rows when the ID does not exist. The command joins
     ''' stTransaction, which must belong to scConnection.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPileCutOffID As System.Guid) As clsDsPileCutOff
+    Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPileCutOffID As System.Guid) As clsDsPileCutOff
 
         Try
 
@@ -42,7 +42,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 
     End Function
 
-    Public Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCutOff
+    Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCutOff
 
         Try
 
@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 
     End Function
 
-    Public Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCutOff
+    Public Shared Overloads Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPileCutOff
 
         Try
 

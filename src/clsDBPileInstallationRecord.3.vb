@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' here commits, rolls back or closes. Nullable arguments with no value, and Strings that go
     ''' through a Nothing-to-DBNull branch below, are stored as NULL.
     ''' </summary>
-    Public Shared Function Insert( _
+    Public Shared Overloads Function Insert( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal guidLocationID As Nullable(Of Guid), _
@@ -337,7 +337,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' table enforces one, surfaces as the wrapped exception. The rules for connection,
     ''' transaction, NULL mapping and dates are the same as in the overload that generates the key.
     ''' </summary>
-    Public Shared Sub Insert( _
+    Public Shared Overloads Sub Insert( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal guidPipeRecordID As Guid, _

@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     Return Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$")
   End Function
 
-  Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPileInstallationRecord
+  Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPileInstallationRecord
     Try
       ' The clause is checked before the connection is opened, so a rejected clause never reaches
       ' the database and arrives wrapped by the outer catch.
@@ -44,7 +44,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     End Try
   End Function
 
-  Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileInstallationRecord
+  Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileInstallationRecord
     Try
       ' Build the SQL statement, including the WHERE clause if required.
       Dim strParams As New List(Of String)
@@ -87,7 +87,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
   ''' Same filtering as GetDataSet, with strOrderBy added after the WHERE clause, for example
   ''' "[PileNumber] DESC".
   ''' </summary>
-  Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+  Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileInstallationRecord
     Try
       ' Build the SQL statement, including the WHERE clause if required.
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
   ''' the caller supplies them. For example, "P1%" matches "P12", while "P1" matches only "P1"
   ''' exactly.
   ''' </summary>
-  Public Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileInstallationRecord
+  Public Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileInstallationRecord
     Try
       ' Build the SQL statement, including the WHERE clause if required.
       Dim strParams As New List(Of String)
@@ -173,7 +173,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
   ''' Partial matching as in GetDataSetLike, then ordered by strOrderBy, which must pass
   ''' IsSafeOrderByClause.
   ''' </summary>
-  Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+  Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                             ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsPileInstallationRecord
     Try
       ' Build the SQL statement, including the WHERE clause if required.
@@ -218,7 +218,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
   ''' <summary>
   ''' Filters on one PipeRecordID. An ID with no match returns an empty table, not an error.
   ''' </summary>
-  Public Shared Function GetDataSet(ByVal guidPipeRecordID As Guid) _
+  Public Shared Overloads Function GetDataSet(ByVal guidPipeRecordID As Guid) _
   As clsDsPileInstallationRecord
     Try
       Dim strSQL As String = "SELECT [PipeRecordID], [LocationID], [PipeNumber], [PileNumber], [FinalSetPer10Blows], [FinalSet], [VerticalityX], [VerticalityY], [PipeOffsetX], [PipeOffsetY], [Comment], [OperatorName], [Signature], [HammerDrop], [PipeLength], [DrivenLength], [RigPlantNumber], [TotalDropCount], [DepthToTopOfSoil], [IsCompleted], [IsOriginalPipe], [CreatedDate], [ModifiedDate], [PlatformRL], [TerminationComment], [PitchedLength], [PitchedLength2], [PitchedLength3], [SectionCastDate], [SectionCastDate2], [SectionCastDate3], [SectionNo], [SectionNo2], [SectionNo3], [TempCompression], [Zone], [IsActive] FROM [PileInstallationRecord] WHERE [PipeRecordID] = @PipeRecordID"
@@ -248,7 +248,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
   ''' Same single-ID query with an ORDER BY appended. The clause is validated before anything else
   ''' runs.
   ''' </summary>
-  Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+  Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                         ByVal guidPipeRecordID As Guid) _
   As clsDsPileInstallationRecord
     Try

@@ -417,7 +417,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' Returns all rows in a new table. The caller owns the returned table, and it is not disposed
     ''' here.
     ''' </summary>
-    Public Shared Function GetDataTable( _
+    Public Shared Overloads Function GetDataTable( _
     ByVal scConnection As SqlConnection _
     ) As clsDtPileInstallationRecord
 
@@ -463,7 +463,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' BuildOrderBy). An invalid sort string throws before any query runs, wrapped in the
     ''' ApplicationException below.
     ''' </summary>
-    Public Shared Function GetDataTableSort( _
+    Public Shared Overloads Function GetDataTableSort( _
     ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection _
     ) As clsDtPileInstallationRecord
@@ -511,7 +511,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' Returns every row that matches all parameters by equality. String values are matched
     ''' exactly, not by pattern.
     ''' </summary>
-    Public Shared Function GetDataTable( _
+    Public Shared Overloads Function GetDataTable( _
     ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDtPileInstallationRecord
@@ -587,7 +587,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' Filters by equality and sorts the result. With no parameters, this gives the same result as
     ''' the other GetDataTableSort.
     ''' </summary>
-    Public Shared Function GetDataTableSort( _
+    Public Shared Overloads Function GetDataTableSort( _
     ByVal strOrderBy As String, _
     ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter _

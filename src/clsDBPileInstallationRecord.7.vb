@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' <param name="guidPipeRecordID">A System.Guid object for the [PipeRecordID] field.</param>
     ''' <returns>A clsDsPileInstallationRecord containing the records specified in the filter</returns>
     ''' <remarks>[PipeRecordID] is the Primary Key for this table, so this constitutes a Get on the Primary Key.</remarks>
-    Public Shared Function GetDataSet( _
+    Public Shared Overloads Function GetDataSet( _
      ByVal scConnection As SqlConnection _
             , ByVal guidPipeRecordID As System.Guid _
     ) As clsDsPileInstallationRecord
@@ -72,7 +72,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' is placed into the SQL as is, since a column name cannot be passed as a SQL parameter;
     ''' the character check below limits what it may contain.
     ''' </summary>
-    Public Shared Function GetDataSetSort( _
+    Public Shared Overloads Function GetDataSetSort( _
         ByVal strOrderBy As String _
        , ByVal scConnection As SqlConnection _
         , ByVal guidPipeRecordID As System.Guid _
@@ -562,7 +562,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' <param name="scConnection">An SqlConnection object. This object must already be declared and configured.</param>
     ''' <param name="stTransaction">An SqlTransaction object. This object must already be declared and configured.</param>
     ''' <returns>A filled clsDBPileInstallationRecord.clsDtPileInstallationRecord which can be used to Add, Edit & Delete records</returns>
-    Public Shared Function GetDataTable( _
+    Public Shared Overloads Function GetDataTable( _
      ByVal scConnection As SqlConnection _
     , ByVal stTransaction As SqlTransaction _
     ) As clsDBPileInstallationRecord.clsDtPileInstallationRecord

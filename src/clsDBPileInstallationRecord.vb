@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' </summary>
     ''' <returns>ID of new record (type Guid).</returns>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function Insert(ByVal guidLocationID As Guid?, _
+    Public Shared Overloads Function Insert(ByVal guidLocationID As Guid?, _
                                   ByVal strPipeNumber As String, _
                                   ByVal strPileNumber As String, _
                                   ByVal strFinalSetPer10Blows As String, _
@@ -294,7 +294,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
     ''' Create a new record in table "PileInstallationRecord".
     ''' </summary>
     ''' -----------------------------------------------------------------------------
-    Public Shared Sub Insert(ByVal guidPipeRecordID As System.Guid, ByVal guidLocationID As Guid?, _
+    Public Shared Overloads Sub Insert(ByVal guidPipeRecordID As System.Guid, ByVal guidLocationID As Guid?, _
                                   ByVal strPipeNumber As String, _
                                   ByVal strPileNumber As String, _
                                   ByVal strFinalSetPer10Blows As String, _

@@ -1002,7 +1002,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' Returns a strongly-typed clsDsPileSchedule object containing all records
     ''' </summary>
     ''' <returns>clsDsPileSchedule populated with data</returns>  
-    Public Shared Function GetDataSet() As clsDsPileSchedule
+    Public Shared Overloads Function GetDataSet() As clsDsPileSchedule
 
         ' Loads every row, active or not, into the dataset rather than into a bare table.
         Dim dsData As clsDsPileSchedule

@@ -3,7 +3,7 @@ Imports System.Text.RegularExpressions
 
 Partial Friend NotInheritable Class clsDBPileSchedule
 
-    Public Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, _
                                                     ByVal ParamArray aspParams As SqlParameter()) As clsDtPileSchedule
 
         Try
@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' Uses the same filtering as GetDataTableLike and then appends ORDER BY with the caller's sort
     ''' expression.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, _
                                                     ByVal scConnection As SqlConnection, _
                                                     ByVal ParamArray aspParams As SqlParameter()) As clsDtPileSchedule
 
@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Fetches the pile with this PileID. The returned table is empty when no row matches.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                                                 ByVal guidPileID As System.Guid) As clsDtPileSchedule
 
         Try
@@ -138,7 +138,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Fetches rows with this PileID, ordered by the caller's sort expression.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                                     ByVal scConnection As SqlConnection, _
                                                     ByVal guidPileID As System.Guid) As clsDtPileSchedule
 
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Returns every PileSchedule row in a typed dataset.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsPileSchedule
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsPileSchedule
 
         Try
             Dim strSQL As String = "SELECT [PileID], [PileNumber], [PredrillRequired], [PredrillDepth], [DrivingBands], [FixedFreeHead], [PileDiameter], [WallThickness], [Easting], [Northing], [PilingPlatformLevel], [PileCutOffLevel], [PileEmbedment], [LevelAtUnderside], [CutOffLevelAbovePlatform], [Volume], [MinCoatingEmbedment], [MinBaseOfCoatingLevel], [TensionPlugLength], [RequiredTopOfSoilPlug], [TipElevation], [Length], [CoatingLength], [CreatedDate], [Zone], [PileCapRef], [NoOfPiles], [PileReInfType], [AssumedTopOfPileRL], [ProposedPitchedLength], [PileToeRL], [MaxTopPileRL], [NewPileLength], [PileLoad], [TargetDepth], [PileLayoutDrawing], [ModifiedDate], [IsActive] FROM [PileSchedule]"
@@ -194,7 +194,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Returns every row, ordered by the caller's sort expression.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                                     ByVal scConnection As SqlConnection) As clsDsPileSchedule
 
         Try
@@ -224,7 +224,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' Filters by exact equality on each parameter, with the conditions joined by AND, and returns
     ''' a typed dataset.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, _
                                                 ByVal ParamArray aspParams As SqlParameter()) As clsDsPileSchedule
 
         Try
@@ -261,7 +261,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Uses the same equality filter as GetDataSet with parameters and then appends ORDER BY.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                                     ByVal scConnection As SqlConnection, _
                                                     ByVal ParamArray aspParams As SqlParameter()) As clsDsPileSchedule
 
@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' Same as GetDataTableLike, but loads the typed dataset: strings match with LIKE and other
     ''' values with "=".
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, _
                                                     ByVal ParamArray aspParams As SqlParameter()) As clsDsPileSchedule
 
         Try
@@ -344,7 +344,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Same as GetDataSetLike, followed by ORDER BY with the caller's sort expression.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                                     ByVal scConnection As SqlConnection, _
                                                     ByVal ParamArray aspParams As SqlParameter()) As clsDsPileSchedule
 

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     '= Methods
     '===============================================================================
     ''' <summary>Gets data from the table into a data set.</summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidPileID As Guid) As clsDsPileSchedule
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidPileID As Guid) As clsDsPileSchedule
 
         ' Returns a data set holding every row whose PileID equals guidPileID. An unmatched ID
         ' gives an empty PileSchedule table, not an error.
@@ -94,7 +94,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     '-------------------------------------------------------------------------------
     ''' <summary>Gets data from the table into a data set.</summary>
     ''' <param name="strOrderBy">The field to sort by.</param>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidPileID As Guid) As clsDsPileSchedule
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidPileID As Guid) As clsDsPileSchedule
 
         ' Same as GetDataSet, with the rows sorted by strOrderBy.
         Try
@@ -745,7 +745,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
 
     '-------------------------------------------------------------------------------
     ''' <summary>Gets a data table from the table.</summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtPileSchedule
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtPileSchedule
 
         ' Returns every row of PileSchedule, in no defined order.
         Try

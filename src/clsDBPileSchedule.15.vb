@@ -36,7 +36,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Reads the whole table with no filter; only the order varies.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtPileSchedule
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtPileSchedule
 
         Try
 
@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Filters by exact match on each parameter, with the column taken from the parameter name.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtPileSchedule
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtPileSchedule
 
         Try
 
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Same filter as GetDataTable with parameters, followed by the checked sort clause.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() as SqlClient.SqlParameter) As clsDtPileSchedule
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() as SqlClient.SqlParameter) As clsDtPileSchedule
 
         Try
 
@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Same as the parameter filter, except that string values are matched as LIKE patterns.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() as SqlClient.SqlParameter) As clsDtPileSchedule
+    Public Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() as SqlClient.SqlParameter) As clsDtPileSchedule
 
         Try
 
@@ -236,7 +236,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' The pattern filter of GetDataTableLike, followed by the checked sort clause.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() as SqlClient.SqlParameter) As clsDtPileSchedule
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() as SqlClient.SqlParameter) As clsDtPileSchedule
 
         Try
 
@@ -290,7 +290,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Reads the rows whose PileID equals the given Guid.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidPileID As System.Guid) As clsDtPileSchedule
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidPileID As System.Guid) As clsDtPileSchedule
 
         Try
 
@@ -323,7 +323,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' The id filter of the Guid overload, with the checked sort clause after it.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidPileID As System.Guid) As clsDtPileSchedule
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidPileID As System.Guid) As clsDtPileSchedule
 
         Try
 
@@ -354,7 +354,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Whole table, unsorted, returned inside the typed data set rather than as a bare table.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsPileSchedule
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsPileSchedule
 
         Try
 
@@ -386,7 +386,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Whole table in the typed data set, in the order given by the checked sort clause.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsPileSchedule
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsPileSchedule
 
         Try
 
@@ -417,7 +417,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' Exact-match filter as in GetDataTable, with the rows placed in the data set's PileSchedule
     ''' table.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() as SqlClient.SqlParameter) As clsDsPileSchedule
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() as SqlClient.SqlParameter) As clsDsPileSchedule
 
         Try
 

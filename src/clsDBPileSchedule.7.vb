@@ -7,7 +7,7 @@ Imports System.Collections.Generic
 Partial Friend NotInheritable Class clsDBPileSchedule
 
     ''' <summary>Updates a record in the Pile Schedule table</summary>
-    Public Shared Sub Update(ByVal guidPileID As Guid, _
+    Public Shared Overloads Sub Update(ByVal guidPileID As Guid, _
                              ByVal strPileNumber As String, _
                              ByVal strPredrillRequired As String, _
                              ByVal strPredrillDepth As String, _
@@ -361,7 +361,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     End Sub
 
     ''' <summary>Update a record in the Pile Schedule table</summary>
-    Public Shared Sub Update(ByVal guidPileID As Guid, _
+    Public Shared Overloads Sub Update(ByVal guidPileID As Guid, _
                              ByVal ParamArray aspParams() As SqlParameter)
 
         Dim strSetList As New List(Of String)

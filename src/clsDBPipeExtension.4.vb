@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     'Comment: Select statements that return the records of the table,
     'ordered by the specified values where a sort is asked for.
 
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
      ByVal guidPipeExtensionID As System.Guid _
     ) As clsDtPipeExtension
         ' OrderByClause runs while strSql is built, before the Try. An invalid sort text therefore
@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     ''' <summary>
     ''' Returns every row of the table, in no guaranteed order, because no ORDER BY is given.
     ''' </summary>
-    Public Shared Function GetDataSet() As clsDsPipeExtension
+    Public Shared Overloads Function GetDataSet() As clsDsPipeExtension
         Dim strSql As String = "SELECT [PipeExtensionID], [PipeRecordID], " & _
             "[PileNumber], [PipeNumber], [LocationID], [Length], [Signature], " & _
             "[CreatedDate], [ModifiedDate], [LengthTrimmedForWeldPrep], " & _
@@ -83,7 +83,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     ''' OrderByClause runs before the Try here too, so a bad sort text is not wrapped like database
     ''' errors are.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPipeExtension
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPipeExtension
         Dim strSql As String = "SELECT [PipeExtensionID], [PipeRecordID], " & _
             "[PileNumber], [PipeNumber], [LocationID], [Length], [Signature], " & _
             "[CreatedDate], [ModifiedDate], [LengthTrimmedForWeldPrep], " & _
@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     'Comment: Select statement that allows for passing in an
     'array of parameters so that you can alter the WHERE clause
 
-    Public Shared Function GetDataSet( _
+    Public Shared Overloads Function GetDataSet( _
      ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDsPipeExtension
         ' Same filter rules as GetRecord with parameters. The rows are returned in a typed data
@@ -171,7 +171,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
         End Try
     End Function
 
-    Public Shared Function GetDataSetSort( _
+    Public Shared Overloads Function GetDataSetSort( _
     ByVal strOrderBy As String, _
     ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDsPipeExtension
@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     'IMPORTANT NOTE: string values should be in the form of "%" & VALUE & "%"
     'in the array to match partial values.
 
-    Public Shared Function GetDataSetLike( _
+    Public Shared Overloads Function GetDataSetLike( _
      ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDsPipeExtension
         Dim aslstWhere As New List(Of String)
@@ -282,7 +282,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
         End Try
     End Function
 
-    Public Shared Function GetDataSetLikeSort( _
+    Public Shared Overloads Function GetDataSetLikeSort( _
     ByVal strOrderBy As String, _
     ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDsPipeExtension
@@ -342,7 +342,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     ''' Filters on the one key value. The Guid is sent as a uniqueidentifier parameter, not written
     ''' into the SQL text.
     ''' </summary>
-    Public Shared Function GetDataSet( _
+    Public Shared Overloads Function GetDataSet( _
      ByVal guidPipeExtensionID As System.Guid _
     ) As clsDsPipeExtension
         Dim strSql As String = "SELECT [PipeExtensionID], [PipeRecordID], " & _
@@ -372,7 +372,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
         End Try
     End Function
 
-    Public Shared Function GetDataSetSort( _
+    Public Shared Overloads Function GetDataSetSort( _
     ByVal strOrderBy As String, _
     ByVal guidPipeExtensionID As System.Guid _
     ) As clsDsPipeExtension

@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''<summary>
     '''Gets a single record from the "PipeExtension" table.
     '''</summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrPipeExtension
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrPipeExtension
         ' Reads all rows unfiltered and keeps only the first one. Returns Nothing when the table
         ' is empty.
         Dim drData As clsDrPipeExtension = Nothing
@@ -54,7 +54,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''<summary>
     '''Gets a single record from the "PipeExtension" table using named parameters
     '''</summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As clsDrPipeExtension
         ' Same as the unfiltered form, but with one equality filter per parameter. Returns the
         ' first match, or Nothing.
@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''Gets a single record from the "PipeExtension" table using named parameters
     '''This form uses LIKE comparison rather than equals comparison
     '''</summary>
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As clsDrPipeExtension
         ' Returns the first row matching the filters. String values use LIKE and all other values
         ' use equality.
@@ -176,7 +176,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''<summary>
     '''Gets a single record from the "PipeExtension" table using a primary key.
     '''</summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
      ByVal guidPipeExtensionID As Guid) As clsDrPipeExtension
         ' Lookup by primary key, so at most one row can match. Returns Nothing when the key is
         ' absent.
@@ -219,7 +219,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''<summary>
     '''Gets a collection of records from the "PipeExtension" table.
     '''</summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection) _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) _
      As clsDtPipeExtension
         ' Returns every row. An empty table, not Nothing, means there are no records. The caller
         ' owns the returned table.
@@ -252,7 +252,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''<summary>
     '''Gets a collection of records from the "PipeExtension" table Allows you to supply a custom ORDER BY
     '''</summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) _
         As clsDtPipeExtension
         Dim dtData As clsDtPipeExtension
 
@@ -287,7 +287,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''<summary>
     '''Gets a collection of records from the "PipeExtension" table using named parameters
     '''</summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As clsDtPipeExtension
         ' Equality filter for each parameter, all of which must hold. Returns every matching row,
         ' or an empty table.
@@ -335,7 +335,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''Gets a collection of records from the "PipeExtension" table Allows you to supply a custom order by
     '''using named parameters
     '''</summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As clsDtPipeExtension
         ' Like the filtered GetDataTable, but also applies a caller-supplied sort.
         Dim dtData As clsDtPipeExtension
@@ -388,7 +388,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''Gets a collection of records from the "PipeExtension" table using named parameters
     '''This form uses LIKE comparison rather than equals comparison
     '''</summary>
-    Public Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As clsDtPipeExtension
         ' Returns every row matching the filters. String values use LIKE and all other values use
         ' equality. No filters returns the whole table.
@@ -440,7 +440,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''Gets a collection of records from the "PipeExtension" table using named parameters
     '''This form uses LIKE comparison rather than equals comparison
     '''</summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
      ByVal ParamArray aspParams As SqlParameter()) As clsDtPipeExtension
         ' LIKE filtering as in GetDataTableLike, with a caller-supplied sort added at the end.
         Dim dtData As clsDtPipeExtension
@@ -495,7 +495,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''<summary>
     '''Gets a collection of records from the "PipeExtension" table using a primary key.
     '''</summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
      ByVal guidPipeExtensionID As Guid) As clsDtPipeExtension
         ' Filters on the primary key, so the table holds zero or one row.
         Dim dtData As clsDtPipeExtension
@@ -528,7 +528,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     '''<summary>
     '''Gets a collection of records from the "PipeExtension" table using a primary key.
     '''</summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
      ByVal guidPipeExtensionID As Guid) As clsDtPipeExtension
         ' The key filter leaves at most one row, so the sort only checks that strOrderBy is valid
         ' SQL.

@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
     ''' Reads the table inside the caller's transaction and returns only the first row, or Nothing
     ''' when the table is empty. The query has no ORDER BY, so which row comes first is not fixed.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBPipeExtension.clsDrPipeExtension
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBPipeExtension.clsDrPipeExtension
 
         Dim drDataRow As clsDBPipeExtension.clsDrPipeExtension = Nothing
 

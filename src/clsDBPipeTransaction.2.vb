@@ -6,7 +6,7 @@ Imports DigitalPilingSystem.mdlDeclaration
 Partial Friend NotInheritable Class clsDBPipeTransaction
 
 #Region "Public Methods"
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                 ByVal ParamArray aspParams() As SqlParameter) _
                 As clsDtPipeTransaction
 
@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Like GetDataTable with parameters, but string values are matched with LIKE. The caller puts
     ''' any '%' or '_' wildcards in the value itself. Non-string values are still matched with '='.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) _
+    Public Shared Overloads Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) _
                 As clsDtPipeTransaction
 
         Try
@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Pattern match as in GetDataTableLike, followed by ordering as in GetDataTableSort.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtPipeTransaction
 
         Try
             Dim lstrParams As New List(Of String)
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Returns the row with this PipeTransactionID. The table is empty when no row matches.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal guidPipeTransactionID As Guid) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTable(ByVal guidPipeTransactionID As Guid) As clsDtPipeTransaction
 
         Try
             Dim strSql As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID"
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Single-ID lookup with a caller-supplied ORDER BY. The same sort-text rule applies as in the
     ''' parameter overloads.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidPipeTransactionID As Guid) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidPipeTransactionID As Guid) As clsDtPipeTransaction
 
         Try
             ' The sort text is validated before the SQL string is built, because it is
@@ -256,7 +256,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Returns every row of PipeTransaction in a typed dataset, with no filter and no ordering.
     ''' </summary>
-    Public Shared Function GetDataSet() _
+    Public Shared Overloads Function GetDataSet() _
                 As clsDsPipeTransaction
 
         Try
@@ -291,7 +291,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Whole-table dataset ordered by strOrderBy. The sort text must pass the same character check
     ''' before it is joined into the SQL.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPipeTransaction
 
         Try
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
@@ -325,7 +325,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Dataset form of the exact-match filter. Each parameter name minus '@' is the column compared
     ''' with '='. An empty list returns the whole table.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) _
+    Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) _
                 As clsDsPipeTransaction
 
         Try
@@ -372,7 +372,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Dataset form of exact-match filtering plus ordering. Parameter names are checked first, then
     ''' the sort text.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                 ByVal ParamArray aspParams() As SqlParameter) _
                 As clsDsPipeTransaction
 
@@ -424,7 +424,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Dataset form of GetDataTableLike. String values use LIKE and all others use '='.
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) _
+    Public Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) _
                 As clsDsPipeTransaction
 
         Try

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Reads PipeTransaction filtered by the given parameters and sorted by strOrderBy. It opens
     ''' and closes its own connection.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
 
         Try
             Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Returns a dataset whose PipeTransaction table holds the rows with this identifier, or an
     ''' empty table if there are none.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal guidPipeTransactionID As Guid) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSet(ByVal guidPipeTransactionID As Guid) As clsDsPipeTransaction
 
         Try
             Dim dsDataSet As clsDsPipeTransaction
@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Performs the same lookup as GetDataSet(Guid), with the rows ordered by strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidPipeTransactionID As Guid) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidPipeTransactionID As Guid) As clsDsPipeTransaction
 
         Try
             Dim dsDataSet As clsDsPipeTransaction
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Runs the same query as GetDataSet(Guid); only the prefix of a wrapped error message differs.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal guidPipeTransactionID As Guid) As clsDsPipeTransaction
+    Public Shared Overloads Function GetRecord(ByVal guidPipeTransactionID As Guid) As clsDsPipeTransaction
 
         Try
             Dim dsDataSet As clsDsPipeTransaction
@@ -203,7 +203,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Filters on every parameter by equality with its own connection. With no parameters, the
     ''' whole table is returned.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
+    Public Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
 
         Try
             Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -252,7 +252,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Applies the same filtering rules as GetDataSetLikeSort but without an ORDER BY, so row order
     ''' is up to the server.
     ''' </summary>
-    Public Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
+    Public Shared Overloads Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
 
         Try
             Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -468,7 +468,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Reads the whole table on the caller's connection. Zero rows gives an empty table rather than
     ''' Nothing.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtPipeTransaction
 
         Try
             Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -496,7 +496,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Reads the whole table sorted by strOrderBy on the caller's connection.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtPipeTransaction
 
         Try
             ' strOrderBy is appended verbatim and must be a valid ORDER BY list, as in

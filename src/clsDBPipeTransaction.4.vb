@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Shared read-only queries against [PipeTransaction], all selecting the same fourteen columns
     ''' in the same order. Every failure except a thread abort is rethrown as ApplicationException.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
 
         Try
             Dim alstrWhere As New List(Of String)
@@ -438,7 +438,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Returns every row of the table within the caller's transaction, unsorted.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtPipeTransaction
 
         Try
             Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -467,7 +467,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Returns every row, sorted by strOrderBy, which is inserted into the SQL as written.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtPipeTransaction
 
         Try
             Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]" _

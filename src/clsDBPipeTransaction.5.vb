@@ -33,7 +33,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' If the connection has a pending local transaction, that transaction must be passed, because
     ''' ADO.NET refuses to run a command on such a connection without it.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPipeTransaction.clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPipeTransaction.clsDtPipeTransaction
         Try
             Dim strCmdText As New List(Of String)
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
         End Try
     End Function
 
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPipeTransaction.clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPipeTransaction.clsDtPipeTransaction
         Try
             Dim strCmdText As New List(Of String)
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -124,7 +124,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' must already be in the caller's value. For example, a value of "P12%" matches every pipe
     ''' number starting with "P12". A string with no wildcard behaves like an equality match.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPipeTransaction.clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPipeTransaction.clsDtPipeTransaction
         Try
             Dim strCmdText As New List(Of String)
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -166,7 +166,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Pattern filtering as in GetDataTableLike, plus a sort clause validated as in
     ''' GetDataTableSort.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPipeTransaction.clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBPipeTransaction.clsDtPipeTransaction
         Try
             Dim strCmdText As New List(Of String)
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -213,7 +213,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Lookup by record id. A Guid that matches nothing, including Guid.Empty, returns an empty
     ''' table.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPipeTransactionID As System.Guid) As clsDBPipeTransaction.clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPipeTransactionID As System.Guid) As clsDBPipeTransaction.clsDtPipeTransaction
         Try
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID"
             Using scSelect As New SqlCommand(strSelect, scConnection, stTransaction)
@@ -237,7 +237,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' The sort clause is checked before the SQL text is built, so an invalid clause fails without
     ''' touching the connection.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPipeTransactionID As System.Guid) As clsDBPipeTransaction.clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidPipeTransactionID As System.Guid) As clsDBPipeTransaction.clsDtPipeTransaction
         Try
             If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
@@ -267,7 +267,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Unfiltered read of the whole table into the typed dataset.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPipeTransaction
         Try
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
             Using scSelect As New SqlCommand(strSelect, scConnection, stTransaction)
@@ -290,7 +290,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' The whole table, ordered by a clause validated with the same pattern as GetDataTableSort.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPipeTransaction
         Try
             If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
@@ -314,7 +314,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Dataset counterpart of the filtered GetDataTable. It follows the same parameter-name and
     ''' equality rules.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
         Try
             Dim strCmdText As New List(Of String)
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -350,7 +350,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' Dataset counterpart of GetDataTableSort. Filters are built first and the sort clause is
     ''' validated before execution.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
         Try
             Dim strCmdText As New List(Of String)
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -390,7 +390,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Dataset counterpart of GetDataTableLike. String values use LIKE and all other types use "=".
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
+    Public Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPipeTransaction
         Try
             Dim strCmdText As New List(Of String)
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"

@@ -369,7 +369,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Returns an empty table, not Nothing, when there are no rows.
     ''' </summary>
-    Public Shared Function GetDataTable() As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTable() As clsDtPipeTransaction
         Dim dtData As clsDtPipeTransaction
         Try
             Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -391,7 +391,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
         Return dtData
     End Function
 
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtPipeTransaction
         Dim dtData As clsDtPipeTransaction
         Try
             ' Allows only word characters, brackets, whitespace, commas and dots, as in
@@ -424,7 +424,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     ''' <summary>
     ''' Returns every row that equals all the given parameters, or an empty table when none match.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtPipeTransaction
+    Public Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtPipeTransaction
         Dim dtData As clsDtPipeTransaction
         Try
             Dim aList As New List(Of String)

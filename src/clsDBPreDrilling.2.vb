@@ -429,7 +429,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' Returns the first row of the whole table, or Nothing when the table is empty. With no WHERE
     ''' or ORDER BY, which row comes first is not fixed.
     ''' </summary>
-    Public Shared Function GetDataRow() As clsDrPreDrilling
+    Public Shared Overloads Function GetDataRow() As clsDrPreDrilling
         Dim drPreDrilling As clsDrPreDrilling = Nothing
         Try
 
@@ -477,7 +477,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' Returns the first row whose columns equal all given parameter values, or Nothing when none
     ''' match. The parameter names double as column names, as in the Update overloads.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrPreDrilling
+    Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrPreDrilling
         Dim drPreDrilling As clsDrPreDrilling = Nothing
         Try
 

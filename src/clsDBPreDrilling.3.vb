@@ -27,7 +27,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' </summary>
     ''' <param name="aspParams">Parameters for WHERE clause LIKE operator.</param>
     ''' <returns></returns>
-    Public Shared Function GetDataRowLike(ByVal ParamArray aspParams As SqlParameter()) As clsDrPreDrilling
+    Public Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams As SqlParameter()) As clsDrPreDrilling
 
         Dim drAnswer As clsDrPreDrilling = Nothing
 
@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' </summary>
     ''' <param name="guidPreDrillingID">Key from this table.</param>
     ''' <returns></returns>
-    Public Shared Function GetDataRow(ByVal guidPreDrillingID As Guid) As clsDrPreDrilling
+    Public Shared Overloads Function GetDataRow(ByVal guidPreDrillingID As Guid) As clsDrPreDrilling
 
         Dim drAnswer As clsDrPreDrilling = Nothing
 
@@ -625,7 +625,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' <summary>
     ''' Return records as a strongly-typed data set.
     ''' </summary>
-    Public Shared Function GetDataSet() As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSet() As clsDsPreDrilling
 
         Dim dsAnswer As clsDsPreDrilling
 
@@ -674,7 +674,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' Return records as a strongly-typed data set.
     ''' </summary>
     ''' <param name="strOrderBy">Column to sort by.</param>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPreDrilling
 
         Dim dsAnswer As clsDsPreDrilling
 

@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 
 #Region "Select Methods"
 
-    Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
         Try
             Dim alstrWhere As New List(Of String)
             ' This column list also appears in every other query here and in astrColumns in
@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' Same filtering as GetDataSet, plus an ORDER BY. strOrderBy only passes through BuildOrderBy,
     ''' which throws on any term it does not recognise.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
         Try
             Dim alstrWhere As New List(Of String)
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' matches every pile number starting with P1. All other values, including DBNull, use "=".
     ''' Under default SQL Server settings, "= NULL" matches no rows.
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
         Try
             Dim alstrWhere As New List(Of String)
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
@@ -143,7 +143,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' <summary>
     ''' LIKE filtering as in GetDataSetLike, followed by the ORDER BY from BuildOrderBy.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
         Try
             Dim alstrWhere As New List(Of String)
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
@@ -187,7 +187,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' Returns a data set holding at most the rows whose PreDrillingID equals the given Guid. If
     ''' nothing matches, the table is empty, not Nothing.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal guidPreDrillingID As Guid) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSet(ByVal guidPreDrillingID As Guid) As clsDsPreDrilling
         Try
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID"
 
@@ -217,7 +217,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' This filters on a single ID, so the sort only has an effect when more than one row shares
     ''' that ID.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidPreDrillingID As Guid) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidPreDrillingID As Guid) As clsDsPreDrilling
         Try
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID ORDER BY " & BuildOrderBy(strOrderBy)
 
@@ -246,7 +246,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' <summary>
     ''' Returns the same rows as GetDataSet(Guid), as a data set rather than a single row.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal guidPreDrillingID As Guid) As clsDsPreDrilling
+    Public Shared Overloads Function GetRecord(ByVal guidPreDrillingID As Guid) As clsDsPreDrilling
         Try
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID"
 
@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' Equality filtering as in GetDataSet(ParamArray). The result is a data set, which may hold
     ''' any number of rows.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
+    Public Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
         Try
             Dim alstrWhere As New List(Of String)
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' LIKE filtering for string values as in GetDataSetLike. The result is a data set, which may
     ''' hold any number of rows.
     ''' </summary>
-    Public Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
+    Public Shared Overloads Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
         Try
             Dim alstrWhere As New List(Of String)
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
@@ -359,7 +359,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' connection and closes it again, so an open or a closed connection both work. Returns Nothing
     ''' when the table is empty.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDBPreDrilling.clsDrPreDrilling
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As clsDBPreDrilling.clsDrPreDrilling
         GetDataRow = Nothing
 
         Try
@@ -389,7 +389,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' row, or Nothing when no row matches. With no ORDER BY, which row comes first among several
     ''' matches is not fixed.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDBPreDrilling.clsDrPreDrilling
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDBPreDrilling.clsDrPreDrilling
         GetDataRow = Nothing
 
         Try

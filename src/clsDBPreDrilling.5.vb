@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 
 #Region "Public Methods - Get Data Row"
 
-	Public Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, _
+	Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, _
 	 ByVal ParamArray aspParams As SqlParameter()) As clsDrPreDrilling
  
 		Dim drReturn As clsDrPreDrilling = Nothing	
@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 	''' <summary>
 	''' Looks up one record by its PreDrillingID. Returns Nothing when no row has that id.
 	''' </summary>
-	Public Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidPreDrillingID As System.Guid) As clsDrPreDrilling
+	Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal guidPreDrillingID As System.Guid) As clsDrPreDrilling
 		Dim drReturn As clsDrPreDrilling = Nothing
         
 		Try
@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Dim dtReturn As clsDtPreDrilling
         
 		Try
-			Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & BuildOrderBy(strOrderBy)
+			Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & BuildOrderBy_P5(strOrderBy)
         
 			Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
 				Using sdaTemp As New SqlClient.SqlDataAdapter(scmdTemp)
@@ -236,7 +236,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 				strSelect += " WHERE " & Join(saWhere.ToArray, " AND ")
 			End If        
 			' ORDER BY must come after the WHERE clause, so it is appended last.
-			strSelect += " ORDER BY " & BuildOrderBy(strOrderBy)
+			strSelect += " ORDER BY " & BuildOrderBy_P5(strOrderBy)
         
         
 			Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
@@ -335,7 +335,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 			If saWhere.Count > 0 Then
 				strSelect += " WHERE " & Join(saWhere.ToArray, " AND ")
 			End If        
-			strSelect += " ORDER BY " & BuildOrderBy(strOrderBy)
+			strSelect += " ORDER BY " & BuildOrderBy_P5(strOrderBy)
         
 			Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
 				scmdTemp.Parameters.AddRange(aspParams)
@@ -388,7 +388,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Dim dtReturn As clsDtPreDrilling
         
         Try
-            Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID ORDER BY " & BuildOrderBy(strOrderBy)
+            Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID ORDER BY " & BuildOrderBy_P5(strOrderBy)
         
 			Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
 				scmdTemp.Parameters.AddWithValue("@PreDrillingID", guidPreDrillingID)
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' <summary>
     ''' Fills a clsDsPreDrilling with every row of the table.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDsPreDrilling
         Dim dsReturn As clsDsPreDrilling
         
         Try
@@ -440,11 +440,11 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Return dsReturn
     End Function
     
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDsPreDrilling
         Dim dsReturn As clsDsPreDrilling
         
         Try
-            Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & BuildOrderBy(strOrderBy)
+            Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & BuildOrderBy_P5(strOrderBy)
         
             Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
                 Using sdaTemp As New SqlClient.SqlDataAdapter(scmdTemp)
@@ -465,7 +465,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' Data set version of the = filter. Parameters follow the same '@' naming rule and are joined
     ''' with AND.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams As SqlParameter()) As clsDsPreDrilling
         Dim dsReturn As clsDsPreDrilling
         
 		Try
@@ -510,7 +510,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 #End Region
 
 	''' <summary>
-	''' These are the only names BuildOrderBy accepts. A column added to the SELECT lists can only
+	''' These are the only names BuildOrderBy_P5 accepts. A column added to the SELECT lists can only
 	''' be sorted on after it is added here too.
 	''' </summary>
 	Private Shared ReadOnly astrSortColumns As String() = {"PreDrillingID", "LocationID", "PileNumber", "RigNo", "TargetDepth", "ActualDepth", "AugerDiameter", "Spoil", "CreatedDate", "ModifiedDate", "Zone", "IsActive"}
@@ -522,7 +522,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 	''' run this inside their Try, so its ArgumentException reaches them wrapped in an
 	''' ApplicationException.
 	''' </summary>
-	Private Shared Function BuildOrderBy(ByVal strOrderBy As String) As String
+	Private Shared Function BuildOrderBy_P5(ByVal strOrderBy As String) As String
 		Dim saItems As New List(Of String)
 		For Each strItem As String In strOrderBy.Split(","c)
 			Dim astrParts As String() = strItem.Trim().Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)

@@ -278,7 +278,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' <summary>
     ''' This returns the typed dataset rather than a bare table, with all rows of [PreDrilling].
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPreDrilling
         Try
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
 
@@ -298,7 +298,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         End Try
     End Function
 
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsPreDrilling
         Try
             ' A rejected clause throws before any SQL is sent.
             CheckOrderByClause(strOrderBy)
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' Same filter rules as the GetDataTable ParamArray overload: one "=" condition per parameter,
     ''' joined with AND. With no parameters, all rows are returned.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
         Try
             Dim clColumns As New List(Of String)
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
@@ -356,7 +356,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         End Try
     End Function
 
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsPreDrilling
         Try
             Dim clColumns As New List(Of String)
             Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"

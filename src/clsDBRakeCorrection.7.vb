@@ -1,4 +1,4 @@
-Partial Friend Module clsDBRakeCorrection
+Partial Friend NotInheritable Class clsDBRakeCorrection
     ''' <summary>
     ''' Carries the row and the action for row change notifications on the RakeCorrection table.
     ''' </summary>
@@ -54,12 +54,12 @@ Partial Friend Module clsDBRakeCorrection
         End Sub
     End Class
 
-End Module
+End Class
 
 Friend Class clsDsRakeCorrection
     Inherits DataSet
 
-    Private dtRakeCorrection As clsDtRakeCorrection
+    Private dtRakeCorrection As clsDBRakeCorrection.clsDtRakeCorrection
     ''' <summary>
     ''' The default IncludeSchema means serialized data carries its own schema.
     ''' </summary>
@@ -99,7 +99,7 @@ Friend Class clsDsRakeCorrection
             ' If the saved schema has no RakeCorrection table, no typed table is added, and the
             ' RakeCorrection property then returns Nothing.
             If (Not (ds.Tables("RakeCorrection")) Is Nothing) Then
-                MyBase.Tables.Add(New clsDtRakeCorrection(ds.Tables("RakeCorrection")))
+                MyBase.Tables.Add(New clsDBRakeCorrection.clsDtRakeCorrection(ds.Tables("RakeCorrection")))
             End If
             Me.DataSetName = ds.DataSetName
             Me.Prefix = ds.Prefix
@@ -126,7 +126,7 @@ Friend Class clsDsRakeCorrection
 
     <Global.System.ComponentModel.DesignerSerializationVisibilityAttribute(Global.System.ComponentModel.DesignerSerializationVisibility.Content), _
      Global.System.ComponentModel.Browsable(False)> _
-    Public ReadOnly Property RakeCorrection() As clsDtRakeCorrection
+    Public ReadOnly Property RakeCorrection() As clsDBRakeCorrection.clsDtRakeCorrection
         Get
             Return Me.dtRakeCorrection
         End Get
@@ -196,7 +196,7 @@ Friend Class clsDsRakeCorrection
             Dim ds As DataSet = New DataSet
             ds.ReadXml(reader)
             If (Not (ds.Tables("RakeCorrection")) Is Nothing) Then
-                MyBase.Tables.Add(New clsDtRakeCorrection(ds.Tables("RakeCorrection")))
+                MyBase.Tables.Add(New clsDBRakeCorrection.clsDtRakeCorrection(ds.Tables("RakeCorrection")))
             End If
             Me.DataSetName = ds.DataSetName
             Me.Prefix = ds.Prefix
@@ -231,7 +231,7 @@ Friend Class clsDsRakeCorrection
     Friend Sub InitVars(ByVal initTable As Boolean)
         ' If a table with this name exists but is a plain DataTable, this cast throws
         ' InvalidCastException.
-        Me.dtRakeCorrection = CType(MyBase.Tables("RakeCorrection"), clsDtRakeCorrection)
+        Me.dtRakeCorrection = CType(MyBase.Tables("RakeCorrection"), clsDBRakeCorrection.clsDtRakeCorrection)
         ' Passing False skips re-initialising the table's own column references.
         If initTable Then
             If (Not (Me.dtRakeCorrection) Is Nothing) Then
@@ -247,7 +247,7 @@ Friend Class clsDsRakeCorrection
         Me.Namespace = "http://tempuri.org/RakeCorrection.xsd"
         Me.EnforceConstraints = True
         Me.SchemaSerializationMode = SchemaSerializationMode.IncludeSchema
-        Me.dtRakeCorrection = New clsDtRakeCorrection()
+        Me.dtRakeCorrection = New clsDBRakeCorrection.clsDtRakeCorrection()
         MyBase.Tables.Add(Me.dtRakeCorrection)
     End Sub
 
@@ -321,5 +321,5 @@ Friend Class clsDsRakeCorrection
         Return type
     End Function
 
-    Public Delegate Sub RakeCorrectionRowChangeEventHandler(ByVal sender As Object, ByVal e As clsDtRakeCorrectionRowChangeEventArgs)
+    Public Delegate Sub RakeCorrectionRowChangeEventHandler(ByVal sender As Object, ByVal e As clsDBRakeCorrection.clsDtRakeCorrectionRowChangeEventArgs)
 End Class

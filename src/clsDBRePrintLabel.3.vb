@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' Reads RePrintLabel rows filtered by exact matches and sorted. Each parameter becomes one
     ''' condition on the column its name points to.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtRePrintLabel
         Dim table As clsDtRePrintLabel
         Try
             Dim listConditions As New List(Of String)
@@ -173,7 +173,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' Reads the rows whose RePrintLabelID equals the given Guid. A Guid with no match gives an
     ''' empty table.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal guidRePrintLabelID As Guid) As clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTable(ByVal guidRePrintLabelID As Guid) As clsDtRePrintLabel
         Dim table As clsDtRePrintLabel
         Try
             Dim strSQL As String = "SELECT [RePrintLabelID], [PipeNumber], [LocationID], [OperatorName], [ErrorPrinting], [CreatedDate], [ModifiedDate] " & _
@@ -203,7 +203,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <summary>
     ''' Same lookup by RePrintLabelID, with strOrderBy appended after the WHERE clause.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidRePrintLabelID As Guid) As clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidRePrintLabelID As Guid) As clsDtRePrintLabel
         Dim table As clsDtRePrintLabel
         Try
             Dim strSQL As String = "SELECT [RePrintLabelID], [PipeNumber], [LocationID], [OperatorName], [ErrorPrinting], [CreatedDate], [ModifiedDate] " & _

@@ -231,7 +231,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' </summary>
     ''' <param name="scConnection">A configured SQL connection</param>
     ''' <returns>A populated clsDrRePrintLabel data row</returns>
-    Public Shared Function GetDataRow( _
+    Public Shared Overloads Function GetDataRow( _
             ByVal scConnection As SqlClient.SqlConnection _
     ) As clsDrRePrintLabel
 
@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <param name="scConnection">A configured SQL connection</param>
     ''' <param name="aspParams">Parameters used to query table</param>
     ''' <returns>A populated clsDrRePrintLabel data row</returns>
-    Public Shared Function GetDataRow( _
+    Public Shared Overloads Function GetDataRow( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDrRePrintLabel
@@ -308,7 +308,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <param name="scConnection">A configured SQL connection</param>
     ''' <param name="aspParams">Parameters used to query table</param>
     ''' <returns>A populated clsDrRePrintLabel data row</returns>
-    Public Shared Function GetDataRowLike( _
+    Public Shared Overloads Function GetDataRowLike( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDrRePrintLabel
@@ -352,7 +352,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <param name="scConnection">A configured SQL connection</param>
     ''' <param name="guidRePrintLabelID">The RePrintLabelID to search for</param>
     ''' <returns>A populated clsDrRePrintLabel data row</returns>
-    Public Shared Function GetDataRow( _
+    Public Shared Overloads Function GetDataRow( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal guidRePrintLabelID As Guid _
     ) As clsDrRePrintLabel
@@ -386,7 +386,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' </summary>
     ''' <param name="scConnection">A configured SQL connection</param>
     ''' <returns>A populated clsDtRePrintLabel data table</returns>
-    Public Shared Function GetDataTable( _
+    Public Shared Overloads Function GetDataTable( _
             ByVal scConnection As SqlClient.SqlConnection _
     ) As clsDtRePrintLabel
 
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <param name="strOrderBy">The column to order the query by</param>
     ''' <param name="scConnection">A configured SQL connection</param>
     ''' <returns>A populated clsDtRePrintLabel data table</returns>
-    Public Shared Function GetDataTableSort( _
+    Public Shared Overloads Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection _
     ) As clsDtRePrintLabel
@@ -451,7 +451,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <param name="scConnection">A configured SQL connection</param>
     ''' <param name="aspParams">Parameters used to query table</param>
     ''' <returns>A populated clsDtRePrintLabel data table</returns>
-    Public Shared Function GetDataTable( _
+    Public Shared Overloads Function GetDataTable( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDtRePrintLabel
@@ -490,7 +490,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <param name="scConnection">A configured SQL connection</param>
     ''' <param name="aspParams">Parameters used to query table</param>
     ''' <returns>A populated clsDtRePrintLabel data table</returns>
-    Public Shared Function GetDataTableSort( _
+    Public Shared Overloads Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlParameter _

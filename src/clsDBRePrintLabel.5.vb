@@ -166,7 +166,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <returns>An instance of <see cref="clsDtRePrintLabel"/> that contains the record retrieved from the database table. The DataTable does not have a primary key set.</returns>
     ''' <exception cref="System.ApplicationException">Thrown if an error occurs creating the DataTable from the database.</exception>
     ''' <remarks>Uses a SqlCommand and SqlDataAdapter to retrieve the record with the specified value in the column "RePrintLabelID" from the database table "RePrintLabel". The command text created will include the columns and the order of the columns defined in the database schema. The resulting SELECT statement is assigned to the SqlCommand's CommandText property and the SqlParameter is assigned to the SqlCommand's Parameters collection. The command object, parameters and data are filled into the DataTable with the Fill method of the SqlDataAdapter.</remarks>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidRePrintLabelID As Guid) As clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidRePrintLabelID As Guid) As clsDtRePrintLabel
         ' An unknown id is not an error. Fill then returns an empty table, so callers test the row
         ' count before reading a row. AddWithValue infers the uniqueidentifier type from the Guid.
         Try
@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <param name="scConnection">The SqlConnection to be used to retrieve the data.</param>
     ''' <param name="guidRePrintLabelID">A Guid containing the value for the record to be retrieved.</param>
     ''' <remarks>the_order_by parameter should not include the ORDER BY statement</remarks>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidRePrintLabelID As Guid) As clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidRePrintLabelID As Guid) As clsDtRePrintLabel
         ' CheckOrderBy runs while the command text is built, still inside the Try. A rejected list
         ' therefore comes back as ApplicationException before any command exists. An unknown id
         ' returns an empty table.

@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' Returns the first row of the whole table, or Nothing when the table is empty. With no ORDER
     ''' BY, SQL does not fix which row comes first.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBRePrintLabel.clsDrRePrintLabel
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBRePrintLabel.clsDrRePrintLabel
         Dim drRet As clsDBRePrintLabel.clsDrRePrintLabel = Nothing
         Try
             Dim strSQL As String = "SELECT [RePrintLabelID], [PipeNumber], [LocationID], [OperatorName], [ErrorPrinting], [CreatedDate], [ModifiedDate] " & _
@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' order is not defined here, so a caller that wants one specific record should filter on a
     ''' unique column.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBRePrintLabel.clsDrRePrintLabel
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBRePrintLabel.clsDrRePrintLabel
         Dim drRet As clsDBRePrintLabel.clsDrRePrintLabel = Nothing
         Try
             ' Create the WHERE part of the SQL statement
@@ -190,7 +190,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' Works like the overload above, except that String values are matched with LIKE. A wildcard
     ''' can match several rows, and only the first is returned.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBRePrintLabel.clsDrRePrintLabel
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBRePrintLabel.clsDrRePrintLabel
         Dim drRet As clsDBRePrintLabel.clsDrRePrintLabel = Nothing
         Try
             ' Create the WHERE part of the SQL statement
@@ -239,7 +239,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <summary>
     ''' Looks up a single row by RePrintLabelID and returns Nothing when no row has that ID.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRePrintLabelID As Guid) As clsDBRePrintLabel.clsDrRePrintLabel
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRePrintLabelID As Guid) As clsDBRePrintLabel.clsDrRePrintLabel
         Dim drRet As clsDBRePrintLabel.clsDrRePrintLabel = Nothing
         Try
             Dim strSQL As String = "SELECT [RePrintLabelID], [PipeNumber], [LocationID], [OperatorName], [ErrorPrinting], [CreatedDate], [ModifiedDate] " & _
@@ -271,7 +271,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' Returns every row of the table, unsorted. An empty table gives an empty typed table, not
     ''' Nothing.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SQLTransaction) As clsDBRePrintLabel.clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SQLTransaction) As clsDBRePrintLabel.clsDtRePrintLabel
         Try
             Dim strSQL As String = "SELECT [RePrintLabelID], [PipeNumber], [LocationID], [OperatorName], [ErrorPrinting], [CreatedDate], [ModifiedDate] " & _
                                    "FROM [RePrintLabel]"
@@ -294,7 +294,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' It has to be a valid ORDER BY list. An empty string produces invalid SQL, which comes back
     ''' as the wrapped ApplicationException.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SQLTransaction) As clsDBRePrintLabel.clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SQLTransaction) As clsDBRePrintLabel.clsDtRePrintLabel
         Try
             Dim strSQL As String = "SELECT [RePrintLabelID], [PipeNumber], [LocationID], [OperatorName], [ErrorPrinting], [CreatedDate], [ModifiedDate] " & _
                                    "FROM [RePrintLabel] ORDER BY " & strOrderBy
@@ -316,7 +316,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' Filters exactly on any columns named by the parameters and returns all matching rows in a
     ''' typed table. Passing no parameters returns the whole table.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SQLTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBRePrintLabel.clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SQLTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBRePrintLabel.clsDtRePrintLabel
         Try
             ' Create the WHERE part of the SQL statement
             Dim colWhereParams As New List(Of String)
@@ -357,7 +357,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' appended only after the WHERE part is built. strOrderBy follows the same rules as in the
     ''' overload without parameters.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SQLTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBRePrintLabel.clsDtRePrintLabel
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SQLTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBRePrintLabel.clsDtRePrintLabel
         Try
             ' Create the WHERE part of the SQL statement
             Dim colWhereParams As New List(Of String)

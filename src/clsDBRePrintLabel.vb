@@ -635,7 +635,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' Overwrites every column except the key. Nothing or an empty Nullable writes NULL, including
     ''' CreatedDate, so pass the stored values of any column that must keep them.
     ''' </summary>
-    Public Shared Sub Update( _
+    Public Shared Overloads Sub Update( _
      ByVal guidRePrintLabelID As Guid, _
      ByVal strPipeNumber As String, _
      ByVal guidLocationID As Nullable(Of Guid), _
@@ -735,7 +735,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' Updates only the columns named in aspParams on the record with this key. Columns that are
     ''' not passed keep their stored values.
     ''' </summary>
-    Public Shared Sub Update(ByVal guidRePrintLabelID As Guid, ByVal ParamArray aspParams() As SqlParameter)
+    Public Shared Overloads Sub Update(ByVal guidRePrintLabelID As Guid, ByVal ParamArray aspParams() As SqlParameter)
 
         Dim arrSets As New List(Of String)
         Dim strSQL As String

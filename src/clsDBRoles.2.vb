@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' LIKE and all others with =. With no parameters there is no WHERE clause, so the first row of
     ''' the whole table comes back.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrRoles
+    Public Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrRoles
         Dim drResults As clsDrRoles = Nothing
 
         ' Holds the parameter List for the WHERE clause.
@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' <summary>
     ''' Looks up one role by RoleID and returns Nothing when no row has that id.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal guidRoleID As System.Guid) As clsDrRoles
+    Public Shared Overloads Function GetDataRow(ByVal guidRoleID As System.Guid) As clsDrRoles
         Dim drResults As clsDrRoles = Nothing
 
         Try
@@ -120,7 +120,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' Returns all Roles rows in server order. An empty table gives an empty clsDtRoles, not
     ''' Nothing.
     ''' </summary>
-    Public Shared Function GetDataTable() As clsDtRoles
+    Public Shared Overloads Function GetDataTable() As clsDtRoles
 
         Try
             Dim dtResults As clsDtRoles
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' Exact-match filter. Unlike the Like variants, string values are compared with =, so "Pile%"
     ''' matches only that literal text. With no parameters, all rows are returned.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtRoles
+    Public Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtRoles
 
         Dim dtResults As clsDtRoles
 
@@ -403,7 +403,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' <summary>
     ''' Returns a table holding the rows with that RoleID, or an empty table when there are none.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal guidRoleID As System.Guid) As clsDtRoles
+    Public Shared Overloads Function GetDataTable(ByVal guidRoleID As System.Guid) As clsDtRoles
 
         Try
             Dim dtResults As clsDtRoles
@@ -469,7 +469,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' <summary>
     ''' Fills the typed dataset's Roles table with all rows.
     ''' </summary>
-    Public Shared Function GetDataSet() As clsDsRoles
+    Public Shared Overloads Function GetDataSet() As clsDsRoles
 
         Try
             Dim dsResults As clsDsRoles
@@ -504,7 +504,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' Dataset form of GetDataTableSort(String). strOrderBy follows the same GetOrderByClause
     ''' rules.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsRoles
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsRoles
 
         Try
             Dim dsResults As clsDsRoles
@@ -536,7 +536,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' Dataset form of the exact-match GetDataTable(ParamArray). String values are compared with =,
     ''' and with no parameters all rows are returned.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
+    Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
 
         Dim dsResults As clsDsRoles
 

@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	End Function
 
 	''' <summary>Gets table "Roles" data.</summary>
-	Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtRoles
+	Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtRoles
 		' Each parameter becomes an exact-match filter on the column named after it.
 		Try
 			Dim alFilters As New List(Of String)
@@ -176,7 +176,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	End Function
 
 	''' <summary>Gets a strongly-typed DataTable of Roles filtered by arguments.</summary>
-	Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDtRoles
+	Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDtRoles
 		Try
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] WHERE [RoleID] = @RoleID"
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class clsDBRoles
 
 
 	''' <summary>Gets table "Roles" data.</summary>
-	Public Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsRoles
+	Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsRoles
 		' Returns every row of Roles in the typed data set, with no filter.
 		Try
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles]"
@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	End Function
 
 	''' <summary>Gets table "Roles" data ordered by strOrderBy.</summary>
-	Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsRoles
+	Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsRoles
 		Try
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -261,7 +261,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	End Function
 
 	''' <summary>Gets table "Roles" data.</summary>
-	Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
+	Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
 		' Same exact-match filters as GetDataTable, filling the typed data set instead.
 		Try
 			Dim alFilters As New List(Of String)
@@ -289,7 +289,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	End Function
 
 	''' <summary>Gets a strongly-typed DataSet of Roles filtered by SQL parameters ordered by strOrderBy.</summary>
-	Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
+	Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
 		Try
 			Dim alFilters As New List(Of String)
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles]"
@@ -319,7 +319,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' Gets a strongly-typed DataSet of Roles filtered by SQL parameters.
 	''' Use percent signs in parameter values for wildcards.
 	''' </summary>
-	Public Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
+	Public Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
 		Try
 			Dim alFilters As New List(Of String)
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles]"
@@ -354,7 +354,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' Gets a strongly-typed DataSet of Roles filtered by SQL parameters ordered by strOrderBy.
 	''' Use percent signs in parameter values for wildcards.
 	''' </summary>
-	Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
+	Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
 		Try
 			Dim alFilters As New List(Of String)
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles]"
@@ -388,7 +388,7 @@ Partial Friend NotInheritable Class clsDBRoles
 
 
 	''' <summary>Gets a strongly-typed DataSet of Roles filtered by arguments.</summary>
-	Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDsRoles
+	Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDsRoles
 		Try
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] WHERE [RoleID] = @RoleID"
 			Using scCommand As New SqlCommand(strSQL, scConnection)

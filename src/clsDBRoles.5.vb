@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <returns>Strongly typed DataSet containing the record.</returns>
 	''' <remarks>No Transaction.</remarks>
-	Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDsRoles
+	Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDsRoles
 		' This method takes no transaction. On a connection with a pending local transaction,
 		' SqlCommand refuses to run a command that is not enlisted in it.
 		Try
@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <returns>Strongly typed DataSet containing the record.</returns>
 	''' <remarks>No Transaction.</remarks>
-	Public Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDsRoles
+	Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDsRoles
 		' This method takes no transaction, so it cannot run on a connection that has a pending
 		' local transaction.
 		Try
@@ -82,7 +82,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <returns>Strongly typed DataSet containing the record.</returns>
 	''' <remarks>No Transaction.</remarks>
-	Public Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
+	Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
 		' This method takes no transaction, so it cannot run on a connection that has a pending
 		' local transaction.
 		Try
@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <returns>Strongly typed DataSet containing the record.</returns>
 	''' <remarks>No Transaction.</remarks>
-	Public Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
+	Public Shared Overloads Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsRoles
 		' This method takes no transaction, so it cannot run on a connection that has a pending
 		' local transaction.
 		Try
@@ -173,7 +173,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <param name="stTransaction">SqlTransaction (or Nothing if a transaction is not required).</param>
 	''' <returns>Strongly typed DataRow containing the record.</returns>
-	Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDrRoles
+	Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDrRoles
 		' Stays Nothing when no row is found, so callers must test the result before use.
 		Dim drData As clsDrRoles = Nothing
 		Try
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <param name="stTransaction">SqlTransaction (or Nothing if a transaction is not required).</param>
 	''' <returns>Strongly typed DataRow containing the record.</returns>
-	Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrRoles
+	Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrRoles
 		' Stays Nothing when no row matches, so callers must test the result before use.
 		Dim drData As clsDrRoles = Nothing
 		Try
@@ -252,7 +252,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <param name="stTransaction">SqlTransaction (or Nothing if a transaction is not required).</param>
 	''' <returns>Strongly typed DataRow containing the record.</returns>
-	Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrRoles
+	Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrRoles
 		' Stays Nothing when no row matches, so callers must test the result before use.
 		Dim drData As clsDrRoles = Nothing
 		Try
@@ -301,7 +301,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <param name="stTransaction">SqlTransaction (or Nothing if a transaction is not required).</param>
 	''' <returns>Strongly typed DataRow containing the record.</returns>
-	Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRoleID As Guid) As clsDrRoles
+	Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRoleID As Guid) As clsDrRoles
 		' Stays Nothing when no row has this RoleID, so callers must test the result before use.
 		Dim drData As clsDrRoles = Nothing
 		Try
@@ -336,7 +336,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <param name="stTransaction">SqlTransaction (or Nothing if a transaction is not required).</param>
 	''' <returns>Strongly typed DataTable.</returns>
-	Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtRoles
+	Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtRoles
 		Try
 			' Initialize SQL.
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles]"
@@ -392,7 +392,7 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <param name="scConnection">Open SqlConnection object.</param>
 	''' <param name="stTransaction">SqlTransaction (or Nothing if a transaction is not required).</param>
 	''' <returns>Strongly typed DataTable.</returns>
-	Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtRoles
+	Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtRoles
 		Try
 			' Dynamically build SQL.
 			Dim lstrSQLAL As New System.Collections.Generic.List(Of String)

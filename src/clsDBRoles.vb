@@ -605,7 +605,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' <summary>
     ''' This overload applies no filter.
     ''' </summary>
-    Public Shared Function GetDataRow() As clsDrRoles
+    Public Shared Overloads Function GetDataRow() As clsDrRoles
 
         Dim drRow As clsDrRoles = Nothing
 
@@ -661,7 +661,7 @@ Partial Friend NotInheritable Class clsDBRoles
     ''' Each parameter becomes an equality condition on the column of the same name. With no
     ''' parameters it acts like the overload without a filter.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal ParamArray aspParams As SqlParameter()) As clsDrRoles
+    Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams As SqlParameter()) As clsDrRoles
 
         Dim drRow As clsDrRoles = Nothing
 

@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 
 
     ''' <summary>' Get a "StoreLocation" table data row object based on the Identity primary key values of "LocationID".</summary>
-    Public Shared Function GetDataRow(ByVal guidLocationID As System.Guid) As clsDrStoreLocation
+    Public Shared Overloads Function GetDataRow(ByVal guidLocationID As System.Guid) As clsDrStoreLocation
 
         ' Stays Nothing when no row has the given LocationID, so callers must test for Nothing.
         ' When more than one row comes back, only the first is returned.

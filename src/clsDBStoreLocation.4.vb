@@ -418,7 +418,7 @@ Partial Friend NotInheritable Class clsDBStoreLocation
     ''' SqlDataAdapter.Fill opens a closed connection for the call and closes it again. Without
     ''' a filter or ORDER BY, which row comes first is not fixed.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrStoreLocation
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrStoreLocation
         ' Returns the first datarow from the StoreLocation table.
         Dim drDataRow As clsDrStoreLocation = Nothing
 
@@ -459,7 +459,7 @@ Partial Friend NotInheritable Class clsDBStoreLocation
     ''' Returns the first exact match on the caller's connection, or Nothing when no row
     ''' matches.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrStoreLocation
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrStoreLocation
         ' Returns the first datarow from the StoreLocation table.
         Dim drDataRow As clsDrStoreLocation = Nothing
 
@@ -513,7 +513,7 @@ Partial Friend NotInheritable Class clsDBStoreLocation
     ''' Returns the first row matching the LIKE and equality rules, or Nothing. With no ORDER
     ''' BY, the first match can be any matching row.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrStoreLocation
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrStoreLocation
         ' Returns the first datarow from the StoreLocation table.
         Dim drDataRow As clsDrStoreLocation = Nothing
 

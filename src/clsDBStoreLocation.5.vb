@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 	''' Returns a populated <see cref="clsDrStoreLocation"/> object from the data source
 	''' based on the specified criteria.
 	''' </summary>
-	Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+	Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
 									  ByVal guidLocationID As System.Guid) _
 									  As clsDBStoreLocation.clsDrStoreLocation
 

@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' Returns the filtered rows as a typed table, with string filters matched by LIKE and other
     ''' values by =, in the given sort order.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtUserPrivilages
         Dim dt As clsDtUserPrivilages = Nothing
         Try
             Dim listFilters As New List(Of String)
@@ -64,7 +64,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' <summary>
     ''' Returns the rows with the given ID. An unknown ID gives an empty table, not an error.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTable(ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
         Dim dt As clsDtUserPrivilages = Nothing
         Try
             Dim strSQL As String = "SELECT [UserPrivilagesID], [UserID], [RoleID], [CreateDate], [ModifiedDate] FROM [UserPrivilages] WHERE [UserPrivilagesID] = @UserPrivilagesID"
@@ -89,7 +89,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' <summary>
     ''' Same as GetDataTable(Guid), with the rows ordered by the validated sort string.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
         Dim dt As clsDtUserPrivilages = Nothing
         Try
             Dim strSQL As String = "SELECT [UserPrivilagesID], [UserID], [RoleID], [CreateDate], [ModifiedDate] FROM [UserPrivilages] WHERE [UserPrivilagesID] = @UserPrivilagesID ORDER BY " & SafeUserPrivilagesOrderBy(strOrderBy)

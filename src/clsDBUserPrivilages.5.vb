@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' table is empty when no row matches. Fill opens a closed connection and closes it again
     ''' afterwards; a connection that is already open is left open.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
 ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
 
         Try
@@ -54,7 +54,7 @@ ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
     ''' as SQL parameters, so the text is pasted into the statement after it passes
     ''' CheckOrderBy.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
             ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
 
         Try
@@ -604,7 +604,7 @@ ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
     ''' Nothing when the table has no rows. No WHERE or ORDER BY is applied, so the server
     ''' decides which row comes first.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
                     ByVal stTransaction As SqlTransaction) As clsDrUserPrivilages
         Dim drDataRow As clsDrUserPrivilages = Nothing
 

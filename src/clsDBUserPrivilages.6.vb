@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' filters are joined with AND. With no parameters there is no WHERE clause, so the first
     ''' row of the whole table comes back.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDrUserPrivilages
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDrUserPrivilages
         Dim clsDr As clsDrUserPrivilages = Nothing
 
         Try
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' supplies any wildcards. For example, "Smi%" for UserID matches every value starting with
     ''' "Smi", while "Smith" without a wildcard matches only that value.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDrUserPrivilages
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDrUserPrivilages
         Dim clsDr As clsDrUserPrivilages = Nothing
 
         Try
@@ -113,7 +113,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' <summary>
     ''' Looks up one record by its identifier. Returns Nothing when no row has that identifier.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidUserPrivilagesID As Guid) As clsDrUserPrivilages
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidUserPrivilagesID As Guid) As clsDrUserPrivilages
         Dim clsDr As clsDrUserPrivilages = Nothing
 
         Try
@@ -144,7 +144,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' <summary>
     ''' Returns every row in the table, in no guaranteed order.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtUserPrivilages
         Dim dtDataTable As clsDtUserPrivilages
         Try
             Dim strSQL As String = "SELECT [UserPrivilagesID], [UserID], [RoleID], [CreateDate], [ModifiedDate] FROM [UserPrivilages]"
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     End Function
 
     ' Sortable Version
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtUserPrivilages
         Dim dtDataTable As clsDtUserPrivilages
         Try
             ' The caller's sort text never reaches the SQL directly. BuildOrderBy rebuilds it
@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' <summary>
     ''' Exact-match filter version. An empty parameter list returns the whole table.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDtUserPrivilages
         Dim dtDataTable As clsDtUserPrivilages
         Try
             Dim lst As New List(Of String)
@@ -218,7 +218,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     End Function
 
     ' Sortable Version
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDtUserPrivilages
         Dim dtDataTable As clsDtUserPrivilages
         Try
             Dim lst As New List(Of String)
@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' LIKE for string values and = for all others, as in GetDataRowLike, but every matching
     ''' row is returned.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDtUserPrivilages
         Dim dtDataTable As clsDtUserPrivilages
         Try
             Dim lst As New List(Of String)
@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     End Function
 
     ' Sortable Version
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDtUserPrivilages
         Dim dtDataTable As clsDtUserPrivilages
         Try
             Dim lst As New List(Of String)
@@ -326,7 +326,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' Filters by identifier but returns a table rather than a row, so the caller receives an
     ''' empty table instead of Nothing when the identifier is absent.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
         Dim dtDataTable As clsDtUserPrivilages
         Try
             Dim strSQL As String = "SELECT [UserPrivilagesID], [UserID], [RoleID], [CreateDate], [ModifiedDate] FROM [UserPrivilages] WHERE [UserPrivilagesID] = @UserPrivilagesID"
@@ -348,7 +348,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     ''' <summary>
     ''' The sort applies only to the rows matching this single identifier.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
         Dim dtDataTable As clsDtUserPrivilages
         Try
             Dim strSQL As String = "SELECT [UserPrivilagesID], [UserID], [RoleID], [CreateDate], [ModifiedDate] FROM [UserPrivilages] WHERE [UserPrivilagesID] = @UserPrivilagesID ORDER BY " & BuildOrderBy(strOrderBy)

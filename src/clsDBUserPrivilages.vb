@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     '''<summary>
     ''' Updates a record in the UserPrivilages table
     '''</summary>
-    Public Shared Sub Update(ByVal guidUserPrivilagesID As System.Guid, ByVal guidUserID As System.Nullable(Of System.Guid), ByVal guidRoleID As System.Nullable(Of System.Guid), ByVal dtCreateDate As System.Nullable(Of System.DateTime), ByVal dtModifiedDate As System.Nullable(Of System.DateTime))
+    Public Shared Overloads Sub Update(ByVal guidUserPrivilagesID As System.Guid, ByVal guidUserID As System.Nullable(Of System.Guid), ByVal guidRoleID As System.Nullable(Of System.Guid), ByVal dtCreateDate As System.Nullable(Of System.DateTime), ByVal dtModifiedDate As System.Nullable(Of System.DateTime))
         Try
 
             Dim strSQL As String
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     '''<summary>
     ''' Updates a record in the UserPrivilages table using strongly typed SqlParameters
     '''</summary>
-    Public Shared Sub Update(ByVal guidUserPrivilagesID As System.Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
+    Public Shared Overloads Sub Update(ByVal guidUserPrivilagesID As System.Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
         Try
             ' Column names are taken from the parameter names. For example, a parameter "@RoleID"
             ' becomes "[RoleID] = @RoleID", so each name must match a column of UserPrivilages
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     '''<summary>
     ''' Updates a record in the UserPrivilages table
     '''</summary>
-    Public Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal guidUserPrivilagesID As System.Guid, ByVal guidUserID As System.Nullable(Of System.Guid), ByVal guidRoleID As System.Nullable(Of System.Guid), ByVal dtCreateDate As System.Nullable(Of System.DateTime), ByVal dtModifiedDate As System.Nullable(Of System.DateTime))
+    Public Shared Overloads Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal guidUserPrivilagesID As System.Guid, ByVal guidUserID As System.Nullable(Of System.Guid), ByVal guidRoleID As System.Nullable(Of System.Guid), ByVal dtCreateDate As System.Nullable(Of System.DateTime), ByVal dtModifiedDate As System.Nullable(Of System.DateTime))
         Try
 
             Dim strSQL As String
@@ -463,7 +463,7 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
     '''<summary>
     ''' Updates a record in the UserPrivilages table using strongly typed SqlParameters
     '''</summary>
-    Public Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal guidUserPrivilagesID As System.Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
+    Public Shared Overloads Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal guidUserPrivilagesID As System.Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
         ' Works like the earlier SqlParameter overload but runs on the caller's open connection.
         Try
             Dim lstFields As New System.Collections.Generic.List(Of String)

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' Returns a new dataset holding every Welding row whose columns equal all the given
     ''' parameters. Each parameter must be named "@" followed by a Welding column name.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsWelding
+    Public Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsWelding
 
         Try
 
@@ -786,7 +786,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' therefore be a valid SQL sort list over the selected columns. Note that the sort expression
     ''' comes before the connection in the argument list.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtWelding
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtWelding
 
         Dim dtResult As clsDtWelding
 

@@ -39,7 +39,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     '''  Returns a filled DataTable of table [Welding]. Throws an exception is an error occurs.
     ''' </summary>
-    Public Shared Function GetDataTableSort(strOrderBy As String, ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDBWelding.clsDtWelding
+    Public Shared Overloads Function GetDataTableSort(strOrderBy As String, ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDBWelding.clsDtWelding
 
         Try
             ' This column list is repeated in every method here. A change to the Welding columns
@@ -261,7 +261,7 @@ Partial Friend NotInheritable Class clsDBWelding
 	'''  Returns a filled DataTable of table [Welding]. Throws an exception is an error occurs.
 	''' </summary>
     ''' <param name="guidWeldingID">Criteria for column [WeldingID]</param>
-    Public Shared Function GetDataTableSort(strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidWeldingID As Guid) As clsDBWelding.clsDtWelding
+    Public Shared Overloads Function GetDataTableSort(strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidWeldingID As Guid) As clsDBWelding.clsDtWelding
 
         Try
             ' CheckWeldingOrderBy runs while this string is built, so an invalid sort expression
@@ -295,7 +295,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     '''  Returns a filled DataSet of table [Welding]. Throws an exception is an error occurs.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsWelding
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsWelding
 
         Try
             ' No filter and no sort: every row of Welding is loaded, in whatever order the server
@@ -329,7 +329,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     '''  Returns a filled DataSet of table [Welding]. Throws an exception is an error occurs.
     ''' </summary>
-    Public Shared Function GetDataSetSort(strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsWelding
+    Public Shared Overloads Function GetDataSetSort(strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsWelding
 
         Try
             Dim strSQL As String = "SELECT [WeldingID], [PileNumber], [PipeNumber], [LocationID], [IsVerticalitySquare], [IsSunny], [IsOvercast], [IsCold], [IsWet], [IsRaining], [IsCleanWithBrush], [IsCleanUseGrinder], [IsSandBlast], [IsPreheat], [IsOther], [PileSurfaceOther], [WeldProcedure], [WelderName], [WeldDescription], [WeldVisuallyInspected], [WeldMeetInspection], [InspectionComment], [StartDate], [WelderSignature], [WelderSignDate], [InspectorSignature], [InspectorSignDate], [CreatedDate], [ModifiedDate], [WeldBatchNo], [WeldVerticalityH], [WeldVerticalityV], [WeldWithInToleranceH], [WeldWithInToleranceV], [SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], [IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] FROM [Welding] ORDER BY " & CheckWeldingOrderBy(strOrderBy)
@@ -359,7 +359,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     '''  Returns a filled DataSet of table [Welding]. Throws an exception is an error occurs.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDsWelding
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDsWelding
 
         Try
             Dim strSQL As String = "SELECT [WeldingID], [PileNumber], [PipeNumber], [LocationID], [IsVerticalitySquare], [IsSunny], [IsOvercast], [IsCold], [IsWet], [IsRaining], [IsCleanWithBrush], [IsCleanUseGrinder], [IsSandBlast], [IsPreheat], [IsOther], [PileSurfaceOther], [WeldProcedure], [WelderName], [WeldDescription], [WeldVisuallyInspected], [WeldMeetInspection], [InspectionComment], [StartDate], [WelderSignature], [WelderSignDate], [InspectorSignature], [InspectorSignDate], [CreatedDate], [ModifiedDate], [WeldBatchNo], [WeldVerticalityH], [WeldVerticalityV], [WeldWithInToleranceH], [WeldWithInToleranceV], [SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], [IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] FROM [Welding]"
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     '''  Returns a filled DataSet of table [Welding]. Throws an exception is an error occurs.
     ''' </summary>
-    Public Shared Function GetDataSetSort(strOrderBy As String, ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDsWelding
+    Public Shared Overloads Function GetDataSetSort(strOrderBy As String, ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDsWelding
 
         Try
             Dim strSQL As String = "SELECT [WeldingID], [PileNumber], [PipeNumber], [LocationID], [IsVerticalitySquare], [IsSunny], [IsOvercast], [IsCold], [IsWet], [IsRaining], [IsCleanWithBrush], [IsCleanUseGrinder], [IsSandBlast], [IsPreheat], [IsOther], [PileSurfaceOther], [WeldProcedure], [WelderName], [WeldDescription], [WeldVisuallyInspected], [WeldMeetInspection], [InspectionComment], [StartDate], [WelderSignature], [WelderSignDate], [InspectorSignature], [InspectorSignDate], [CreatedDate], [ModifiedDate], [WeldBatchNo], [WeldVerticalityH], [WeldVerticalityV], [WeldWithInToleranceH], [WeldWithInToleranceV], [SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], [IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] FROM [Welding]"
@@ -464,7 +464,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     '''  Returns a filled DataSet of table [Welding]. Throws an exception is an error occurs.
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDsWelding
+    Public Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) As clsDsWelding
 
         Try
             Dim strSQL As String = "SELECT [WeldingID], [PileNumber], [PipeNumber], [LocationID], [IsVerticalitySquare], [IsSunny], [IsOvercast], [IsCold], [IsWet], [IsRaining], [IsCleanWithBrush], [IsCleanUseGrinder], [IsSandBlast], [IsPreheat], [IsOther], [PileSurfaceOther], [WeldProcedure], [WelderName], [WeldDescription], [WeldVisuallyInspected], [WeldMeetInspection], [InspectionComment], [StartDate], [WelderSignature], [WelderSignDate], [InspectorSignature], [InspectorSignDate], [CreatedDate], [ModifiedDate], [WeldBatchNo], [WeldVerticalityH], [WeldVerticalityV], [WeldWithInToleranceH], [WeldWithInToleranceV], [SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], [IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] FROM [Welding]"

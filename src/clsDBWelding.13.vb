@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBWelding
 	''' Reads Welding rows that match every given parameter and sorts them by strOrderBy. String
 	''' values match by pattern, and all other values match exactly.
 	''' </summary>
-	Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
+	Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
 
 		Try
 			' Only word characters, square brackets, whitespace, commas and dots pass, so quotes,
@@ -106,7 +106,7 @@ Partial Friend NotInheritable Class clsDBWelding
 	''' Reads the rows whose WeldingID equals guidWeldingID. When none match, the data set is
 	''' returned with an empty Welding table rather than Nothing.
 	''' </summary>
-	Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidWeldingID As Guid) As clsDsWelding
+	Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidWeldingID As Guid) As clsDsWelding
 
 		Try
 			Dim strSQLSelect As String = "SELECT [WeldingID], [PileNumber], [PipeNumber], [LocationID], [IsVerticalitySquare], [IsSunny], [IsOvercast], [IsCold], [IsWet], [IsRaining], [IsCleanWithBrush], [IsCleanUseGrinder], [IsSandBlast], [IsPreheat], [IsOther], [PileSurfaceOther], [WeldProcedure], [WelderName], [WeldDescription], [WeldVisuallyInspected], [WeldMeetInspection], [InspectionComment], [StartDate], [WelderSignature], [WelderSignDate], [InspectorSignature], [InspectorSignDate], [CreatedDate], [ModifiedDate], [WeldBatchNo], [WeldVerticalityH], [WeldVerticalityV], [WeldWithInToleranceH], [WeldWithInToleranceV], [SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], [IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] FROM [Welding] WHERE [WeldingID] = @WeldingID"
@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class clsDBWelding
 	''' <summary>
 	''' Same lookup by WeldingID as GetDataSet, with the rows sorted by strOrderBy.
 	''' </summary>
-	Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidWeldingID As Guid) As clsDsWelding
+	Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidWeldingID As Guid) As clsDsWelding
 
 		Try
 			' This is the same sort-expression check as GetDataSetLikeSort, and it must run before
@@ -191,7 +191,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <param name="scConnection">A value of type 'SqlConnection' class.</param>
     ''' <param name="guidWeldingID">Represents parameter 'WeldingID'. </param>
     ''' <returns>A 'clsDsWelding' type object which represents a single row.</returns>
-    Public Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal guidWeldingID As Guid) As clsDsWelding
+    Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, ByVal guidWeldingID As Guid) As clsDsWelding
 
 
         Try
@@ -227,7 +227,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' Reads the rows that match every given parameter by equality, string values included. Pattern
     ''' characters in a string are therefore compared literally.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
+    Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
 
         Try
             Dim lstrLikeWhere As New List(Of String)

@@ -86,7 +86,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     ''' Returns a clsDtWelding instance populated with ALL records from the database table.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtWelding
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDtWelding
         Dim strSql As String
         Try
             ' The sort text is pasted into the SQL and cannot be sent as a parameter, so it is
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     ''' Returns a clsDtWelding instance containing records from the table.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtWelding
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDtWelding
 
         ' This is the filtered query from GetDataTable with a validated ORDER BY added. The same
         ' parameter name rules apply.
@@ -352,7 +352,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     ''' Returns a clsDtWelding instance containing records from the table.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidWeldingID As Guid) As clsDtWelding
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidWeldingID As Guid) As clsDtWelding
         Dim strSql As String
 
         Try
@@ -390,7 +390,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     ''' Returns a clsDsWelding instance populated with ALL records from the database table.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsWelding
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsWelding
         Dim strSql As String
         Try
             strSql = "SELECT [WeldingID], [PileNumber], [PipeNumber], [LocationID], [IsVerticalitySquare], [IsSunny], [IsOvercast], [IsCold], [IsWet], [IsRaining], [IsCleanWithBrush], [IsCleanUseGrinder], [IsSandBlast], [IsPreheat], [IsOther], [PileSurfaceOther], [WeldProcedure], [WelderName], [WeldDescription], [WeldVisuallyInspected], [WeldMeetInspection], [InspectionComment], [StartDate], [WelderSignature], [WelderSignDate], [InspectorSignature], [InspectorSignDate], [CreatedDate], [ModifiedDate], [WeldBatchNo], [WeldVerticalityH], [WeldVerticalityV], [WeldWithInToleranceH], [WeldWithInToleranceV], [SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], [IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] FROM [Welding]"

@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsWelding
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction) As clsDsWelding
 
         ' Returns every row of Welding in the requested order. strOrderBy is spliced into the SQL
         ' text rather than passed as a parameter, so it goes through ValidateOrderBy first.
@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function GetDataSet(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
 
         ' Each parameter becomes an equality condition on the column of the same name, for example
         ' "@PileNumber" giving "[PileNumber] = @PileNumber". All conditions must hold.
@@ -199,7 +199,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function GetDataSetSort( _
+    Public Shared Overloads Function GetDataSetSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function GetDataSetLike( _
+    Public Shared Overloads Function GetDataSetLike( _
             ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
@@ -402,7 +402,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function GetDataSetLikeSort( _
+    Public Shared Overloads Function GetDataSetLikeSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
@@ -507,7 +507,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function GetDataSet( _
+    Public Shared Overloads Function GetDataSet( _
             ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal guidWeldingID As System.Guid) As clsDsWelding
@@ -582,7 +582,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function GetRecord(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidWeldingID As System.Guid) As clsDsWelding
+    Public Shared Overloads Function GetRecord(ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidWeldingID As System.Guid) As clsDsWelding
 
         ' The same query and result as GetDataSet by id; only the text of the error message
         ' differs.
@@ -655,7 +655,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function GetRecord( _
+    Public Shared Overloads Function GetRecord( _
             ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
@@ -847,7 +847,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <remarks>
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
-    Public Shared Sub Delete(ByVal guidWeldingID As System.Guid)
+    Public Shared Overloads Sub Delete(ByVal guidWeldingID As System.Guid)
 
         ' Removes the entry with the given WeldingID. It does not use the caller's connection or
         ' transaction.

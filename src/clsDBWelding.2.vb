@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDBWelding
 '**********************************************************************************
 'Description	: This sub will be used to insert records into table "Welding".
 '**********************************************************************************
-    Public Shared Sub Insert(ByVal guidWeldingID As Guid, ByVal strPileNumber As String, ByVal strPipeNumber As String, ByVal guidLocationID As Nullable(Of Guid), _
+    Public Shared Overloads Sub Insert(ByVal guidWeldingID As Guid, ByVal strPileNumber As String, ByVal strPipeNumber As String, ByVal guidLocationID As Nullable(Of Guid), _
         ByVal blnIsVerticalitySquare As Nullable(Of Boolean), ByVal blnIsSunny As Nullable(Of Boolean), ByVal blnIsOvercast As Nullable(Of Boolean), _
         ByVal blnIsCold As Nullable(Of Boolean), ByVal blnIsWet As Nullable(Of Boolean), ByVal blnIsRaining As Nullable(Of Boolean), ByVal blnIsCleanWithBrush As Nullable(Of Boolean), _
         ByVal blnIsCleanUseGrinder As Nullable(Of Boolean), ByVal blnIsSandBlast As Nullable(Of Boolean), ByVal blnIsPreheat As Nullable(Of Boolean), _

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDBWelding
 	''' </summary>
 	''' <param name="scConnection">SqlConnection to be used for the insert.</param>
 	''' <returns>Primary Key of the Welding row created.</returns>
-	Public Shared Function Insert( _
+	Public Shared Overloads Function Insert( _
 				ByVal scConnection As SqlClient.SqlConnection, _
 				ByVal strPileNumber As String, _
 				ByVal strPipeNumber As String, _

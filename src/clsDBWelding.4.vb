@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <summary>
     ''' Inserts a record into the Welding table.
     ''' </summary>
-    Public Shared Sub Insert(ByVal scConnection As SqlClient.SqlConnection, ByVal guidWeldingID As System.Guid, _
+    Public Shared Overloads Sub Insert(ByVal scConnection As SqlClient.SqlConnection, ByVal guidWeldingID As System.Guid, _
                               ByVal strPileNumber As String, _
                               ByVal strPipeNumber As String, _
                               ByVal guidLocationID As System.Nullable(Of System.Guid), _

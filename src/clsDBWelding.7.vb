@@ -55,7 +55,7 @@ Partial Friend NotInheritable Class clsDBWelding
     '= CALLED BY:		USER DEFINED
     '=
     '===================================================================================================
-    Public Shared Sub Update(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Sub Update(ByVal scConnection As SqlConnection, _
                              ByVal guidWeldingID As System.Guid, _
                              ByVal strPileNumber As String, _
                              ByVal strPipeNumber As String, _
@@ -452,7 +452,7 @@ Partial Friend NotInheritable Class clsDBWelding
     '= CALLED BY:		USER DEFINED	
     '=
     '===================================================================================================
-    Public Shared Sub Update(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Sub Update(ByVal scConnection As SqlConnection, _
                              ByVal guidWeldingID As System.Guid, _
                              ByVal ParamArray aspParams() As SqlClient.SqlParameter)
 

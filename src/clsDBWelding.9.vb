@@ -337,7 +337,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' <param name="strOrderBy">The order in which the records of the returned table should 
     ''' be sorted; a comma-separated list of column names, each optionally followed by ASC or DESC.</param>
     ''' <returns>A clsDtWelding containing the resulting data.</returns>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtWelding
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtWelding
 
         ' BuildOrderBy runs while strSQL is built, inside this Try and before any connection
         ' opens. Its ApplicationException is caught by the general Catch and wrapped again, so the
@@ -482,7 +482,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' be sorted; a comma-separated list of column names, each optionally followed by ASC or DESC.</param>
     ''' <param name="aspParams">SQL parameters for which rows to retrieve.</param>   
     ''' <returns>A clsDtWelding containing the resulting data.</returns>
-    Public Shared Function GetDataTableSort( _
+    Public Shared Overloads Function GetDataTableSort( _
         ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
     ) As clsDtWelding

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDBWelding
     ' =======================================================
     ' Description   : Insert into table "Welding"
     ' =======================================================
-    Public Shared Function Insert( _
+    Public Shared Overloads Function Insert( _
             ByVal strPileNumber As String, _
             ByVal strPipeNumber As String, _
             ByVal guidLocationID As Nullable(Of Guid), _

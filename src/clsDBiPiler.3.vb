@@ -59,7 +59,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataTable(ByVal guidiPilerID As System.Guid) As clsDtiPiler
+	Public Shared Overloads Function GetDataTable(ByVal guidiPilerID As System.Guid) As clsDtiPiler
 		Try
 			' iPilerID is compared by equality, so this returns the one matching row or an empty
 			' table.
@@ -83,7 +83,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidiPilerID As System.Guid) As clsDtiPiler
+	Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidiPilerID As System.Guid) As clsDtiPiler
 		Try
 			' The ORDER BY applies only to the rows that match the single iPilerID.
 			Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler] WHERE [iPilerID] = @iPilerID ORDER BY " & GetiPilerOrderBy(strOrderBy)
@@ -107,7 +107,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataSet() As clsDsiPiler
+	Public Shared Overloads Function GetDataSet() As clsDsiPiler
 		Try
 			Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler]"
 			Using cnDB As New SqlClient.SqlConnection(g_strConnectionString)
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiPiler
+	Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsiPiler
 		Try
 			Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler] ORDER BY " & GetiPilerOrderBy(strOrderBy)
 			Using cnDB As New SqlClient.SqlConnection(g_strConnectionString)
@@ -151,7 +151,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiPiler
+	Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiPiler
 		Try
 			Dim lstWhere As New List(Of String)
 			Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler]"
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiPiler
+	Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiPiler
 		Try
 			Dim lstWhere As New List(Of String)
 			Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler]"
@@ -222,7 +222,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiPiler
+	Public Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiPiler
 		Try
 			Dim lstWhere As New List(Of String)
 			Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler]"
@@ -261,7 +261,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiPiler
+	Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDsiPiler
 		Try
 			Dim lstWhere As New List(Of String)
 			Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler]"
@@ -299,7 +299,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataSet(ByVal guidiPilerID As System.Guid) As clsDsiPiler
+	Public Shared Overloads Function GetDataSet(ByVal guidiPilerID As System.Guid) As clsDsiPiler
 		Try
 			' The lookup is by iPilerID, so the iPiler table in the data set holds at most the
 			' matching row.
@@ -323,7 +323,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves one or more records from the iPiler table in the database.</summary>
-	Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidiPilerID As System.Guid) As clsDsiPiler
+	Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidiPilerID As System.Guid) As clsDsiPiler
 		Try
 			Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler] WHERE [iPilerID] = @iPilerID ORDER BY " & GetiPilerOrderBy(strOrderBy)
 
@@ -346,7 +346,7 @@ Partial Friend NotInheritable Class clsDBiPiler
 	End Function
 
 	''' <summary>Retrieves a specific record from the iPiler table in the database.</summary>
-	Public Shared Function GetRecord(ByVal guidiPilerID As System.Guid) As clsDsiPiler
+	Public Shared Overloads Function GetRecord(ByVal guidiPilerID As System.Guid) As clsDsiPiler
 		Try
 			' Same query as GetDataSet by iPilerID. The caller reads the record from the data
 			' set's iPiler table, which is empty when no row matches.

@@ -8,7 +8,7 @@ Partial Friend Class clsDBiPiler
 	''' Returns a data container, filled with the result of select statement made
 	''' from parameters submitted to this function (by primary key).
 	''' </summary>
-	Public Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsiPiler
+	Public Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsiPiler
 
 		Try
 			Dim lstrParams As New List(Of String)
@@ -433,7 +433,7 @@ Partial Friend Class clsDBiPiler
 	''' <summary>
 	''' Returns a datatable containing all records of the table.
 	''' </summary>
-	Public Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtiPiler
+	Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtiPiler
 
 		Try
 			Dim strSQL As String = _
@@ -482,7 +482,7 @@ Partial Friend Class clsDBiPiler
 	''' <summary>
 	''' Returns a sorted datatable containing all records of the table.
 	''' </summary>
-	Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtiPiler
+	Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtiPiler
 
 		Try
 			' The sort text is appended to the SQL as it is, so only word characters, square
@@ -537,7 +537,7 @@ Partial Friend Class clsDBiPiler
 	''' <summary>
 	''' Returns a datatable containing records of the table which are matching to the submitted parameters.
 	''' </summary>
-	Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiPiler
+	Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiPiler
 		Try
 			Dim lstrParams As New List(Of String)
 
@@ -596,7 +596,7 @@ Partial Friend Class clsDBiPiler
 	''' <summary>
 	''' Returns a sorted datatable containing records of the table which are matching to the submitted parameters.
 	''' </summary>
-	Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiPiler
+	Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtiPiler
 		Try
 			Dim lstrParams As New List(Of String)
 

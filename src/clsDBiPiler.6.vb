@@ -338,7 +338,7 @@ Partial Friend NotInheritable Class clsDBiPiler
     ''' Returns every iPiler row in a new table owned by the caller; when there are no rows it
     ''' returns an empty table, not Nothing.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                                             ByVal stTransaction As SqlTransaction) As clsDBiPiler.clsDtiPiler
 
         Dim dtiPiler As clsDBiPiler.clsDtiPiler
@@ -379,7 +379,7 @@ Partial Friend NotInheritable Class clsDBiPiler
     ''' Returns every row sorted by strOrderBy. The sort text goes into the SQL as written rather
     ''' than as a parameter, which is why it is checked against a pattern first.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlConnection, _
                                             ByVal stTransaction As SqlTransaction) As clsDBiPiler.clsDtiPiler
 
@@ -432,7 +432,7 @@ Partial Friend NotInheritable Class clsDBiPiler
     ''' Exact-match filter over the whole table; each parameter name, once '@' is trimmed, must
     ''' equal an iPiler column. No parameters returns all rows.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                                             ByVal stTransaction As SqlTransaction, _
                                             ByVal ParamArray aspParams() As SqlParameter) As clsDBiPiler.clsDtiPiler
 
@@ -501,7 +501,7 @@ Partial Friend NotInheritable Class clsDBiPiler
     ''' check runs before anything is sent to the server, so its place among the string steps does
     ''' not matter.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                            ByVal scConnection As SqlConnection, _
                                            ByVal stTransaction As SqlTransaction, _
                                            ByVal ParamArray aspParams() As SqlParameter) As clsDBiPiler.clsDtiPiler

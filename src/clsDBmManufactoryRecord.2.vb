@@ -23,7 +23,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
      ''' <returns>a clsDBmManufactoryRecord.clsDrmManufactoryRecord object representing the record, or Nothing if no record was found.</returns>
      ''' <exception cref="System.ApplicationException">The database reported an error.</exception>
      ''' <remarks>Throws a <see cref="System.ApplicationException"/> when a database error occurs.</remarks>
-    Public Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrmManufactoryRecord
+    Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrmManufactoryRecord
         ' Stays Nothing when no row matches. When several rows match, only the first is returned,
         ' and because the query has no ORDER BY, the server decides which row is first.
         Dim r As clsDrmManufactoryRecord = Nothing
@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
      ''' <returns>a clsDBmManufactoryRecord.clsDrmManufactoryRecord object representing the record, or Nothing if no record was found.</returns>
      ''' <exception cref="System.ApplicationException">The database reported an error.</exception>
      ''' <remarks>Throws a <see cref="System.ApplicationException"/> when a database error occurs.</remarks>
-    Public Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrmManufactoryRecord
+    Public Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrmManufactoryRecord
         ' Apart from the LIKE matching, this follows the same rules as the exact-match GetDataRow:
         ' Nothing when no row matches, otherwise the first row in server order.
         Dim r As clsDrmManufactoryRecord = Nothing
@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
      ''' <returns>a clsDBmManufactoryRecord.clsDrmManufactoryRecord object representing the record, or Nothing if no record was found.</returns>
      ''' <exception cref="System.ApplicationException">The database reported an error.</exception>
      ''' <remarks>Throws a <see cref="System.ApplicationException"/> when a database error occurs.</remarks>
-    Public Shared Function GetDataRow(ByVal guidManufactureRecordID As System.Guid) As clsDrmManufactoryRecord
+    Public Shared Overloads Function GetDataRow(ByVal guidManufactureRecordID As System.Guid) As clsDrmManufactoryRecord
         ' Stays Nothing when no row has this ManufactureRecordID.
         Dim r As clsDrmManufactoryRecord = Nothing
 

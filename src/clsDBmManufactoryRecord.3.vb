@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Partial Friend NotInheritable Class clsDBmManufactoryRecord
 
-    Public Shared Function GetDataSet() As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSet() As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -42,7 +42,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' strOrderBy is pasted into the SQL text, so it is checked against a character whitelist
     ''' first.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -82,7 +82,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <summary>
     ''' Every parameter must be named "@" plus a column name. Each one adds an equality test.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -135,7 +135,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <summary>
     ''' This combines exact-match filtering with a validated sort order.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' Every parameter must be named "@" plus a column name. The match style depends on the type of
     ''' each value.
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -240,7 +240,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <summary>
     ''' This combines LIKE filtering for string values with a validated sort order.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -294,7 +294,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <summary>
     ''' When no record has this ID, the returned dataset holds an empty table and is not Nothing.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal guidManufactureRecordID As Guid) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSet(ByVal guidManufactureRecordID As Guid) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -326,7 +326,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
 
     End Function
 
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidManufactureRecordID As Guid) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidManufactureRecordID As Guid) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -366,7 +366,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <summary>
     ''' The query is identical to GetDataSet(Guid). Only the method name in the error text differs.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal guidManufactureRecordID As Guid) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetRecord(ByVal guidManufactureRecordID As Guid) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -400,7 +400,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' This has the same equality-only filtering as GetDataSet(ParamArray). Despite the name, the
     ''' result may hold several rows, or none when nothing matches.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -444,7 +444,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <summary>
     ''' This has the same LIKE-for-strings filtering as GetDataSetLike. Several rows can come back.
     ''' </summary>
-    Public Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
+    Public Shared Overloads Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
 
@@ -496,7 +496,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' connection is closed, Fill opens it and closes it again, so its state is left as it was
     ''' found.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDBmManufactoryRecord.clsDrmManufactoryRecord
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As clsDBmManufactoryRecord.clsDrmManufactoryRecord
 
         Dim drmDataRow As clsDBmManufactoryRecord.clsDrmManufactoryRecord = Nothing
 

@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' </exception>
     ''' <exception cref="Exception">An error occurred communicating with the database.
     ''' </exception>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection,
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection,
      ByVal ParamArray aspParams() As SqlParameter) _
      As clsDrmManufactoryRecord
 
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' </exception>
     ''' <exception cref="Exception">An error occurred communicating with the database.
     ''' </exception>
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection,
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection,
      ByVal ParamArray aspParams() As SqlParameter) _
      As clsDrmManufactoryRecord
 
@@ -233,7 +233,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <exception cref="Exception">An error occurred communicating with the database.
     ''' </exception>
 
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, _
     ByVal guidManufactureRecordID As Guid) _
     As clsDrmManufactoryRecord
 
@@ -853,7 +853,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <exception cref="Exception">An error occurred communicating with the database.
     ''' </exception>
 
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsmManufactoryRecord
 
         Dim dsmData As clsDsmManufactoryRecord
 
@@ -897,7 +897,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <exception cref="Exception">An error occurred communicating with the database.
     ''' </exception>
 
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsmManufactoryRecord
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsmManufactoryRecord
 
         Dim dsmData As clsDsmManufactoryRecord
 

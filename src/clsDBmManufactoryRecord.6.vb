@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' and it must be passed whenever that connection has a local transaction open, or
     ''' SqlClient refuses to run the command.
     ''' </summary>
-    Public Shared Function GetDataRow _
+    Public Shared Overloads Function GetDataRow _
         (ByVal scConnection As SqlClient.SqlConnection, _
             ByVal stTransaction As SqlClient.SqlTransaction, _
                 ByVal guidManufactureRecordID As System.Guid) _
@@ -736,7 +736,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' Fills a dataset instead of a standalone table, with every row of mManufactoryRecord and
     ''' no order.
     ''' </summary>
-    Public Shared Function GetDataSet _
+    Public Shared Overloads Function GetDataSet _
         (ByVal scConnection As SqlClient.SqlConnection, _
             ByVal stTransaction As SqlClient.SqlTransaction) _
                 As clsDsmManufactoryRecord
@@ -792,7 +792,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
         Return dtsDataSet
     End Function
 
-    Public Shared Function GetDataSetSort _
+    Public Shared Overloads Function GetDataSetSort _
         (ByVal strOrderBy As String, _
             ByVal scConnection As SqlClient.SqlConnection, _
                 ByVal stTransaction As SqlClient.SqlTransaction) _
@@ -850,7 +850,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' The same equality filter as the parameter form of GetDataTable, filling the dataset
     ''' table.
     ''' </summary>
-    Public Shared Function GetDataSet _
+    Public Shared Overloads Function GetDataSet _
         (ByVal scConnection As SqlClient.SqlConnection, _
                 ByVal stTransaction As SqlClient.SqlTransaction, _
                     ByVal ParamArray aspParams As SqlParameter()) _
@@ -937,7 +937,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' The filtered dataset form with the sort appended; strOrderBy follows the rules of
     ''' BuildOrderBy.
     ''' </summary>
-    Public Shared Function GetDataSetSort _
+    Public Shared Overloads Function GetDataSetSort _
         (ByVal strOrderBy As String, _
                 ByVal scConnection As SqlClient.SqlConnection, _
                     ByVal stTransaction As SqlClient.SqlTransaction, _

@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' caller supplies any wildcards. stTransaction may be Nothing. When given, it must belong to
     ''' scConnection.
     ''' </summary>
-    Public Shared Function GetDataSetLike( _
+    Public Shared Overloads Function GetDataSetLike( _
             ByVal scConnection As sqlClient.SqlConnection, _
             ByVal stTransaction As SqlClient.SqlTransaction, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' Same filtering as GetDataSetLike, then sorted by strOrderBy, which must be column names with
     ''' optional ASC or DESC separated by commas.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort( _
+    Public Shared Overloads Function GetDataSetLikeSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As sqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
 
     End Function
 
-    Public Shared Function GetDataSet( _
+    Public Shared Overloads Function GetDataSet( _
         ByVal scConnection As sqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal guidManufactureRecordID As System.Guid _
@@ -232,7 +232,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
 
     End Function
 
-    Public Shared Function GetRecord( _
+    Public Shared Overloads Function GetRecord( _
         ByVal scConnection As sqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal guidManufactureRecordID As System.Guid _
@@ -279,7 +279,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <summary>
     ''' Returns rows where every parameter equals its column exactly, with no wildcard matching.
     ''' </summary>
-    Public Shared Function GetRecord( _
+    Public Shared Overloads Function GetRecord( _
         ByVal scConnection As sqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -351,7 +351,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' <summary>
     ''' Same filtering as GetDataSetLike. String parameters use LIKE and all others use equality.
     ''' </summary>
-    Public Shared Function GetRecordLike( _
+    Public Shared Overloads Function GetRecordLike( _
         ByVal scConnection As sqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _

@@ -640,7 +640,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' retrieves a record from table "mManufactoryRecord"
     ''' </summary>
     ''' <returns>a <see cref="clsDrmManufactoryRecord"/> containing the retrieved data</returns>
-    Public Shared Function GetDataRow() As clsDrmManufactoryRecord
+    Public Shared Overloads Function GetDataRow() As clsDrmManufactoryRecord
 
         ' Stays Nothing when the table has no rows, so callers must check for Nothing.
         GetDataRow = Nothing

@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' in aspParams. Returns data in the row object of a mWeldBatch
     ' database table.
 
-    Public Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrmWeldBatch
+    Public Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrmWeldBatch
 
         ' GetDataRowLike returns Nothing when no row matches, so callers must test the result
         ' before using it. Only the first row of the result is kept. There is no ORDER BY, so when
@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' GetDataRow: Returns a single row with matching keys. The row is returned
     ' within an object from the Data Row class (clsDrmWeldBatch).
 
-    Public Shared Function GetDataRow(ByVal guidWeldBatchID As Guid) As clsDrmWeldBatch
+    Public Shared Overloads Function GetDataRow(ByVal guidWeldBatchID As Guid) As clsDrmWeldBatch
 
         ' GetDataRow returns Nothing when no row has this WeldBatchID.
         Dim drmData As clsDrmWeldBatch = Nothing
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' GetDataTable: Returns the contents of the table in the form of a data table
     ' object from the Data Table class (clsDtm).
 
-    Public Shared Function GetDataTable() As clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTable() As clsDtmWeldBatch
 
         ' dtmData is always assigned before a normal return, because any failure leaves through
         ' the throw in the Catch. When no rows exist, the result is an empty table, not Nothing.
@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' object from the Data Table class (clsDtm), where the rows are sorted according
     ' to the one or more column names/directions passed in the string.
 
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtmWeldBatch
 
         ' strOrderBy is checked before any SQL is built. The pattern accepts only word characters,
         ' whitespace, square brackets, commas and dots, so "[WeldBatchName] DESC, WeldBatchID"
@@ -290,7 +290,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' criteria use "=" whatever the value type, so string values here get no wildcard matching.
     ''' Called with no parameters, it returns every row.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtmWeldBatch
 
         Dim dtmData As clsDtmWeldBatch
         Dim lstrCriteria As List(Of String)
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' GetDataTableSort with parameters builds exact "=" criteria joined by AND, then adds an ORDER
     ''' BY taken from strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtmWeldBatch
 
         Dim dtmData As clsDtmWeldBatch
         Dim lstrCriteria As List(Of String)
@@ -456,7 +456,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' GetDataTableLike works like GetDataTable with parameters, except that string values are
     ''' compared with LIKE and non-string values with "=". With no parameters it returns every row.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtmWeldBatch
 
         Dim dtmData As clsDtmWeldBatch
         Dim lstrCriteria As List(Of String)
@@ -538,7 +538,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' GetDataTableLikeSort combines the LIKE and "=" criteria of GetDataTableLike with the checked
     ''' ORDER BY of GetDataTableSort.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtmWeldBatch
 
         Dim dtmData As clsDtmWeldBatch
         Dim lstrCriteria As List(Of String)
@@ -630,7 +630,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' object from the Data Table class (clsDtm), where the rows are limited by
     ' their primary key against a supplied parameter.
 
-    Public Shared Function GetDataTable(ByVal guidWeldBatchID As Guid) As clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTable(ByVal guidWeldBatchID As Guid) As clsDtmWeldBatch
 
         ' GetDataTable with a Guid returns the row with this WeldBatchID as a table. The table is
         ' empty, not Nothing, when the ID is absent.
@@ -679,7 +679,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' their primary key against a supplied parameter. The rows are sorted according
     ' to the one or more column names/directions passed in the string.
 
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidWeldBatchID As Guid) As clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal guidWeldBatchID As Guid) As clsDtmWeldBatch
 
         ' The sort text is checked first, so an invalid strOrderBy fails before the WeldBatchID
         ' parameter is created.
@@ -737,7 +737,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' GetDataSet: Returns the contents of the table in a dataset object,
     ' within a table named, "mWeldBatch".
 
-    Public Shared Function GetDataSet() As clsDsmWeldBatch
+    Public Shared Overloads Function GetDataSet() As clsDsmWeldBatch
 
         ' GetDataSet returns the whole table inside a dataset. No filtering is applied.
         Dim dsmData As clsDsmWeldBatch
@@ -785,7 +785,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' the rows are sorted according to the one or more column names/directions
     ' passed in the string, within a table named, "mWeldBatch".
 
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsmWeldBatch
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsmWeldBatch
 
         ' GetDataSetSort applies the same ORDER BY pattern check as the table methods before any
         ' SQL is built.

@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' With no parameters there is no WHERE clause and the whole table is returned. An empty result
     ''' still returns a dataset whose mWeldBatch table has no rows.
     ''' </summary>
-    Public Shared Function GetDataSet( _
+    Public Shared Overloads Function GetDataSet( _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDsmWeldBatch
 
@@ -79,7 +79,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' <summary>
     ''' Same filter as GetDataSet, with rows ordered by strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataSetSort( _
+    Public Shared Overloads Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDsmWeldBatch
@@ -266,7 +266,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' Filters on WeldBatchID only. The result is a dataset and not a row, so callers read it from
     ''' the mWeldBatch table and must handle zero rows.
     ''' </summary>
-    Public Shared Function GetDataSet( _
+    Public Shared Overloads Function GetDataSet( _
         ByVal guidWeldBatchID As System.Guid _
         ) As clsDsmWeldBatch
 
@@ -302,7 +302,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
 
     End Function
 
-    Public Shared Function GetDataSetSort( _
+    Public Shared Overloads Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal guidWeldBatchID As System.Guid _
         ) As clsDsmWeldBatch
@@ -501,7 +501,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' Reads mWeldBatch on the caller's connection and returns only the first row, or Nothing if
     ''' the table is empty. There is no ORDER BY, so which row comes first is up to the server.
     ''' </summary>
-    Public Shared Function GetDataRow _
+    Public Shared Overloads Function GetDataRow _
         (ByVal scConnection As SqlClient.SqlConnection _
         ) As clsDBmWeldBatch.clsDrmWeldBatch
 
@@ -546,7 +546,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' GetDataSet. It returns the first matching row or Nothing. With no parameters it reads the
     ''' whole table and keeps only the first row.
     ''' </summary>
-    Public Shared Function GetDataRow( _
+    Public Shared Overloads Function GetDataRow( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDBmWeldBatch.clsDrmWeldBatch

@@ -137,7 +137,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' Loads the batch with the given ID into a new dataset. The dataset's table is empty when
     ''' the ID does not exist.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidWeldBatchID As Guid) As clsDsmWeldBatch
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidWeldBatchID As Guid) As clsDsmWeldBatch
         Try
             Dim lstrSQL As String = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch] WHERE [WeldBatchID] = @WeldBatchID"
 
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' At most one row can match the ID, so the ORDER BY only matters if the table holds
     ''' duplicate IDs.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidWeldBatchID As Guid) As clsDsmWeldBatch
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidWeldBatchID As Guid) As clsDsmWeldBatch
         Try
             ' The sort text is checked with the same pattern as GetDataSetLikeSort before it
             ' is appended to the SQL.
@@ -322,7 +322,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     '*******************************************************************************
     'GetDataRow:
     '*******************************************************************************
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBmWeldBatch.clsDrmWeldBatch
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBmWeldBatch.clsDrmWeldBatch
         GetDataRow = Nothing
 
         Try
@@ -363,7 +363,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' Exact-match criteria inside the given transaction. Returns the first matching row, or
     ''' Nothing.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBmWeldBatch.clsDrmWeldBatch
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBmWeldBatch.clsDrmWeldBatch
         ' Initialised so the function returns Nothing rather than an unset value when no row
         ' matches.
         GetDataRow = Nothing
@@ -421,7 +421,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' Pattern-match criteria inside the given transaction. String values use LIKE, and only
     ''' the first matching row is returned.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBmWeldBatch.clsDrmWeldBatch
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDBmWeldBatch.clsDrmWeldBatch
         GetDataRowLike = Nothing
 
         Try
@@ -479,7 +479,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' Looks up a single batch by ID inside the given transaction. Returns Nothing when the ID
     ''' is not found.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidWeldBatchID As Guid) As clsDBmWeldBatch.clsDrmWeldBatch
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidWeldBatchID As Guid) As clsDBmWeldBatch.clsDrmWeldBatch
         GetDataRow = Nothing
 
         Try
@@ -515,7 +515,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     '*******************************************************************************
     'GetDataTable:
     '*******************************************************************************
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBmWeldBatch.clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBmWeldBatch.clsDtmWeldBatch
         ' Returns every row in the table, with no filter or ordering, read inside the given
         ' transaction.
         Try
@@ -543,7 +543,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ''' <summary>
     ''' Returns every row in the table in the order given by the validated sort text.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBmWeldBatch.clsDtmWeldBatch
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDBmWeldBatch.clsDtmWeldBatch
         Try
             ' The sort text is checked with the same pattern as the other Sort methods before
             ' it is appended to the SQL.

@@ -398,7 +398,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
 
 #Region "Select Functions"
 
-    Public Shared Function GetDataRow() As clsDrmWeldBatch
+    Public Shared Overloads Function GetDataRow() As clsDrmWeldBatch
         Dim clsWeldBatch As clsDrmWeldBatch = Nothing
         ' Returns the first row of the unfiltered table, or Nothing when the table is empty.
         Try
@@ -423,7 +423,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
         Return clsWeldBatch
     End Function
 
-    Public Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrmWeldBatch
+    Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrmWeldBatch
         Dim clsWeldBatch As clsDrmWeldBatch = Nothing
         ' Returns Nothing when no row matches. A parameter valued DBNull is compared with "=", so
         ' under the default ANSI_NULLS setting it matches no row.

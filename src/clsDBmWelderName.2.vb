@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Returns typed welder name rows filtered by exact matches on each parameter, joined with AND.
     ''' An empty parameter list adds no WHERE clause and returns the whole table.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtmWelderName
 
         Dim dtmDatatable As clsDtmWelderName
         Try
@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Same exact-match filtering as GetDataTable, followed by an ORDER BY taken from strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtmWelderName
 
         Dim dtmDatatable As clsDtmWelderName
         Try
@@ -126,7 +126,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' "Smi", while a string without wildcards behaves as an exact match. Conditions are joined
     ''' with AND.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTableLike(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtmWelderName
 
         Dim dtmDatatable As clsDtmWelderName
         Try
@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Combines the LIKE filtering of GetDataTableLike with the validated ORDER BY of
     ''' GetDataTableSort.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDtmWelderName
 
         Dim dtmDatatable As clsDtmWelderName
         Try
@@ -239,7 +239,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Looks up a single name by exact match on WelderName. An absent name gives an empty table
     ''' rather than an error.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal strWelderName As String) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTable(ByVal strWelderName As String) As clsDtmWelderName
 
         Dim dtmDatatable As clsDtmWelderName
         Try
@@ -277,7 +277,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Single-name lookup with a validated sort order.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal strWelderName As String) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal strWelderName As String) As clsDtmWelderName
 
         Dim dtmDatatable As clsDtmWelderName
         Try
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Loads every row of the table into the typed dataset with no filter or sort.
     ''' </summary>
-    Public Shared Function GetDataSet() As clsDsmWelderName
+    Public Shared Overloads Function GetDataSet() As clsDsmWelderName
 
         Dim dtsDataset As clsDsmWelderName
         Try
@@ -350,7 +350,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Loads every row into the typed dataset, sorted by the validated strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsmWelderName
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsmWelderName
 
         Dim dtsDataset As clsDsmWelderName
         Try
@@ -388,7 +388,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Dataset counterpart of GetDataTable. Exact matches on each parameter are joined with AND,
     ''' and an empty list returns every row.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsmWelderName
+    Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsmWelderName
 
         Dim dtsDataset As clsDsmWelderName
         Try
@@ -436,7 +436,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Dataset counterpart of GetDataTableSort, with exact-match filters followed by the validated
     ''' ORDER BY.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsmWelderName
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsmWelderName
 
         Dim dtsDataset As clsDsmWelderName
         Try
@@ -486,7 +486,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Dataset counterpart of GetDataTableLike. String values use LIKE and others use equality.
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsmWelderName
+    Public Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsmWelderName
 
         Dim dtsDataset As clsDsmWelderName
         Try
@@ -540,7 +540,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Dataset counterpart of GetDataTableLikeSort, with LIKE filtering followed by the validated
     ''' ORDER BY.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsmWelderName
+    Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDsmWelderName
 
         Dim dtsDataset As clsDsmWelderName
         Try

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
 
     ' Public Methods 
     ' Get Dataset
-    Public Shared Function GetDataSet(ByVal strWelderName As String) As clsDsmWelderName
+    Public Shared Overloads Function GetDataSet(ByVal strWelderName As String) As clsDsmWelderName
         Dim dsDataSet As clsDsmWelderName
         Try
             Dim _Sql As String = "SELECT [WelderName], " & _
@@ -42,7 +42,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     End Function
 
     ' Get Dataset
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal strWelderName As String) As clsDsmWelderName
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal strWelderName As String) As clsDsmWelderName
         Dim dsDataSet As clsDsmWelderName
         Try
             ' ORDER BY cannot take a parameter, so the sort text is pasted into the SQL and must
@@ -81,7 +81,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     End Function
 
     ' Get record
-    Public Shared Function GetRecord(ByVal strWelderName As String) As clsDsmWelderName
+    Public Shared Overloads Function GetRecord(ByVal strWelderName As String) As clsDsmWelderName
         Dim dsDataSet As clsDsmWelderName
         Try
             Dim _Sql As String = "SELECT [WelderName], " & _
@@ -109,7 +109,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
         Return dsDataSet
     End Function
 
-    Public Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
+    Public Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
         Dim dsDataSet As clsDsmWelderName
         Try
             Dim _List As New List(Of String)
@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
         Return dsDataSet
     End Function
 
-    Public Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
+    Public Shared Overloads Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
         ' This works like the parameter form of GetRecord, but string values are matched as
         ' patterns.
         Dim dsDataSet As clsDsmWelderName
@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' The caller owns the connection, and it is neither opened nor closed here. Fill opens a
     ''' closed connection for the call and closes it again, but leaves an already open one open.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrmWelderName
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrmWelderName
         Dim _Row As clsDrmWelderName = Nothing
         Try
             Dim strSql As String = "SELECT [WelderName], " & _
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     End Function
 
     ' - Retrieve single row
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrmWelderName
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrmWelderName
         Dim _Row As clsDrmWelderName = Nothing
         Try
             Dim _List As New List(Of String)
@@ -271,7 +271,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     End Function
 
     ' - Retrieve single row
-    Public Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrmWelderName
+    Public Shared Overloads Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrmWelderName
         Dim _Row As clsDrmWelderName = Nothing
         Try
             Dim _List As New List(Of String)
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
         Return _Row
     End Function
 
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal strWelderName As String) As clsDrmWelderName
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal strWelderName As String) As clsDrmWelderName
         Dim _Row As clsDrmWelderName = Nothing
         Try
             Dim strSql As String = "SELECT [WelderName], " & _
@@ -346,7 +346,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     End Function
 
     ' - Retrieve table
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtmWelderName
         Dim dtTable As clsDtmWelderName
         Try
             Dim strSql As String = "SELECT [WelderName], " & _
@@ -370,7 +370,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     End Function
 
     ' - Retrieve table
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtmWelderName
         Dim dtTable As clsDtmWelderName
         Try
             If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
@@ -396,7 +396,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     End Function 'GetDataTableSort
 
     ' - Retrieve table
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtmWelderName
         Dim dtTable As clsDtmWelderName
         Try
             Dim _List As New List(Of String)
@@ -432,7 +432,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     End Function
 
     ' - Retrieve data table
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtmWelderName
         Dim dtTable As clsDtmWelderName
         Try
             Dim _List As New List(Of String)

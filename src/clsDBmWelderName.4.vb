@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Returns rows of mWelderName filtered by the given parameters. String values are
     ''' pattern-matched and other values are matched exactly.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, _
                                             ByVal ParamArray aspParams() As SqlParameter) As clsDtmWelderName
         Try
             Dim astrSqlWhere As New List(Of String)
@@ -65,7 +65,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Same filtering as GetDataTableLike, with the rows sorted by strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, _
                                                 ByVal scConnection As SqlConnection, _
                                                 ByVal ParamArray aspParams() As SqlParameter) As clsDtmWelderName
         Try
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Returns the rows whose WelderName equals the given name exactly. An empty table means there
     ''' is no match.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, _
                                         ByVal strWelderName As String) As clsDtmWelderName
         Try
             Dim strSql As String = "SELECT [WelderName], [SortOrder] FROM [mWelderName]" & _
@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Exact-name lookup like GetDataTable, with the rows sorted by strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlConnection, _
                                             ByVal strWelderName As String) As clsDtmWelderName
         Try
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Returns every row of mWelderName, unfiltered and in no guaranteed order.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsmWelderName
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsmWelderName
         Try
             Dim strSql As String = "SELECT [WelderName], [SortOrder] FROM [mWelderName]"
 
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Returns every row of mWelderName in the order given by strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                           ByVal scConnection As SqlConnection) As clsDsmWelderName
         Try
             Dim strSql As String = "SELECT [WelderName], [SortOrder] FROM [mWelderName]" & _
@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Returns rows matching all parameters, with every value compared by equality.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, _
                                       ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
         Try
             Dim astrSqlWhere As New List(Of String)
@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Equality-only filter like GetDataSet with parameters, sorted by strOrderBy.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                           ByVal scConnection As SqlConnection, _
                                           ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
         Try
@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Dataset form of GetDataTableLike. String values use LIKE and other values use equality.
     ''' </summary>
-    Public Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, _
                                           ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
         Try
             Dim astrSqlWhere As New List(Of String)
@@ -314,7 +314,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Dataset form of GetDataTableLikeSort. The WHERE clause is built first and the ORDER BY is
     ''' appended after it.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                           ByVal scConnection As SqlConnection, _
                                           ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
         Try
@@ -353,7 +353,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Returns a dataset holding the rows whose WelderName equals the given name exactly.
     ''' </summary>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, _
                                       ByVal strWelderName As String) As clsDsmWelderName
         Try
             Dim strSql As String = "SELECT [WelderName], [SortOrder] FROM [mWelderName]" & _
@@ -378,7 +378,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Exact-name lookup sorted by strOrderBy. The sort only matters if more than one row carries
     ''' that name.
     ''' </summary>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
                                           ByVal scConnection As SqlConnection, _
                                           ByVal strWelderName As String) As clsDsmWelderName
         Try
@@ -404,7 +404,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Returns a whole dataset, not a single row. An empty table means no welder has that name.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, _
                                      ByVal strWelderName As String) As clsDsmWelderName
         Try
             Dim strSql As String = "SELECT [WelderName], [SortOrder] FROM [mWelderName]" & _
@@ -429,7 +429,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Builds the same query as GetDataSet with parameters. All values, strings included, are
     ''' matched with equality.
     ''' </summary>
-    Public Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+    Public Shared Overloads Function GetRecord(ByVal scConnection As SqlConnection, _
                                      ByVal ParamArray aspParams() As SqlParameter) As clsDsmWelderName
         Try
             Dim astrSqlWhere As New List(Of String)

@@ -258,7 +258,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' No filter and no ORDER BY, so which row comes back first is up to the server. Returns
     ''' Nothing when the table is empty.
     ''' </summary>
-    Public Shared Function GetDataRow() As clsDrmWelderName
+    Public Shared Overloads Function GetDataRow() As clsDrmWelderName
         Dim drmWelderName As clsDrmWelderName = Nothing
         Try
             Dim strSqlCmd As String = _
@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Builds an equality filter from the parameter names. With no parameters there is no WHERE
     ''' clause, and this behaves like the parameterless overload.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrmWelderName
+    Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrmWelderName
         Dim drmWelderName As clsDrmWelderName = Nothing
         Try
             Dim aliFields As New List(Of String)
@@ -332,7 +332,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' example "J%" for names starting with J. All other values use equality, and multiple
     ''' conditions are joined with AND.
     ''' </summary>
-    Public Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrmWelderName
+    Public Shared Overloads Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrmWelderName
         Dim drmWelderName As clsDrmWelderName = Nothing
         Try
             Dim aliFields As New List(Of String)
@@ -379,7 +379,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Looks up one welder by exact name. AddWithValue infers the parameter type from the string
     ''' value.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal strWelderName As String) As clsDrmWelderName
+    Public Shared Overloads Function GetDataRow(ByVal strWelderName As String) As clsDrmWelderName
         Dim drmWelderName As clsDrmWelderName = Nothing
         Try
             Dim strSqlCmd As String = _
@@ -411,7 +411,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' <summary>
     ''' Returns all rows in server order. An empty table gives an empty table, not Nothing.
     ''' </summary>
-    Public Shared Function GetDataTable() As clsDtmWelderName
+    Public Shared Overloads Function GetDataTable() As clsDtmWelderName
         Dim dtmWelderName As clsDtmWelderName
         Try
             Dim strSqlCmd As String = _
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     ''' Returns every row ordered by the caller's ORDER BY expression, for example "[SortOrder],
     ''' [WelderName]". A rejected or invalid expression surfaces as ApplicationException.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtmWelderName
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtmWelderName
         Dim dtmWelderName As clsDtmWelderName
         Try
             ' The pattern admits only word characters, square brackets, whitespace, commas and

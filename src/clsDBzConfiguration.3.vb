@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class clsDBzConfiguration
 #Region "Fill Methods"
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataRow() As clsDrzConfiguration
+    Public Shared Overloads Function GetDataRow() As clsDrzConfiguration
         ' Returns the first configuration row, or Nothing when the table is empty. Check for
         ' Nothing before reading fields.
         Dim newDataRow As clsDrzConfiguration = Nothing
@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrzConfiguration
+    Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrzConfiguration
         ' Returns the first row in which each parameter's column equals its value, or Nothing when
         ' no row matches.
         Dim newDataRow As clsDrzConfiguration = Nothing
@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataRow(ByVal guidConfigID As Guid) As clsDrzConfiguration
+    Public Shared Overloads Function GetDataRow(ByVal guidConfigID As Guid) As clsDrzConfiguration
         ' Looks up a row by ConfigID and returns Nothing when no row has that id.
         Dim newDataRow As clsDrzConfiguration = Nothing
         Try
@@ -219,7 +219,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataTable() As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTable() As clsDtzConfiguration
         ' Returns every row. The result is never Nothing: an empty table comes back with no rows,
         ' and any failure throws instead. The caller owns the returned table and is responsible
         ' for disposing it.
@@ -260,7 +260,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtzConfiguration
         ' Returns every row sorted by strOrderBy. The sort text is validated before any connection
         ' is opened.
         Dim newDataTable As clsDtzConfiguration
@@ -311,7 +311,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
         ' Returns all rows whose columns equal the given parameter values. The table is empty when
         ' none match and holds every row when no parameters are given.
         Dim newDataTable As clsDtzConfiguration
@@ -358,7 +358,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
         ' Filters the same way as GetDataTable with parameters, then sorts. Both the parameter
         ' names and the sort text are checked before connecting.
         Dim newDataTable As clsDtzConfiguration
@@ -411,7 +411,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
         ' This works like GetDataTable with parameters, except that String values are compared
         ' with LIKE. Non-string values still use "=".
         Dim newDataTable As clsDtzConfiguration
@@ -461,7 +461,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
         ' Combines the LIKE filtering of GetDataTableLike with the validated ORDER BY of
         ' GetDataTableSort.
         Dim newDataTable As clsDtzConfiguration
@@ -516,7 +516,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     End Function
 
     ' Updated 02/02/2010 ver:5.00
-    Public Shared Function GetDataTable(ByVal guidConfigID As Guid) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTable(ByVal guidConfigID As Guid) As clsDtzConfiguration
         ' Returns a table holding the rows with this ConfigID, or an empty table when there are
         ' none.
         Dim newDataTable As clsDtzConfiguration

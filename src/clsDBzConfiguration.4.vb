@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' Returns the rows whose ConfigID equals guidConfigID as a typed table, sorted by strOrderBy. An
  ''' unknown ID gives an empty table, not an error.
  ''' </summary>
- Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+ Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, _
    ByVal guidConfigID As System.Guid) _
      As clsDtzConfiguration
 
@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' <summary>
  ''' Returns every row of zConfiguration, unfiltered and unsorted.
  ''' </summary>
- Public Shared Function GetDataSet() As clsDszConfiguration
+ Public Shared Overloads Function GetDataSet() As clsDszConfiguration
 
    Dim strSQL As String
    Dim thisConnection As SqlConnection
@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' Returns every row, ordered by strOrderBy. See CheckOrderBy for accepted text and for what
  ''' Nothing or empty does.
  ''' </summary>
- Public Shared Function GetDataSetSort(ByVal strOrderBy As String) _
+ Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) _
      As clsDszConfiguration
 
    Dim strSQL As String
@@ -195,7 +195,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' Exact-match filter. Each parameter name, minus its '@', must be a zConfiguration column. All
  ''' conditions must hold together.
  ''' </summary>
- Public Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) _
+ Public Shared Overloads Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) _
      As clsDszConfiguration
 
    Dim astrWhere As New List(Of String)
@@ -267,7 +267,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' <summary>
  ''' Same filtering as the exact-match GetDataSet, followed by a sort.
  ''' </summary>
- Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+ Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
    ByVal ParamArray aspParams() As SqlParameter) _
      As clsDszConfiguration
 
@@ -334,7 +334,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' <summary>
  ''' Pattern filter: string values compare with LIKE, all other values with '='.
  ''' </summary>
- Public Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) _
+ Public Shared Overloads Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) _
      As clsDszConfiguration
 
    Dim astrWhere As New List(Of String)
@@ -406,7 +406,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' <summary>
  ''' Pattern filter as in GetDataSetLike, followed by a sort on strOrderBy.
  ''' </summary>
- Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+ Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, _
    ByVal ParamArray aspParams() As SqlParameter) _
      As clsDszConfiguration
 
@@ -483,7 +483,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' Returns the rows whose ConfigID equals guidConfigID, unsorted. An unknown ID gives an empty
  ''' table.
  ''' </summary>
- Public Shared Function GetDataSet(ByVal guidConfigID As System.Guid) As clsDszConfiguration
+ Public Shared Overloads Function GetDataSet(ByVal guidConfigID As System.Guid) As clsDszConfiguration
 
    Dim strSQL As String
    Dim thisConnection As SqlConnection
@@ -533,7 +533,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' <summary>
  ''' Same ID filter as GetDataSet(Guid), with rows ordered by strOrderBy.
  ''' </summary>
- Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+ Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
    ByVal guidConfigID As System.Guid) _
      As clsDszConfiguration
 
@@ -587,7 +587,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' Same query as GetDataSet(Guid). An unknown ID yields an empty table, not an exception; callers
  ''' must check the row count.
  ''' </summary>
- Public Shared Function GetRecord(ByVal guidConfigID As System.Guid) As clsDszConfiguration
+ Public Shared Overloads Function GetRecord(ByVal guidConfigID As System.Guid) As clsDszConfiguration
 
    Dim strSQL As String
    Dim thisConnection As SqlConnection
@@ -634,7 +634,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' Exact-match lookup built the same way as GetDataSet(ParamArray). With no parameters it returns
  ''' all rows.
  ''' </summary>
- Public Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) _
+ Public Shared Overloads Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) _
      As clsDszConfiguration
 
    Dim astrWhere As New List(Of String)
@@ -698,7 +698,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  ''' <summary>
  ''' Pattern lookup built the same way as GetDataSetLike: LIKE for string values, '=' otherwise.
  ''' </summary>
- Public Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) _
+ Public Shared Overloads Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) _
      As clsDszConfiguration
 
    Dim astrWhere As New List(Of String)

@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' Reads the configuration with no filter and returns the first row, or Nothing when the
     ''' table is empty.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrzConfiguration
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection) As clsDrzConfiguration
         Dim drReturn As clsDrzConfiguration = Nothing
 
         Try
@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' Filters by column equality, one condition per parameter, and returns the first matching
     ''' row or Nothing.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrzConfiguration
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrzConfiguration
         Dim drReturn As clsDrzConfiguration = Nothing
 
         Try
@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <summary>
     ''' Looks up a row by ConfigID. AddWithValue sends the Guid as a uniqueidentifier parameter.
     ''' </summary>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidConfigID As System.Guid) As clsDrzConfiguration
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidConfigID As System.Guid) As clsDrzConfiguration
         Dim drReturn As clsDrzConfiguration = Nothing
 
         Try
@@ -205,7 +205,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' Returns every row in the table. The result is an empty table, not Nothing, when the
     ''' table holds no rows.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtzConfiguration
         Try
             Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration]"
 
@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <summary>
     ''' Returns every row, sorted by a validated column list such as "[DPSVersionID] DESC".
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtzConfiguration
         Try
             ' Validation runs before any SQL is built, so a rejected sort expression never
             ' reaches the server. The exception thrown here is still wrapped by the Catch
@@ -259,7 +259,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' Returns every row that matches all parameters by equality. The result is an empty table
     ''' when none match.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
         Try
             Dim lstWhere As List(Of String) = New List(Of String)()
 
@@ -298,7 +298,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' Combines the equality filters with a validated sort. Both the "@" check and the sort
     ''' check throw before any query runs.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
         Try
             If Not IsValidOrderBy(strOrderBy) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' Matches string values with LIKE and all other values with "=", returning every matching
     ''' row.
     ''' </summary>
-    Public Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
         Try
             Dim lstWhere As List(Of String) = New List(Of String)()
 
@@ -387,7 +387,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <summary>
     ''' Builds the same filters as GetDataTableLike and then appends the validated ORDER BY.
     ''' </summary>
-    Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtzConfiguration
         Try
             If Not IsValidOrderBy(strOrderBy) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
@@ -437,7 +437,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <summary>
     ''' Returns a table rather than a single row. It is empty when no row has that ConfigID.
     ''' </summary>
-    Public Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidConfigID As System.Guid) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidConfigID As System.Guid) As clsDtzConfiguration
         Try
             Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] WHERE [ConfigID] = @ConfigID"
 
@@ -462,7 +462,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' The sort expression is validated in the same way even though the filter here is a single
     ''' ConfigID.
     ''' </summary>
-    Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidConfigID As System.Guid) As clsDtzConfiguration
+    Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidConfigID As System.Guid) As clsDtzConfiguration
         Try
             If Not IsValidOrderBy(strOrderBy) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)

@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' </summary>
     ''' <param name="scConnection">SQL Connection</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDszConfiguration
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDszConfiguration
 
         ' The ThreadAbortException clause must stay ahead of the general one, or an abort would be
         ' wrapped like any other error. Every other failure, such as an unusable connection or a
@@ -65,15 +65,15 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="strOrderBy">SQL ORDER BY expression</param>
     ''' <param name="scConnection">SQL Connection</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection) As clsDszConfiguration
 
-        ' The sort text cannot be sent as a parameter, so CheckOrderBy validates it before it is
+        ' The sort text cannot be sent as a parameter, so CheckOrderBy_P6 validates it before it is
         ' joined into the SQL. An invalid expression throws before any command is created and
         ' reaches the caller wrapped by the general catch below.
         Try
             'Initialise SQL string
-            Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] ORDER BY " & CheckOrderBy(strOrderBy)
+            Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] ORDER BY " & CheckOrderBy_P6(strOrderBy)
 
             'Create SQL command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="aspParams">Array of SQL parameters</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDszConfiguration
 
         ' Each parameter becomes one equality test on the column named by its parameter name
@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="aspParams">Array of SQL parameters</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDszConfiguration
 
@@ -224,7 +224,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
             If asWhereClauses.Count > 0 Then strSQL &= " WHERE " & Join(asWhereClauses.ToArray, " AND ")
 
             'Add order by clause
-            strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+            strSQL &= " ORDER BY " & CheckOrderBy_P6(strOrderBy)
 
             'Create SQL command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="aspParams">Array of SQL parameters</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDszConfiguration
 
         ' A String value is compared with LIKE, so % and _ in it act as wildcards and [ starts a
@@ -355,7 +355,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="aspParams">Array of SQL parameters</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDszConfiguration
 
@@ -400,7 +400,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
             If asWhereClauses.Count > 0 Then strSQL &= " WHERE " & Join(asWhereClauses.ToArray, " AND ")
 
             'Add order by clause
-            strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+            strSQL &= " ORDER BY " & CheckOrderBy_P6(strOrderBy)
 
             'Create SQL command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -446,7 +446,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="guidConfigID">Key</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidConfigID As System.Guid) As clsDszConfiguration
 
         ' AddWithValue sends the Guid as a uniqueidentifier parameter. A key with no row gives a
@@ -496,7 +496,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="guidConfigID">Key</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+    Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidConfigID As System.Guid) As clsDszConfiguration
 
@@ -504,7 +504,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
         ' result when more than one row has that key.
         Try
             'Initialise SQL string
-            Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] WHERE [ConfigID] = @ConfigID ORDER BY " & CheckOrderBy(strOrderBy)
+            Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] WHERE [ConfigID] = @ConfigID ORDER BY " & CheckOrderBy_P6(strOrderBy)
 
             'Create SQL command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -546,7 +546,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="guidConfigID">Key</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal guidConfigID As System.Guid) As clsDszConfiguration
 
         ' Same query and result as the GetDataSet overload that takes a Guid. Only the method name
@@ -595,7 +595,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="aspParams">Array of SQL parameters</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDszConfiguration
 
         ' Returns every matching row, not only the first; an empty parameter array returns the
@@ -668,7 +668,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' <param name="scConnection">SQL Connection</param>
     ''' <param name="aspParams">Array of SQL parameters</param>
     ''' <returns>clsDszConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDszConfiguration
 
         ' Apart from the method name in the error message, this behaves the same as
@@ -756,7 +756,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' </summary>
     ''' <param name="scConnection">SQL Connection</param>
     ''' <returns>clsDrzConfiguration containing the records within the database mapping to zConfiguration table structure</returns>
-    Public Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, _
+    Public Shared Overloads Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction) As clsDrzConfiguration
 
         'Initialise DataRow
@@ -828,7 +828,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' </summary>
     ''' <param name="strOrderBy">SQL ORDER BY expression</param>
     ''' <returns>The unchanged ORDER BY expression</returns>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
+    Private Shared Function CheckOrderBy_P6(ByVal strOrderBy As String) As String
 
         ' If(strOrderBy, "") turns Nothing into an empty string, but splitting that still gives
         ' one empty item. An empty item has no words and fails the check below, so Nothing, "" and

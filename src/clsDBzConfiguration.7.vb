@@ -759,7 +759,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' database query.</param>
     ''' <returns>A populated DataSet object (clsDszConfiguration) with the data
     ''' from the zConfiguration database.</returns>
-    Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszConfiguration
+    Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszConfiguration
 
         Try
             'Build the SQL string

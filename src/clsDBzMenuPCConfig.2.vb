@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 	''' Returns the first row whose columns equal every given parameter value, or Nothing if none
 	''' match. All conditions are joined with AND.
 	''' </summary>
-	Public Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrzMenuPCConfig
+	Public Shared Overloads Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrzMenuPCConfig
 
 		Dim drRow As clsDrzMenuPCConfig = Nothing
 
@@ -111,7 +111,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 	''' <summary>
 	''' Returns the row for one MenuID, or Nothing if that ID is not in the table.
 	''' </summary>
-	Public Shared Function GetDataRow(ByVal guidMenuID As Guid) As clsDrzMenuPCConfig
+	Public Shared Overloads Function GetDataRow(ByVal guidMenuID As Guid) As clsDrzMenuPCConfig
 
 		Dim drRow As clsDrzMenuPCConfig = Nothing
 
@@ -438,7 +438,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 
 	End Function
 
-	Public Shared Function GetDataSet() As clsDszMenuPCConfig
+	Public Shared Overloads Function GetDataSet() As clsDszMenuPCConfig
 
 		Dim ds As clsDszMenuPCConfig
 

@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' The sort text is concatenated into the SQL because ORDER BY cannot take a parameter, so every
   ''' sort method must call this before building its query.
   ''' </summary>
-  Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
+  Private Shared Sub CheckOrderBy_P4(ByVal strOrderBy As String)
     ' Nothing becomes "", which yields one empty term that the pattern rejects, so a missing or
     ' empty sort expression throws instead of producing a bare ORDER BY.
     For Each strPart As String In If(strOrderBy, "").Split(","c)
@@ -110,7 +110,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' <summary>
   ''' Looks up a single row by MenuID and returns Nothing when it is absent.
   ''' </summary>
-  Public Shared Function GetDataRow( _
+  Public Shared Overloads Function GetDataRow( _
       ByVal scConnection As SqlClient.SqlConnection, _
       ByVal guidMenuID As System.Guid) _
       As clsDrzMenuPCConfig
@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   End Function
 
   ''' <summary>
-  ''' Returns all rows in the order given by strOrderBy, which must pass CheckOrderBy.
+  ''' Returns all rows in the order given by strOrderBy, which must pass CheckOrderBy_P4.
   ''' </summary>
   Public Shared Function GetDataTableSort( _
     ByVal strOrderBy As String, _
@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 
     Try
       ' The check runs before the text is built, so a rejected sort never reaches the server.
-      CheckOrderBy(strOrderBy)
+      CheckOrderBy_P4(strOrderBy)
       Dim sqlText As String = _
         "SELECT " & _
           "[MenuID], " & _
@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
         sqlText &= " WHERE " & Join(sbCriteria.ToArray, " AND ")
 
       ' ORDER BY is appended after any WHERE clause, because SQL requires that order.
-      CheckOrderBy(strOrderBy)
+      CheckOrderBy_P4(strOrderBy)
       sqlText &= " ORDER BY " & strOrderBy
 
       Using sqlcCommand As New SqlClient.SqlCommand( _
@@ -421,7 +421,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 
       ' The sort is checked only after the filter text is built, so a parameter name without '@'
       ' is reported before an invalid sort.
-      CheckOrderBy(strOrderBy)
+      CheckOrderBy_P4(strOrderBy)
       sqlText &= " ORDER BY " & strOrderBy
 
       Using sqlcCommand As New SqlClient.SqlCommand( _
@@ -489,7 +489,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 
     Try
       ' The sort is checked before the query text is built.
-      CheckOrderBy(strOrderBy)
+      CheckOrderBy_P4(strOrderBy)
       Dim sqlText As String = _
         "SELECT " & _
           "[MenuID], " & _
@@ -519,7 +519,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' <summary>
   ''' Loads the whole table into the typed data set.
   ''' </summary>
-  Public Shared Function GetDataSet( _
+  Public Shared Overloads Function GetDataSet( _
       ByVal scConnection As SqlClient.SqlConnection) _
       As clsDszMenuPCConfig
 
@@ -552,13 +552,13 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' <summary>
   ''' The same as GetDataSet, with rows ordered by a validated sort expression.
   ''' </summary>
-  Public Shared Function GetDataSetSort( _
+  Public Shared Overloads Function GetDataSetSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlClient.SqlConnection) _
       As clsDszMenuPCConfig
 
     Try
-      CheckOrderBy(strOrderBy)
+      CheckOrderBy_P4(strOrderBy)
       Dim sqlText As String = _
         "SELECT " & _
           "[MenuID], " & _
@@ -587,7 +587,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' <summary>
   ''' Equality-only filters, as in GetDataTable, with the results loaded into the typed data set.
   ''' </summary>
-  Public Shared Function GetDataSet( _
+  Public Shared Overloads Function GetDataSet( _
       ByVal scConnection As SqlClient.SqlConnection, _
       ByVal ParamArray aspParams As SqlClient.SqlParameter()) _
       As clsDszMenuPCConfig

@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' parameters to apply to the query.</param>
     ''' <returns>An untyped dataset containing a collection of clsDrzMenuPCConfig objects.</returns>
     ''' <remarks>This version automatically builds the SQL string based on the supplied parameters.</remarks>
-    Public Shared Function GetDataSetSort( _
+    Public Shared Overloads Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' parameters to apply to the query.</param>
     ''' <returns>An untyped dataset containing a collection of clsDrzMenuPCConfig objects.</returns>
     ''' <remarks>This version automatically builds the SQL string based on the supplied parameters.</remarks>
-    Public Shared Function GetDataSetLike( _
+    Public Shared Overloads Function GetDataSetLike( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDszMenuPCConfig
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' parameters to apply to the query.</param>
     ''' <returns>An untyped dataset containing a collection of clsDrzMenuPCConfig objects.</returns>
     ''' <remarks>This version automatically builds the SQL string based on the supplied parameters.</remarks>
-    Public Shared Function GetDataSetLikeSort( _
+    Public Shared Overloads Function GetDataSetLikeSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -266,7 +266,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' <param name="scConnection">An open, valid SqlConnection to the database to query against.</param>
     ''' <returns>An untyped dataset containing a collection of clsDrzMenuPCConfig objects.</returns>
     ''' <remarks>This version uses a precompiled sql string.</remarks>
-    Public Shared Function GetDataSet( _
+    Public Shared Overloads Function GetDataSet( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal _
         guidMenuID As Guid) _
@@ -319,7 +319,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' <param name="scConnection">An open, valid SqlConnection to the database to query against.</param>
     ''' <returns>An untyped dataset containing a collection of clsDrzMenuPCConfig objects.</returns>
     ''' <remarks>This version uses a precompiled sql string.</remarks>
-    Public Shared Function GetDataSetSort( _
+    Public Shared Overloads Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal _
@@ -380,7 +380,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' <param name="scConnection">An open, valid SqlConnection to the database to query against.</param>
     ''' <returns>An untyped dataset containing a collection of clsDrzMenuPCConfig objects.</returns>
     ''' <remarks>This version uses a precompiled sql string.</remarks>
-    Public Shared Function GetRecord( _
+    Public Shared Overloads Function GetRecord( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal _
         guidMenuID As Guid) _
@@ -436,7 +436,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' parameters to apply to the query.</param>
     ''' <returns>An untyped dataset containing a collection of clsDrzMenuPCConfig objects.</returns>
     ''' <remarks>This version automatically builds the SQL string based on the supplied parameters.</remarks>
-    Public Shared Function GetRecord( _
+    Public Shared Overloads Function GetRecord( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDszMenuPCConfig
@@ -507,7 +507,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' parameters to apply to the query.</param>
     ''' <returns>An untyped dataset containing a collection of clsDrzMenuPCConfig objects.</returns>
     ''' <remarks>This version automatically builds the SQL string based on the supplied parameters.</remarks>
-    Public Shared Function GetRecordLike( _
+    Public Shared Overloads Function GetRecordLike( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDszMenuPCConfig
@@ -593,7 +593,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' <param name="stTransaction">The transaction to run the query in.</param>
     ''' <returns>The first row found, or Nothing if the table is empty.</returns>
     ''' <remarks>This version uses a precompiled sql string.</remarks>
-    Public Shared Function GetDataRow( _
+    Public Shared Overloads Function GetDataRow( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction _
         ) As clsDrzMenuPCConfig
@@ -649,7 +649,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' parameters to apply to the query.</param>
     ''' <returns>The first row found, or Nothing if no row matches.</returns>
     ''' <remarks>This version automatically builds the SQL string based on the supplied parameters.</remarks>
-    Public Shared Function GetDataRow( _
+    Public Shared Overloads Function GetDataRow( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -816,7 +816,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' <param name="stTransaction">The transaction to run the query in.</param>
     ''' <returns>The row found, or Nothing if there is none.</returns>
     ''' <remarks>This version uses a precompiled sql string.</remarks>
-    Public Shared Function GetDataRow( _
+    Public Shared Overloads Function GetDataRow( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal _

@@ -333,7 +333,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' <summary>
   ''' Returns every row in a typed data set instead of a typed table.
   ''' </summary>
-  Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszMenuPCConfig
+  Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszMenuPCConfig
 
     Try
       Dim strSELECTCmd As String = "SELECT " & _
@@ -364,7 +364,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' <summary>
   ''' Data set form of GetDataTableSort, with the same sort text check.
   ''' </summary>
-  Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszMenuPCConfig
+  Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszMenuPCConfig
 
     Try
       If (Not String.IsNullOrEmpty(strOrderBy)) AndAlso (Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]+$")) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
@@ -395,7 +395,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' Data set form of the equality filter. The same parameter naming rules apply: "@" prefix, and
   ''' the name equals the column.
   ''' </summary>
-  Public Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDszMenuPCConfig
+  Public Shared Overloads Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDszMenuPCConfig
 
     Try
       Dim lstSELECTWhereComps As New List(Of String)
@@ -434,7 +434,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' <summary>
   ''' Data set form of the equality filter with sort.
   ''' </summary>
-  Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDszMenuPCConfig
+  Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDszMenuPCConfig
 
     Try
       If (Not String.IsNullOrEmpty(strOrderBy)) AndAlso (Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]+$")) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
@@ -475,7 +475,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' <summary>
   ''' Data set form of GetDataTableLike. String values use LIKE and all other values use "=".
   ''' </summary>
-  Public Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDszMenuPCConfig
+  Public Shared Overloads Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDszMenuPCConfig
 
     Try
       Dim lstSELECTWhereComps As New List(Of String)

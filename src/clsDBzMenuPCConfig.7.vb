@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' field(s).  To sort by more than one field, use the syntax "FirstField, SecondField".  
     ''' The parameters specify the query WHERE clause.
     ''' </summary>
-    Public Shared Function GetDataSetLikeSort( _
+    Public Shared Overloads Function GetDataSetLikeSort( _
                             ByVal strOrderBy As String, _
                             ByVal scConnection As SqlConnection, _
                             ByVal stTransaction As SqlTransaction, _

@@ -645,7 +645,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
     ''' Reads the whole table and returns only the first row, or Nothing when the table is empty.
     ''' With no ORDER BY, the server decides which row comes first when there is more than one.
     ''' </summary>
-    Public Shared Function GetDataRow() As clsDrzMenuPCConfig
+    Public Shared Overloads Function GetDataRow() As clsDrzMenuPCConfig
 
         Dim drRow As clsDrzMenuPCConfig = Nothing
 

@@ -68,10 +68,8 @@ Partial Public Class frmPileInsRecordSearch
 
     Private m_frmParent As Form
     Private m_frm As Form
-    Private m_strTempSignatureFile2 As String
     Private m_WatingStatus As frmWatingStatus
 
-    Private m_strExportPileName As String
 
     ''' <summary>
     ''' These fields are not in the component list, so the Dispose above does not release them.
