@@ -465,4 +465,114 @@ Partial Friend NotInheritable Class clsDBNonConformance
 
 #End Region
 
+#Region " Insert and Delete methods "
+
+    ''' <summary>
+    ''' Inserts the first page of a report under the NCRID chosen by the caller, on a connection
+    ''' opened and closed here. The remaining columns stay NULL until the report is updated.
+    ''' </summary>
+    Public Shared Sub Insert(ByVal guidNCRID As System.Guid,
+                             ByVal guidLocationID As System.Guid,
+                             ByVal strPileNumber As String,
+                             ByVal strNCRRefPre As String,
+                             ByVal strNCRRefSuf As String,
+                             ByVal strNCRCategory As String,
+                             ByVal strNCRDescription As String,
+                             ByVal strNCRPhotoPath As String,
+                             ByVal dtCreatedDate As System.DateTime
+        )
+
+        ' Insert new record in database table
+        Try
+            Dim strSQL As String =
+            "INSERT INTO [NonConformance] ([NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], " &
+            "[NCRCategory], [NCRDescription], [NCRPhotoPath], [CreatedDate]) " &
+            "VALUES (@NCRID, @LocationID, @PileNumber, @NCRRefPre, @NCRRefSuf, " &
+            "@NCRCategory, @NCRDescription, @NCRPhotoPath, @CreatedDate)"
+
+            Using cnDB As New SqlConnection(g_strConnectionString)
+                cnDB.Open()
+                Using cmdDB As New SqlCommand(strSQL, cnDB)
+                    cmdDB.Parameters.Add("@NCRID", SqlDbType.UniqueIdentifier).Value = guidNCRID
+                    cmdDB.Parameters.Add("@LocationID", SqlDbType.UniqueIdentifier).Value = guidLocationID
+                    If strPileNumber Is Nothing Then
+                        cmdDB.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = System.DBNull.Value
+                    Else
+                        cmdDB.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+                    End If
+                    If strNCRRefPre Is Nothing Then
+                        cmdDB.Parameters.Add("@NCRRefPre", SqlDbType.NVarChar).Value = System.DBNull.Value
+                    Else
+                        cmdDB.Parameters.Add("@NCRRefPre", SqlDbType.NVarChar).Value = strNCRRefPre
+                    End If
+                    If strNCRRefSuf Is Nothing Then
+                        cmdDB.Parameters.Add("@NCRRefSuf", SqlDbType.NVarChar).Value = System.DBNull.Value
+                    Else
+                        cmdDB.Parameters.Add("@NCRRefSuf", SqlDbType.NVarChar).Value = strNCRRefSuf
+                    End If
+                    If strNCRCategory Is Nothing Then
+                        cmdDB.Parameters.Add("@NCRCategory", SqlDbType.NVarChar).Value = System.DBNull.Value
+                    Else
+                        cmdDB.Parameters.Add("@NCRCategory", SqlDbType.NVarChar).Value = strNCRCategory
+                    End If
+                    If strNCRDescription Is Nothing Then
+                        cmdDB.Parameters.Add("@NCRDescription", SqlDbType.NVarChar).Value = System.DBNull.Value
+                    Else
+                        cmdDB.Parameters.Add("@NCRDescription", SqlDbType.NVarChar).Value = strNCRDescription
+                    End If
+                    If strNCRPhotoPath Is Nothing Then
+                        cmdDB.Parameters.Add("@NCRPhotoPath", SqlDbType.NVarChar).Value = System.DBNull.Value
+                    Else
+                        cmdDB.Parameters.Add("@NCRPhotoPath", SqlDbType.NVarChar).Value = strNCRPhotoPath
+                    End If
+                    cmdDB.Parameters.Add("@CreatedDate", SqlDbType.DateTime).Value = dtCreatedDate
+                    cmdDB.ExecuteNonQuery()
+                End Using ' cmdDB
+                cnDB.Close()
+            End Using ' cnDB
+
+        Catch exThreadAbort As System.Threading.ThreadAbortException
+            ' Re-throw ThreadAbortException
+            Throw
+
+        Catch ex As System.Exception
+            ' Error inserting record
+            Throw New System.ApplicationException("clsDBNonConformance.Insert: Error inserting record to table ""NonConformance"": " & ex.Message, ex)
+
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the row whose NCRID matches, on a connection opened and closed here.
+    ''' </summary>
+    Public Shared Sub Delete(ByVal guidNCRID As System.Guid)
+
+        ' Delete record from database table
+        Try
+            Dim strSQL As String = "DELETE FROM [NonConformance] WHERE [NCRID] = @NCRID"
+
+            Using cnDB As New SqlConnection(g_strConnectionString)
+                cnDB.Open()
+                Using cmdDB As New SqlCommand(strSQL, cnDB)
+                    cmdDB.Parameters.Add("@NCRID", SqlDbType.UniqueIdentifier).Value = guidNCRID
+                    cmdDB.ExecuteNonQuery()
+                End Using ' cmdDB
+                cnDB.Close()
+            End Using ' cnDB
+
+        Catch exThreadAbort As System.Threading.ThreadAbortException
+            ' Re-throw ThreadAbortException
+            Throw
+
+        Catch ex As System.Exception
+            ' Error deleting record
+            Throw New System.ApplicationException("clsDBNonConformance.Delete: Error deleting data from table ""NonConformance"": " & ex.Message, ex)
+
+        End Try
+
+    End Sub
+
+#End Region
+
 End Class

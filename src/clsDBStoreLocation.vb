@@ -497,4 +497,121 @@ Partial Friend NotInheritable Class clsDBStoreLocation
             Throw New System.ApplicationException("clsDBStoreLocation.Insert: Error inserting record to table ""StoreLocation"": " & ex.Message, ex)
         End Try
     End Sub        ' Insert
+    ''' <summary>
+    ''' Deletes the StoreLocation row with this LocationID, on its own connection.
+    ''' </summary>
+    Public Shared Sub Delete(ByVal guidLocationID As Guid)
+        Try
+            Dim strSQL As String = "DELETE FROM [StoreLocation] WHERE [LocationID] = @LocationID"
+
+            Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
+                scConnection.Open()
+
+                Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
+                    scCommand.Parameters.Add("@LocationID", SqlDbType.UniqueIdentifier).Value = guidLocationID
+                    scCommand.ExecuteNonQuery()
+                End Using
+
+                scConnection.Close()
+            End Using
+
+        Catch ThreadEx As System.Threading.ThreadAbortException
+            Throw            ' Re-throw ThreadAbort exception
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBStoreLocation.Delete: Error deleting data from table ""StoreLocation"": " & ex.Message, ex)
+        End Try
+    End Sub        ' Delete
+
+    ''' <summary>
+    ''' Returns the locations with this IsManufactory value whose StoreName is LIKE strStoreName
+    ''' (the caller puts in the wildcards), sorted by name.
+    ''' </summary>
+    Public Shared Function GetDataTable(ByVal blnIsManufactory As Boolean, ByVal strStoreName As String) As clsDtStoreLocation
+        Dim dtStoreLocation As clsDtStoreLocation
+
+        Try
+            Dim strSQL As String = "SELECT [LocationID], [StoreName], [StoreCode], [Address], [State], [PostCode], [Country], [Phone], [IsManufactory], [CreatedDate], [ModifiedDate] " & _
+                "FROM [StoreLocation] WHERE [IsManufactory] = @IsManufactory AND [StoreName] LIKE @StoreName ORDER BY [StoreName]"
+
+            Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
+                scConnection.Open()
+
+                Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
+                    scCommand.Parameters.Add("@IsManufactory", SqlDbType.Bit).Value = blnIsManufactory
+                    scCommand.Parameters.Add("@StoreName", SqlDbType.NVarChar).Value = strStoreName
+
+                    Using daData As New SqlClient.SqlDataAdapter(scCommand)
+                        dtStoreLocation = New clsDtStoreLocation()
+                        daData.Fill(dtStoreLocation)
+                    End Using
+                End Using
+
+                scConnection.Close()
+            End Using
+
+        Catch ThreadEx As System.Threading.ThreadAbortException
+            Throw            ' Re-throw ThreadAbort exception
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBStoreLocation.GetDataTable: Error retrieving data from table ""StoreLocation"": " & ex.Message, ex)
+        End Try
+
+        Return dtStoreLocation
+    End Function        ' GetDataTable
+
+    ''' <summary>
+    ''' True when a location other than guidLocationID already has the name strStoreName.
+    ''' </summary>
+    Public Shared Function CheckExistForUpdating(ByVal guidLocationID As Guid, ByVal strStoreName As String) As Boolean
+        Try
+            Dim strSQL As String = "SELECT [LocationID], [StoreName] FROM [StoreLocation] WHERE [LocationID] <> @LocationID AND [StoreName] = @StoreName"
+
+            Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
+                scConnection.Open()
+
+                Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
+                    scCommand.Parameters.Add("@LocationID", SqlDbType.UniqueIdentifier).Value = guidLocationID
+                    scCommand.Parameters.Add("@StoreName", SqlDbType.NVarChar).Value = strStoreName
+
+                    Using daData As New SqlClient.SqlDataAdapter(scCommand)
+                        Dim dtStoreLocation As New DataTable("StoreLocation")
+                        daData.Fill(dtStoreLocation)
+                        Return dtStoreLocation.Rows.Count > 0
+                    End Using
+                End Using
+            End Using
+
+        Catch ThreadEx As System.Threading.ThreadAbortException
+            Throw            ' Re-throw ThreadAbort exception
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBStoreLocation.CheckExistForUpdating: Error retrieving data from table ""StoreLocation"": " & ex.Message, ex)
+        End Try
+    End Function        ' CheckExistForUpdating
+
+    ''' <summary>
+    ''' Returns LocationID and StoreName of every location, sorted by name, for the location
+    ''' drop-downs (DisplayMember StoreName, ValueMember LocationID).
+    ''' </summary>
+    Public Shared Function GetStoreLocationList() As DataTable
+        Try
+            Dim strSQL As String = "SELECT [LocationID], [StoreName] FROM [StoreLocation] ORDER BY [StoreName]"
+
+            Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
+                scConnection.Open()
+
+                Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
+                    Using daData As New SqlClient.SqlDataAdapter(scCommand)
+                        Dim dtStoreLocation As New DataTable("StoreLocation")
+                        daData.Fill(dtStoreLocation)
+                        Return dtStoreLocation
+                    End Using
+                End Using
+            End Using
+
+        Catch ThreadEx As System.Threading.ThreadAbortException
+            Throw            ' Re-throw ThreadAbort exception
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBStoreLocation.GetStoreLocationList: Error retrieving data from table ""StoreLocation"": " & ex.Message, ex)
+        End Try
+    End Function        ' GetStoreLocationList
+
 End Class

@@ -467,4 +467,52 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
 
 #End Region
 
+#Region "Delete and List Functions"
+
+    ''' <summary>
+    ''' Deletes the record with this WeldBatchID from the mWeldBatch table.
+    ''' </summary>
+    Public Shared Sub Delete(ByVal guidWeldBatchID As Guid)
+        Try
+            Dim strSQL As String = "DELETE FROM [mWeldBatch] WHERE [WeldBatchID] = @WeldBatchID"
+            Using scConn As New SqlClient.SqlConnection(g_strConnectionString)
+                scConn.Open()
+                Using scCmd As New SqlClient.SqlCommand(strSQL, scConn)
+                    scCmd.Parameters.Add("@WeldBatchID", SqlDbType.UniqueIdentifier).Value = guidWeldBatchID
+                    scCmd.ExecuteNonQuery()
+                End Using
+                scConn.Close()
+            End Using
+        Catch ex As Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBmWeldBatch.Delete: Error deleting data from table ""mWeldBatch"": " & ex.Message, ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Returns the batch names, sorted, for the weld batch drop-down. The name is the first column.
+    ''' </summary>
+    Public Shared Function GetWeldBatchList() As DataTable
+        Try
+            Dim strSQL As String = "SELECT [WeldBatchName] FROM [mWeldBatch] ORDER BY [WeldBatchName]"
+            Using scConn As New SqlClient.SqlConnection(g_strConnectionString)
+                scConn.Open()
+                Using scCmd As New SqlClient.SqlCommand(strSQL, scConn)
+                    Using sdaAdapter As New SqlClient.SqlDataAdapter(scCmd)
+                        Dim dtWeldBatch As New DataTable("mWeldBatch")
+                        sdaAdapter.Fill(dtWeldBatch)
+                        Return dtWeldBatch
+                    End Using
+                End Using
+            End Using
+        Catch ex As Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBmWeldBatch.GetWeldBatchList: Error retrieving data from table ""mWeldBatch"": " & ex.Message, ex)
+        End Try
+    End Function
+
+#End Region
+
 End Class

@@ -724,4 +724,74 @@ Partial Friend NotInheritable Class clsDBmWelder
         Return drmWelder
     End Function
 
+    ''' <summary>
+    ''' Deletes the record with this WelderID from the "mWelder" table.
+    ''' </summary>
+    Public Shared Sub Delete(ByVal guidWelderID As System.Guid)
+        Dim strSQL As String
+
+        Try
+            'Get the SQL text.
+            strSQL = "DELETE FROM [mWelder] WHERE [WelderID] = @WelderID"
+
+            'Open a connection to DB.
+            Using cnDB As New SqlClient.SqlConnection(g_strConnectionString)
+                cnDB.Open()
+
+                'Create and setup the command and parameters.
+                Using cmdDB As New SqlClient.SqlCommand(strSQL, cnDB)
+                    cmdDB.Parameters.Add("@WelderID", SqlDbType.UniqueIdentifier).Value = guidWelderID
+
+                    'Execute.
+                    cmdDB.ExecuteNonQuery()
+                End Using
+                cnDB.Close()
+            End Using
+
+        Catch ex1 As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBmWelder.Delete: Error deleting data from table ""mWelder"": " & ex.Message, ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Returns the welder names, sorted, for the welder drop-down. The name is the first column.
+    ''' </summary>
+    Public Shared Function GetWelderList() As DataTable
+        Dim tblWelder As DataTable = Nothing
+        Dim strSQL As String
+
+        Try
+            'Get the SQL text.
+            strSQL = "SELECT [WelderName] FROM [mWelder] ORDER BY [WelderName]"
+
+            'Open a connection to DB.
+            Using cnDB As New SqlClient.SqlConnection(g_strConnectionString)
+                cnDB.Open()
+
+                'Create and setup the command and the data adapter.
+                Using cmdDB As New SqlClient.SqlCommand(strSQL, cnDB)
+                    Using adDB As New SqlClient.SqlDataAdapter(cmdDB)
+
+                        'Fill the DataTable.
+                        tblWelder = New DataTable("mWelder")
+                        adDB.Fill(tblWelder)
+                    End Using
+                End Using
+
+                cnDB.Close()
+            End Using
+
+        Catch ex1 As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBmWelder.GetWelderList: Error retrieving data from table ""mWelder"": " & ex.Message, ex)
+        End Try
+
+        Return tblWelder
+    End Function
+
 End Class

@@ -180,9 +180,9 @@ Public Class frmDeliveryManifestReportViewer
         For I% = 1 To Len(C128A$)
             C128B$ = Mid$(C128A$, I%, 1)
             If Asc(C128B$) > 95 Then
-                strBarcode = strBarcode & Chr$(Asc(Mid$(C128A$, I%, 1)) - 66)
+                strBarcode = strBarcode & Chr(Asc(Mid$(C128A$, I%, 1)) - 66)
             ElseIf Asc(C128B$) = 32 Then
-                strBarcode = strBarcode & Chr$(194)
+                strBarcode = strBarcode & Chr(194)
             Else
                 strBarcode = strBarcode & C128B$
             End If
@@ -200,11 +200,11 @@ Public Class frmDeliveryManifestReportViewer
         ' A check value of 0 uses the same character as a space. Values 1 to 93 map to codes 33 to
         ' 125, and values 94 to 102 map to codes 165 to 173.
         If Q128 = 0 Then
-            AzaleaCode128A = Chr$(181) & strBarcode & Chr$(194) & Chr$(184)
+            AzaleaCode128A = Chr(181) & strBarcode & Chr(194) & Chr(184)
         ElseIf Q128 >= 1 And Q128 <= 93 Then
-            AzaleaCode128A = Chr$(181) & strBarcode & Chr$(Total Mod 103 + 32) & Chr$(184)
+            AzaleaCode128A = Chr(181) & strBarcode & Chr(Total Mod 103 + 32) & Chr(184)
         Else
-            AzaleaCode128A = Chr$(181) & strBarcode & Chr$(Total Mod 103 + 71) & Chr$(184)
+            AzaleaCode128A = Chr(181) & strBarcode & Chr(Total Mod 103 + 71) & Chr(184)
         End If
     End Function
 

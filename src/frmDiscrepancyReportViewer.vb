@@ -175,9 +175,9 @@ Public Class frmDiscrepancyReportViewer
         For I% = 1 To Len(C128A$)
             C128B$ = Mid$(C128A$, I%, 1)
             If Asc(C128B$) > 95 Then
-                strBarcode = strBarcode & Chr$(Asc(Mid$(C128A$, I%, 1)) - 66)
+                strBarcode = strBarcode & Chr(Asc(Mid$(C128A$, I%, 1)) - 66)
             ElseIf Asc(C128B$) = 32 Then
-                strBarcode = strBarcode & Chr$(194)
+                strBarcode = strBarcode & Chr(194)
             Else
                 strBarcode = strBarcode & C128B$
             End If
@@ -194,11 +194,11 @@ Public Class frmDiscrepancyReportViewer
         ' A check value of 0 shares the space character Chr(194). Values 1 to 93 become codes 33
         ' to 125, and values 94 to 102 become codes 165 to 173.
         If Q128 = 0 Then
-            AzaleaCode128A = Chr$(181) & strBarcode & Chr$(194) & Chr$(184)
+            AzaleaCode128A = Chr(181) & strBarcode & Chr(194) & Chr(184)
         ElseIf Q128 >= 1 And Q128 <= 93 Then
-            AzaleaCode128A = Chr$(181) & strBarcode & Chr$(Total Mod 103 + 32) & Chr$(184)
+            AzaleaCode128A = Chr(181) & strBarcode & Chr(Total Mod 103 + 32) & Chr(184)
         Else
-            AzaleaCode128A = Chr$(181) & strBarcode & Chr$(Total Mod 103 + 71) & Chr$(184)
+            AzaleaCode128A = Chr(181) & strBarcode & Chr(Total Mod 103 + 71) & Chr(184)
         End If
     End Function
 

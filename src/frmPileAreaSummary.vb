@@ -436,6 +436,6 @@ Public Class frmPileAreaSummary
         Next
 
         ' This relies on the result having a column keyed exactly "Installation Date".
-        gridView.DisplayLayout.Bands(0).Columns.Item("Installation Date").Style = ColumnStyle.Date
+        gridView.DisplayLayout.Bands(0).Columns.Item("Installation Date").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Date
     End Sub
 End Class
