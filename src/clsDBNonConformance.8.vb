@@ -14,6 +14,11 @@ Partial Friend NotInheritable Class clsDBNonConformance
         ''' </summary>
         Private m_dtNonConformance As clsDtNonConformance
 
+        Friend Sub New(ByVal rb As System.Data.DataRowBuilder)
+            MyBase.New(rb)
+            Me.m_dtNonConformance = CType(Me.Table, clsDtNonConformance)
+        End Sub
+
         Public Sub SetCreatedDateNull()
             ' DBNull, not Nothing, is what marks the column empty for DataRow null checks.
             Me(Me.m_dtNonConformance.CreatedDateColumn) = System.Convert.DBNull

@@ -37,6 +37,11 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
         ''' </summary>
         Private m_dtPileInstallationRecord As clsDtPileInstallationRecord
 
+        Friend Sub New(ByVal rb As DataRowBuilder)
+            MyBase.New(rb)
+            Me.m_dtPileInstallationRecord = CType(Me.Table, clsDtPileInstallationRecord)
+        End Sub
+
         ''' <summary>
         ''' True when the column holds DBNull. This is the only way to find out its state without
         ''' risking an exception from a typed read.

@@ -11,6 +11,45 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     Partial Friend Class clsDtPileSchedule
         Inherits TypedTableBase(Of clsDrPileSchedule)
 
+        Private m_dcPileID As DataColumn
+        Private m_dcPileNumber As DataColumn
+        Private m_dcPredrillRequired As DataColumn
+        Private m_dcPredrillDepth As DataColumn
+        Private m_dcDrivingBands As DataColumn
+        Private m_dcFixedFreeHead As DataColumn
+        Private m_dcPileDiameter As DataColumn
+        Private m_dcWallThickness As DataColumn
+        Private m_dcEasting As DataColumn
+        Private m_dcNorthing As DataColumn
+        Private m_dcPilingPlatformLevel As DataColumn
+        Private m_dcPileCutOffLevel As DataColumn
+        Private m_dcPileEmbedment As DataColumn
+        Private m_dcLevelAtUnderside As DataColumn
+        Private m_dcCutOffLevelAbovePlatform As DataColumn
+        Private m_dcVolume As DataColumn
+        Private m_dcMinCoatingEmbedment As DataColumn
+        Private m_dcMinBaseOfCoatingLevel As DataColumn
+        Private m_dcTensionPlugLength As DataColumn
+        Private m_dcRequiredTopOfSoilPlug As DataColumn
+        Private m_dcTipElevation As DataColumn
+        Private m_dcLength As DataColumn
+        Private m_dcCoatingLength As DataColumn
+        Private m_dcCreatedDate As DataColumn
+        Private m_dcZone As DataColumn
+        Private m_dcPileCapRef As DataColumn
+        Private m_dcNoOfPiles As DataColumn
+        Private m_dcPileReInfType As DataColumn
+        Private m_dcAssumedTopOfPileRL As DataColumn
+        Private m_dcProposedPitchedLength As DataColumn
+        Private m_dcPileToeRL As DataColumn
+        Private m_dcMaxTopPileRL As DataColumn
+        Private m_dcNewPileLength As DataColumn
+        Private m_dcPileLoad As DataColumn
+        Private m_dcTargetDepth As DataColumn
+        Private m_dcPileLayoutDrawing As DataColumn
+        Private m_dcModifiedDate As DataColumn
+        Private m_dcIsActive As DataColumn
+
         Public Sub New()
             ' The table is named PileSchedule inside the DataSet and in its XML and serialized
             ' form. Renaming it changes how stored data maps back to this table.

@@ -4,6 +4,11 @@ Partial Friend NotInheritable Class clsDBPipeExtension
 #Region "Properties"
         Private m_dtPipeExtension As clsDtPipeExtension
 
+        Friend Sub New(ByVal rb As DataRowBuilder)
+            MyBase.New(rb)
+            Me.m_dtPipeExtension = CType(Me.Table, clsDtPipeExtension)
+        End Sub
+
         Public Property ModifiedDate() As Date
             Get
                 Try

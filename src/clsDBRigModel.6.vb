@@ -6,6 +6,12 @@ Imports System.Text.RegularExpressions
 
 Partial Friend NotInheritable Class clsDBRigModel
 
+    ' Names of the table and its columns, as in the SQL of this class.
+    Friend Const TABLE_NAME As String = "RigModel"
+    Friend Const FLD_RigModelID As String = "RigModelID"
+    Friend Const FLD_RigNo As String = "RigNo"
+    Friend Const FLD_IsActive As String = "IsActive"
+
 #Region "Table Retrieval"
 
     ' Retrieves one record specified by the ID

@@ -28,6 +28,100 @@ Partial Friend NotInheritable Class clsDBStoreLocation
         Public Event StoreLocationRowDeleting As StoreLocationRowChangeEventHandler
         Public Event StoreLocationRowDeleted As StoreLocationRowChangeEventHandler
 
+        Public Sub New()
+            MyBase.New()
+            Me.TableName = "StoreLocation"
+            Me.BeginInit()
+            Me.InitClass()
+            Me.EndInit()
+        End Sub
+
+        ''' <summary>
+        ''' Takes the settings of a table that clsDsStoreLocation reads back; InitVars binds the
+        ''' columns afterwards.
+        ''' </summary>
+        Friend Sub New(ByVal table As DataTable)
+            MyBase.New()
+            Me.TableName = table.TableName
+            If table.CaseSensitive <> table.DataSet.CaseSensitive Then
+                Me.CaseSensitive = table.CaseSensitive
+            End If
+            If table.Locale.ToString <> table.DataSet.Locale.ToString Then
+                Me.Locale = table.Locale
+            End If
+            If table.Namespace <> table.DataSet.Namespace Then
+                Me.Namespace = table.Namespace
+            End If
+            Me.Prefix = table.Prefix
+            Me.MinimumCapacity = table.MinimumCapacity
+        End Sub
+
+        Friend ReadOnly Property LocationIDColumn() As DataColumn
+            Get
+                Return Me.m_dcLocationID
+            End Get
+        End Property
+
+        Friend ReadOnly Property StoreNameColumn() As DataColumn
+            Get
+                Return Me.m_dcStoreName
+            End Get
+        End Property
+
+        Friend ReadOnly Property StoreCodeColumn() As DataColumn
+            Get
+                Return Me.m_dcStoreCode
+            End Get
+        End Property
+
+        Friend ReadOnly Property AddressColumn() As DataColumn
+            Get
+                Return Me.m_dcAddress
+            End Get
+        End Property
+
+        Friend ReadOnly Property StateColumn() As DataColumn
+            Get
+                Return Me.m_dcState
+            End Get
+        End Property
+
+        Friend ReadOnly Property PostCodeColumn() As DataColumn
+            Get
+                Return Me.m_dcPostCode
+            End Get
+        End Property
+
+        Friend ReadOnly Property CountryColumn() As DataColumn
+            Get
+                Return Me.m_dcCountry
+            End Get
+        End Property
+
+        Friend ReadOnly Property PhoneColumn() As DataColumn
+            Get
+                Return Me.m_dcPhone
+            End Get
+        End Property
+
+        Friend ReadOnly Property IsManufactoryColumn() As DataColumn
+            Get
+                Return Me.m_dcIsManufactory
+            End Get
+        End Property
+
+        Friend ReadOnly Property CreatedDateColumn() As DataColumn
+            Get
+                Return Me.m_dcCreatedDate
+            End Get
+        End Property
+
+        Friend ReadOnly Property ModifiedDateColumn() As DataColumn
+            Get
+                Return Me.m_dcModifiedDate
+            End Get
+        End Property
+
         Friend Sub InitVars()
 
             ' Rebinds the column fields by name to columns the table already holds. This is needed

@@ -77,8 +77,8 @@ Module mdlDeclaration
 
 
     'Configuration setting declaration
-    Public g_DPSConfiguration As clsDrzConfiguration
-    Public g_DPSMenuPCConfig As clsDtzMenuPCConfig
+    Public g_DPSConfiguration As clsDBzConfiguration.clsDrzConfiguration
+    Public g_DPSMenuPCConfig As clsDBzMenuPCConfig.clsDtzMenuPCConfig
     Public g_DPSMenuTabConfig As clsDtzMenuTabConfig
 
     'PC Printer Name
