@@ -352,4 +352,158 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Deletes the record with this CleanOutBackfillID from the CleanOutBackfill table.
+    ''' </summary>
+    ''' <param name="guidCleanOutBackfillID">The key of the record to delete.</param>
+    ''' <remarks>This Delete function will create a connection to the database.</remarks>
+
+    Public Shared Sub Delete(ByVal guidCleanOutBackfillID As Guid)
+        Const strSql As String = "DELETE FROM [CleanOutBackfill] WHERE [CleanOutBackfillID] = @CleanOutBackfillID"
+
+        Try
+            Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
+                    scCommand.Parameters.Add("@CleanOutBackfillID", SqlDbType.UniqueIdentifier).Value = guidCleanOutBackfillID
+                    scCommand.ExecuteNonQuery()
+                End Using
+                scConnection.Close()
+            End Using
+        Catch ex As ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBCleanOutBackfill.Delete: Error deleting data from table ""CleanOutBackfill"": " & ex.Message, ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Retrieves Records from the "CleanOutBackfill" table
+    ''' </summary>
+    ''' <param name="aspParams">Search parameters, each named "@" + column. Leave blank to return all records.</param>
+    ''' <returns>Table of records in Data Table</returns>
+    ''' <remarks>This GetDataTable function will create a connection to the database.</remarks>
+
+    Public Overloads Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtCleanOutBackfill
+        Dim aryWhere As New List(Of String)
+        Dim strSql As String = "SELECT [CleanOutBackfillID], [PileNumber], [LocationID], [SpecifiedLength], [ActualLength], [ProcessDate], " & _
+            "[DrillRigNo], [Spoil], [OperatorName], [CreatedDate], [ModifiedDate], [PlugDepthBefore], [PlugDepthAfter], [Comment] " & _
+            "FROM [CleanOutBackfill]"
+
+        Try
+            For Each spParam As SqlParameter In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                End If
+                aryWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+            Next
+            If aryWhere.Count > 0 Then strSql &= " WHERE " & Join(aryWhere.ToArray, " AND ")
+
+            Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
+                    scCommand.Parameters.AddRange(aspParams)
+                    Using daCleanOutBackfill As New SqlDataAdapter(scCommand)
+                        Dim dt As New clsDtCleanOutBackfill
+                        daCleanOutBackfill.Fill(dt)
+                        Return dt
+                    End Using
+                End Using
+            End Using
+        Catch ex As ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBCleanOutBackfill.GetDataTable: Error retrieving data from table ""CleanOutBackfill"": " & ex.Message, ex)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Returns the clean-out records of a pile, newest first, so row 0 is the latest one.
+    ''' </summary>
+    ''' <param name="strPileNumber">The pile number.</param>
+    ''' <returns>A data table, empty when the pile has no clean-out record.</returns>
+
+    Friend Shared Function GetLatestCleanOutRecord(ByVal strPileNumber As String) As DataTable
+        Const strSql As String = "SELECT [CleanOutBackfillID], [PileNumber], [LocationID], [SpecifiedLength], [ActualLength], [ProcessDate], " & _
+            "[DrillRigNo], [Spoil], [OperatorName], [CreatedDate], [ModifiedDate], [PlugDepthBefore], [PlugDepthAfter], [Comment] " & _
+            "FROM [CleanOutBackfill] WHERE [PileNumber] = @PileNumber ORDER BY [ProcessDate] DESC, [CreatedDate] DESC"
+
+        Try
+            Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
+                    If strPileNumber Is Nothing Then scCommand.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = DBNull.Value Else _
+                        scCommand.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+                    Using daCleanOutBackfill As New SqlDataAdapter(scCommand)
+                        Dim dt As New DataTable("CleanOutBackfill")
+                        daCleanOutBackfill.Fill(dt)
+                        Return dt
+                    End Using
+                End Using
+            End Using
+        Catch ex As ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBCleanOutBackfill.GetLatestCleanOutRecord: Error retrieving data from table ""CleanOutBackfill"": " & ex.Message, ex)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Clean-outs processed between the two dates (both included) with the pile diameter from the
+    ''' schedule and the cleaned-out length, plug depth after minus plug depth before, as a decimal.
+    ''' Records without both plug depths have no length to report and are left out.
+    ''' </summary>
+
+    Friend Shared Function GetPileCleanOutInvoiceReport(ByVal startDate As Date, ByVal endDate As Date) As DataTable
+        Const strSql As String = "SELECT cob.[PileNumber], cob.[ProcessDate], ps.[PileDiameter], " & _
+            "CAST(CAST(NULLIF(cob.[PlugDepthAfter], '') AS DECIMAL(18,3)) - CAST(NULLIF(cob.[PlugDepthBefore], '') AS DECIMAL(18,3)) AS DECIMAL(18,3)) AS [CleanedOutLength] " & _
+            "FROM [CleanOutBackfill] AS cob INNER JOIN [PileSchedule] AS ps ON cob.[PileNumber] = ps.[PileNumber] " & _
+            "WHERE cob.[ProcessDate] BETWEEN @StartDate AND @EndDate AND ISNULL(cob.[PlugDepthBefore], '') <> '' AND ISNULL(cob.[PlugDepthAfter], '') <> ''"
+
+        Try
+            Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
+                    scCommand.Parameters.Add("@StartDate", SqlDbType.DateTime).Value = startDate
+                    scCommand.Parameters.Add("@EndDate", SqlDbType.DateTime).Value = endDate
+                    Using daCleanOutBackfill As New SqlDataAdapter(scCommand)
+                        Dim dt As New DataTable("CleanOutBackfill")
+                        daCleanOutBackfill.Fill(dt)
+                        Return dt
+                    End Using
+                End Using
+            End Using
+        Catch ex As ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBCleanOutBackfill.GetPileCleanOutInvoiceReport: Error retrieving data from table ""CleanOutBackfill"": " & ex.Message, ex)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Where a pile number has more than one clean-out record (the same pile entered on two
+    ''' sites before a sync), keeps the latest processed one and deletes the others.
+    ''' </summary>
+
+    Friend Shared Sub RemoveDuplicatePileNumberRecords()
+        Const strSql As String = "DELETE FROM [CleanOutBackfill] WHERE [CleanOutBackfillID] IN (" & _
+            "SELECT d.[CleanOutBackfillID] FROM (SELECT [CleanOutBackfillID], ROW_NUMBER() OVER (PARTITION BY [PileNumber] " & _
+            "ORDER BY [ProcessDate] DESC, [CreatedDate] DESC) AS [RowNo] FROM [CleanOutBackfill] WHERE [PileNumber] IS NOT NULL) AS d " & _
+            "WHERE d.[RowNo] > 1)"
+
+        Try
+            Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
+                    scCommand.ExecuteNonQuery()
+                End Using
+                scConnection.Close()
+            End Using
+        Catch ex As ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBCleanOutBackfill.RemoveDuplicatePileNumberRecords: Error deleting data from table ""CleanOutBackfill"": " & ex.Message, ex)
+        End Try
+    End Sub
+
 End Class

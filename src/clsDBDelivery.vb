@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' All members are Shared and come in three overload families. One opens its own connection from
-''' g_ConnectionString, one runs on an open connection the caller owns, and one also runs inside the
+''' g_strConnectionString, one runs on an open connection the caller owns, and one also runs inside the
 ''' caller's transaction. The built-in queries raise every failure as an ApplicationException that
 ''' names the method.
 ''' </summary>
@@ -29,7 +29,7 @@ Friend NotInheritable Class clsDBDelivery
             ' never used.
             Dim guidDeliveryID As Guid = Guid.NewGuid()
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -101,7 +101,7 @@ Friend NotInheritable Class clsDBDelivery
         Try
             Const strSQL As String = "INSERT INTO [Delivery] ([DeliveryID], [DeliveryNumber], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate]) VALUES (@DeliveryID, @DeliveryNumber, @SourceLocationID, @DeliveryDate, @DeliveryUTCDate, @SyncedUTCDate)"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -392,7 +392,7 @@ Friend NotInheritable Class clsDBDelivery
             ' left out of the SELECT are never written by Update.
             Const strSQL As String = "SELECT [DeliveryID], [DeliveryNumber], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate] FROM [Delivery] WHERE [DeliveryID] = @DeliveryID"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -473,7 +473,7 @@ Friend NotInheritable Class clsDBDelivery
         Try
             Const strSQL As String = "SELECT [DeliveryID], [DeliveryNumber], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate] FROM [Delivery] WHERE [DeliveryID] = @DeliveryID"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -753,7 +753,7 @@ Friend NotInheritable Class clsDBDelivery
         Try
             Const strSQL As String = "SELECT [DeliveryID], [DeliveryNumber], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate] FROM [Delivery]"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -812,7 +812,7 @@ Friend NotInheritable Class clsDBDelivery
                 strSQL = strSQL & " WHERE " & Join(alQueryWhere.ToArray(), " AND ")
             End If
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -851,7 +851,7 @@ Friend NotInheritable Class clsDBDelivery
             ' Returns every row with no limit, or an empty table when Delivery has none.
             Const strSQL As String = "SELECT [DeliveryID], [DeliveryNumber], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate] FROM [Delivery]"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -897,7 +897,7 @@ Friend NotInheritable Class clsDBDelivery
                 strSQL = strSQL & " WHERE " & Join(alQueryWhere.ToArray(), " AND ")
             End If
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -928,7 +928,7 @@ Friend NotInheritable Class clsDBDelivery
         Try
             Const strSQL As String = "SELECT [DeliveryID], [DeliveryNumber], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate] FROM [Delivery]"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -976,7 +976,7 @@ Friend NotInheritable Class clsDBDelivery
                 strSQL = strSQL & " WHERE " & Join(alQueryWhere.ToArray(), " AND ")
             End If
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1007,7 +1007,7 @@ Friend NotInheritable Class clsDBDelivery
         Try
             Const strSQL As String = "SELECT [DeliveryID], [DeliveryNumber], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate] FROM [Delivery] WHERE [DeliveryID] = @DeliveryID"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1057,7 +1057,7 @@ Friend NotInheritable Class clsDBDelivery
                 strSQL = strSQL & " WHERE " & Join(alQueryWhere.ToArray(), " AND ")
             End If
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1635,7 +1635,7 @@ Friend NotInheritable Class clsDBDelivery
         Try
             Const strSQL As String = "DELETE FROM [Delivery] WHERE [DeliveryID] = @DeliveryID"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1696,7 +1696,7 @@ Friend NotInheritable Class clsDBDelivery
 #End Region
 
     ''' <summary>
-    ''' Returns the ConnoteNo of one delivery, read on its own connection.
+    ''' Returns the DeliveryNumber (con-note number) of one delivery, read on its own connection.
     ''' </summary>
     Friend Shared Function GetDeliveryNumber(ByVal guidDeliveryID As Guid) As String
         Dim ds As New DataSet
@@ -1705,9 +1705,9 @@ Friend NotInheritable Class clsDBDelivery
         Dim ConnoteNo As String = String.Empty
 
         Try
-            ' This reads ConnoteNo, the column the search methods below filter on.
-            selectCommand = "SELECT [ConnoteNo] FROM [Delivery] WHERE [DeliveryID] = @DeliveryID"
-            Using con As New SqlConnection(g_ConnectionString)
+            ' This reads DeliveryNumber, the column the search methods below filter on.
+            selectCommand = "SELECT [DeliveryNumber] FROM [Delivery] WHERE [DeliveryID] = @DeliveryID"
+            Using con As New SqlConnection(g_strConnectionString)
                 command = New SqlCommand(selectCommand, con)
                 con.Open()
                 With command
@@ -1715,7 +1715,7 @@ Friend NotInheritable Class clsDBDelivery
                 End With
                 ' ExecuteScalar returns Nothing when no row has this DeliveryID, and CStr(Nothing)
                 ' is Nothing. The String.Empty default is then replaced, so the method returns
-                ' Nothing. A NULL ConnoteNo comes back as DBNull, which CStr cannot convert, and
+                ' Nothing. A NULL DeliveryNumber comes back as DBNull, which CStr cannot convert, and
                 ' that cast error is rethrown below.
                 ConnoteNo = CStr(command.ExecuteScalar())
                 con.Close()
@@ -1740,9 +1740,9 @@ Friend NotInheritable Class clsDBDelivery
             ' A delivery counts as unsynced exactly while SyncedUTCDate is NULL. Insert or Update
             ' with no dtSyncedUTCDate puts a row in this list, and giving it a value takes the row
             ' out.
-            Const strSQL As String = "SELECT [DeliveryID], [ConnoteNo], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate] FROM [Delivery] WHERE [SyncedUTCDate] IS NULL"
+            Const strSQL As String = "SELECT [DeliveryID], [DeliveryNumber], [SourceLocationID], [DeliveryDate], [DeliveryUTCDate], [SyncedUTCDate] FROM [Delivery] WHERE [SyncedUTCDate] IS NULL"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1768,12 +1768,12 @@ Friend NotInheritable Class clsDBDelivery
     Friend Shared Function GetDeliveryList(ByVal strDeliveryNo As String) As DataSet
         Try
             ' The input is a prefix because "%" is appended, so "AB12" becomes the pattern
-            ' "AB12%". A Nothing input joins to "%" and lists every row with a non-NULL ConnoteNo.
+            ' "AB12%". A Nothing input joins to "%" and lists every row with a non-NULL DeliveryNumber.
             ' A '%' or '_' typed by the user also acts as a wildcard. DISTINCT folds rows that
             ' share both number and date.
-            Const strSQL As String = "SELECT DISTINCT [ConnoteNo] as [Con-note #], [DeliveryDate] as [Delivery Date] FROM [Delivery] WHERE ConnoteNo LIKE @ConnoteNo ORDER BY [DeliveryDate] DESC"
+            Const strSQL As String = "SELECT DISTINCT [DeliveryNumber] as [Con-note #], [DeliveryDate] as [Delivery Date] FROM [Delivery] WHERE [DeliveryNumber] LIKE @ConnoteNo ORDER BY [DeliveryDate] DESC"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1805,9 +1805,9 @@ Friend NotInheritable Class clsDBDelivery
             ' There is no DISTINCT here, unlike the number search, so every delivery row from the
             ' location is listed. Result columns are named [Con-note #] and [Delivery Date], and
             ' callers index by those names.
-            Const strSQL As String = "SELECT [ConnoteNo] as [Con-note #], [DeliveryDate] as [Delivery Date] FROM [Delivery] WHERE [SourceLocationID] = @SourceLocationID ORDER BY [DeliveryDate] DESC"
+            Const strSQL As String = "SELECT [DeliveryNumber] as [Con-note #], [DeliveryDate] as [Delivery Date] FROM [Delivery] WHERE [SourceLocationID] = @SourceLocationID ORDER BY [DeliveryDate] DESC"
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1840,13 +1840,13 @@ Friend NotInheritable Class clsDBDelivery
             ' left out. Here deliveryNo is used as the LIKE pattern as it is, with no '%' added,
             ' so callers must supply their own wildcards for a partial match.
             If guidLocation = Guid.Empty Then
-                selectCommand = "SELECT [SourceLocationID], [ConnoteNo] as [Con-note #], [DeliveryDate] as [Delivery Date]  FROM [Delivery] WHERE [ConnoteNo] LIKE @ConnoteNo ORDER BY [DeliveryDate] DESC"
+                selectCommand = "SELECT [SourceLocationID], [DeliveryNumber] as [Con-note #], [DeliveryDate] as [Delivery Date]  FROM [Delivery] WHERE [DeliveryNumber] LIKE @ConnoteNo ORDER BY [DeliveryDate] DESC"
             Else
                 ' Location and number conditions must both hold.
-                selectCommand = "SELECT [SourceLocationID], [ConnoteNo] as [Con-note #], [DeliveryDate] as [Delivery Date]  FROM [Delivery] WHERE [SourceLocationID] = @SourceLocationID AND [ConnoteNo] LIKE @ConnoteNo ORDER BY [DeliveryDate] DESC"
+                selectCommand = "SELECT [SourceLocationID], [DeliveryNumber] as [Con-note #], [DeliveryDate] as [Delivery Date]  FROM [Delivery] WHERE [SourceLocationID] = @SourceLocationID AND [DeliveryNumber] LIKE @ConnoteNo ORDER BY [DeliveryDate] DESC"
             End If
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(selectCommand, scConnection)
@@ -1887,12 +1887,12 @@ Friend NotInheritable Class clsDBDelivery
                 ' endDate at 00:00 leaves out deliveries later that same day. A startDate after
                 ' endDate returns no rows and raises no error. Rows with a NULL DeliveryDate never
                 ' match.
-                selectCommand = "SELECT [SourceLocationID], [ConnoteNo] as [Con-note #], [DeliveryDate] as [Delivery Date] FROM [Delivery]  WHERE [ConnoteNo] LIKE @ConnoteNo AND [DeliveryDate]  BETWEEN @StartDate AND @EndDate ORDER BY [DeliveryDate] DESC"
+                selectCommand = "SELECT [SourceLocationID], [DeliveryNumber] as [Con-note #], [DeliveryDate] as [Delivery Date] FROM [Delivery]  WHERE [DeliveryNumber] LIKE @ConnoteNo AND [DeliveryDate]  BETWEEN @StartDate AND @EndDate ORDER BY [DeliveryDate] DESC"
             Else
-                selectCommand = "SELECT [SourceLocationID], [ConnoteNo] as [Con-note #], [DeliveryDate] as [Delivery Date] FROM [Delivery]  WHERE [SourceLocationID] = @SourceLocationID AND [ConnoteNo] LIKE @ConnoteNo AND [DeliveryDate]  BETWEEN @StartDate AND @EndDate ORDER BY [DeliveryDate] DESC"
+                selectCommand = "SELECT [SourceLocationID], [DeliveryNumber] as [Con-note #], [DeliveryDate] as [Delivery Date] FROM [Delivery]  WHERE [SourceLocationID] = @SourceLocationID AND [DeliveryNumber] LIKE @ConnoteNo AND [DeliveryDate]  BETWEEN @StartDate AND @EndDate ORDER BY [DeliveryDate] DESC"
             End If
 
-            Using scConnection As New SqlConnection(g_ConnectionString)
+            Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
                 Using scCommand As New SqlCommand(selectCommand, scConnection)

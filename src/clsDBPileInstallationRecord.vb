@@ -553,4 +553,309 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 
     End Sub
 
+    ''' -----------------------------------------------------------------------------
+    ''' <summary>
+    ''' Updates only the columns named by the parameters (each named "@" + column) of the record
+    ''' with this PipeRecordID.
+    ''' </summary>
+    ''' -----------------------------------------------------------------------------
+    Public Shared Sub Update(ByVal guidPipeRecordID As Guid, ByVal ParamArray aspParams() As SqlParameter)
+
+        Dim lstSet As New List(Of String)
+
+        Try
+            For Each spParam As SqlParameter In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                End If
+                lstSet.Add("[" & spParam.ParameterName.TrimStart("@"c) & "] = " & spParam.ParameterName)
+            Next
+
+            Dim strSQL As String = "UPDATE [PileInstallationRecord] SET " & String.Join(", ", lstSet.ToArray()) & " WHERE [PipeRecordID] = @PipeRecordID"
+
+            Using cnn As New SqlConnection(g_strConnectionString)
+                cnn.Open()
+
+                Using cmd As New SqlCommand(strSQL, cnn)
+                    cmd.Parameters.Add("@PipeRecordID", SqlDbType.UniqueIdentifier).Value = guidPipeRecordID
+                    cmd.Parameters.AddRange(aspParams)
+                    cmd.ExecuteNonQuery()
+                End Using
+
+                cnn.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBPileInstallationRecord.Update: Error updating record in table ""PileInstallationRecord"": " & _
+                                           ex.Message, ex)
+        End Try
+
+    End Sub
+
+    ''' -----------------------------------------------------------------------------
+    ''' <summary>
+    ''' Deletes the record with this PipeRecordID from table "PileInstallationRecord".
+    ''' </summary>
+    ''' -----------------------------------------------------------------------------
+    Public Shared Sub Delete(ByVal guidPipeRecordID As Guid)
+
+        Const strSQL As String = "DELETE FROM [PileInstallationRecord] WHERE [PipeRecordID] = @PipeRecordID"
+
+        Try
+            Using cnn As New SqlConnection(g_strConnectionString)
+                cnn.Open()
+
+                Using cmd As New SqlCommand(strSQL, cnn)
+                    cmd.Parameters.Add("@PipeRecordID", SqlDbType.UniqueIdentifier).Value = guidPipeRecordID
+                    cmd.ExecuteNonQuery()
+                End Using
+
+                cnn.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBPileInstallationRecord.Delete: Error deleting data from table ""PileInstallationRecord"": " & _
+                                           ex.Message, ex)
+        End Try
+
+    End Sub
+
+    ''' -----------------------------------------------------------------------------
+    ''' <summary>
+    ''' Returns every record that matches all parameters (each named "@" + column) by equality;
+    ''' every record when none is given.
+    ''' </summary>
+    ''' -----------------------------------------------------------------------------
+    Public Shared Overloads Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtPileInstallationRecord
+
+        Dim alsCriteria As New List(Of String)
+        Dim strSQL As String = "SELECT [PipeRecordID], [LocationID], [PipeNumber], [PileNumber], [FinalSetPer10Blows], " & _
+            "[FinalSet], [VerticalityX], [VerticalityY], [PipeOffsetX], [PipeOffsetY], [Comment], " & _
+            "[OperatorName], [Signature], [HammerDrop], [PipeLength], [DrivenLength], [RigPlantNumber], " & _
+            "[TotalDropCount], [DepthToTopOfSoil], [IsCompleted], [IsOriginalPipe], [CreatedDate], " & _
+            "[ModifiedDate], [PlatformRL], [TerminationComment], [PitchedLength], [PitchedLength2], " & _
+            "[PitchedLength3], [SectionCastDate], [SectionCastDate2], [SectionCastDate3], [SectionNo], " & _
+            "[SectionNo2], [SectionNo3], [TempCompression], [Zone], " & _
+            "[IsActive] FROM [PileInstallationRecord]"
+
+        Try
+            For Each spParam As SqlParameter In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                End If
+                alsCriteria.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+            Next
+            If alsCriteria.Count > 0 Then strSQL &= " WHERE " & Join(alsCriteria.ToArray, " AND ")
+
+            Using cnn As New SqlConnection(g_strConnectionString)
+                cnn.Open()
+
+                Using cmd As New SqlCommand(strSQL, cnn)
+                    cmd.Parameters.AddRange(aspParams)
+
+                    Using sdaAdapter As New SqlDataAdapter(cmd)
+                        Dim dtTable As New clsDtPileInstallationRecord
+                        sdaAdapter.Fill(dtTable)
+                        Return dtTable
+                    End Using
+                End Using
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBPileInstallationRecord.GetDataTable: Error retrieving data from table ""PileInstallationRecord"": " & _
+                                           ex.Message, ex)
+        End Try
+
+    End Function
+
+    ''' -----------------------------------------------------------------------------
+    ''' <summary>
+    ''' Returns the records of a pile at a location created between the two dates (both included),
+    ''' newest first, with the columns of GetPileInstallationRecord(location, pile).
+    ''' </summary>
+    ''' -----------------------------------------------------------------------------
+    Friend Shared Function GetPileInstallationRecord(ByVal guidLocation As Guid, ByVal pileNumber As String, ByVal startDate As Date, ByVal endDate As Date) As DataTable
+
+        Const strSQL As String = "SELECT [PipeRecordID], [LocationID], [PipeNumber], [PileNumber], " & _
+            "[FinalSet], [VerticalityX], [VerticalityY], [PipeOffsetX], [PipeOffsetY], " & _
+            "[Comment], [OperatorName], [Signature], [HammerDrop], [PipeLength], [DrivenLength], " & _
+            "[RigPlantNumber], [TotalDropCount], [DepthToTopOfSoil], [IsCompleted], [IsOriginalPipe], " & _
+            "[CreatedDate] FROM [PileInstallationRecord] WHERE [LocationID] = @LocationID AND [PileNumber] = @PileNumber " & _
+            "AND [CreatedDate] BETWEEN @StartDate AND @EndDate ORDER BY [CreatedDate] DESC"
+        Dim dtTable As New DataTable("PileInstallationRecord")
+
+        Try
+            Using cnn As New SqlConnection(g_strConnectionString)
+                cnn.Open()
+
+                Using cmd As New SqlCommand(strSQL, cnn)
+                    cmd.Parameters.Add("@LocationID", SqlDbType.UniqueIdentifier).Value = guidLocation
+                    cmd.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = pileNumber
+                    cmd.Parameters.Add("@StartDate", SqlDbType.DateTime).Value = startDate
+                    cmd.Parameters.Add("@EndDate", SqlDbType.DateTime).Value = endDate
+
+                    Using sdaAdapter As New SqlDataAdapter(cmd)
+                        sdaAdapter.Fill(dtTable)
+                    End Using
+                End Using
+
+                cnn.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBPileInstallationRecord.GetPileInstallationRecord: Error retrieving data from table ""PileInstallationRecord"": " & _
+                                           ex.Message, ex)
+        End Try
+
+        Return dtTable
+
+    End Function
+
+    ''' -----------------------------------------------------------------------------
+    ''' <summary>
+    ''' Daily piling issue report: the completed drives (re-drives included) made between the two
+    ''' dates in the areas LIKE strPileArea, of diameter strPileDiameter unless that is empty,
+    ''' with the design values of the scheduled pile. The first 15 columns are the ones shown; the
+    ''' check columns come back empty for the form to work out, the inputs follow.
+    ''' </summary>
+    ''' -----------------------------------------------------------------------------
+    Friend Shared Function GetPilingIssueReport(ByVal strPileArea As String, ByVal strPileDiameter As String, ByVal startDate As Date, ByVal endDate As Date) As DataTable
+
+        Dim strSQL As String
+        Dim dtTable As New DataTable("PileInstallationRecord")
+
+        Try
+            strSQL = "SELECT pir.[PileNumber] AS [Pile Number], CAST(pir.[CreatedDate] AS DATE) AS [Date Installed], " & _
+                "pir.[FinalSetPer10Blows] AS [Final Set], '' AS [Verticality], '' AS [Plan Measurement], '' AS [Tip Elevation], " & _
+                "ps.[TipElevation] AS [Designed Tip Elevation], '' AS [Toe Above Design], '' AS [Coating Elevation - Top], " & _
+                "'' AS [Coating Elevation -  Bottom], '' AS [Coating Low Issue], '' AS [Coating Upper Issue], '' AS [Plug RL], " & _
+                "'' AS [Required Drill Out (m)], '' AS [Length Cut Off Pile], '' AS [Plan Position Measurement], " & _
+                "pir.[VerticalityX], pir.[VerticalityY], pir.[PipeOffsetX], pir.[PipeOffsetY], pir.[PlatformRL] AS [Platform RL], " & _
+                "pir.[DrivenLength] AS [Driven Length], pir.[DepthToTopOfSoil] AS [Depth of Plug], pir.[PipeLength], " & _
+                "ps.[PileCutOffLevel], ps.[MinBaseOfCoatingLevel] AS [Minimum Base of Coating Level (m above Site Datum)], " & _
+                "ps.[RequiredTopOfSoilPlug] AS [Required Top of Soil Plug], ps.[PileDiameter], pir.[PipeNumber], pir.[PipeRecordID] " & _
+                "FROM [PileInstallationRecord] AS pir " & _
+                "LEFT JOIN [PileSchedule] AS ps ON ps.[PileID] = (SELECT TOP 1 [PileID] FROM [PileSchedule] WHERE [IsActive] = 1 AND [PileNumber] = REPLACE(pir.[PileNumber], '-RD', '')) " & _
+                "WHERE pir.[IsActive] = 1 AND pir.[IsCompleted] = 1 AND (pir.[PileNumber] LIKE @PileArea OR pir.[Zone] LIKE @PileArea) " & _
+                "AND pir.[CreatedDate] BETWEEN @StartDate AND @EndDate"
+            If strPileDiameter <> "" Then strSQL &= " AND ps.[PileDiameter] = @PileDiameter"
+            strSQL &= " ORDER BY pir.[CreatedDate], pir.[PileNumber]"
+
+            Using cnn As New SqlConnection(g_strConnectionString)
+                cnn.Open()
+
+                Using cmd As New SqlCommand(strSQL, cnn)
+                    cmd.Parameters.Add("@PileArea", SqlDbType.NVarChar).Value = strPileArea
+                    cmd.Parameters.Add("@StartDate", SqlDbType.DateTime).Value = startDate
+                    cmd.Parameters.Add("@EndDate", SqlDbType.DateTime).Value = endDate
+                    If strPileDiameter <> "" Then cmd.Parameters.Add("@PileDiameter", SqlDbType.NVarChar).Value = strPileDiameter
+                    cmd.CommandTimeout = 0
+
+                    Using sdaAdapter As New SqlDataAdapter(cmd)
+                        sdaAdapter.Fill(dtTable)
+                    End Using
+                End Using
+
+                cnn.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBPileInstallationRecord.GetPilingIssueReport: Error retrieving data from table ""PileInstallationRecord"": " & _
+                                           ex.Message, ex)
+        End Try
+
+        Return dtTable
+
+    End Function
+
+    ''' -----------------------------------------------------------------------------
+    ''' <summary>
+    ''' Pile installation (turnover) summary: one row per installed scheduled pile whose number or
+    ''' zone is LIKE strPileArea, of diameter strPileDiameter unless that is empty, first driven
+    ''' between the two dates unless startDate is the default date. The column groups are fixed by
+    ''' position: 0-1 pile, 2-3 pre-drill, 4-14 first drive, 15-24 first re-drive ("-RD"), 25-31
+    ''' first splice, 32 on design. Tip Elevation and Plug RL come back empty (the export writes
+    ''' them as formulas).
+    ''' </summary>
+    ''' -----------------------------------------------------------------------------
+    Friend Shared Function GetTurnoverSummaryReport(ByVal strPileArea As String, ByVal strPileDiameter As String, ByVal startDate As Date, ByVal endDate As Date) As DataTable
+
+        Dim strSQL As String
+        Dim dtTable As New DataTable("PileSchedule")
+
+        Try
+            strSQL = "SELECT REVERSE(PARSENAME(REPLACE(REVERSE(ps.[PileNumber]), '-', '.'), 1)) AS [Area], ps.[PileNumber] AS [Pile Number], " & _
+                "CAST(predr.[CreatedDate] AS DATE) AS [Date Pre-drilled], predr.[ActualDepth] AS [Actual Pre-Drill Depth], " & _
+                "pir.[PipeNumber] AS [Pipe Number], CAST(pir.[CreatedDate] AS DATE) AS [Date Installed], pir.[PipeLength] AS [Pitch L], " & _
+                "pir.[DrivenLength] AS [Driven Length], pir.[FinalSetPer10Blows] AS [Final Set], pir.[HammerDrop] AS [Hammer Drop Height], " & _
+                "pir.[RigPlantNumber] AS [Rig], pir.[PlatformRL] AS [Platform RL], '' AS [Tip Elevation], " & _
+                "pir.[DepthToTopOfSoil] AS [Depth of Plug], '' AS [Plug RL], " & _
+                "pir1.[PileNumber] AS [1st Re-Drive Pile Number], CAST(pir1.[CreatedDate] AS DATE) AS [1st Re-Drive Date], " & _
+                "pir1.[PipeLength] AS [1st Re-Drive Pitch L], pir1.[DrivenLength] AS [1st Re-Drive Driven Length], " & _
+                "pir1.[FinalSetPer10Blows] AS [1st Re-Drive Final Set], pir1.[HammerDrop] AS [1st Re-Drive Hammer Drop Height], " & _
+                "pir1.[RigPlantNumber] AS [1st Re-Drive Rig], pir1.[DepthToTopOfSoil] AS [1st Re-Drive Depth of Plug], " & _
+                "'' AS [1st Re-Drive Tip Elevation], pir1.[TerminationComment] AS [1st Re-Drive Termination Comments], " & _
+                "pext1.[PileNumber] AS [1st Pile Number], CAST(pext1.[CreatedDate] AS DATE) AS [1st Ext Date], " & _
+                "pext1.[Length] AS [1st Splice Length], pext1.[LengthTrimmedForWeldPrep] AS [1st Length Trimmed For Weld Prep], " & _
+                "CAST(pext1.[StartDate] AS DATE) AS [1st Welded Date], pext1.[WelderName] AS [1st Welder Name], pext1.[WeldBatchNo] AS [1st Weld Batch No], " & _
+                "ps.[PileDiameter] AS [Dia], ps.[WallThickness] AS [Wall Thickness], ps.[PileCutOffLevel] AS [Pile cut off level (m above Site Datum)], " & _
+                "ps.[RequiredTopOfSoilPlug] AS [Required Top of Soil Plug], ps.[TipElevation] AS [Designed Tip Elevation], ps.[Length] " & _
+                "FROM [PileSchedule] AS ps " & _
+                "INNER JOIN (SELECT ROW_NUMBER() OVER (PARTITION BY [PileNumber] ORDER BY [CreatedDate] ASC) AS [RowIndex], [PileNumber], [PipeNumber], [CreatedDate], " & _
+                "[PipeLength], [DrivenLength], [FinalSetPer10Blows], [HammerDrop], [RigPlantNumber], [PlatformRL], [DepthToTopOfSoil] " & _
+                "FROM [PileInstallationRecord] WHERE [IsActive] = 1) AS pir ON pir.[PileNumber] = ps.[PileNumber] AND pir.[RowIndex] = 1 " & _
+                "LEFT JOIN (SELECT ROW_NUMBER() OVER (PARTITION BY [PileNumber] ORDER BY [CreatedDate] ASC) AS [RowIndex], [PileNumber], [CreatedDate], " & _
+                "[PipeLength], [DrivenLength], [FinalSetPer10Blows], [HammerDrop], [RigPlantNumber], [DepthToTopOfSoil], [TerminationComment] " & _
+                "FROM [PileInstallationRecord] WHERE [IsActive] = 1) AS pir1 ON pir1.[PileNumber] = (ps.[PileNumber] + '-RD') AND pir1.[RowIndex] = 1 " & _
+                "LEFT JOIN (SELECT ROW_NUMBER() OVER (PARTITION BY [PileNumber] ORDER BY [CreatedDate] DESC) AS [RowIndex], [PileNumber], [CreatedDate], [ActualDepth] " & _
+                "FROM [PreDrilling] WHERE [IsActive] = 1) AS predr ON predr.[PileNumber] = ps.[PileNumber] AND predr.[RowIndex] = 1 " & _
+                "LEFT JOIN (SELECT ROW_NUMBER() OVER (PARTITION BY px.[PileNumber] ORDER BY px.[CreatedDate] ASC) AS [RowIndex], px.[PileNumber], px.[CreatedDate], " & _
+                "px.[Length], px.[LengthTrimmedForWeldPrep], weld.[StartDate], weld.[WelderName], weld.[WeldBatchNo] " & _
+                "FROM [PipeExtension] AS px LEFT JOIN [Welding] AS weld ON px.[PipeExtensionID] = weld.[PipeExtensionID]) AS pext1 ON pext1.[PileNumber] = ps.[PileNumber] AND pext1.[RowIndex] = 1 " & _
+                "WHERE ps.[IsActive] = 1 AND (ps.[PileNumber] LIKE @PileArea OR ps.[Zone] LIKE @PileArea)"
+            If strPileDiameter <> "" Then strSQL &= " AND ps.[PileDiameter] = @PileDiameter"
+            If startDate <> #12:00:00 AM# Then strSQL &= " AND pir.[CreatedDate] BETWEEN @StartDate AND @EndDate"
+            strSQL &= " ORDER BY [Area], ps.[PileNumber]"
+
+            Using cnn As New SqlConnection(g_strConnectionString)
+                cnn.Open()
+
+                Using cmd As New SqlCommand(strSQL, cnn)
+                    cmd.Parameters.Add("@PileArea", SqlDbType.NVarChar).Value = strPileArea
+                    If strPileDiameter <> "" Then cmd.Parameters.Add("@PileDiameter", SqlDbType.NVarChar).Value = strPileDiameter
+                    If startDate <> #12:00:00 AM# Then
+                        cmd.Parameters.Add("@StartDate", SqlDbType.DateTime).Value = startDate
+                        cmd.Parameters.Add("@EndDate", SqlDbType.DateTime).Value = endDate
+                    End If
+                    cmd.CommandTimeout = 0
+
+                    Using sdaAdapter As New SqlDataAdapter(cmd)
+                        sdaAdapter.Fill(dtTable)
+                    End Using
+                End Using
+
+                cnn.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBPileInstallationRecord.GetTurnoverSummaryReport: Error retrieving data from table ""PileSchedule"": " & _
+                                           ex.Message, ex)
+        End Try
+
+        Return dtTable
+
+    End Function
+
 End Class

@@ -893,4 +893,40 @@ Partial Friend NotInheritable Class clsDBPileReStrike
 
 #End Region
 
+#Region " Report Methods "
+
+    ''' <summary>
+    ''' Returns the active re-strikes of a pile, oldest first, so the last row is the latest one.
+    ''' The set is returned as [Re-Strike Set], the name the history grid and the pile reports read.
+    ''' </summary>
+    Friend Shared Function GetReStrikeRecord(ByVal strPileNumber As String) As DataTable
+
+        Dim strSQL As String
+        strSQL = "SELECT [PileReStrikeID], [PileNumber], [OperationDate], [ReStrikeMovement] AS [Re-Strike Set], " & _
+            "[HammerDrop], [TotalDropCount], [RigPlantNumber], [OperatorName], [Zone] FROM [PileReStrike] " & _
+            "WHERE [PileNumber] = @PileNumber AND [IsActive] = 1 ORDER BY [OperationDate], [CreatedDate]"
+
+        Try
+            Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
+                    scCommand.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+                    Using daAdapter As New SqlClient.SqlDataAdapter(scCommand)
+                        Dim dtReStrike As New DataTable("PileReStrike")
+                        daAdapter.Fill(dtReStrike)
+                        Return dtReStrike
+                    End Using
+                End Using
+            End Using
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As Exception
+            Throw New ApplicationException("clsDBPileReStrike.GetReStrikeRecord: Error retrieving data " & _
+                "from table ""PileReStrike"": " & ex.Message, ex)
+        End Try
+
+    End Function
+
+#End Region
+
 End Class

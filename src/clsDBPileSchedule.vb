@@ -286,4 +286,169 @@ Partial Friend NotInheritable Class clsDBPileSchedule
 
     End Function
 
+    ''' <summary>
+    ''' Inserts a pile from the Valbedex schedule sheet through Insert: the sheet's columns plus
+    ''' the coating length, the two dates and IsActive. The zone is stored empty and the other
+    ''' columns as NULL.
+    ''' </summary>
+    Public Shared Function InsertPileScheduleForValbeDex(ByVal strPileNumber As String, ByVal strPredrillRequired As String, ByVal strPredrillDepth As String, ByVal strDrivingBands As String, ByVal strFixedFreeHead As String, ByVal strPileDiameter As String, ByVal strWallThickness As String, ByVal strEasting As String, ByVal strNorthing As String, ByVal strPilingPlatformLevel As String, ByVal strPileCutOffLevel As String, ByVal strPileEmbedment As String, ByVal strLevelAtUnderside As String, ByVal strCutOffLevelAbovePlatform As String, ByVal strVolume As String, ByVal strMinCoatingEmbedment As String, ByVal strMinBaseOfCoatingLevel As String, ByVal strTensionPlugLength As String, ByVal strRequiredTopOfSoilPlug As String, ByVal strTipElevation As String, ByVal strLength As String, ByVal strCoatingLength As String, ByVal dtCreatedDate As Nullable(Of DateTime), ByVal dtModifiedDate As Nullable(Of DateTime), ByVal blnIsActive As Boolean) As Guid
+
+        Return Insert(strPileNumber, strPredrillRequired, strPredrillDepth, strDrivingBands, strFixedFreeHead, strPileDiameter, strWallThickness, strEasting, strNorthing, strPilingPlatformLevel, strPileCutOffLevel, strPileEmbedment, strLevelAtUnderside, strCutOffLevelAbovePlatform, strVolume, strMinCoatingEmbedment, strMinBaseOfCoatingLevel, strTensionPlugLength, strRequiredTopOfSoilPlug, strTipElevation, strLength, strCoatingLength, dtCreatedDate, "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, dtModifiedDate, blnIsActive)
+
+    End Function
+
+    ''' <summary>
+    ''' Inserts a pile from the LANLADOR schedule sheet through Insert: piles keyed by zone and
+    ''' number with their cap, reinforcement and level columns. The other columns are NULL.
+    ''' </summary>
+    Public Shared Function InsertPileScheduleForLANLADOR(ByVal strPileNumber As String, ByVal strPileDiameter As String, ByVal strPilingPlatformLevel As String, ByVal strPileCutOffLevel As String, ByVal strLength As String, ByVal dtCreatedDate As Nullable(Of DateTime), ByVal strZone As String, ByVal strPileCapRef As String, ByVal strNoOfPiles As String, ByVal strPileReInfType As String, ByVal strAssumedTopOfPileRL As String, ByVal strProposedPitchedLength As String, ByVal strPileToeRL As String, ByVal strMaxTopPileRL As String, ByVal strNewPileLength As String, ByVal strPileLoad As String, ByVal strTargetDepth As String, ByVal strPileLayoutDrawing As String, ByVal dtModifiedDate As Nullable(Of DateTime), ByVal blnIsActive As Boolean) As Guid
+
+        Return Insert(strPileNumber, Nothing, Nothing, Nothing, Nothing, strPileDiameter, Nothing, Nothing, Nothing, strPilingPlatformLevel, strPileCutOffLevel, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, strLength, Nothing, dtCreatedDate, strZone, strPileCapRef, strNoOfPiles, strPileReInfType, strAssumedTopOfPileRL, strProposedPitchedLength, strPileToeRL, strMaxTopPileRL, strNewPileLength, strPileLoad, strTargetDepth, strPileLayoutDrawing, dtModifiedDate, blnIsActive)
+
+    End Function
+
+    ''' <summary>
+    ''' Returns the full number of the active scheduled pile whose area (the part before the first
+    ''' "-", or the zone) is strPrefix and whose number (the part after the last "-") is
+    ''' strPileNo, e.g. "12" and "A" give "A-B-12". Nothing when no pile matches.
+    ''' </summary>
+    Public Shared Function GetFullPileNumber(ByVal strPileNo As String, ByVal strPrefix As String) As String
+
+        Dim strSQL As String
+        Dim objPileNumber As Object
+
+        Try
+            strSQL = "SELECT TOP 1 [PileNumber] FROM [PileSchedule] WHERE [IsActive] = 1 " & _
+                "AND (REVERSE(PARSENAME(REPLACE(REVERSE([PileNumber]), '-', '.'), 1)) = @Prefix OR [Zone] = @Prefix) " & _
+                "AND PARSENAME(REPLACE([PileNumber], '-', '.'), 1) = @PileNo ORDER BY [PileNumber]"
+
+            Using cnDP As New SqlConnection(g_strConnectionString)
+                cnDP.Open()
+
+                Using cmdDP As New SqlCommand(strSQL, cnDP)
+                    cmdDP.Parameters.Add("@Prefix", SqlDbType.NVarChar).Value = strPrefix
+                    cmdDP.Parameters.Add("@PileNo", SqlDbType.NVarChar).Value = strPileNo
+                    objPileNumber = cmdDP.ExecuteScalar()
+                End Using
+                cnDP.Close()
+            End Using
+
+        Catch ex1 As Threading.ThreadAbortException
+            Throw
+        Catch ex2 As Exception
+            Throw New ApplicationException("clsDBPileSchedule.GetFullPileNumber: Error retrieving data from table ""PileSchedule"": " & ex2.Message, ex2)
+        End Try
+
+        If objPileNumber Is Nothing OrElse objPileNumber Is DBNull.Value Then Return Nothing
+        Return CStr(objPileNumber)
+
+    End Function
+
+    ''' <summary>
+    ''' Returns the pile areas of the active schedule, one row each in column [PileArea], sorted:
+    ''' the zone where the pile has one, otherwise the part of the pile number before the first "-".
+    ''' </summary>
+    Public Shared Function GetPileAreaList() As DataTable
+
+        Dim strSQL As String
+        Dim dtPileArea As New DataTable("PileSchedule")
+
+        Try
+            strSQL = "SELECT DISTINCT CASE WHEN ISNULL([Zone], '') <> '' THEN [Zone] " & _
+                "ELSE REVERSE(PARSENAME(REPLACE(REVERSE([PileNumber]), '-', '.'), 1)) END AS [PileArea] " & _
+                "FROM [PileSchedule] WHERE [IsActive] = 1 AND ISNULL([PileNumber], '') <> '' ORDER BY [PileArea]"
+
+            Using cnDP As New SqlConnection(g_strConnectionString)
+                cnDP.Open()
+
+                Using cmdDP As New SqlCommand(strSQL, cnDP)
+                    Using daDP As New SqlDataAdapter(cmdDP)
+                        daDP.Fill(dtPileArea)
+                    End Using
+                End Using
+                cnDP.Close()
+            End Using
+
+        Catch ex1 As Threading.ThreadAbortException
+            Throw
+        Catch ex2 As Exception
+            Throw New ApplicationException("clsDBPileSchedule.GetPileAreaList: Error retrieving data from table ""PileSchedule"": " & ex2.Message, ex2)
+        End Try
+
+        Return dtPileArea
+
+    End Function
+
+    ''' <summary>
+    ''' Returns the pile diameters of the active schedule, one row each in column [PileDiameter],
+    ''' sorted.
+    ''' </summary>
+    Public Shared Function GetPileDiameterList() As DataTable
+
+        Dim strSQL As String
+        Dim dtPileDiameter As New DataTable("PileSchedule")
+
+        Try
+            strSQL = "SELECT DISTINCT [PileDiameter] FROM [PileSchedule] WHERE [IsActive] = 1 AND ISNULL([PileDiameter], '') <> '' ORDER BY [PileDiameter]"
+
+            Using cnDP As New SqlConnection(g_strConnectionString)
+                cnDP.Open()
+
+                Using cmdDP As New SqlCommand(strSQL, cnDP)
+                    Using daDP As New SqlDataAdapter(cmdDP)
+                        daDP.Fill(dtPileDiameter)
+                    End Using
+                End Using
+                cnDP.Close()
+            End Using
+
+        Catch ex1 As Threading.ThreadAbortException
+            Throw
+        Catch ex2 As Exception
+            Throw New ApplicationException("clsDBPileSchedule.GetPileDiameterList: Error retrieving data from table ""PileSchedule"": " & ex2.Message, ex2)
+        End Try
+
+        Return dtPileDiameter
+
+    End Function
+
+    ''' <summary>
+    ''' Returns the active scheduled piles whose number is LIKE strPileNumber (the caller puts in
+    ''' the wildcards), of diameter strPileDiameter unless that is empty, as [Pile Number] and
+    ''' [Pile Diameter], sorted by number.
+    ''' </summary>
+    Public Shared Function GetPileList(ByVal strPileNumber As String, ByVal strPileDiameter As String) As DataTable
+
+        Dim strSQL As String
+        Dim dtPileList As New DataTable("PileSchedule")
+
+        Try
+            strSQL = "SELECT [PileNumber] AS [Pile Number], [PileDiameter] AS [Pile Diameter] FROM [PileSchedule] " & _
+                "WHERE [IsActive] = 1 AND [PileNumber] LIKE @PileNumber"
+            If strPileDiameter <> "" Then strSQL &= " AND [PileDiameter] = @PileDiameter"
+            strSQL &= " ORDER BY [PileNumber]"
+
+            Using cnDP As New SqlConnection(g_strConnectionString)
+                cnDP.Open()
+
+                Using cmdDP As New SqlCommand(strSQL, cnDP)
+                    cmdDP.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+                    If strPileDiameter <> "" Then cmdDP.Parameters.Add("@PileDiameter", SqlDbType.NVarChar).Value = strPileDiameter
+                    Using daDP As New SqlDataAdapter(cmdDP)
+                        daDP.Fill(dtPileList)
+                    End Using
+                End Using
+                cnDP.Close()
+            End Using
+
+        Catch ex1 As Threading.ThreadAbortException
+            Throw
+        Catch ex2 As Exception
+            Throw New ApplicationException("clsDBPileSchedule.GetPileList: Error retrieving data from table ""PileSchedule"": " & ex2.Message, ex2)
+        End Try
+
+        Return dtPileList
+
+    End Function
+
 End Class

@@ -629,4 +629,357 @@ Partial Friend NotInheritable Class clsDBPipe
 
     End Function
 
+    ''' <summary>
+    ''' Inserts a Pipe row under a newly generated PipeID and returns it. A Nothing argument stores
+    ''' NULL, except PipeNumber, which callers must supply.
+    ''' </summary>
+    Public Shared Function Insert(ByVal strPipeNumber As String, _
+                                ByVal strConnoteNo As String, _
+                                ByVal strHeatNo As String, _
+                                ByVal strCoilNo As String, _
+                                ByVal strPipeDiameter As String, _
+                                ByVal strWallThickness As String, _
+                                ByVal strLength As String, _
+                                ByVal strRemark As String, _
+                                ByVal strCoatingLength As String, _
+                                ByVal blnDrivingBands As System.Nullable(Of Boolean), _
+                                ByVal strProductionDate As String, _
+                                ByVal strManufacturedBy As String, _
+                                ByVal dtCreatedDate As System.Nullable(Of Date), _
+                                ByVal dtModifiedDate As System.Nullable(Of Date)) As System.Guid
+
+        Dim guidPipeID As System.Guid = System.Guid.NewGuid()
+
+        Try
+
+            Const c_strSQL As String = "INSERT INTO [Pipe] ([PipeID], [PipeNumber], [ConnoteNo], [HeatNo], [CoilNo], [PipeDiameter], [WallThickness], [Length], [Remark], [CoatingLength], [DrivingBands], [ProductionDate], [ManufacturedBy], [CreatedDate], [ModifiedDate]) " & _
+                        "VALUES (@PipeID, @PipeNumber, @ConnoteNo, @HeatNo, @CoilNo, @PipeDiameter, @WallThickness, @Length, @Remark, @CoatingLength, @DrivingBands, @ProductionDate, @ManufacturedBy, @CreatedDate, @ModifiedDate)"
+
+            Using myConnection As New System.Data.SqlClient.SqlConnection(g_strConnectionString)
+                myConnection.Open()
+
+                Using myCommand As New System.Data.SqlClient.SqlCommand(c_strSQL, myConnection)
+
+                myCommand.Parameters.Add("@PipeID", SqlDbType.UniqueIdentifier).Value = guidPipeID
+                myCommand.Parameters.Add("@PipeNumber", SqlDbType.NVarChar).Value = strPipeNumber
+                If strConnoteNo Is Nothing Then
+                    myCommand.Parameters.Add("@ConnoteNo", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@ConnoteNo", SqlDbType.NVarChar).Value = strConnoteNo
+                End If
+                If strHeatNo Is Nothing Then
+                    myCommand.Parameters.Add("@HeatNo", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@HeatNo", SqlDbType.NVarChar).Value = strHeatNo
+                End If
+                If strCoilNo Is Nothing Then
+                    myCommand.Parameters.Add("@CoilNo", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@CoilNo", SqlDbType.NVarChar).Value = strCoilNo
+                End If
+                If strPipeDiameter Is Nothing Then
+                    myCommand.Parameters.Add("@PipeDiameter", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@PipeDiameter", SqlDbType.NVarChar).Value = strPipeDiameter
+                End If
+                If strWallThickness Is Nothing Then
+                    myCommand.Parameters.Add("@WallThickness", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@WallThickness", SqlDbType.NVarChar).Value = strWallThickness
+                End If
+                If strLength Is Nothing Then
+                    myCommand.Parameters.Add("@Length", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@Length", SqlDbType.NVarChar).Value = strLength
+                End If
+                If strRemark Is Nothing Then
+                    myCommand.Parameters.Add("@Remark", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@Remark", SqlDbType.NVarChar).Value = strRemark
+                End If
+                If strCoatingLength Is Nothing Then
+                    myCommand.Parameters.Add("@CoatingLength", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@CoatingLength", SqlDbType.NVarChar).Value = strCoatingLength
+                End If
+                If blnDrivingBands Is Nothing Then
+                    myCommand.Parameters.Add("@DrivingBands", SqlDbType.Bit).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@DrivingBands", SqlDbType.Bit).Value = blnDrivingBands
+                End If
+                If strProductionDate Is Nothing Then
+                    myCommand.Parameters.Add("@ProductionDate", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@ProductionDate", SqlDbType.NVarChar).Value = strProductionDate
+                End If
+                If strManufacturedBy Is Nothing Then
+                    myCommand.Parameters.Add("@ManufacturedBy", SqlDbType.NVarChar).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@ManufacturedBy", SqlDbType.NVarChar).Value = strManufacturedBy
+                End If
+                If dtCreatedDate Is Nothing Then
+                    myCommand.Parameters.Add("@CreatedDate", SqlDbType.DateTime).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@CreatedDate", SqlDbType.DateTime).Value = dtCreatedDate
+                End If
+                If dtModifiedDate Is Nothing Then
+                    myCommand.Parameters.Add("@ModifiedDate", SqlDbType.DateTime).Value = System.DBNull.Value
+                Else
+                    myCommand.Parameters.Add("@ModifiedDate", SqlDbType.DateTime).Value = dtModifiedDate
+                End If
+
+                myCommand.ExecuteNonQuery()
+
+                End Using
+
+                myConnection.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBPipe.Insert: Error inserting record to table ""Pipe"": " + ex.Message, ex)
+
+        End Try
+
+        Return guidPipeID
+
+    End Function
+
+    ''' <summary>
+    ''' Sets only the columns named by the parameters (each "@" + a Pipe column) of the row with
+    ''' this PipeID, on a connection opened and closed here.
+    ''' </summary>
+    Public Shared Sub Update(ByVal guidPipeID As System.Guid, ByVal ParamArray aspParams() As SqlParameter)
+
+        Dim aspList As New List(Of String)
+
+        Try
+
+            For Each sp As SqlParameter In aspParams
+                If Not sp.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + sp.ParameterName)
+                End If
+                aspList.Add("[" & sp.ParameterName.TrimStart("@"c) & "] = " & sp.ParameterName)
+            Next
+
+            Dim c_strSQL As String = "UPDATE [Pipe] SET " + String.Join(", ", aspList.ToArray()) + " WHERE [PipeID] = @PipeID"
+
+            Using myConnection As New System.Data.SqlClient.SqlConnection(g_strConnectionString)
+                myConnection.Open()
+
+                Using myCommand As New SqlClient.SqlCommand(c_strSQL, myConnection)
+                    myCommand.Parameters.Add("@PipeID", SqlDbType.UniqueIdentifier).Value = guidPipeID
+                    myCommand.Parameters.AddRange(aspParams)
+                    myCommand.ExecuteNonQuery()
+                End Using
+
+                myConnection.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBPipe.Update: Error updating record in table ""Pipe"": " + ex.Message, ex)
+
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the row with this PipeID, on a connection opened and closed here.
+    ''' </summary>
+    Public Shared Sub Delete(ByVal guidPipeID As System.Guid)
+
+        Try
+
+            Const c_strSQL As String = "DELETE FROM [Pipe] WHERE [PipeID] = @PipeID"
+
+            Using myConnection As New System.Data.SqlClient.SqlConnection(g_strConnectionString)
+                myConnection.Open()
+
+                Using myCommand As New System.Data.SqlClient.SqlCommand(c_strSQL, myConnection)
+                    myCommand.Parameters.Add("@PipeID", SqlDbType.UniqueIdentifier).Value = guidPipeID
+                    myCommand.ExecuteNonQuery()
+                End Using
+
+                myConnection.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBPipe.Delete: Error deleting data from table ""Pipe"": " + ex.Message, ex)
+
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' The distinct con-note numbers of the pipes, sorted, in column ConnoteNo.
+    ''' </summary>
+    Public Shared Function GetPipeConnoteList() As DataTable
+
+        Dim dtPipe As New DataTable("Pipe")
+
+        Try
+
+            Const c_strSQL As String = "SELECT DISTINCT [ConnoteNo] FROM [Pipe] WHERE ISNULL([ConnoteNo], '') <> '' ORDER BY [ConnoteNo]"
+
+            Using myConnection As New System.Data.SqlClient.SqlConnection(g_strConnectionString)
+                myConnection.Open()
+
+                Using myCommand As New SqlClient.SqlCommand(c_strSQL, myConnection)
+                    Using myAdapter As New SqlClient.SqlDataAdapter(myCommand)
+                        myAdapter.Fill(dtPipe)
+                    End Using
+                End Using
+
+                myConnection.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBPipe.GetPipeConnoteList: Error retrieving data from table ""Pipe"": " + ex.Message, ex)
+
+        End Try
+
+        Return dtPipe
+
+    End Function
+
+    ''' <summary>
+    ''' Searches the pipe register: an empty con-note, diameter or pipe number and a Nothing
+    ''' DrivingBands leave that filter out; the pipe number matches anywhere in PipeNumber; a
+    ''' default start date leaves out the CreatedDate range. PipeID comes first.
+    ''' </summary>
+    Public Shared Function GetPipeForSearching(ByVal strConnoteNo As String, _
+                                               ByVal strPipeNumber As String, _
+                                               ByVal strPipeDiameter As String, _
+                                               ByVal blnDrivingBands As System.Nullable(Of Boolean), _
+                                               ByVal dtStartDate As Date, _
+                                               ByVal dtEndDate As Date) As DataTable
+
+        Dim dtPipe As New DataTable("Pipe")
+
+        Try
+            Dim aryWhere As New List(Of String)
+            Dim strSQL As String = "SELECT [PipeID], [PipeNumber], [ConnoteNo], [HeatNo], [CoilNo], [PipeDiameter], [WallThickness], [Length], [Remark], [CoatingLength], [DrivingBands], [ProductionDate], [ManufacturedBy], [CreatedDate], [ModifiedDate] FROM [Pipe]"
+
+            If strConnoteNo <> "" Then aryWhere.Add("[ConnoteNo] = @ConnoteNo")
+            If strPipeNumber <> "" Then aryWhere.Add("[PipeNumber] LIKE @PipeNumber")
+            If strPipeDiameter <> "" Then aryWhere.Add("[PipeDiameter] = @PipeDiameter")
+            If blnDrivingBands.HasValue Then aryWhere.Add("[DrivingBands] = @DrivingBands")
+            If dtStartDate <> Nothing Then aryWhere.Add("[CreatedDate] BETWEEN @StartDate AND @EndDate")
+            If aryWhere.Count > 0 Then strSQL += " WHERE " + Join(aryWhere.ToArray(), " AND ")
+            strSQL += " ORDER BY [PipeNumber]"
+
+            Using myConnection As New System.Data.SqlClient.SqlConnection(g_strConnectionString)
+                myConnection.Open()
+
+                Using myCommand As New SqlClient.SqlCommand(strSQL, myConnection)
+                    If strConnoteNo <> "" Then myCommand.Parameters.Add("@ConnoteNo", SqlDbType.NVarChar).Value = strConnoteNo
+                    If strPipeNumber <> "" Then myCommand.Parameters.Add("@PipeNumber", SqlDbType.NVarChar).Value = "%" + strPipeNumber + "%"
+                    If strPipeDiameter <> "" Then myCommand.Parameters.Add("@PipeDiameter", SqlDbType.NVarChar).Value = strPipeDiameter
+                    If blnDrivingBands.HasValue Then myCommand.Parameters.Add("@DrivingBands", SqlDbType.Bit).Value = blnDrivingBands.Value
+                    If dtStartDate <> Nothing Then
+                        myCommand.Parameters.Add("@StartDate", SqlDbType.DateTime).Value = dtStartDate
+                        myCommand.Parameters.Add("@EndDate", SqlDbType.DateTime).Value = dtEndDate
+                    End If
+
+                    Using myAdapter As New SqlClient.SqlDataAdapter(myCommand)
+                        myAdapter.Fill(dtPipe)
+                    End Using
+                End Using
+
+                myConnection.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBPipe.GetPipeForSearching: Error retrieving data from table ""Pipe"": " + ex.Message, ex)
+
+        End Try
+
+        Return dtPipe
+
+    End Function
+
+    ''' <summary>
+    ''' Where a pipe number is registered more than once (the same pipe imported or entered on two
+    ''' sites before a sync), keeps the most recently changed row and deletes the others.
+    ''' </summary>
+    Public Shared Sub RemoveDuplicatePipeNumberRecords()
+
+        Try
+
+            Const c_strSQL As String = "DELETE FROM [Pipe] WHERE [PipeID] IN (" & _
+                        "SELECT d.[PipeID] FROM (SELECT [PipeID], ROW_NUMBER() OVER (PARTITION BY [PipeNumber] " & _
+                        "ORDER BY ISNULL([ModifiedDate], [CreatedDate]) DESC) AS [RowNo] FROM [Pipe] WHERE [PipeNumber] IS NOT NULL) AS d " & _
+                        "WHERE d.[RowNo] > 1)"
+
+            Using myConnection As New System.Data.SqlClient.SqlConnection(g_strConnectionString)
+                myConnection.Open()
+
+                Using myCommand As New System.Data.SqlClient.SqlCommand(c_strSQL, myConnection)
+                    myCommand.ExecuteNonQuery()
+                End Using
+
+                myConnection.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBPipe.RemoveDuplicatePipeNumberRecords: Error deleting data from table ""Pipe"": " + ex.Message, ex)
+
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Where a pipe has been transferred in (transaction type "300") to this location more than
+    ''' once, keeps the first transfer-in and deletes the repeats, so each delivered pipe counts
+    ''' once.
+    ''' </summary>
+    Public Shared Sub RemoveDuplicatePipeTransferInRecords(ByVal guidLocationID As System.Guid)
+
+        Try
+
+            Const c_strSQL As String = "DELETE FROM [PipeTransaction] WHERE [PipeTransactionID] IN (" & _
+                        "SELECT d.[PipeTransactionID] FROM (SELECT [PipeTransactionID], ROW_NUMBER() OVER (PARTITION BY [PipeNumber] " & _
+                        "ORDER BY [TransactionDate] ASC) AS [RowNo] FROM [PipeTransaction] " & _
+                        "WHERE [TransactionType] = @TransactionType AND [DestinationLocationID] = @DestinationLocationID AND [PipeNumber] IS NOT NULL) AS d " & _
+                        "WHERE d.[RowNo] > 1)"
+
+            Using myConnection As New System.Data.SqlClient.SqlConnection(g_strConnectionString)
+                myConnection.Open()
+
+                Using myCommand As New System.Data.SqlClient.SqlCommand(c_strSQL, myConnection)
+                    myCommand.Parameters.Add("@TransactionType", SqlDbType.NVarChar).Value = "300"
+                    myCommand.Parameters.Add("@DestinationLocationID", SqlDbType.UniqueIdentifier).Value = guidLocationID
+                    myCommand.ExecuteNonQuery()
+                End Using
+
+                myConnection.Close()
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+
+        Catch ex As Exception
+            Throw New System.ApplicationException("clsDBPipe.RemoveDuplicatePipeTransferInRecords: Error deleting data from table ""PipeTransaction"": " + ex.Message, ex)
+
+        End Try
+
+    End Sub
+
 End Class

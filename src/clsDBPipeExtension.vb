@@ -418,4 +418,169 @@ Partial Friend NotInheritable Class clsDBPipeExtension
 
     End Function
 
+    ''' <summary>
+    ''' Deletes the extension with this key, on its own connection.
+    ''' </summary>
+    Public Shared Sub Delete(ByVal guidPipeExtensionID As Guid)
+
+        Try
+            Const cstrSqlDelete As String = "DELETE FROM [PipeExtension] WHERE [PipeExtensionID] = @PipeExtensionID"
+
+            Using scConnection = New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(cstrSqlDelete, scConnection)
+                    scCommand.Parameters.Add("@PipeExtensionID", SqlDbType.UniqueIdentifier).Value = guidPipeExtensionID
+                    scCommand.ExecuteNonQuery()
+                End Using
+                scConnection.Close()
+            End Using
+
+        Catch eError As Threading.ThreadAbortException
+            Throw
+        Catch eError As Exception
+            Throw New ApplicationException("clsDBPipeExtension.Delete: Error deleting data from table ""PipeExtension"": " + eError.Message, eError)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Lists the extensions matching every supplied parameter (each named "@" + column), oldest
+    ''' first. The key comes first; the trimmed length is returned as [Length Trimmed].
+    ''' </summary>
+    Public Shared Function GetPileExtension(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataTable
+
+        Dim lstWhere As New List(Of String)
+        Dim strSql As String = "SELECT [PipeExtensionID], [PileNumber], [PipeNumber], [Length], " + _
+                               "[LengthTrimmedForWeldPrep] AS [Length Trimmed], [OperatorName], [CreatedDate] FROM [PipeExtension]"
+
+        Try
+            For Each spParam As SqlClient.SqlParameter In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
+                End If
+                lstWhere.Add("[" + spParam.ParameterName.Trim("@"c) + "] = " + spParam.ParameterName)
+            Next
+            If lstWhere.Count > 0 Then strSql += " WHERE " + Join(lstWhere.ToArray(), " AND ")
+            strSql += " ORDER BY [CreatedDate]"
+
+            Using scConnection = New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSql, scConnection)
+                    scCommand.Parameters.AddRange(aspParams)
+                    Using daAdapter As New SqlClient.SqlDataAdapter(scCommand)
+                        Dim dtPipeExtension As New DataTable("PipeExtension")
+                        daAdapter.Fill(dtPipeExtension)
+                        Return dtPipeExtension
+                    End Using
+                End Using
+            End Using
+
+        Catch eError As Threading.ThreadAbortException
+            Throw
+        Catch eError As Exception
+            Throw New ApplicationException("clsDBPipeExtension.GetPileExtension: Error retrieving data from table ""PipeExtension"": " + eError.Message, eError)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' The extensions of a pile made before dtBefore, with the same columns as GetPileExtension.
+    ''' </summary>
+    Public Shared Function GetPreviousPileExtension(ByVal strPileNumber As String, ByVal dtBefore As Date) As DataTable
+
+        Try
+            Const cstrSqlSelect As String = "SELECT [PipeExtensionID], [PileNumber], [PipeNumber], [Length], " + _
+                                            "[LengthTrimmedForWeldPrep] AS [Length Trimmed], [OperatorName], [CreatedDate] FROM [PipeExtension] " + _
+                                            "WHERE [PileNumber] = @PileNumber AND [CreatedDate] < @CreatedDate ORDER BY [CreatedDate]"
+
+            Using scConnection = New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(cstrSqlSelect, scConnection)
+                    scCommand.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+                    scCommand.Parameters.Add("@CreatedDate", SqlDbType.DateTime).Value = dtBefore
+                    Using daAdapter As New SqlClient.SqlDataAdapter(scCommand)
+                        Dim dtPipeExtension As New DataTable("PipeExtension")
+                        daAdapter.Fill(dtPipeExtension)
+                        Return dtPipeExtension
+                    End Using
+                End Using
+            End Using
+
+        Catch eError As Threading.ThreadAbortException
+            Throw
+        Catch eError As Exception
+            Throw New ApplicationException("clsDBPipeExtension.GetPreviousPileExtension: Error retrieving data from table ""PipeExtension"": " + eError.Message, eError)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' Every extension (splice) of a pile, oldest first, with all its columns.
+    ''' </summary>
+    Public Shared Function GetRecordByPileNumber(ByVal strPileNumber As String) As DataTable
+
+        Try
+            Const cstrSqlSelect As String = "SELECT [PipeExtensionID], [PipeRecordID], [PileNumber], [PipeNumber], [LocationID], [Length], [Signature], " + _
+                                            "[CreatedDate], [ModifiedDate], [LengthTrimmedForWeldPrep], [OperatorName], [FirstPipeNumber] " + _
+                                            "FROM [PipeExtension] WHERE [PileNumber] = @PileNumber ORDER BY [CreatedDate]"
+
+            Using scConnection = New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(cstrSqlSelect, scConnection)
+                    scCommand.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+                    Using daAdapter As New SqlClient.SqlDataAdapter(scCommand)
+                        Dim dtPipeExtension As New DataTable("PipeExtension")
+                        daAdapter.Fill(dtPipeExtension)
+                        Return dtPipeExtension
+                    End Using
+                End Using
+            End Using
+
+        Catch eError As Threading.ThreadAbortException
+            Throw
+        Catch eError As Exception
+            Throw New ApplicationException("clsDBPipeExtension.GetRecordByPileNumber: Error retrieving data from table ""PipeExtension"": " + eError.Message, eError)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' The welding record of one splice of a pile with its extension: the columns of the pile
+    ''' splice report (first pipe, splice number and length, weather, preparation, verticality,
+    ''' inspection and the inspector's signature).
+    ''' </summary>
+    Public Shared Function GetPileSpliceRecord(ByVal strPileNumber As String, ByVal strSpliceNumber As String) As DataTable
+
+        Try
+            Const cstrSqlSelect As String = "SELECT w.[WeldingID], w.[PileNumber], pext.[FirstPipeNumber], w.[PipeNumber], w.[StartDate], " + _
+                                            "w.[PileLength], w.[PileDiameter], pext.[Length], pext.[LengthTrimmedForWeldPrep], w.[IsVerticalitySquare], " + _
+                                            "w.[IsSunny], w.[IsOvercast], w.[IsCold], w.[IsWet], w.[IsRaining], w.[IsCleanWithBrush], w.[IsCleanUseGrinder], " + _
+                                            "w.[IsSandBlast], w.[IsPreheat], w.[IsOther], w.[PileSurfaceOther], w.[WeldBatchNo], w.[WeldProcedure], w.[WelderName], " + _
+                                            "w.[WeldVerticalityH], w.[WeldVerticalityV], w.[WeldWithInToleranceH], w.[WeldWithInToleranceV], " + _
+                                            "w.[SpliceVerticalityH], w.[SpliceVerticalityV], w.[SpliceWithInToleranceH], w.[SpliceWithInToleranceV], " + _
+                                            "w.[WeldMeetInspection], w.[InspectionComment], w.[InspectorSignature], w.[InspectorSignDate] " + _
+                                            "FROM [Welding] AS w LEFT JOIN [PipeExtension] AS pext ON pext.[PileNumber] = w.[PileNumber] AND pext.[PipeNumber] = w.[PipeNumber] " + _
+                                            "WHERE w.[PileNumber] = @PileNumber AND w.[PipeNumber] = @PipeNumber ORDER BY w.[StartDate]"
+
+            Using scConnection = New SqlClient.SqlConnection(g_strConnectionString)
+                scConnection.Open()
+                Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(cstrSqlSelect, scConnection)
+                    scCommand.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+                    scCommand.Parameters.Add("@PipeNumber", SqlDbType.NVarChar).Value = strSpliceNumber
+                    Using daAdapter As New SqlClient.SqlDataAdapter(scCommand)
+                        Dim dtSplice As New DataTable("PileSplice")
+                        daAdapter.Fill(dtSplice)
+                        Return dtSplice
+                    End Using
+                End Using
+            End Using
+
+        Catch eError As Threading.ThreadAbortException
+            Throw
+        Catch eError As Exception
+            Throw New ApplicationException("clsDBPipeExtension.GetPileSpliceRecord: Error retrieving data from table ""Welding"": " + eError.Message, eError)
+        End Try
+
+    End Function
+
 End Class

@@ -285,8 +285,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
 	Friend Shared Function GetStoreLocationInfo(ByVal strDeliveryNo As String, ByVal guidSourceLocation As Guid) As DataTable
 		Try
 			Dim arlParams As New List(Of String)
-			' The INNER JOIN to PipeCondition leaves out any movement that has no matching
-			' condition row. OUTER APPLY keeps the movement when a store location is missing, and
+			' OUTER APPLY keeps the movement when a store location is missing, and
 			' the From or To columns then come back as DBNull. One row is returned per matching
 			' movement, oldest first.
 			Dim strSQL As String = "SELECT SrcLocation.StoreName as [FromLocation], " & _
@@ -302,7 +301,6 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
 			 "DestLocation.Country as [ToCountry], " & _
 			 "DestLocation.Phone as [ToPhone]  " & _
 			 "FROM [PipeTransaction] as pt  " & _
-			 "INNER JOIN [PipeCondition] as pc ON pt.[PipeConditionID] = pc.[PipeConditionID]  " & _
 			 "OUTER APPLY (select StoreName, Address, State, PostCode, Country, Phone from StoreLocation where LocationID =pt.SourceLocationID) as SrcLocation  " & _
 			 "OUTER APPLY (select StoreName, Address, State, PostCode, Country, Phone from StoreLocation where LocationID =pt.DestinationLocationID) as DestLocation " & _
 			 "WHERE pt.SourceLocationID = @SourceLocationID AND pt.[ConnoteNo] = @ConnoteNo " & _
@@ -351,7 +349,6 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
 			 "DestLocation.Country as [ToCountry], " & _
 			 "DestLocation.Phone as [ToPhone]  " & _
 			 "FROM [PipeTransaction] as pt  " & _
-			 "INNER JOIN [PipeCondition] as pc ON pt.[PipeConditionID] = pc.[PipeConditionID]  " & _
 			 "OUTER APPLY (select StoreName, Address, State, PostCode, Country, Phone from StoreLocation where LocationID =pt.SourceLocationID) as SrcLocation  " & _
 			 "OUTER APPLY (select StoreName, Address, State, PostCode, Country, Phone from StoreLocation where LocationID =pt.DestinationLocationID) as DestLocation " & _
 			 "WHERE pt.SourceLocationID = @SourceLocationID AND pt.DestinationLocationID = @DestinationLocationID AND pt.[ConnoteNo] = @ConnoteNo " & _
@@ -427,7 +424,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
 			"[TransactionType], " & _
 			"[SourceLocationID], " & _
 			"[DestinationLocationID], " & _
-			"[PipeConditionID], " & _
+			"[PipeCondition], " & _
 			"[TransactionDescription], " & _
 			"[UserID], " & _
 			"[TransactionDate], " & _

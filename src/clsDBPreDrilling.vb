@@ -587,4 +587,104 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 
 #End Region
 
+#Region "Reports"
+
+    ''' <summary>
+    ''' Returns the active pre-drill records of a pile, newest first, so row 0 is the latest one.
+    ''' </summary>
+    Friend Shared Function GetLatestPreDrill(ByVal strPileNumber As String) As DataTable
+
+        Dim strCommandText As String
+        Dim dtPreDrilling As New DataTable("PreDrilling")
+
+        Try
+            strCommandText = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] " & _
+                             "FROM [PreDrilling] WHERE [PileNumber] = @PileNumber AND [IsActive] = 1 ORDER BY [CreatedDate] DESC"
+
+            Using cnConnection As New SqlConnection(g_strConnectionString)
+                cnConnection.Open()
+                Using cmdSelectCommand As New SqlCommand(strCommandText, cnConnection)
+                    cmdSelectCommand.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+                    Using daAdapter As New SqlDataAdapter(cmdSelectCommand)
+                        daAdapter.Fill(dtPreDrilling)
+                    End Using
+                End Using
+                cnConnection.Close()
+            End Using
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As System.Exception
+            Throw New System.ApplicationException("clsDBPreDrilling.GetLatestPreDrill: Error retrieving data from table ""PreDrilling"": " & ex.Message, ex)
+        End Try
+
+        Return dtPreDrilling
+
+    End Function
+
+    ''' <summary>
+    ''' Returns the active pre-drills created between the two dates (both included), with the pile
+    ''' diameter from the schedule, for the invoice report.
+    ''' </summary>
+    Friend Shared Function GetPilePredrilledInvoiceReport(ByVal startDate As Date, ByVal endDate As Date) As DataTable
+
+        Dim strCommandText As String
+        Dim dtPreDrilling As New DataTable("PreDrilling")
+
+        Try
+            strCommandText = "SELECT pd.[PileNumber], pd.[ActualDepth], pd.[CreatedDate], ps.[PileDiameter] FROM [PreDrilling] AS pd " & _
+                             "INNER JOIN [PileSchedule] AS ps ON pd.[PileNumber] = ps.[PileNumber] " & _
+                             "WHERE pd.[IsActive] = 1 AND pd.[CreatedDate] BETWEEN @StartDate AND @EndDate"
+
+            Using cnConnection As New SqlConnection(g_strConnectionString)
+                cnConnection.Open()
+                Using cmdSelectCommand As New SqlCommand(strCommandText, cnConnection)
+                    cmdSelectCommand.Parameters.Add("@StartDate", SqlDbType.DateTime).Value = startDate
+                    cmdSelectCommand.Parameters.Add("@EndDate", SqlDbType.DateTime).Value = endDate
+                    Using daAdapter As New SqlDataAdapter(cmdSelectCommand)
+                        daAdapter.Fill(dtPreDrilling)
+                    End Using
+                End Using
+                cnConnection.Close()
+            End Using
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As System.Exception
+            Throw New System.ApplicationException("clsDBPreDrilling.GetPilePredrilledInvoiceReport: Error retrieving data from table ""PreDrilling"": " & ex.Message, ex)
+        End Try
+
+        Return dtPreDrilling
+
+    End Function
+
+    ''' <summary>
+    ''' Where a pile number has more than one pre-drill record (the same pile entered on two sites
+    ''' before a sync), keeps the latest active one and deletes the others.
+    ''' </summary>
+    Friend Shared Sub RemoveDuplicatePilePreDrillRecords()
+
+        Dim strCommandText As String
+
+        Try
+            strCommandText = "DELETE FROM [PreDrilling] WHERE [PreDrillingID] IN (" & _
+                             "SELECT d.[PreDrillingID] FROM (SELECT [PreDrillingID], ROW_NUMBER() OVER (PARTITION BY [Zone], [PileNumber] " & _
+                             "ORDER BY [IsActive] DESC, [CreatedDate] DESC) AS [RowNo] FROM [PreDrilling] WHERE [PileNumber] IS NOT NULL) AS d " & _
+                             "WHERE d.[RowNo] > 1)"
+
+            Using cnConnection As New SqlConnection(g_strConnectionString)
+                cnConnection.Open()
+                Using cmdDeleteCommand As New SqlCommand(strCommandText, cnConnection)
+                    cmdDeleteCommand.ExecuteNonQuery()
+                End Using
+                cnConnection.Close()
+            End Using
+        Catch ex As System.Threading.ThreadAbortException
+            Throw
+        Catch ex As System.Exception
+            Throw New System.ApplicationException("clsDBPreDrilling.RemoveDuplicatePilePreDrillRecords: Error deleting data from table ""PreDrilling"": " & ex.Message, ex)
+        End Try
+
+    End Sub
+
+#End Region
+
 End Class

@@ -797,4 +797,64 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
 
     End Sub
 
+    ''' <summary>
+    ''' Returns the label prints of a location between the two dates (both included), oldest first.
+    ''' With blnAll False only the prints marked as printing errors are returned.
+    ''' </summary>
+    Friend Shared Function GetRePrintTransDetail( _
+     ByVal guidLocationID As Guid, _
+     ByVal blnAll As Boolean, _
+     ByVal dtStartDate As DateTime, _
+     ByVal dtEndDate As DateTime _
+    ) As DataTable
+
+        Dim strSQL As String
+        Dim dtRePrintLabel As New DataTable("RePrintLabel")
+
+        Try
+            '
+            '   SQL to select the prints
+            '
+            strSQL = _
+             "SELECT [RePrintLabelID], [LocationID], [PipeNumber], [OperatorName], [ErrorPrinting], [CreatedDate] " & _
+             "FROM [RePrintLabel] " & _
+             "WHERE [LocationID] = @LocationID AND [CreatedDate] BETWEEN @StartDate AND @EndDate"
+            If Not blnAll Then strSQL &= " AND [ErrorPrinting] = 1"
+            strSQL &= " ORDER BY [CreatedDate]"
+
+            Using scConnection As New SqlConnection(g_strConnectionString)
+
+                scConnection.Open()
+
+                Using scCommand As New SqlCommand(strSQL, scConnection)
+
+                    '   Add parameters
+                    scCommand.Parameters.Add("@LocationID", SqlDbType.UniqueIdentifier).Value = guidLocationID
+                    scCommand.Parameters.Add("@StartDate", SqlDbType.DateTime).Value = dtStartDate
+                    scCommand.Parameters.Add("@EndDate", SqlDbType.DateTime).Value = dtEndDate
+
+                    Using daAdapter As New SqlDataAdapter(scCommand)
+                        daAdapter.Fill(dtRePrintLabel)
+                    End Using
+
+                End Using
+
+                scConnection.Close()
+
+            End Using
+
+        Catch ex As System.Threading.ThreadAbortException
+
+            Throw
+
+        Catch ex As Exception
+
+            Throw New ApplicationException("clsDBRePrintLabel.GetRePrintTransDetail: Error retrieving data from table ""RePrintLabel"": " & ex.Message, ex)
+
+        End Try
+
+        Return dtRePrintLabel
+
+    End Function
+
 End Class

@@ -578,4 +578,128 @@ Partial Friend NotInheritable Class clsDBiPiler
 
 #End Region
 
+#Region "Select"
+
+    ''' <summary>
+    ''' Gets the iPiler records matching every supplied parameter, each named "@" + column.
+    ''' </summary>
+    ''' <returns>A filled <see cref="clsDtiPiler"/>; all records when no parameter is given.</returns>
+    Public Overloads Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDtiPiler
+
+        Dim strSQL As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler]"
+        Dim lstWhere As New List(Of String)
+
+        Try
+            For Each spParam As SqlParameter In aspParams
+                If Not spParam.ParameterName.StartsWith("@") Then
+                    Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
+                End If
+                lstWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+            Next
+            If lstWhere.Count > 0 Then strSQL &= " WHERE " & Join(lstWhere.ToArray, " AND ")
+
+            Using SQLConnection As New SqlConnection(g_strConnectionString)
+                SQLConnection.Open()
+
+                Using SQLCommand As New SqlCommand(strSQL, SQLConnection)
+                    SQLCommand.Parameters.AddRange(aspParams)
+
+                    Using daAdapter As New SqlDataAdapter(SQLCommand)
+                        Dim dtiPilerDT As New clsDtiPiler
+                        daAdapter.Fill(dtiPilerDT)
+                        Return dtiPilerDT
+                    End Using
+                End Using
+            End Using
+
+        Catch tae As System.Threading.ThreadAbortException
+            Throw
+        Catch Ex As Exception
+            Throw New System.ApplicationException("clsDBiPiler.GetDataTable: Error retrieving data from table ""iPiler"": " & Ex.Message, Ex)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' Gets the active iPiler records of one pile in one pile area (the iPiler job position), in
+    ''' the order they were driven.
+    ''' </summary>
+    Friend Shared Function GetAllIPilersPerPileNo(ByVal strPileArea As String, ByVal strPileNumber As String) As DataTable
+
+        Dim strSQL As String = "SELECT [iPilerID], [JobPosition], [PileNumber], [StartTme], [PilingTime], [BlowXMLData], [BlowNro], [CreatedDate] " & _
+            "FROM [iPiler] WHERE [IsActive] = 1 AND [JobPosition] = @JobPosition AND [PileNumber] = @PileNumber ORDER BY [StartTme], [CreatedDate]"
+
+        Try
+            Using SQLConnection As New SqlConnection(g_strConnectionString)
+                SQLConnection.Open()
+
+                Using SQLCommand As New SqlCommand(strSQL, SQLConnection)
+                    SQLCommand.Parameters.Add("@JobPosition", SqlDbType.NVarChar).Value = strPileArea
+                    SQLCommand.Parameters.Add("@PileNumber", SqlDbType.NVarChar).Value = strPileNumber
+
+                    Using daAdapter As New SqlDataAdapter(SQLCommand)
+                        Dim dtiPiler As New DataTable("iPiler")
+                        daAdapter.Fill(dtiPiler)
+                        Return dtiPiler
+                    End Using
+                End Using
+            End Using
+
+        Catch tae As System.Threading.ThreadAbortException
+            Throw
+        Catch Ex As Exception
+            Throw New System.ApplicationException("clsDBiPiler.GetAllIPilersPerPileNo: Error retrieving data from table ""iPiler"": " & Ex.Message, Ex)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' Gets the active iPiler records whose pile area (job position) is LIKE one of the given
+    ''' patterns, or of every area when blnAllAreas is True. The latest record of each pile comes
+    ''' first.
+    ''' </summary>
+    Friend Shared Function GetIPilersPerPileArea(ByVal astrPileAreas() As String, ByVal blnAllAreas As Boolean) As DataTable
+
+        Dim strSQL As String = "SELECT [iPilerID], [JobPosition], [PileNumber], [StartTme], [PilingTime], [BlowXMLData], [BlowNro], [CreatedDate] FROM [iPiler] WHERE [IsActive] = 1"
+        Dim lstAreas As New List(Of String)
+
+        Try
+            If Not blnAllAreas Then
+                For i As Integer = 0 To astrPileAreas.Length - 1
+                    lstAreas.Add("[JobPosition] LIKE @PileArea" & i)
+                Next
+                ' No area and not all areas: nothing matches.
+                If lstAreas.Count = 0 Then lstAreas.Add("1 = 0")
+                strSQL &= " AND (" & Join(lstAreas.ToArray, " OR ") & ")"
+            End If
+            strSQL &= " ORDER BY [PileNumber], [StartTme] DESC"
+
+            Using SQLConnection As New SqlConnection(g_strConnectionString)
+                SQLConnection.Open()
+
+                Using SQLCommand As New SqlCommand(strSQL, SQLConnection)
+                    If Not blnAllAreas Then
+                        For i As Integer = 0 To astrPileAreas.Length - 1
+                            SQLCommand.Parameters.Add("@PileArea" & i, SqlDbType.NVarChar).Value = astrPileAreas(i)
+                        Next
+                    End If
+
+                    Using daAdapter As New SqlDataAdapter(SQLCommand)
+                        Dim dtiPiler As New DataTable("iPiler")
+                        daAdapter.Fill(dtiPiler)
+                        Return dtiPiler
+                    End Using
+                End Using
+            End Using
+
+        Catch tae As System.Threading.ThreadAbortException
+            Throw
+        Catch Ex As Exception
+            Throw New System.ApplicationException("clsDBiPiler.GetIPilersPerPileArea: Error retrieving data from table ""iPiler"": " & Ex.Message, Ex)
+        End Try
+
+    End Function
+
+#End Region
+
 End Class

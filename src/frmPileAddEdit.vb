@@ -84,6 +84,7 @@ Public Class frmPileAddEdit
                     txtPileNo.SelectAll()
                     Exit Sub
                 Else
+                    clsDBPileSchedule.Insert(Guid.NewGuid(), strPileNumber, strPredrill, strPredrillDepth, strDrivingBand, "", strPileDiameter, strWallThickness, "", "", strPilingPlatformLevel, strPileCutOffLevel, "", "", "", "", "", "", strTensionPlugLength, "", "", strLength, strCoatingLength, Date.Now, "", "", "", "", "", "", strDesignToeLevel, "", "", "", "", "", Nothing, True)
                     txtPileNo.Text = ""
                     txtDiameter.Text = ""
                     txtWallThickness.Text = ""
@@ -94,9 +95,9 @@ Public Class frmPileAddEdit
                 End If
             Else
                 'updating list
-                Dim parameters(15) As SqlClient.SqlParameter
-                ' The array has sixteen slots, indices 0 to 15, so a new field means raising the
-                ' bound.
+                Dim parameters(12) As SqlClient.SqlParameter
+                ' The array has thirteen slots, indices 0 to 12, so a new field means raising the
+                ' bound. Each name is a PileSchedule column, as in the insert above.
                 parameters(0) = New SqlClient.SqlParameter("@PileNumber", strPileNumber)
                 parameters(1) = New SqlClient.SqlParameter("@PileDiameter", strPileDiameter)
                 parameters(2) = New SqlClient.SqlParameter("@WallThickness", strWallThickness)
@@ -104,16 +105,12 @@ Public Class frmPileAddEdit
                 parameters(4) = New SqlClient.SqlParameter("@CoatingLength", strCoatingLength)
                 parameters(5) = New SqlClient.SqlParameter("@DrivingBands", strDrivingBand)
                 parameters(6) = New SqlClient.SqlParameter("@CreatedDate", Date.Now)
-                parameters(7) = New SqlClient.SqlParameter("@CreatedUTCDate", Date.UtcNow)
-                ' This overload sets only the SQL type, so the parameter carries no value.
-                parameters(8) = New SqlClient.SqlParameter("@SyncedUTCDate", SqlDbType.BigInt)
-                parameters(9) = New SqlClient.SqlParameter("@Predrill", strPredrill)
-                parameters(10) = New SqlClient.SqlParameter("@TensionPlugRequired", strTensionPlugRequired)
-                parameters(11) = New SqlClient.SqlParameter("@TensionPlugLength", strTensionPlugLength)
-                parameters(12) = New SqlClient.SqlParameter("@PilingPlatformLevel", strPilingPlatformLevel)
-                parameters(13) = New SqlClient.SqlParameter("@PileCutOffLevel", strPileCutOffLevel)
-                parameters(14) = New SqlClient.SqlParameter("@DesignToeLevel", strDesignToeLevel)
-                parameters(15) = New SqlClient.SqlParameter("@PredrillDepth", strPredrillDepth)
+                parameters(7) = New SqlClient.SqlParameter("@PredrillRequired", strPredrill)
+                parameters(8) = New SqlClient.SqlParameter("@TensionPlugLength", strTensionPlugLength)
+                parameters(9) = New SqlClient.SqlParameter("@PilingPlatformLevel", strPilingPlatformLevel)
+                parameters(10) = New SqlClient.SqlParameter("@PileCutOffLevel", strPileCutOffLevel)
+                parameters(11) = New SqlClient.SqlParameter("@PileToeRL", strDesignToeLevel)
+                parameters(12) = New SqlClient.SqlParameter("@PredrillDepth", strPredrillDepth)
                 ' The form closes only after Update returns; an exception goes to the Catch and
                 ' keeps the entered values on screen.
                 clsDBPileSchedule.Update(guidID, parameters)

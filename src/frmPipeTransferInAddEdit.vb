@@ -79,7 +79,7 @@ Public Class frmPipeTransferInAddEdit
                 ' The picker's value has no time zone kind, so ToUniversalTime treats it as local
                 ' time.
                 ptParameters(8) = New SqlParameter("@TransactionUTCDate", dtePipeTransactionDate.ToUniversalTime)
-                ptParameters(9) = New SqlParameter("@SyncedUTCDate", SqlDbType.BigInt)
+                ptParameters(9) = New SqlParameter("@SyncedUTCDate", SqlDbType.DateTime) With {.Value = DBNull.Value}
 
                 Call clsDBPipeTransaction.Update(guidID, ptParameters)
                 MessageBox.Show("Updated successfully!")

@@ -84,7 +84,7 @@ Public Class frmPipeTransferOutAddEdit
                 dclLoad(6) = New SqlClient.SqlParameter("@ModeOfFailure", strModeOfFailure)
                 dclLoad(7) = New SqlClient.SqlParameter("@TransactionDate", dtTransferDate)
                 dclLoad(8) = New SqlClient.SqlParameter("@TransactionUTCDate", dtTransferDate.ToUniversalTime)
-                dclLoad(9) = New SqlClient.SqlParameter("@SyncedUTCDate", SqlDbType.BigInt)
+                dclLoad(9) = New SqlClient.SqlParameter("@SyncedUTCDate", SqlDbType.DateTime) With {.Value = DBNull.Value}
                 dclLoad(10) = New SqlClient.SqlParameter("@SourceLocationID", guidSourceLocationID)
                 clsDBPipeTransaction.Update(guidID, dclLoad)
 

@@ -121,7 +121,7 @@ Public Class frmTabletCoatingAdjCond
                 prmPipeTransaction(1) = New SqlParameter("@TransactionDescription", g_strTransferComment)
                 prmPipeTransaction(2) = New SqlParameter("@ModeOfFailure", g_strModeOfFailure)
                 prmPipeTransaction(3) = New SqlParameter("@TransactionDate", System.DateTime.Now)
-                prmPipeTransaction(4) = New SqlParameter("@SyncedUTCDate", SqlDbType.BigInt)
+                prmPipeTransaction(4) = New SqlParameter("@SyncedUTCDate", SqlDbType.DateTime) With {.Value = DBNull.Value}
                 clsDBPipeTransaction.Update(PipeTransactionID, prmPipeTransaction)
 
                 If rows.Count > 0 Then

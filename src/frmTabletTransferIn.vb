@@ -148,7 +148,7 @@ Public Class frmTabletTransferIn
                 params(2) = New SqlParameter("@TransactionDescription", g_strTransferComment)
                 params(3) = New SqlParameter("@ModeOfFailure", g_strModeOfFailure)
                 params(4) = New SqlParameter("@TransactionDate", DateTime.Now())
-                params(5) = New SqlParameter("@SyncedUTCDate", SqlDbType.BigInt)
+                params(5) = New SqlParameter("@SyncedUTCDate", SqlDbType.DateTime) With {.Value = DBNull.Value}
                 clsDBPipeTransaction.Update(pipeID, params)
             Else
                 ' Insert transaction record
