@@ -88,7 +88,7 @@ Public Class frmInvoiceReport
         End Try
     End Sub
 #Region "Some Generics Methods"
-    Private Sub SetHeaderCellValue(ByVal cell As WorksheetCell, ByVal value As Object)
+    Private Shared Sub SetHeaderCellValue(ByVal cell As WorksheetCell, ByVal value As Object)
         cell.Value = value
         cell.CellFormat.ShrinkToFit = ExcelDefaultableBoolean.False
         cell.CellFormat.VerticalAlignment = VerticalCellAlignment.Top
@@ -154,7 +154,7 @@ Public Class frmInvoiceReport
         cell.CellFormat.RightBorderColorInfo = New WorkbookColorInfo(Color.Gray)
         cell.CellFormat.WrapText = ExcelDefaultableBoolean.True
     End Sub
-    Private Sub SetCellRegionFormatting(ByVal cell As WorksheetMergedCellsRegion, ByVal cellBorderStyle As CellBorderLineStyle)
+    Private Shared Sub SetCellRegionFormatting(ByVal cell As WorksheetMergedCellsRegion, ByVal cellBorderStyle As CellBorderLineStyle)
         cell.CellFormat.ShrinkToFit = ExcelDefaultableBoolean.False
         cell.CellFormat.VerticalAlignment = VerticalCellAlignment.Center
         cell.CellFormat.Alignment = HorizontalCellAlignment.Center
@@ -214,7 +214,7 @@ Public Class frmInvoiceReport
     ''' Rows 0-4 hold the banner. intTotalColumnIndex is the last layout column (18 weekly, 20
     ''' monthly) and the right edge of both title bands.
     ''' </summary>
-    Private Sub CreateReportBanner(ByRef sheetOne As Worksheet, ByVal intTotalColumnIndex As Integer)
+    Friend Shared Sub CreateReportBanner(ByRef sheetOne As Worksheet, ByVal intTotalColumnIndex As Integer, ByVal strTitle As String)
         Dim currCol As Integer = 0
         currCol = 0
         Dim y As Integer = 0
@@ -245,8 +245,8 @@ Public Class frmInvoiceReport
         mergedCellRegion = sheetOne.MergedCellsRegions.Add(2, 7, 4, intTotalColumnIndex)
         mergedCellRegion.CellFormat.Fill = CellFill.CreateSolidFill(Color.FromArgb(0, 32, 96))
         mergedCellRegion.CellFormat.Font.ColorInfo = New WorkbookColorInfo(Color.White)
-        ' The title band covers rows 2-4 and shows whatever m_strTitle holds at this point.
-        mergedCellRegion.Value = m_strTitle
+        ' The title band covers rows 2-4 and shows the title passed in.
+        mergedCellRegion.Value = strTitle
         mergedCellRegion.CellFormat.VerticalAlignment = VerticalCellAlignment.Center
         mergedCellRegion.CellFormat.Alignment = HorizontalCellAlignment.Center
 
@@ -862,7 +862,7 @@ Public Class frmInvoiceReport
         m_strTitle = "PILE DELIVERY TO SITE AND INSTALLATION WEEKLY SUMMARY"
         ' 18 is the last column index of the 19-column weekly layout. m_strTitle must be set
         ' before this call because the banner reads it.
-        CreateReportBanner(sheetOne, 18)
+        CreateReportBanner(sheetOne, 18, m_strTitle)
         ' Builds the 19-column header without the 9.0M pair in rows 6-8. The weekly grid
         ' formatting, the export loop (3 To 18) and the signature blocks expect this layout.
         CreateReportHeader4Monthly(sheetOne, 6)
@@ -912,7 +912,7 @@ Public Class frmInvoiceReport
             ' Arguments go in as (first day of the week, last day at 23:59:59). dteToWeek is the
             ' earlier date despite its name, the same start-then-end order the monthly search
             ' uses.
-            Dim dtPipeDeliveryToSite As DataTable = clsDBPipeTransaction.GetPipeDeliveryToSite(mdlDeclaration.g_guidValbeDexLocation, dteToWeek, dteFromWeek)
+            Dim dtPipeDeliveryToSite As DataTable = clsDBPipeTransaction.GetPipeDeliveryToSite(mdlDeclaration.g_guidWheatStoneLocation, dteToWeek, dteFromWeek)
             Dim dtPileTestingReport As DataTable = clsDBPileTesting.GetPipeTestingReport(dteToWeek, dteFromWeek)
             Dim dtPileInstallationRecord As DataTable = clsDBPileInstallationRecord.GetPileInsalledInvoiceReport(dteToWeek, dteFromWeek)
             Dim dtPilePreDrilling As DataTable = clsDBPreDrilling.GetPilePredrilledInvoiceReport(dteToWeek, dteFromWeek)
@@ -998,7 +998,7 @@ Public Class frmInvoiceReport
         dteToDate = dteToDate.AddHours(23)
         m_strTitle = "PILE DELIVERY TO SITE AND INSTALLATION SUMMARY"
         ' 20 is the last column index of the 21-column monthly layout.
-        CreateReportBanner(sheetOne, 20)
+        CreateReportBanner(sheetOne, 20, m_strTitle)
         ' Rows 6-8, 21 columns, including the 9.0M extension pair.
         CreateReportHeader(sheetOne, 6)
         ' DateDiff counts month boundaries. Jan 2024 to Mar 2024 gives 2, so three month blocks
@@ -1037,7 +1037,7 @@ Public Class frmInvoiceReport
             ' read.
             clsDBCleanOutBackfill.RemoveDuplicatePileNumberRecords()
             ' Arguments go in as (first of the month, last day at 23:59:59).
-            Dim dtPipeDeliveryToSite As DataTable = clsDBPipeTransaction.GetPipeDeliveryToSite(mdlDeclaration.g_guidValbeDexLocation, dteFromMonth, dteToMonth)
+            Dim dtPipeDeliveryToSite As DataTable = clsDBPipeTransaction.GetPipeDeliveryToSite(mdlDeclaration.g_guidWheatStoneLocation, dteFromMonth, dteToMonth)
             Dim dtPileTestingReport As DataTable = clsDBPileTesting.GetPipeTestingReport(dteFromMonth, dteToMonth)
             Dim dtPileInstallationRecord As DataTable = clsDBPileInstallationRecord.GetPileInsalledInvoiceReport(dteFromMonth, dteToMonth)
             Dim dtPilePreDrilling As DataTable = clsDBPreDrilling.GetPilePredrilledInvoiceReport(dteFromMonth, dteToMonth)

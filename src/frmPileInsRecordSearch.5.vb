@@ -48,7 +48,7 @@ Partial Public Class frmPileInsRecordSearch
         End Try
     End Sub
 
-    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
         Try
             Me.Cursor = Cursors.WaitCursor
 
@@ -211,7 +211,7 @@ Partial Public Class frmPileInsRecordSearch
         End Try
     End Sub
 
-    Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs)
+    Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         Try
             Dim key As String = e.Item.Key
             If key = "Remove Pile" Then
@@ -271,13 +271,13 @@ Partial Public Class frmPileInsRecordSearch
         End Try
     End Sub
 
-    Private Sub chkStartDate_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkStartDate_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDate.CheckedChanged
         ' The date range is used only while chkDate is checked, so the pickers follow it.
         dtpStartDate.Enabled = chkDate.Checked
         dtpEndDate.Enabled = chkDate.Checked
     End Sub
 
-    Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs)
+    Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridView.AfterCellUpdate
         Dim strColumnCaption As String = e.Cell.Column.Header.Caption
         If strColumnCaption = "RakeCorrection" Then
             Dim rakeCorrection As String = e.Cell.Value
@@ -314,7 +314,7 @@ Partial Public Class frmPileInsRecordSearch
 
     End Sub
 
-    Private Sub gridView_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub gridView_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridView.InitializeLayout
         ' Format Datetime column
         e.Layout.Bands(0).Columns("CreatedDate").Format = "dd/MM/yyyy hh:mm:ss tt"
         e.Layout.Bands(0).Columns("CreatedDate").MaskInput = "{date} hh:mm:ss tt"
@@ -339,7 +339,7 @@ Partial Public Class frmPileInsRecordSearch
     End Sub
 
 #Region "Export Batch PDF"
-    Private Sub bgWorkerExportBatchPDF_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub bgWorkerExportBatchPDF_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgWorkerExportBatchPDF.DoWork
         Dim progressVal As Integer = 0
 
         Dim numberOfSelectedRows As Integer = gridView.Selected.Rows.Count
@@ -398,7 +398,7 @@ Partial Public Class frmPileInsRecordSearch
         End While
     End Sub
 
-    Private Sub bgWorkerExportBatchPDF_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs)
+    Private Sub bgWorkerExportBatchPDF_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgWorkerExportBatchPDF.ProgressChanged
         ' ProgressChanged is raised on the thread that started the worker, here the UI thread, so
         ' the dialog's controls can be set directly.
         If m_WatingStatus IsNot Nothing Then
@@ -407,7 +407,7 @@ Partial Public Class frmPileInsRecordSearch
         End If
     End Sub
 
-    Private Sub bgWorkerExportBatchPDF_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub bgWorkerExportBatchPDF_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerExportBatchPDF.RunWorkerCompleted
         Me.Cursor = Cursors.Default
 
         ' Disposing the dialog ends its modal loop in the Batch Export handler.
@@ -417,21 +417,21 @@ Partial Public Class frmPileInsRecordSearch
 
 #End Region
 
-    Private Sub btnSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click
         ' Rows.All returns the top-level rows, which under Pile ID grouping are the group-by rows
         ' the export expects.
         gridView.Selected.Rows.AddRange(gridView.Rows.All())
     End Sub
 
-    Private Sub btnMinimizeAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnMinimizeAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMinimizeAll.Click
         gridView.Rows.CollapseAll(True)
     End Sub
 
-    Private Sub btnExpandAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnExpandAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExpandAll.Click
         gridView.Rows.ExpandAll(True)
     End Sub
 
-    Private Sub btnMinSelectedPiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnMinSelectedPiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMinSelectedPiles.Click
         Dim groupByRow As UltraGridGroupByRow
         Dim rowEnum As Infragistics.Win.UltraWinGrid.RowEnumerator = gridView.Selected.Rows.GetEnumerator()
         While rowEnum.MoveNext()
@@ -442,7 +442,7 @@ Partial Public Class frmPileInsRecordSearch
         End While
     End Sub
 
-    Private Sub btnExpandSelectedPiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnExpandSelectedPiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExpandSelectedPiles.Click
         Dim groupByRow As UltraGridGroupByRow
         Dim rowEnum As Infragistics.Win.UltraWinGrid.RowEnumerator = gridView.Selected.Rows.GetEnumerator()
         While rowEnum.MoveNext()
@@ -456,7 +456,7 @@ Partial Public Class frmPileInsRecordSearch
 
 #Region "Row Filtering Event"
 
-    Private Sub dgView_BeforeRowFilterChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowFilterChangedEventArgs)
+    Private Sub dgView_BeforeRowFilterChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowFilterChangedEventArgs) Handles gridView.BeforeRowFilterChanged
         If e.NewColumnFilter.Column.DataType = GetType(DateTime) Then
             ' The conditions are copied out before Clear, because the same collection is then
             ' rebuilt from the copies.
@@ -474,7 +474,7 @@ Partial Public Class frmPileInsRecordSearch
     End Sub
 
 
-    Private Sub dgView_AfterRowFilterDropDownPopulate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.AfterRowFilterDropDownPopulateEventArgs)
+    Private Sub dgView_AfterRowFilterDropDownPopulate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.AfterRowFilterDropDownPopulateEventArgs) Handles gridView.AfterRowFilterDropDownPopulate
         If e.Column.DataType = GetType(DateTime) Then
             ' Loop through items in the list and change the display text
             Dim listItems As ValueListItem() = New ValueListItem(e.ValueList.ValueListItems.Count - 1) {}
@@ -505,7 +505,7 @@ Partial Public Class frmPileInsRecordSearch
     End Sub
 
 
-    Private Sub dgView_AfterRowFilterChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.AfterRowFilterChangedEventArgs)
+    Private Sub dgView_AfterRowFilterChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.AfterRowFilterChangedEventArgs) Handles gridView.AfterRowFilterChanged
         ' After filtering, the count shows rows that pass the filter, not the total found by the
         ' search.
         lblTotalRecord.Text = gridView.Rows.FilteredInRowCount.ToString
@@ -515,7 +515,7 @@ Partial Public Class frmPileInsRecordSearch
 
 
 #Region "CheckList Box"
-    Private Sub cboPileArea_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboPileArea_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPileArea.Click
         Dim intIndex As Integer = cboPileArea.SelectedIndex
         ' Clicking "All Areas" sets every area item to the inverse of the state read from it.
         ' Clicking any single area unchecks "All Areas".

@@ -469,7 +469,7 @@ Public Class frmTurnoverSummaryReport
 
         End Try
     End Sub
-    Private Function CreatGroup(ByVal band As UltraGridBand, ByVal strGroupName As String, ByVal parentGroup As UltraGridGroup) As UltraGridGroup
+    Friend Shared Function CreatGroup(ByVal band As UltraGridBand, ByVal strGroupName As String, ByVal parentGroup As UltraGridGroup) As UltraGridGroup
         ' A new GUID as the key means repeated calls never clash on a group key.
         Dim group = band.Groups.Add(System.Guid.NewGuid().ToString(), strGroupName)
 

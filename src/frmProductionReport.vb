@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports Infragistics.Documents.Excel
 Imports Infragistics.Win.UltraWinGrid
 
-Public Class frmProductionReport_bk
+Public Class frmProductionReport
 
     Dim formParent As Form = Nothing
     Dim frm As Form

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports Infragistics.Win
 
-Public Class frmDailyProductionReport_bk
+Public Class frmDailyProductionReport
 
     Private formParent As Form = Nothing
     Private frm As Form
