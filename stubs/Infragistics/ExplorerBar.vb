@@ -96,6 +96,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
     Public Class UltraExplorerBarGroup
         Private m_text As String = ""
+        Private m_visible As Boolean = True
         Friend Owner As UltraExplorerBar
         Friend Header As Label
 
@@ -114,6 +115,17 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             Set(value As String)
                 m_text = value
                 If Header IsNot Nothing Then Header.Text = value
+            End Set
+        End Property
+
+        ''' <summary>A hidden group shows neither its caption nor its items.</summary>
+        Public Property Visible As Boolean
+            Get
+                Return m_visible
+            End Get
+            Set(value As Boolean)
+                m_visible = value
+                Changed()
             End Set
         End Property
 
@@ -175,6 +187,14 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             Dim barApp = ItemSettings.AppearancesLarge.Appearance
             For Each g In Groups
                 g.Owner = Me
+                If Not g.Visible Then
+                    For Each it In g.Items
+                        it.Owner = Me
+                        it.Button = Nothing
+                    Next
+                    g.Header = Nothing
+                    Continue For
+                End If
                 g.Header = New Label() With {.Text = g.Text, .AutoSize = False, .Height = Font.Height + 8,
                     .TextAlign = ContentAlignment.MiddleLeft, .BackColor = SystemColors.ActiveCaption,
                     .ForeColor = SystemColors.ActiveCaptionText, .Font = New Font(Font, FontStyle.Bold), .Margin = New Padding(0, 0, 0, 2)}
