@@ -16,8 +16,12 @@ Public Class clsWifi
 		interPrc.StartInfo.RedirectStandardOutput = True
 		' ... Disable shell. 
 		interPrc.StartInfo.UseShellExecute = False
-		' ... Start the process and get output. 
-		interPrc.Start()
+		' ... Start the process and get output. A host with no netsh has no Wi-Fi to report.
+		Try
+			interPrc.Start()
+		Catch ex As System.ComponentModel.Win32Exception
+			Return False
+		End Try
 		' Read all output before WaitForExit. Waiting first can deadlock once netsh fills the
 		' redirected pipe.
 		Dim output As String = interPrc.StandardOutput.ReadToEnd()

@@ -202,7 +202,7 @@ Partial Class frmDatabaseConnection
         '
         'btnReCreateDB
         '
-        Me.btnReCreateDB.Enabled = False
+        Me.btnReCreateDB.Enabled = True
         Me.btnReCreateDB.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnReCreateDB.Location = New System.Drawing.Point(4, 270)
         Me.btnReCreateDB.Name = "btnReCreateDB"
@@ -210,7 +210,7 @@ Partial Class frmDatabaseConnection
         Me.btnReCreateDB.TabIndex = 29
         Me.btnReCreateDB.Text = "Re-create Database"
         Me.btnReCreateDB.UseVisualStyleBackColor = True
-        Me.btnReCreateDB.Visible = False
+        Me.btnReCreateDB.Visible = True
         '
         'btnDBRefresh
         '
