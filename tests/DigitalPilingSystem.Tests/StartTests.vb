@@ -1,0 +1,128 @@
+' The start of the program: login, settings between loads, the PC menu of each configuration.
+' StandInDb starts the SQL Server stand-in once and creates the database the way a first start does.
+Public Class StandInDb
+    Implements IDisposable
+
+    Private ReadOnly m_strDir As String = Path.Combine(Path.GetTempPath(), "dpstest" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly m_strPid As String
+
+    Public Sub New()
+        Dim intPort As Integer = New Random().Next(20000, 40000)
+        Dim strRoot As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until File.Exists(Path.Combine(strRoot, "stubs/SqlServer/start.sh"))
+            strRoot = Path.GetDirectoryName(strRoot.TrimEnd("/"c))
+        Loop
+        Using p As Process = Process.Start(New ProcessStartInfo("bash", $"{strRoot}/stubs/SqlServer/start.sh {intPort} {m_strDir}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            m_strPid = p.StandardOutput.ReadToEnd().Trim()
+            p.WaitForExit()
+        End Using
+        Dim strServer As String = $"Data Source=127.0.0.1,{intPort};Persist Security Info=True;User ID=sa;Password=sa"
+        Exec(strServer, "CREATE DATABASE [DigitalPilingSystem]")
+        g_strConnectionString = strServer & ";Initial Catalog=DigitalPilingSystem"
+        For Each strBatch As String In Text.RegularExpressions.Regex.Split(File.ReadAllText(Path.Combine(strRoot, "src/Database/DPSSchema.sql")), "^\s*GO\s*$", Text.RegularExpressions.RegexOptions.Multiline)
+            If strBatch.Trim.Length > 0 Then Exec(g_strConnectionString, strBatch)
+        Next
+        g_AppSettings.DPSVersionID = 1
+        g_AppSettings.AppMode = ApplicationMode.LocalStores
+        g_ApplicationMode = ApplicationMode.LocalStores
+        DoUpgradeDatabase(g_strConnectionString, g_udDPSUpgrades)
+        LoadConfiguration()
+    End Sub
+
+    Public Shared Sub Exec(ByVal strConn As String, ByVal strSql As String, ParamArray aprm() As SqlClient.SqlParameter)
+        Using cn As New SqlClient.SqlConnection(strConn), cmd As New SqlClient.SqlCommand(strSql, cn)
+            cmd.Parameters.AddRange(aprm)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Shared Function Scalar(ByVal strSql As String, ParamArray aprm() As SqlClient.SqlParameter) As Object
+        Using cn As New SqlClient.SqlConnection(g_strConnectionString), cmd As New SqlClient.SqlCommand(strSql, cn)
+            cmd.Parameters.AddRange(aprm)
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ' Clicks a button whose handler may answer with a message box; the box is closed once shown.
+    ' Returns how many boxes were closed.
+    Public Shared Function ClickClosingBoxes(ByVal frm As Form, ByVal btn As Object) As Integer
+        Dim intClosed As Integer = 0
+        frm.BeginInvoke(New MethodInvoker(Sub()
+                                              For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                                  If f.Modal AndAlso f IsNot frm Then f.Close() : intClosed += 1
+                                              Next
+                                          End Sub))
+        btn.PerformClick()
+        Application.DoEvents()
+        Return intClosed
+    End Function
+
+    ' The button of an explorer-bar item, found by its text.
+    Public Shared Function BarButton(ByVal ctl As Control, ByVal strText As String) As Button
+        For Each c As Control In ctl.Controls
+            If TypeOf c Is Button AndAlso c.Text = strText Then Return c
+            Dim btn As Button = BarButton(c, strText)
+            If btn IsNot Nothing Then Return btn
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If m_strPid <> "" Then Process.GetProcessById(CInt(m_strPid)).Kill()
+    End Sub
+End Class
+
+<CollectionDefinition("StandInDb")>
+Public Class StandInDbCollection
+    Implements ICollectionFixture(Of StandInDb)
+End Class
+
+<Collection("StandInDb")>
+Public Class StartTests
+
+    Public Sub New(ByVal db As StandInDb)
+    End Sub
+
+    <Fact>
+    Public Sub Login_AdminAccepted()
+        g_guidUserLogonID = Guid.Empty
+        Using frm As New frmLogin()
+            frm.Show()
+            frm.txtUserName.Text = "admin"
+            frm.txtPassword.Text = "admin"
+            frm.btnLogin.PerformClick()
+            Assert.Equal(DialogResult.OK, frm.DialogResult)
+        End Using
+        Assert.Equal(New Guid("0B9E6C5A-4D3F-4A21-8E7B-1F2C3D4E5F60"), g_guidUserLogonID)
+        Assert.Equal("System Administrator", g_strLogonFullName)
+    End Sub
+
+    <Theory>
+    <InlineData("admin", "wrong")>
+    <InlineData("  ", "admin")>
+    Public Sub Login_Refused(ByVal strUser As String, ByVal strPassword As String)
+        g_guidUserLogonID = Guid.Empty
+        Using frm As New frmLogin()
+            frm.Show()
+            frm.txtUserName.Text = strUser
+            frm.txtPassword.Text = strPassword
+            Assert.Equal(1, StandInDb.ClickClosingBoxes(frm, frm.btnLogin))
+            Assert.Equal(DialogResult.None, frm.DialogResult)
+        End Using
+        Assert.Equal(Guid.Empty, g_guidUserLogonID)
+    End Sub
+
+    <Fact>
+    Public Sub Settings_KeptBetweenLoads()
+        Dim strPrinter As String = "Printer " & Guid.NewGuid.ToString("N")
+        g_AppSettings.PrinterName = strPrinter
+        g_AppSettings.SaveSettings()
+        Dim setFresh As New Global.DigitalPilingSystem.My.MySettings()
+        Assert.Equal(strPrinter, setFresh.PrinterName)
+        Assert.Equal(1, setFresh.DPSVersionID)
+        Assert.Equal("1", setFresh.NoOfCopies)
+    End Sub
+
+End Class
