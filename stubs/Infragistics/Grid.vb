@@ -36,6 +36,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private m_quiet As Integer
         Private m_groupLevels As Integer
         Private ReadOnly m_hidden As New HashSet(Of Object)
+        Private ReadOnly m_collapsed As New HashSet(Of Object)
 
         Public Event InitializeLayout(sender As Object, e As InitializeLayoutEventArgs)
         Public Event BeforeCellUpdate(sender As Object, e As BeforeCellUpdateEventArgs)
@@ -123,6 +124,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 If TypeOf value Is UltraWinDataSource.UltraDataSource Then list = DirectCast(value, UltraWinDataSource.UltraDataSource).Table
                 Dim table As DataTable = If(TypeOf list Is DataView, DirectCast(list, DataView).Table, TryCast(list, DataTable))
                 m_hidden.Clear()
+                m_collapsed.Clear()
                 m_looks.Clear()
                 m_quiet += 1
                 Try
@@ -142,6 +144,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 End Try
                 SyncLayout()
                 SizeColumns()
+                If GroupColumn() IsNot Nothing Then SortBy(GroupColumn(), Band0.GroupByDescending)
                 ReapplyVisibility()
                 Recalculate(Nothing)
             End Set
@@ -215,6 +218,34 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend Function AllRows() As List(Of UltraGridRow)
             Return View.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) New UltraGridRow(Me, r)).ToList()
         End Function
+
+        ''' <summary>The group-by rows, in the order of their first rows; Nothing while band 0 is not grouped.</summary>
+        Friend Function GroupRows() As List(Of UltraGridGroupByRow)
+            Dim col = GroupColumn()
+            If col Is Nothing Then Return Nothing
+            Return AllRows().GroupBy(Function(r) GetValue(r.View, col)).Select(Function(g) New UltraGridGroupByRow(Me, g.Key, g.ToList())).ToList()
+        End Function
+
+        Private Function GroupColumn() As UltraGridColumn
+            If DisplayLayout.Bands.Count = 0 OrElse Band0.GroupByKey Is Nothing Then Return Nothing
+            Return Band0.Columns.Find(Band0.GroupByKey)
+        End Function
+
+        Friend Function IsCollapsed(value As Object) As Boolean
+            Return m_collapsed.Contains(value)
+        End Function
+
+        Friend Sub SetExpanded(value As Object, expanded As Boolean)
+            If expanded Then m_collapsed.Remove(value) Else m_collapsed.Add(value)
+            ShowRows(View.Rows.Cast(Of DataGridViewRow)())
+        End Sub
+
+        Friend Sub SetAllExpanded(expanded As Boolean)
+            Dim groups = GroupRows()
+            m_collapsed.Clear()
+            If Not expanded AndAlso groups IsNot Nothing Then m_collapsed.UnionWith(groups.Select(Function(g) g.Value))
+            ShowRows(View.Rows.Cast(Of DataGridViewRow)())
+        End Sub
 
         Friend ReadOnly Property RowCount As Integer
             Get
@@ -377,10 +408,17 @@ Namespace Infragistics.Win.UltraWinGrid
             ShowRows({r})
         End Sub
 
-        ''' <summary>Shows the rows that pass, hides the others. The active row must move to a shown
-        ''' row before it is hidden (the data binding refuses to hide its current row).</summary>
+        ''' <summary>Shows the rows that pass and are not folded into a collapsed group, hides the
+        ''' others. The active row must move to a shown row before it is hidden (the data binding
+        ''' refuses to hide its current row).</summary>
         Private Sub ShowRows(rows As IEnumerable(Of DataGridViewRow))
-            Dim want = rows.Where(Function(r) Not r.IsNewRow).ToDictionary(Function(r) r, Function(r) Not IsHidden(r) AndAlso PassesFilters(New UltraGridRow(Me, r)))
+            Dim folded As New HashSet(Of DataGridViewRow)
+            If m_collapsed.Count > 0 Then
+                For Each g In If(GroupRows(), New List(Of UltraGridGroupByRow)).Where(Function(x) m_collapsed.Contains(x.Value))
+                    folded.UnionWith(g.Rows.Items().Skip(1).Select(Function(r) r.View))
+                Next
+            End If
+            Dim want = rows.Where(Function(r) Not r.IsNewRow).ToDictionary(Function(r) r, Function(r) Not IsHidden(r) AndAlso Not folded.Contains(r) AndAlso PassesFilters(New UltraGridRow(Me, r)))
             For Each kv In want.Where(Function(x) x.Value AndAlso Not x.Key.Visible)
                 kv.Key.Visible = True
             Next
@@ -404,7 +442,7 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' <summary>Rows made by the DataGridView after a sort or rebind get their filtered and
         ''' hidden state again.</summary>
         Private Sub ReapplyVisibility()
-            If m_quiet > 0 OrElse (m_hidden.Count = 0 AndAlso Band0.Filters.Count = 0) Then Return
+            If m_quiet > 0 OrElse (m_hidden.Count = 0 AndAlso Band0.Filters.Count = 0 AndAlso m_collapsed.Count = 0) Then Return
             ShowRows(View.Rows.Cast(Of DataGridViewRow)())
         End Sub
 

@@ -416,6 +416,8 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Class UltraGridBand
         Friend Layout As UltraGridLayout
         Friend ReadOnly Filters As New Dictionary(Of String, ColumnFilter)(StringComparer.OrdinalIgnoreCase)
+        Friend GroupByKey As String
+        Friend GroupByDescending As Boolean
         Private m_style As RowLayoutStyle
 
         Public Sub New(key As String, parentIndex As Integer)
@@ -503,9 +505,11 @@ Namespace Infragistics.Win.UltraWinGrid
             m_band = band
         End Sub
 
-        ''' <summary>Sorts the rows by the column (grouping by it is not shown).</summary>
+        ''' <summary>Sorts the rows by the column; with groupBy the band's top-level rows become
+        ''' one UltraGridGroupByRow per value of the column.</summary>
         Public Sub Add(key As String, descending As Boolean, groupBy As Boolean)
             Dim col = m_band.Columns(key)
+            If groupBy Then m_band.GroupByKey = col.Key : m_band.GroupByDescending = descending
             If m_band.Grid IsNot Nothing Then m_band.Grid.SortBy(col, descending)
         End Sub
     End Class
@@ -814,7 +818,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        Public Property Selected As Boolean
+        Public Overridable Property Selected As Boolean
             Get
                 Return View.Selected
             End Get
@@ -824,7 +828,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Property
 
         ''' <summary>True when the row is the active row; setting it activates the row.</summary>
-        Public Property Activated As Boolean
+        Public Overridable Property Activated As Boolean
             Get
                 Return Grid.View.CurrentRow Is View
             End Get
@@ -843,13 +847,17 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
     End Class
 
-    ''' <summary>Rows grouped by a column value. The stand-in shows no group-by rows, so none is
-    ''' ever made; the type is here for the code that tests for them.</summary>
+    ''' <summary>The rows sharing one value of the band's group-by column. The DataGridView draws no
+    ''' group-by line: the group is shown as its rows (only the first while collapsed), and selecting
+    ''' or activating it selects or activates its rows.</summary>
     Public Class UltraGridGroupByRow
         Inherits UltraGridRow
 
-        Private Sub New(grid As UltraGrid, view As DataGridViewRow)
-            MyBase.New(grid, view)
+        Friend Sub New(grid As UltraGrid, value As Object, rows As List(Of UltraGridRow))
+            MyBase.New(grid, rows(0).View)
+            Me.Value = value
+            Me.Rows = New RowsCollection(grid, rows)
+            ChildBands.Add(New UltraGridChildBand(Me.Rows))
         End Sub
 
         Public Overrides ReadOnly Property IsGroupByRow As Boolean
@@ -858,42 +866,96 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Public Property Expanded As Boolean
+        Public ReadOnly Property Value As Object
+        Public ReadOnly Property Rows As RowsCollection
         Public ReadOnly Property ChildBands As New ChildBandsCollection()
+
+        Public Property Expanded As Boolean
+            Get
+                Return Not Grid.IsCollapsed(Value)
+            End Get
+            Set(value As Boolean)
+                Grid.SetExpanded(Me.Value, value)
+            End Set
+        End Property
+
+        Public Overrides Property Selected As Boolean
+            Get
+                Return Rows.Items().Any(Function(r) r.Selected)
+            End Get
+            Set(value As Boolean)
+                For Each r In Rows.Items()
+                    r.Selected = value
+                Next
+            End Set
+        End Property
+
+        ''' <summary>Setting it activates the group's first row (from any thread, as a worker may).</summary>
+        Public Overrides Property Activated As Boolean
+            Get
+                Return Rows.Items().Any(Function(r) r.Activated)
+            End Get
+            Set(value As Boolean)
+                If Grid.InvokeRequired Then
+                    Grid.Invoke(Sub() Activated = value)
+                ElseIf value Then
+                    Rows.Items()(0).Activated = True
+                End If
+            End Set
+        End Property
     End Class
 
     Public Class UltraGridChildBand
-        Public ReadOnly Property Rows As New RowsCollection(Nothing)
+        Friend Sub New(rows As RowsCollection)
+            Me.Rows = rows
+        End Sub
+
+        Public ReadOnly Property Rows As RowsCollection
     End Class
 
     Public Class ChildBandsCollection
         Inherits List(Of UltraGridChildBand)
     End Class
 
+    ''' <summary>The grid's top-level rows (its group-by rows while the band is grouped), or the
+    ''' rows of one group.</summary>
     Public Class RowsCollection
         Implements IEnumerable
 
         Private ReadOnly m_grid As UltraGrid
+        Private ReadOnly m_rows As List(Of UltraGridRow)
 
         Friend Sub New(grid As UltraGrid)
             m_grid = grid
         End Sub
 
-        Private Function Items() As List(Of UltraGridRow)
+        Friend Sub New(grid As UltraGrid, rows As List(Of UltraGridRow))
+            m_grid = grid
+            m_rows = rows
+        End Sub
+
+        Friend Function Items() As List(Of UltraGridRow)
+            If m_rows IsNot Nothing Then Return m_rows
             If m_grid Is Nothing Then Return New List(Of UltraGridRow)
-            Return m_grid.AllRows()
+            Dim groups = m_grid.GroupRows()
+            Return If(groups Is Nothing, m_grid.AllRows(), groups.Cast(Of UltraGridRow)().ToList())
         End Function
+
+        Private ReadOnly Property Plain As Boolean
+            Get
+                Return m_rows Is Nothing AndAlso m_grid IsNot Nothing AndAlso m_grid.GroupRows() Is Nothing
+            End Get
+        End Property
 
         Public ReadOnly Property Count As Integer
             Get
-                Return If(m_grid Is Nothing, 0, m_grid.RowCount)
+                Return If(Plain, m_grid.RowCount, Items().Count)
             End Get
         End Property
 
         Default Public ReadOnly Property Item(index As Integer) As UltraGridRow
             Get
-                If m_grid Is Nothing Then Throw New ArgumentOutOfRangeException("index")
-                Return New UltraGridRow(m_grid, m_grid.View.Rows(index))
+                Return If(Plain, New UltraGridRow(m_grid, m_grid.View.Rows(index)), Items()(index))
             End Get
         End Property
 
@@ -904,24 +966,25 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        ''' <summary>Rows that pass the column filters.</summary>
+        ''' <summary>Rows that pass the column filters (groups with such a row).</summary>
         Public ReadOnly Property FilteredInRowCount As Integer
             Get
-                Return Items().Where(Function(r) m_grid.PassesFilters(r)).Count()
+                Return Items().Where(Function(r) If(r.IsGroupByRow, DirectCast(r, UltraGridGroupByRow).Rows.FilteredInRowCount > 0, m_grid.PassesFilters(r))).Count()
             End Get
         End Property
 
         Public ReadOnly Property VisibleRowCount As Integer
             Get
-                Return Items().Where(Function(r) r.View.Visible).Count()
+                Return Items().Where(Function(r) If(r.IsGroupByRow, DirectCast(r, UltraGridGroupByRow).Rows.VisibleRowCount > 0, r.View.Visible)).Count()
             End Get
         End Property
 
-        ''' <summary>Group-by rows are not shown, so there is nothing to expand or collapse.</summary>
         Public Sub ExpandAll(recursive As Boolean)
+            If m_grid IsNot Nothing Then m_grid.SetAllExpanded(True)
         End Sub
 
         Public Sub CollapseAll(recursive As Boolean)
+            If m_grid IsNot Nothing Then m_grid.SetAllExpanded(False)
         End Sub
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
@@ -964,20 +1027,23 @@ Namespace Infragistics.Win.UltraWinGrid
             m_grid = grid
         End Sub
 
+        ''' <summary>The selected rows; while the band is grouped, the groups with a selected row.</summary>
         Private Function Items() As List(Of UltraGridRow)
+            Dim groups = m_grid.GroupRows()
+            If groups IsNot Nothing Then Return groups.Where(Function(g) g.Selected).Cast(Of UltraGridRow)().ToList()
             Return m_grid.View.SelectedRows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).
                 OrderBy(Function(r) r.Index).Select(Function(r) New UltraGridRow(m_grid, r)).ToList()
         End Function
 
         Public ReadOnly Property Count As Integer
             Get
-                Return m_grid.View.SelectedRows.Count
+                Return If(m_grid.GroupRows() Is Nothing, m_grid.View.SelectedRows.Count, Items().Count)
             End Get
         End Property
 
         Public Sub AddRange(rows As Object())
             For Each r As UltraGridRow In rows
-                r.View.Selected = True
+                r.Selected = True
             Next
         End Sub
 

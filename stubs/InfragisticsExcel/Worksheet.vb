@@ -180,6 +180,12 @@ Namespace Infragistics.Documents.Excel
             End If
             Dim region As New WorksheetMergedCellsRegion(m_sheet, firstRow, firstColumn, lastRow, lastColumn)
             Items.Add(region)
+            ' Every cell of the region is in use (it shows the region), so the row's Cells list it.
+            For r = firstRow To lastRow
+                For c = firstColumn To lastColumn
+                    Dim cell = m_sheet.Rows(r).Cells(c)
+                Next
+            Next
             Return region
         End Function
     End Class

@@ -1,0 +1,101 @@
+' Excel import and export through the program's forms: a workbook made with Infragistics.Documents.Excel is
+' imported by frmUserImportStatus, and frmPileAreaSummary's Export writes the searched rows to a workbook that
+' is read back. Needs a display (xvfb-run) and the test database.
+Imports System.Data.SqlClient
+Imports Infragistics.Documents.Excel
+
+<Collection("StandInDb")>
+Public Class ExcelTests
+
+    <Fact>
+    Public Sub UserImport_InsertsGoodRows_AndReportsABlankPassword()
+        Dim strGood As String = "imp" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim strBad As String = strGood & "x"
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), strGood & ".xlsx")
+        Dim book As New Workbook()
+        book.SetCurrentFormat(WorkbookFormat.Excel2007)
+        Dim sheet As Worksheet = book.Worksheets.Add("Users")
+        Dim rows As String()() = {New String() {"UserName", "FirstName", "LastName", "Password", "Position"},
+                                  New String() {strGood, "Gina", "Tester", "secret", "Operator"},
+                                  New String() {strBad, "No", "Password", "", "Operator"}}
+        For r = 0 To rows.Length - 1
+            For c = 0 To 4
+                sheet.Rows(r).Cells(c).Value = rows(r)(c)
+            Next
+        Next
+        book.Save(strFile)
+        If String.IsNullOrEmpty(g_strCurrentLocationID) Then g_strCurrentLocationID = Guid.NewGuid().ToString()
+
+        Dim context As New LoopContext(), previous = Threading.SynchronizationContext.Current
+        Using frm As New frmUserImportStatus(strFile)
+            ' Set after the form's controls are made (making them sets the UI thread's own context).
+            Threading.SynchronizationContext.SetSynchronizationContext(context)
+            frm.Show()
+            Dim dteStop As Date = Date.Now.AddSeconds(60)
+            While frm.lblStatus.Text <> "Done" AndAlso Date.Now < dteStop
+                context.RunPosted()
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            Dim lines = frm.lstStatus.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToList()
+            Assert.Contains(strGood & ": Inserted successfully.", lines)
+            Assert.Contains(strBad & ": Password is blank.", lines)
+        End Using
+        Threading.SynchronizationContext.SetSynchronizationContext(previous)
+        File.Delete(strFile)
+        Assert.Equal("Gina", StandInDb.Scalar("SELECT [FirstName] FROM [Users] WHERE [UserName] = @Name", New SqlParameter("@Name", strGood)))
+        Assert.Equal(0, CInt(StandInDb.Scalar("SELECT COUNT(*) FROM [Users] WHERE [UserName] = @Name", New SqlParameter("@Name", strBad))))
+    End Sub
+
+    <Fact>
+    Public Sub PileAreaSummary_ExportWritesTheSearchedRows()
+        Dim strArea As String = "GT" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+        Dim strPile As String = strArea & "-101"
+        Dim strPipe As String = "gtp" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [PileDiameter]) VALUES (NEWID(), @Pile, '610')", New SqlParameter("@Pile", strPile))
+        StandInDb.Exec(g_strConnectionString, "INSERT INTO [Pipe] ([PipeID], [PipeNumber], [HeatNo], [CoilNo], [ConnoteNo], [ManufacturedBy]) VALUES (NEWID(), @Pipe, 'H-7', 'C-9', 'CN-1', 'Mill A')", New SqlParameter("@Pipe", strPipe))
+        StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileInstallationRecord] ([PipeRecordID], [PipeNumber], [PileNumber], [CreatedDate]) VALUES (NEWID(), @Pipe, @Pile, @Date)",
+                       New SqlParameter("@Pipe", strPipe), New SqlParameter("@Pile", strPile), New SqlParameter("@Date", New Date(2024, 3, 5, 10, 0, 0)))
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), strArea & ".xlsx")
+
+        Using frm As New frmPileAreaSummary(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.btnSearch.PerformClick()
+            Application.DoEvents()
+            Using UserActions.AnswerDialogs(strFile)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Export Excel").PerformClick()
+            End Using
+        End Using
+
+        Dim sheet As Worksheet = Workbook.Load(strFile).Worksheets(0)
+        File.Delete(strFile)
+        Assert.Equal("PILE NUMBER", sheet.Rows(6).Cells(1).Value)
+        Dim row = Enumerable.Range(7, sheet.Rows.Count).Select(Function(r) sheet.Rows(r)).First(Function(r) Equals(r.Cells(1).Value, strPile))
+        Assert.Equal(strArea, row.Cells(0).Value)
+        Assert.Equal(New Date(2024, 3, 5), row.Cells(2).Value)
+        Assert.Equal(strPipe.ToUpper(), row.Cells(3).Value)
+        Assert.Equal("Mill A", row.Cells(4).Value)
+        Assert.Equal("H-7", row.Cells(5).Value)
+    End Sub
+
+    ''' <summary>Runs what the form's background worker posts back (its progress and completion) on the test's
+    ''' thread, as the UI thread's message loop would.</summary>
+    Private Class LoopContext
+        Inherits Threading.SynchronizationContext
+
+        Private ReadOnly m_posted As New System.Collections.Concurrent.ConcurrentQueue(Of Action)
+
+        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
+            m_posted.Enqueue(Sub() d(state))
+        End Sub
+
+        Public Sub RunPosted()
+            Dim a As Action = Nothing
+            While m_posted.TryDequeue(a)
+                a()
+            End While
+        End Sub
+    End Class
+
+End Class
