@@ -142,7 +142,11 @@ Public Class Session
                 idx += 1
             End While
             If Not proc.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) Then Throw New TdsException(2812, "Could not find stored procedure '" & proc & "'.")
+            ' SET options changed inside sp_executesql revert when it returns (SqlClient puts its
+            ' SET FMTONLY / NO_BROWSETABLE for a key-information read with parameters there).
+            Dim fmtOnly = m_FmtOnly, browse = m_Browse
             ok = ExecuteBatch(stmt, params, w, True)
+            m_FmtOnly = fmtOnly : m_Browse = browse
         Catch ex As TdsException
             w.Message(True, ex.Number, 16, ex.Message)
         End Try

@@ -387,21 +387,24 @@ Public Module Translator
     ''' <summary>OUTER/CROSS APPLY (select cols from T [a] where cond) as X, the simple correlated form,
     ''' becomes LEFT JOIN / JOIN T AS X ON cond, with T's own columns qualified by X.</summary>
     Private Sub RewriteApply(toks As List(Of Tok), cat As ICatalog)
-        For i = 0 To toks.Count - 1
-            If Not ((At(toks, i).Is("OUTER") OrElse At(toks, i).Is("CROSS")) AndAlso At(toks, i + 1).Is("APPLY") AndAlso At(toks, i + 2).Is("(")) Then Continue For
+        ' The list shrinks as each APPLY is replaced, so the bound is its current length.
+        Dim i = -1
+        While i + 1 < toks.Count
+            i += 1
+            If Not ((At(toks, i).Is("OUTER") OrElse At(toks, i).Is("CROSS")) AndAlso At(toks, i + 1).Is("APPLY") AndAlso At(toks, i + 2).Is("(")) Then Continue While
             Dim close = Match(toks, i + 2)
             Dim inner = toks.GetRange(i + 3, close - i - 3)
             Dim k = close + 1
             If At(toks, k).Is("AS") Then k += 1
-            If Not At(toks, k).IsName OrElse Not At(inner, 0).Is("SELECT") Then Continue For
+            If Not At(toks, k).IsName OrElse Not At(inner, 0).Is("SELECT") Then Continue While
             Dim aliasTok = toks(k)
             Dim f = FindAtDepth0(inner, 1, inner.Count, Function(t) t.Is("FROM"))
-            If f >= inner.Count OrElse Not At(inner, f + 1).IsName Then Continue For
+            If f >= inner.Count OrElse Not At(inner, f + 1).IsName Then Continue While
             Dim table = inner(f + 1)
             Dim w = f + 2, innerAlias As String = Nothing
             If At(inner, w).Is("AS") Then w += 1
             If At(inner, w).IsName AndAlso Not At(inner, w).Is("WHERE") Then innerAlias = inner(w).Name : w += 1
-            If w < inner.Count AndAlso Not inner(w).Is("WHERE") Then Continue For
+            If w < inner.Count AndAlso Not inner(w).Is("WHERE") Then Continue While
             Dim cond = If(w < inner.Count, inner.GetRange(w + 1, inner.Count - w - 1), Tokenize("1 = 1"))
             Dim cols = New HashSet(Of String)(cat.ColumnsOf(table.Name), StringComparer.OrdinalIgnoreCase)
             Dim outCond As New List(Of Tok)
@@ -421,7 +424,7 @@ Public Module Translator
             repl.Add(New Tok(TK.Sym, ")"))
             toks.RemoveRange(i, k - i + 1)
             toks.InsertRange(i, repl)
-        Next
+        End While
     End Sub
 
     ''' <summary>a + b + c becomes a || b || c when any operand of the chain is a string.</summary>
