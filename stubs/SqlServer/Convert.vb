@@ -192,7 +192,7 @@ Public Module Convert
                 kind = "nvarchar"
             End If
         Next
-        If kind = "" Then Return SqlType.Make("int")
+        If kind = "" Then Return SqlType.Make("nvarchar", 4000)
         If kind = "nvarchar" Then
             For Each r In rows
                 If r(col) IsNot Nothing AndAlso Not TypeOf r(col) Is DBNull Then maxLen = Math.Max(maxLen, ToText(r(col)).Length)
