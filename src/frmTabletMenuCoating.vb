@@ -1,4 +1,4 @@
-Public Class frmTabletMenuWeldingCoating
+Public Class frmTabletMenuCoating
 
     Private m_form As Form
 

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmTabletWeldingSearch
+Partial Class frmTabletPileExtSearch
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -323,7 +323,7 @@ Partial Class frmTabletWeldingSearch
         Me.PictureBox1.TabIndex = 67
         Me.PictureBox1.TabStop = False
         '
-        'frmTabletWeldingSearch
+        'frmTabletPileExtSearch
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -334,7 +334,7 @@ Partial Class frmTabletWeldingSearch
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "frmTabletWeldingSearch"
+        Me.Name = "frmTabletPileExtSearch"
         Me.ShowIcon = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Pile Extension"

@@ -1,18 +1,20 @@
 Imports System.Data.SqlClient
 ''' <summary>
-''' Search screen: a pile is picked from the driven list, then one of its recorded extension pieces,
-''' before that piece's details open.
+''' Search screen: a pile is picked from the driven list. "Pile Extension" then opens the pile's
+''' extension pieces; "Pile Welding" needs one of its recorded pieces and opens that piece's weld.
 ''' </summary>
-Public Class frmTabletWeldingSearch
-    Dim m_formParent As Form = Nothing
+Public Class frmTabletPileExtSearch
+    Dim m_strTitle As String = ""
     Dim m_frm As Form
-    Public Sub New(ByVal frm As Form)
+    Public Sub New(ByVal strTitle As String)
 
         ' This call is required by the designer.
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        m_formParent = frm
+        m_strTitle = strTitle
+        Me.Text = strTitle
+        Me.GroupBox1.Text = strTitle
 
     End Sub
 
@@ -52,6 +54,13 @@ Public Class frmTabletWeldingSearch
             ' Only the first matching record is used.
             Dim myPileRecordID As Guid = dtPileInstallationRecords.Rows(0)("PipeRecordID")
             Dim myPileNumber As String = dtPileInstallationRecords.Rows(0)("PileNumber")
+            Dim myFirstPipeNumber As String = dtPileInstallationRecords.Rows(0)("PipeNumber") & ""
+
+            If m_strTitle = "Pile Extension" Then
+                m_frm = New frmTabletPileExtHis(myFirstPipeNumber, myPileNumber, myPileRecordID)
+                m_frm.ShowDialog()
+                Exit Sub
+            End If
 
             Dim myPipeNumber As String = Me.cboPileExtNo.Text.Trim
             If myPipeNumber.Length = 0 Then
@@ -76,7 +85,13 @@ Public Class frmTabletWeldingSearch
 
                 myPipeExtensionID = dt.Rows(0)("PipeExtensionID")
 
-                m_frm = New frmTabletPileExt(myPipeExtensionID, myPipeNumber, myPileNumber, myPileRecordID)
+                ' The piece's weld is edited when one is recorded; otherwise a new one is started.
+                Dim myWeldingID As Guid = Guid.Empty
+                Dim dtWelding As DataTable = clsDBWelding.GetDataTable(New SqlParameter("@PipeExtensionID", myPipeExtensionID))
+                If dtWelding.Rows.Count > 0 Then myWeldingID = dtWelding.Rows(0)("WeldingID")
+
+                m_frm = New frmTabletWelding(myWeldingID, myPipeExtensionID, myPileNumber, myFirstPipeNumber, myPipeNumber, _
+                                             dt.Rows(0)("Length") & "", dt.Rows(0)("LengthTrimmedForWeldPrep") & "", dt.Rows(0)("CreatedDate"))
 
                 m_frm.ShowDialog()
             Else
@@ -120,8 +135,8 @@ Public Class frmTabletWeldingSearch
                 Me.cboPileExtNo.ValueMember = "PipeNumber"
 
                 ' Process is enabled only while the last picked pile has at least one extension
-                ' piece.
-                If dt.Rows.Count > 0 Then
+                ' piece; extension pieces are added for any picked pile.
+                If dt.Rows.Count > 0 Or m_strTitle = "Pile Extension" Then
                     Me.cboPileExtNo.Enabled = True
                     Me.btnSearch.Enabled = True
                 Else

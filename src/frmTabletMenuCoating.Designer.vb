@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmTabletMenuWeldingCoating
+Partial Class frmTabletMenuCoating
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -212,7 +212,7 @@ Partial Class frmTabletMenuWeldingCoating
         Me.lblSyncMode.Size = New System.Drawing.Size(43, 22)
         Me.lblSyncMode.Text = "Auto"
         '
-        'frmTabletMenuWeldingCoating
+        'frmTabletMenuCoating
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
@@ -227,7 +227,7 @@ Partial Class frmTabletMenuWeldingCoating
         Me.Controls.Add(Me.Label24)
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
-        Me.Name = "frmTabletMenuWeldingCoating"
+        Me.Name = "frmTabletMenuCoating"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Steel Tracking System Menu"
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
