@@ -51,7 +51,7 @@ Public Class ucTabletPileList
 
             Dim dtblPileAreaList As DataTable
             Dim rowShow As DataRow
-            dtblPileAreaList = clsDBPileSchedule.GetPileAreaList
+            dtblPileAreaList = GetAreaList()
             rowShow = dtblPileAreaList.NewRow
             rowShow(0) = "Select..."
             ' "Select..." sits at index 0, so SelectedIndex > 0 means the user picked a real area.
@@ -111,7 +111,7 @@ Public Class ucTabletPileList
         ' The pattern is the area, then the typed number, then "%". For example, area "B" and "00"
         ' give "B00%".
         strPileNumber += "%"
-        dtblPileList = clsDBPileSchedule.GetPileList(strPileNumber, strPileDiameter)
+        dtblPileList = GetPileList(strPileNumber, strPileDiameter)
         myGrid.DataSource = dtblPileList
 
         If dtblPileList.Rows.Count > 0 Then
@@ -217,4 +217,15 @@ Public Class ucTabletPileList
             End If
         End Using
     End Sub
+
+    ''' <summary>The areas offered in the picker; ucTabletDrivenList offers only areas with a driven pile.</summary>
+    Protected Overridable Function GetAreaList() As DataTable
+        Return clsDBPileSchedule.GetPileAreaList
+    End Function
+
+    ''' <summary>The piles listed for a pile number filter and diameter.</summary>
+    Protected Overridable Function GetPileList(ByVal strPileNumber As String, ByVal strPileDiameter As String) As DataTable
+        Return clsDBPileSchedule.GetPileList(strPileNumber, strPileDiameter)
+    End Function
+
 End Class
