@@ -7,7 +7,11 @@ Public Class StandInDb
     Private ReadOnly m_strPid As String
 
     Public Sub New()
-        Dim intPort As Integer = New Random().Next(20000, 40000)
+        ' A port no one listens on: the system picks it for a listener that is closed at once.
+        Dim tcpFree As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        tcpFree.Start()
+        Dim intPort As Integer = CType(tcpFree.LocalEndpoint, Net.IPEndPoint).Port
+        tcpFree.Stop()
         Dim strRoot As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until File.Exists(Path.Combine(strRoot, "stubs/SqlServer/start.sh"))
             strRoot = Path.GetDirectoryName(strRoot.TrimEnd("/"c))
@@ -71,6 +75,7 @@ Public Class StandInDb
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_strPid <> "" Then Process.GetProcessById(CInt(m_strPid)).Kill()
+        Directory.Delete(m_strDir, True)
     End Sub
 End Class
 
