@@ -1,0 +1,249 @@
+' Tablet screens of the piling jobs, driven through their modal chains against the SQL Server stand-in.
+<Collection("StandInDb")>
+Public Class TabletTests
+
+    Public Sub New(ByVal db As StandInDb)
+        If g_strCurrentLocationID = "" Then g_strCurrentLocationID = clsDBStoreLocation.Insert("Site", "S", Nothing, Nothing, "6000", Nothing, Nothing, False, Nothing, Nothing).ToString
+        If clsDBRigModel.LoadRigNo().Rows.Count < 2 Then clsDBRigModel.Insert("RIG-1", True)
+        If g_strLogonFullName = "" Then g_strLogonFullName = "Tablet Tester" : g_strLogonShortName = "Tester"
+    End Sub
+
+    ' Runs the first form of each given type once it is shown modally; message boxes are answered
+    ' Yes (or OK) and their texts kept; anything left open after 30 s is closed so no test blocks.
+    Private Class Chain
+        Public ReadOnly Messages As New List(Of String)
+        Private ReadOnly m_dicSteps As New Dictionary(Of Type, Action(Of Form))
+        Private ReadOnly m_setSeen As New HashSet(Of Form)
+        Private WithEvents m_tmr As New Windows.Forms.Timer With {.Interval = 50}
+        Private m_datEnd As Date
+
+        Public Function [On](Of T As Form)(ByVal act As Action(Of T)) As Chain
+            m_dicSteps(GetType(T)) = Sub(f) act(CType(f, T))
+            Return Me
+        End Function
+
+        Public Function Run(ByVal btn As Button) As Chain
+            m_datEnd = Now.AddSeconds(30)
+            m_tmr.Start()
+            Try
+                btn.PerformClick()
+                Application.DoEvents()
+            Finally
+                m_tmr.Stop()
+            End Try
+            Return Me
+        End Function
+
+        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_tmr.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                If Not f.Modal OrElse Not f.Visible Then Continue For
+                If Now > m_datEnd Then Messages.Add("left open: " & f.GetType.Name) : f.Close() : Continue For
+                If m_setSeen.Contains(f) Then Continue For
+                m_setSeen.Add(f)
+                If m_dicSteps.ContainsKey(f.GetType) Then
+                    Dim act As Action(Of Form) = m_dicSteps(f.GetType)
+                    m_dicSteps.Remove(f.GetType)
+                    f.BeginInvoke(New MethodInvoker(Sub() act(f)))
+                ElseIf f.GetType.Name = "MessageBoxForm" Then
+                    Dim fi = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Messages.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                    Dim btn As Button = If(StandInDb.BarButton(f, "Yes"), If(StandInDb.BarButton(f, "&Yes"), If(StandInDb.BarButton(f, "OK"), StandInDb.BarButton(f, "&OK"))))
+                    f.BeginInvoke(New MethodInvoker(Sub() If btn IsNot Nothing Then btn.PerformClick() Else f.DialogResult = DialogResult.Yes))
+                End If
+            Next
+        End Sub
+    End Class
+
+    Private Shared Function Bar(ByVal frm As Form, ByVal strText As String) As Button
+        Return StandInDb.BarButton(frm, strText)
+    End Function
+
+    Private Shared Function NewPile() As String
+        Return "T-" & Guid.NewGuid.ToString("N").Substring(0, 6)
+    End Function
+
+    Private Shared Sub Schedule(ByVal strPile As String)
+        clsDBPileSchedule.Insert(strPile, "No", Nothing, Nothing, Nothing, "610", "12.7", Nothing, Nothing, "3.0", "2.0", Nothing, Nothing, "1.0", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "12", Nothing,
+                                 Now, "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+    End Sub
+
+    ' Check list answered with a rig and platform RL, then Next Page.
+    Private Shared Sub AnswerCheckList(ByVal frm As frmTabletDrivingCheckList)
+        frm.cboRigNo.SelectedIndex = 1
+        frm.txtPlatformRL.Text = "3.0"
+        frm.chkIpilerReady.Checked = True
+        Bar(frm, "Next Page").PerformClick()
+    End Sub
+
+    Private Shared Sub FillFinalDrive(ByVal frm As frmTabletFinalDrive)
+        For Each txt As TextBox In {frm.txtFinalSetPer10Blows, frm.txtFinalSet, frm.txtOffsetX, frm.txtOffsetY, frm.txtDrivenLength, frm.txtPipeLength, frm.txtDepthToTopOfSoil, frm.txtTempCompression}
+            If txt.Text = "" Then txt.Text = "1.5"
+        Next
+        frm.cboHammerDrop.SelectedIndex = 1 : frm.cboVerticalityX.SelectedIndex = 1 : frm.cboVerticalityY.SelectedIndex = 1
+        frm.btnSave.PerformClick()
+    End Sub
+
+
+    ' A driven pile, through START NEW of the pipe-register version.
+    Private Shared Function DriveNewPile(ByVal strPile As String) As Chain
+        Dim strPipe As String = "TP" & strPile
+        Schedule(strPile)
+        clsDBPipe.Insert(strPipe, "CN", Nothing, Nothing, "610", "12.7", "12", Nothing, Nothing, True, Nothing, Nothing, Now, Nothing)
+        Using frm As New frmTabletMatchingPipe()
+            frm.Show()
+            frm.txtPileNo.Text = strPile : frm.txtPipeNo.Text = strPipe
+            Return New Chain().On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList).On(Of frmTabletFinalDrive)(AddressOf FillFinalDrive).Run(Bar(frm, "Next Page"))
+        End Using
+    End Function
+
+    ' Picks a pile in the driven-pile picker of a search screen: area, number, Search.
+    Private Shared Sub PickDriven(ByVal pBody As Control, ByVal strPile As String)
+        Dim uc As ucTabletPileList = pBody.Controls.OfType(Of ucTabletPileList).First
+        uc.cboPileArea.SelectedIndex = uc.cboPileArea.FindStringExact("T")
+        uc.txtPileNumber.Text = strPile.Substring(1)
+        uc.btnSearch.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(strPile, uc.PileNumber)
+    End Sub
+
+    ' A signature as the pad holds it after one stroke.
+    Private Shared Function Signature() As String
+        Using ms As New IO.MemoryStream(), bw As New IO.BinaryWriter(ms)
+            bw.Write("Tablet Tester") : bw.Write(1) : bw.Write(2)
+            For Each i As Short In {10, 10, 60, 40} : bw.Write(i) : Next
+            Return "ISS1:" & Convert.ToBase64String(ms.ToArray())
+        End Using
+    End Function
+
+    Private Shared Sub Sign(ByVal sig As Microsoft.TabletPC.InkSecureSignature.InkSecureSignature)
+        sig.Value = Signature()
+        StandInDb.BarButton(sig, "Accept").PerformClick()
+    End Sub
+
+    Private Shared Function Driven(ByVal strPile As String) As DataTable
+        Return clsDBPileInstallationRecord.GetPileInstallationRecord(New Guid(g_strCurrentLocationID), strPile)
+    End Function
+
+    <Fact>
+    Public Sub NewPile_MatchedPipeDrivenAndShownInHistory()
+        Dim strPile As String = NewPile()
+        Dim chn As Chain = DriveNewPile(strPile)
+        Dim dt As DataTable = Driven(strPile)
+        Assert.True(dt.Rows.Count = 1 AndAlso CBool(dt.Rows(0)("IsCompleted")), String.Join(" | ", chn.Messages))
+        Assert.Equal("RIG-1", dt.Rows(0)("RigPlantNumber").ToString)
+        Using frm As New frmTabletReOpenPileHis(strPile)
+            frm.Show()
+            Assert.Equal(1, frm.dgPileRecord.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewPile_SectionVersionDrivenThroughSectionView()
+        Dim strPile As String = NewPile(), chn As Chain, intVersion As Integer = g_DPSConfiguration.DPSVersionID
+        Schedule(strPile)
+        g_DPSConfiguration.DPSVersionID = eDPSVersion.Garviza
+        Try
+            Using frm As New frmTabletPileInspection()
+                frm.Show()
+                frm.txtPileNo.Text = strPile : frm.txtSectionNo.Text = "1" : frm.txtSectionLength.Text = "6.000"
+                chn = New Chain().On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList) _
+                                 .On(Of frmTabletSectionView)(Sub(f)
+                                                                  Assert.Equal(1, f.dgSection.Rows.Count)
+                                                                  f.btnFinalDriving.PerformClick()
+                                                              End Sub) _
+                                 .On(Of frmTabletFinalDrive)(AddressOf FillFinalDrive).Run(Bar(frm, "Next Page"))
+            End Using
+        Finally
+            g_DPSConfiguration.DPSVersionID = intVersion
+        End Try
+        Dim dt As DataTable = Driven(strPile)
+        Assert.True(dt.Rows.Count = 1 AndAlso CBool(dt.Rows(0)("IsCompleted")), String.Join(" | ", chn.Messages))
+        Assert.Equal("6.000", StandInDb.Scalar("SELECT PitchedLength FROM PileInstallationRecord WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile)).ToString)
+    End Sub
+
+    <Fact>
+    Public Sub ReDrive_SignedOffAndSaved()
+        Dim strPile As String = NewPile(), chn As Chain
+        DriveNewPile(strPile)
+        Using frm As New frmTabletReDriveSearch(Nothing)
+            frm.Show()
+            PickDriven(frm.pBody, strPile)
+            chn = New Chain().On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList) _
+                             .On(Of frmTabletReDriveSignOff)(Sub(f) Sign(f.InkSecureSignature1)) _
+                             .On(Of frmTabletFinalReDrive)(Sub(f)
+                                                               For Each txt As TextBox In {f.txtFinalSetPer10Blows, f.txtFinalSet, f.txtOffsetX, f.txtOffsetY, f.txtDrivenLength, f.txtDepthToTopOfSoil}
+                                                                   txt.Text = "2.5"
+                                                               Next
+                                                               f.cboHammerDrop.SelectedIndex = 1 : f.cboVerticalityX.SelectedIndex = 1 : f.cboVerticalityY.SelectedIndex = 1
+                                                               f.btnSave.PerformClick()
+                                                           End Sub).Run(Bar(frm, "New Record"))
+        End Using
+        Dim strSig As Object = StandInDb.Scalar("SELECT Signature FROM PileInstallationRecord WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile & "-RD"))
+        Assert.True(Signature().Equals(strSig), String.Join(" | ", chn.Messages))
+    End Sub
+
+    <Theory>
+    <InlineData(frmTabletPileTesting.PileTestingType.IndicatorPiles)>
+    <InlineData(frmTabletPileTesting.PileTestingType.PDA)>
+    <InlineData(frmTabletPileTesting.PileTestingType.PDAReStrike)>
+    <InlineData(frmTabletPileTesting.PileTestingType.PDAEndOfDrive)>
+    <InlineData(frmTabletPileTesting.PileTestingType.Compression)>
+    <InlineData(frmTabletPileTesting.PileTestingType.Tensile)>
+    <InlineData(frmTabletPileTesting.PileTestingType.Lateral)>
+    Public Sub PileTest_RecordedForDrivenPile(ByVal typ As frmTabletPileTesting.PileTestingType)
+        Dim strPile As String = NewPile(), chn As Chain
+        DriveNewPile(strPile)
+        Using frm As New frmTabletPileTesting(typ)
+            frm.Show()
+            PickDriven(frm.pBody, strPile)
+            chn = New Chain().Run(Bar(frm, "New Record"))
+        End Using
+        Assert.True(1 = CInt(StandInDb.Scalar("SELECT COUNT(*) FROM PileTesting WHERE PileNumber = @p AND PileTestingType = @t", New SqlClient.SqlParameter("@p", strPile), New SqlClient.SqlParameter("@t", CInt(typ)))), String.Join(" | ", chn.Messages))
+    End Sub
+
+    <Fact>
+    Public Sub PileExtension_SavedAndShownInHistory()
+        Dim strPile As String = NewPile(), chn As Chain
+        DriveNewPile(strPile)
+        Dim guidInstall As Guid = CType(Driven(strPile).Rows(0)("PipeRecordID"), Guid)
+        Using frm As New frmTabletPileExt("TP" & strPile, strPile, guidInstall)
+            frm.Show()
+            frm.txtPipeNo.Text = "EX" & strPile : frm.txtLength.Text = "4.5" : frm.txtLengthTrimmed.Text = "0.1"
+            chn = New Chain().Run(Bar(frm, "Save & Close"))
+        End Using
+        Using frm As New frmTabletPileExtHis("TP" & strPile, strPile, guidInstall)
+            frm.Show()
+            Assert.True(frm.dgPileExt.Rows.Count = 1, String.Join(" | ", chn.Messages))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CutOff_SavedAndShownInHistory()
+        Dim strPile As String = NewPile(), chn As Chain
+        Using frm As New frmTabletPileCutOff(Guid.Empty, strPile, "2.0", "1.0", "0.5")
+            frm.Show()
+            frm.txtActualOffCutLength.Text = "0.45"
+            chn = New Chain().Run(Bar(frm, "Save & Close"))
+        End Using
+        Assert.True(1 = CInt(StandInDb.Scalar("SELECT COUNT(*) FROM PileCutOff WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile))), String.Join(" | ", chn.Messages))
+        Using frm As New frmTabletPileCutOffHis(strPile)
+            frm.Show()
+            Assert.Equal(1, frm.dgPileRecord.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CutOff_EmptyOrNonNumericLengthRefused()
+        Dim strPile As String = NewPile()
+        Using frm As New frmTabletPileCutOff(Guid.Empty, strPile, "2.0", "1.0", "0.5")
+            frm.Show()
+            For Each strValue As String In {"", "abc"}
+                frm.txtActualOffCutLength.Text = strValue
+                Dim chn As Chain = New Chain().Run(Bar(frm, "Save & Close"))
+                Assert.Equal(1, chn.Messages.Count)
+            Next
+        End Using
+        Assert.Equal(0, CInt(StandInDb.Scalar("SELECT COUNT(*) FROM PileCutOff WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile))))
+    End Sub
+
+End Class
