@@ -22,11 +22,12 @@ Public Class TabletTests
             Return Me
         End Function
 
-        Public Function Run(ByVal btn As Button) As Chain
+        ' Clicks a button, or any other control (such as a text box that opens a picker), and runs the chain.
+        Public Function Run(ByVal ctl As Control) As Chain
             m_datEnd = Now.AddSeconds(30)
             m_tmr.Start()
             Try
-                btn.PerformClick()
+                If TypeOf ctl Is Button Then CType(ctl, Button).PerformClick() Else GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
                 Application.DoEvents()
             Finally
                 m_tmr.Stop()
@@ -35,10 +36,12 @@ Public Class TabletTests
         End Function
 
         Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_tmr.Tick
+            ' A screen that shows a box while it loads gets its step once the box is answered.
+            Dim blnBox As Boolean = Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible AndAlso f.GetType.Name = "MessageBoxForm")
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                 If Not f.Modal OrElse Not f.Visible Then Continue For
                 If Now > m_datEnd Then Messages.Add("left open: " & f.GetType.Name) : f.Close() : Continue For
-                If m_setSeen.Contains(f) Then Continue For
+                If m_setSeen.Contains(f) OrElse (blnBox AndAlso f.GetType.Name <> "MessageBoxForm") Then Continue For
                 m_setSeen.Add(f)
                 If m_dicSteps.ContainsKey(f.GetType) Then
                     Dim act As Action(Of Form) = m_dicSteps(f.GetType)
@@ -76,13 +79,17 @@ Public Class TabletTests
     End Sub
 
     Private Shared Sub FillFinalDrive(ByVal frm As frmTabletFinalDrive)
-        For Each txt As TextBox In {frm.txtFinalSetPer10Blows, frm.txtFinalSet, frm.txtOffsetX, frm.txtOffsetY, frm.txtDrivenLength, frm.txtPipeLength, frm.txtDepthToTopOfSoil, frm.txtTempCompression}
+        For Each txt As TextBox In {frm.txtFinalSetPer10Blows, frm.txtFinalSet, frm.txtOffsetX, frm.txtOffsetY, frm.txtDrivenLength, frm.txtDepthToTopOfSoil, frm.txtTempCompression}
             If txt.Text = "" Then txt.Text = "1.5"
         Next
         frm.cboHammerDrop.SelectedIndex = 1 : frm.cboVerticalityX.SelectedIndex = 1 : frm.cboVerticalityY.SelectedIndex = 1
         frm.btnSave.PerformClick()
     End Sub
 
+
+    Private Shared Function SavedPipeLength(ByVal strPile As String) As String
+        Return StandInDb.Scalar("SELECT PipeLength FROM PileInstallationRecord WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile)).ToString
+    End Function
 
     ' A driven pile, through START NEW of the pipe-register version.
     Private Shared Function DriveNewPile(ByVal strPile As String) As Chain
@@ -131,6 +138,8 @@ Public Class TabletTests
         Dim dt As DataTable = Driven(strPile)
         Assert.True(dt.Rows.Count = 1 AndAlso CBool(dt.Rows(0)("IsCompleted")), String.Join(" | ", chn.Messages))
         Assert.Equal("RIG-1", dt.Rows(0)("RigPlantNumber").ToString)
+        ' The read-only pipe length is the register length of the matched pipe, shown and saved untyped.
+        Assert.Equal("12.000", SavedPipeLength(strPile))
         Using frm As New frmTabletReOpenPileHis(strPile)
             frm.Show()
             Assert.Equal(1, frm.dgPileRecord.Rows.Count)
@@ -139,7 +148,7 @@ Public Class TabletTests
 
     <Fact>
     Public Sub NewPile_SectionVersionDrivenThroughSectionView()
-        Dim strPile As String = NewPile(), chn As Chain, intVersion As Integer = g_DPSConfiguration.DPSVersionID
+        Dim strPile As String = NewPile(), chn As Chain, strShown As String = "", intVersion As Integer = g_DPSConfiguration.DPSVersionID
         Schedule(strPile)
         g_DPSConfiguration.DPSVersionID = eDPSVersion.Garviza
         Try
@@ -151,7 +160,10 @@ Public Class TabletTests
                                                                   Assert.Equal(1, f.dgSection.Rows.Count)
                                                                   f.btnFinalDriving.PerformClick()
                                                               End Sub) _
-                                 .On(Of frmTabletFinalDrive)(AddressOf FillFinalDrive).Run(Bar(frm, "Next Page"))
+                                 .On(Of frmTabletFinalDrive)(Sub(f)
+                                                                 strShown = f.txtPipeLength.Text
+                                                                 FillFinalDrive(f)
+                                                             End Sub).Run(Bar(frm, "Next Page"))
             End Using
         Finally
             g_DPSConfiguration.DPSVersionID = intVersion
@@ -159,6 +171,9 @@ Public Class TabletTests
         Dim dt As DataTable = Driven(strPile)
         Assert.True(dt.Rows.Count = 1 AndAlso CBool(dt.Rows(0)("IsCompleted")), String.Join(" | ", chn.Messages))
         Assert.Equal("6.000", StandInDb.Scalar("SELECT PitchedLength FROM PileInstallationRecord WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile)).ToString)
+        ' The total pitched length is shown in the read-only pipe length and saved from there.
+        Assert.Equal("6.000", strShown)
+        Assert.Equal("6.000", SavedPipeLength(strPile))
     End Sub
 
     <Fact>
@@ -244,6 +259,74 @@ Public Class TabletTests
             Next
         End Using
         Assert.Equal(0, CInt(StandInDb.Scalar("SELECT COUNT(*) FROM PileCutOff WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile))))
+    End Sub
+
+    <Fact>
+    Public Sub Weld_SignedAtInspectionAndShownInSearch()
+        Dim strPile As String = NewPile(), strWelder As String = "Welder " & strPile, strShown As String = "", chn As Chain
+        DriveNewPile(strPile)
+        clsDBPipeExtension.Insert(CType(Driven(strPile).Rows(0)("PipeRecordID"), Guid), strPile, "EX" & strPile, New Guid(g_strCurrentLocationID), "4.5", "", Now, Now, "0.1", "Tester", "TP" & strPile)
+        clsDBmWelder.Insert(strWelder) : clsDBmWeldBatch.Insert("B" & strPile) : clsDBmWeldProcedure.Insert("WPS" & strPile)
+        Using frm As New frmTabletPileExtSearch("Pile Welding")
+            frm.Show()
+            Call New Chain().On(Of frmTabletPileDrivenList)(Sub(f)
+                                                           f.cboPileArea.SelectedIndex = f.cboPileArea.FindStringExact("T")
+                                                           f.btnSearch.PerformClick()
+                                                           UserActions.ClickCell(f.dgPileRecord, "Pile Number", strPile)
+                                                           Bar(f, "Select").PerformClick()
+                                                       End Sub).Run(frm.txtPileNumber)
+            chn = New Chain().On(Of frmTabletWelding)(Sub(f)
+                                                          f.cboWelderName.SelectedIndex = f.cboWelderName.FindStringExact(strWelder)
+                                                          f.cboWeldBatchNo.SelectedIndex = f.cboWeldBatchNo.FindStringExact("B" & strPile)
+                                                          f.cboWeldProcedure.SelectedIndex = f.cboWeldProcedure.FindStringExact("WPS" & strPile)
+                                                          f.txtWeldVerticalityH.Text = "1.000" : f.txtWeldVerticalityV.Text = "2.000"
+                                                          f.chkWeldVerticalityHYes.Checked = True : f.chkWeldVerticalityVYes.Checked = True
+                                                          Bar(f, "Do Inspection").PerformClick()
+                                                      End Sub) _
+                             .On(Of frmTabletWeldingInspection)(Sub(f)
+                                                                    f.txtSpliceVerticalityH.Text = "1.000" : f.txtSpliceVerticalityV.Text = "2.000"
+                                                                    f.chkToleranceHYes.Checked = True : f.chkToleranceVYes.Checked = True : f.chkWeldMeetInspectionYes.Checked = True
+                                                                    Sign(f.InkSecureSignature1)
+                                                                End Sub).Run(frm.btnSearch)
+            ' The search opens the recorded weld again, with its welder.
+            Call New Chain().On(Of frmTabletWelding)(Sub(f)
+                                                    strShown = f.cboWelderName.Text
+                                                    f.Close()
+                                                End Sub).Run(frm.btnSearch)
+        End Using
+        Dim strSig As Object = StandInDb.Scalar("SELECT InspectorSignature FROM Welding WHERE PileNumber = @p AND WelderName = @w", New SqlClient.SqlParameter("@p", strPile), New SqlClient.SqlParameter("@w", strWelder))
+        Assert.True(Signature().Equals(strSig), String.Join(" | ", chn.Messages))
+        Assert.Equal(strWelder, strShown)
+    End Sub
+
+    <Fact>
+    Public Sub CoatingRepair_SignedAndShownInHistory()
+        Dim strPile As String = NewPile(), chn As Chain
+        Schedule(strPile)
+        Using frm As New frmTabletMenuCoating()
+            frm.Show()
+            chn = New Chain().On(Of frmTabletCoatingSearch)(Sub(f)
+                                                                PickDriven(f.pBody, strPile)
+                                                                Bar(f, "New Record").PerformClick()
+                                                            End Sub) _
+                             .On(Of frmTabletCoating)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP2)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP3)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP4)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP5)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP6)(Sub(f)
+                                                            Dim uc As ucTabletCoatingBodyP6 = f.pBody.Controls.OfType(Of ucTabletCoatingBodyP6).First
+                                                            uc.txtActualDryThickness.Text = "350"
+                                                            Sign(uc.InkSecureSignature1)
+                                                            Bar(f, "Finish & Close").PerformClick()
+                                                        End Sub).Run(frm.btnCoating)
+        End Using
+        Dim strSig As Object = StandInDb.Scalar("SELECT OperatorSignature FROM Coating WHERE PileNumber = @p AND ActualFirmThickness = '350'", New SqlClient.SqlParameter("@p", strPile))
+        Assert.True(Signature().Equals(strSig), String.Join(" | ", chn.Messages))
+        Using frm As New frmTabletCoatingHis(strPile, False)
+            frm.Show()
+            Assert.Equal(1, frm.dgPileRecord.Rows.Count)
+        End Using
     End Sub
 
 End Class
