@@ -39,7 +39,7 @@ Public Class frmCreateDatabase
             End Using
 
             ' The script holds one batch per part between lines that read GO.
-            Dim strScript() As String = IO.File.ReadAllLines(IO.Path.Combine(Application.StartupPath, "Database", "DPSSchema.sql"))
+            Dim strScript() As String = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "DPSSchema.sql"))
             Using sqlConnection As New SqlClient.SqlConnection(String.Format(strConnection, txtDatabaseName.Text))
                 sqlConnection.Open()
                 Dim sbBatch As New System.Text.StringBuilder
