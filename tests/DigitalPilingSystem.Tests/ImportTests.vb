@@ -38,7 +38,7 @@ Public Class ImportTests
     ''' name into an open dialog and presses Open, presses OK on a message box (counted in Boxes). What a
     ''' background worker posts back runs on the thread of frm, as the UI thread's message loop would run it (a new
     ''' control would otherwise put in a context of its own, which under Mono runs it on the first UI thread made).</summary>
-    Private Class Answerer
+    Friend Class Answerer
         Inherits Threading.SynchronizationContext
         Implements IDisposable
         Public Boxes As Integer

@@ -87,7 +87,7 @@ Public Class ReportSyncTests
     ' ---- helpers ----
 
     ' A new database made through frmCreateDatabase on the fixture's server, then upgraded as the start does.
-    Private Shared Function NewDatabase(ByVal strName As String) As String
+    Friend Shared Function NewDatabase(ByVal strName As String) As String
         Dim scb As New SqlClient.SqlConnectionStringBuilder(g_strConnectionString)
         Using frm As New frmCreateDatabase()
             frm.Show()
@@ -133,7 +133,7 @@ Public Class ReportSyncTests
         GetType(Control).GetMethod(strEvent, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ctl, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
-    Private Shared Function ScalarOn(ByVal strConn As String, ByVal strSql As String, ParamArray aprm() As SqlClient.SqlParameter) As Object
+    Friend Shared Function ScalarOn(ByVal strConn As String, ByVal strSql As String, ParamArray aprm() As SqlClient.SqlParameter) As Object
         Using cn As New SqlClient.SqlConnection(strConn), cmd As New SqlClient.SqlCommand(strSql, cn)
             cmd.Parameters.AddRange(aprm)
             cn.Open()
