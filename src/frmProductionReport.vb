@@ -680,13 +680,6 @@ Public Class frmProductionReport
             ' handler replaces it with the filtered-in count.
             lblTotalRecord.Text = dgView.Rows.Count.ToString
 
-            dgView.DisplayLayout.Bands(0).Columns("PipeRecordID").Hidden = True
-            dgView.DisplayLayout.Bands(0).Columns("PreDrillingID").Hidden = True
-            dgView.DisplayLayout.Bands(0).Columns("PileCutOffID1").Hidden = True
-            dgView.DisplayLayout.Bands(0).Columns("PileCutOffID2").Hidden = True
-            dgView.DisplayLayout.Bands(0).Columns("PileCutOffID3").Hidden = True
-            dgView.DisplayLayout.Bands(0).Columns("PileCutOffID4").Hidden = True
-
             'Set Number of columns that were not editable
             For i = 0 To 5 - 1
                 dgView.DisplayLayout.Bands(0).Columns(i).CellActivation = Activation.NoEdit

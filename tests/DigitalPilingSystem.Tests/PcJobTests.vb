@@ -1,0 +1,229 @@
+' The office (PC) jobs through their screens against the SQL Server stand-in: a pile added to the schedule
+' and the schedule imported, the installation-record report shown and a batch exported to PDF, the
+' production and invoice reports built for a date range, a transfer-in entered and listed.
+' Needs a display (xvfb-run) and the test database.
+Imports System.Data.SqlClient
+Imports Infragistics.Documents.Excel
+
+<Collection("StandInDb")>
+Public Class PcJobTests
+
+    Public Sub New(ByVal db As StandInDb)
+    End Sub
+
+    ''' <summary>Until disposed, hands the first modal T that opens to act (a dialog a click opens).</summary>
+    Private Shared Function OnDialog(Of T As Form)(ByVal act As Action(Of T)) As IDisposable
+        Dim blnDone As Boolean = False
+        Dim timer As New Timer() With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim dlg As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Modal)
+                                   If dlg Is Nothing OrElse blnDone Then Exit Sub
+                                   blnDone = True
+                                   act(dlg)
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    ''' <summary>While in use, what a background worker posts back (progress, completion) runs on the thread of
+    ''' ctl, as on the program's one UI thread; the forms made meanwhile keep this context.</summary>
+    Private Class PostsTo
+        Inherits Threading.SynchronizationContext
+        Implements IDisposable
+
+        Private ReadOnly m_ctl As Control, m_previous As Threading.SynchronizationContext = Current
+
+        Public Sub New(ByVal ctl As Control)
+            m_ctl = ctl
+            WindowsFormsSynchronizationContext.AutoInstall = False
+            SetSynchronizationContext(Me)
+        End Sub
+
+        Public Overrides Sub Post(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
+            m_ctl.BeginInvoke(d, state)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            SetSynchronizationContext(m_previous)
+            WindowsFormsSynchronizationContext.AutoInstall = True
+        End Sub
+    End Class
+
+    ''' <summary>The texts of every grid cell inside ctl.</summary>
+    Private Shared Function GridTexts(ByVal ctl As Control) As List(Of String)
+        Return UserActions.All(ctl).OfType(Of DataGridView)().SelectMany(Function(v) v.Rows.Cast(Of DataGridViewRow)()) _
+            .SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).Select(Function(c) CStr(c.FormattedValue)).ToList()
+    End Function
+
+    Private Shared Function NewArea(ByVal strPrefix As String) As String
+        Return strPrefix & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper()
+    End Function
+
+    Private Shared Sub InsertPile(ByVal strPile As String, ByVal strDiameter As String)
+        StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [PileDiameter], [DrivingBands], [CreatedDate]) VALUES (NEWID(), @Pile, @Dia, 'True', GETDATE())",
+                       New SqlParameter("@Pile", strPile), New SqlParameter("@Dia", strDiameter))
+    End Sub
+
+    Private Shared Sub InsertDrive(ByVal strPile As String, ByVal dteDriven As Date)
+        StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileInstallationRecord] ([PipeRecordID], [PipeNumber], [PileNumber], [DrivenLength], [PipeLength], [PlatformRL], [HammerDrop], [RigPlantNumber], [OperatorName], [Signature], [IsOriginalPipe], [CreatedDate]) " &
+                       "VALUES (NEWID(), @Pipe, @Pile, '21.5', '24', '3.2', '1.2', 'R7', 'Op One', '', 1, @Date)",
+                       New SqlParameter("@Pipe", "PP" & strPile), New SqlParameter("@Pile", strPile), New SqlParameter("@Date", dteDriven))
+    End Sub
+
+    <Fact>
+    Public Sub PileSchedule_PileAddedFromTheViewIsListed()
+        Dim strPile As String = NewArea("JA") & "-101"
+        Using frm As New frmPileScheduleView(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            Using OnDialog(Of frmPileAddEdit)(Sub(dlg)
+                                                   dlg.txtPileNo.Text = strPile : dlg.txtDiameter.Text = "610" : dlg.txtWallThickness.Text = "12.7"
+                                                   dlg.txtLength.Text = "24" : dlg.txtCoatingLength.Text = "18"
+                                                   StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                   dlg.Close()
+                                               End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Add").PerformClick()
+            End Using
+            Assert.Contains(strPile, GridTexts(frm.gridView))
+        End Using
+        Assert.Equal("24", StandInDb.Scalar("SELECT [Length] FROM [PileSchedule] WHERE [PileNumber] = @Pile", New SqlParameter("@Pile", strPile)))
+    End Sub
+
+    <Fact>
+    Public Sub PileSchedule_ImportedFromAWorkbook()
+        ' Configuration 1 reads its own layout: a caption row, three rows it skips, then a pile a row in 21 columns.
+        Assert.Equal(DPSVersionSystem.Valbedex, CType(g_DPSConfiguration.DPSVersionID, DPSVersionSystem))
+        Dim strPile As String = NewArea("JI") & "-7"
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), strPile & ".xlsx")
+        Dim book As New Workbook()
+        book.SetCurrentFormat(WorkbookFormat.Excel2007)
+        Dim sheet As Worksheet = book.Worksheets.Add("Schedule")
+        Dim astrPile As String() = {strPile, "Yes", "2.5", "Yes", "Fixed", "610", "12.7", "1000", "2000", "3", "2", "0", "2", "1", "0", "1", "-10", "0", "-2", "-20", "24"}
+        For c As Integer = 0 To 20
+            sheet.Rows(0).Cells(c).Value = "Column " & c
+            sheet.Rows(4).Cells(c).Value = astrPile(c)
+        Next
+        book.Save(strFile)
+
+        Using frm As New frmPileScheduleView(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            Using ctx As New PostsTo(frm), answer = OnDialog(Of frmPileScheduleImport)(Sub(dlg)
+                                                                                            dlg.txtPath.Text = strFile
+                                                                                            dlg.btnImport.PerformClick()
+                                                                                            dlg.Close()
+                                                                                        End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Import Pile Schedule").PerformClick()
+            End Using
+            Assert.Contains(strPile, GridTexts(frm.gridView))
+        End Using
+        File.Delete(strFile)
+        Dim dt As DataTable = clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strPile)})
+        Assert.Equal("610", dt.Rows(0)("PileDiameter"))
+        Assert.Equal("Fixed", dt.Rows(0)("FixedFreeHead"))
+        Assert.Equal("24", dt.Rows(0)("Length"))
+    End Sub
+
+    <Fact>
+    Public Sub InstallationRecord_ReportShown_AndBatchExportedToPdf()
+        Dim strArea As String = NewArea("JR")
+        Dim strPile As String = strArea & "-5"
+        InsertPile(strPile, "610")
+        InsertDrive(strPile, New Date(2020, 4, 2, 9, 30, 0))
+        Dim strFolder As String = Path.Combine(Path.GetTempPath(), strArea)
+        Directory.CreateDirectory(strFolder)
+
+        Using frm As New frmPileInsRecordSearch(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            Dim intArea As Integer = Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea)
+            frm.cboPileArea.SetItemChecked(intArea, True)
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridView, "PileNumber", strPile)
+
+            Dim lstShown As New List(Of String)
+            Using OnDialog(Of frmPileInsllRecordViewer)(Sub(dlg)
+                                                             lstShown.AddRange(GridTexts(dlg))
+                                                             dlg.btnClose.PerformClick()
+                                                         End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "View Report").PerformClick()
+            End Using
+            Assert.Contains(strPile, lstShown)
+
+            frm.btnSelectAll.PerformClick()
+            frm.folderBrowserDlg.SelectedPath = strFolder
+            Using ctx As New PostsTo(frm), answer = UserActions.AnswerDialogs(Nothing)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Batch Export").PerformClick()
+            End Using
+        End Using
+        Dim strPdf As String = Path.Combine(strFolder, strPile & ".pdf")
+        Assert.True(File.Exists(strPdf))
+        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", $"""{strPdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.Contains(strPile, p.StandardOutput.ReadToEnd())
+            p.WaitForExit()
+        End Using
+        Directory.Delete(strFolder, True)
+    End Sub
+
+    <Fact>
+    Public Sub ProductionReport_BuiltForADateRange()
+        Dim strPile As String = NewArea("JP") & "-12"
+        InsertPile(strPile, "610")
+        InsertDrive(strPile, New Date(2021, 2, 10, 14, 0, 0))
+        InsertPile(NewArea("JX") & "-13", "610")
+        Using frm As New frmProductionReport(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.chkDate.Checked = True
+            frm.dtpStartDate.Value = New Date(2021, 2, 8)
+            frm.dtpEndDate.Value = New Date(2021, 2, 12)
+            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearch))
+            Dim view = UserActions.ViewOf(frm.dgView)
+            Dim rows = view.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
+            Assert.Equal(strPile, Assert.Single(rows).Cells("Number").FormattedValue)
+            Assert.Equal("21.5", rows(0).Cells("Driven Length").FormattedValue)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceReport_WeeklyCountsTheInstalledPiles()
+        Dim strArea As String = NewArea("JV")
+        For i As Integer = 1 To 2
+            InsertPile(strArea & "-" & i, "610")
+            InsertDrive(strArea & "-" & i, New Date(2022, 5, 10 + i, 11, 0, 0))
+        Next
+        Using frm As New frmInvoiceReport(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.dtpStartDate.Value = New Date(2022, 5, 14)
+            frm.dtpEndDate.Value = New Date(2022, 5, 14)
+            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearchWeeklyReport))
+            ' Sheet rows from 8 become grid rows; the week's 610mm row is sheet row 11, column 6 the piles installed.
+            Dim view = UserActions.ViewOf(frm.dgWeekly)
+            Assert.Equal("610.0mm", view.Rows(3).Cells(2).FormattedValue)
+            Assert.Equal("2", view.Rows(3).Cells(6).FormattedValue)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PipeTransferIn_EnteredAndListed()
+        Dim guidLocation As Guid = Guid.NewGuid()
+        StandInDb.Exec(g_strConnectionString, "INSERT INTO [StoreLocation] ([LocationID], [StoreName]) VALUES (@ID, @Name)",
+                       New SqlParameter("@ID", guidLocation), New SqlParameter("@Name", "Yard " & guidLocation.ToString("N")))
+        g_strCurrentLocationID = guidLocation.ToString()
+        Dim strPipe As String = "TI" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Using frm As New frmPipeTransferIn(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            Using OnDialog(Of frmPipeTransferInAddEdit)(Sub(dlg)
+                                                             dlg.txtDeliveryNo.Text = "CN-" & strPipe : dlg.txtPipeCode.Text = strPipe
+                                                             StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                             dlg.Close()
+                                                         End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Add").PerformClick()
+            End Using
+            Assert.Contains(strPipe, GridTexts(frm.gridView))
+        End Using
+    End Sub
+
+End Class
