@@ -26,14 +26,10 @@ Public Class ExcelTests
         book.Save(strFile)
         If String.IsNullOrEmpty(g_strCurrentLocationID) Then g_strCurrentLocationID = Guid.NewGuid().ToString()
 
-        Dim context As New LoopContext(), previous = Threading.SynchronizationContext.Current
-        Using frm As New frmUserImportStatus(strFile)
-            ' Set after the form's controls are made (making them sets the UI thread's own context).
-            Threading.SynchronizationContext.SetSynchronizationContext(context)
+        Using frm As New frmUserImportStatus(strFile), ctx As New PostsTo(frm)
             frm.Show()
             Dim dteStop As Date = Date.Now.AddSeconds(60)
             While frm.lblStatus.Text <> "Done" AndAlso Date.Now < dteStop
-                context.RunPosted()
                 Application.DoEvents()
                 Threading.Thread.Sleep(20)
             End While
@@ -41,7 +37,6 @@ Public Class ExcelTests
             Assert.Contains(strGood & ": Inserted successfully.", lines)
             Assert.Contains(strBad & ": Password is blank.", lines)
         End Using
-        Threading.SynchronizationContext.SetSynchronizationContext(previous)
         File.Delete(strFile)
         Assert.Equal("Gina", StandInDb.Scalar("SELECT [FirstName] FROM [Users] WHERE [UserName] = @Name", New SqlParameter("@Name", strGood)))
         Assert.Equal(0, CInt(StandInDb.Scalar("SELECT COUNT(*) FROM [Users] WHERE [UserName] = @Name", New SqlParameter("@Name", strBad))))
@@ -78,24 +73,5 @@ Public Class ExcelTests
         Assert.Equal("Mill A", row.Cells(4).Value)
         Assert.Equal("H-7", row.Cells(5).Value)
     End Sub
-
-    ''' <summary>Runs what the form's background worker posts back (its progress and completion) on the test's
-    ''' thread, as the UI thread's message loop would.</summary>
-    Private Class LoopContext
-        Inherits Threading.SynchronizationContext
-
-        Private ReadOnly m_posted As New System.Collections.Concurrent.ConcurrentQueue(Of Action)
-
-        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
-            m_posted.Enqueue(Sub() d(state))
-        End Sub
-
-        Public Sub RunPosted()
-            Dim a As Action = Nothing
-            While m_posted.TryDequeue(a)
-                a()
-            End While
-        End Sub
-    End Class
 
 End Class

@@ -39,24 +39,15 @@ Public Class ImportTests
     ''' background worker posts back runs on the thread of frm, as the UI thread's message loop would run it (a new
     ''' control would otherwise put in a context of its own, which under Mono runs it on the first UI thread made).</summary>
     Friend Class Answerer
-        Inherits Threading.SynchronizationContext
-        Implements IDisposable
+        Inherits PostsTo
         Public Boxes As Integer
         Private ReadOnly m_timer As New Timer() With {.Interval = 100}
         Private ReadOnly m_answered As New HashSet(Of Form)
-        Private ReadOnly m_frm As Form
-        Private ReadOnly m_previous As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
-
-        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
-            m_frm.BeginInvoke(d, state)
-        End Sub
 
         Public Sub New(ByVal frm As Form, ByVal strFile As String)
-            m_frm = frm
+            MyBase.New(frm)
             frm.Show()
             Application.DoEvents()
-            Threading.SynchronizationContext.SetSynchronizationContext(Me)
-            WindowsFormsSynchronizationContext.AutoInstall = False
             AddHandler m_timer.Tick, Sub()
                                          For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso Not m_answered.Contains(x)).ToList()
                                              Dim btns = UserActions.All(f).OfType(Of Button)().ToList()
@@ -78,10 +69,9 @@ Public Class ImportTests
             m_timer.Start()
         End Sub
 
-        Public Sub Dispose() Implements IDisposable.Dispose
+        Public Overrides Sub Dispose()
             m_timer.Dispose()
-            WindowsFormsSynchronizationContext.AutoInstall = True
-            Threading.SynchronizationContext.SetSynchronizationContext(m_previous)
+            MyBase.Dispose()
         End Sub
     End Class
 

@@ -25,30 +25,6 @@ Public Class PcJobTests
         Return timer
     End Function
 
-    ''' <summary>While in use, what a background worker posts back (progress, completion) runs on the thread of
-    ''' ctl, as on the program's one UI thread; the forms made meanwhile keep this context.</summary>
-    Private Class PostsTo
-        Inherits Threading.SynchronizationContext
-        Implements IDisposable
-
-        Private ReadOnly m_ctl As Control, m_previous As Threading.SynchronizationContext = Current
-
-        Public Sub New(ByVal ctl As Control)
-            m_ctl = ctl
-            WindowsFormsSynchronizationContext.AutoInstall = False
-            SetSynchronizationContext(Me)
-        End Sub
-
-        Public Overrides Sub Post(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
-            m_ctl.BeginInvoke(d, state)
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            SetSynchronizationContext(m_previous)
-            WindowsFormsSynchronizationContext.AutoInstall = True
-        End Sub
-    End Class
-
     ''' <summary>The texts of every grid cell inside ctl.</summary>
     Private Shared Function GridTexts(ByVal ctl As Control) As List(Of String)
         Return UserActions.All(ctl).OfType(Of DataGridView)().SelectMany(Function(v) v.Rows.Cast(Of DataGridViewRow)()) _
@@ -158,10 +134,7 @@ Public Class PcJobTests
         End Using
         Dim strPdf As String = Path.Combine(strFolder, strPile & ".pdf")
         Assert.True(File.Exists(strPdf))
-        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", $"""{strPdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Assert.Contains(strPile, p.StandardOutput.ReadToEnd())
-            p.WaitForExit()
-        End Using
+        Assert.Contains(strPile, ReportSyncTests.PdfText(strPdf))
         Directory.Delete(strFolder, True)
     End Sub
 

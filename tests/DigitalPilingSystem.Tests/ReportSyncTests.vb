@@ -145,7 +145,7 @@ Public Class ReportSyncTests
         Return astrColumns.Select(Function(c) dr(c).ToString()).ToArray()
     End Function
 
-    Private Shared Function PdfText(ByVal strPdf As String) As String
+    Friend Shared Function PdfText(ByVal strPdf As String) As String
         Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{strPdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim strText As String = p.StandardOutput.ReadToEnd()
             p.WaitForExit()

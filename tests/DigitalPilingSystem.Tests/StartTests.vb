@@ -79,6 +79,30 @@ Public Class StandInDb
     End Sub
 End Class
 
+''' <summary>While in use, what a background worker posts back (progress, completion) runs on the thread of
+''' ctl, as on the program's one UI thread; the forms made meanwhile keep this context.</summary>
+Friend Class PostsTo
+    Inherits Threading.SynchronizationContext
+    Implements IDisposable
+
+    Private ReadOnly m_ctl As Control, m_previous As Threading.SynchronizationContext = Current
+
+    Public Sub New(ByVal ctl As Control)
+        m_ctl = ctl
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        SetSynchronizationContext(Me)
+    End Sub
+
+    Public Overrides Sub Post(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
+        m_ctl.BeginInvoke(d, state)
+    End Sub
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        SetSynchronizationContext(m_previous)
+        WindowsFormsSynchronizationContext.AutoInstall = True
+    End Sub
+End Class
+
 <CollectionDefinition("StandInDb")>
 Public Class StandInDbCollection
     Implements ICollectionFixture(Of StandInDb)
