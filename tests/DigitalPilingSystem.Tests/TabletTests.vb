@@ -329,4 +329,85 @@ Public Class TabletTests
         End Using
     End Sub
 
+    ' Editing from the history screens: the record is picked in the grid, opened with Edit, changed and saved.
+    Private Shared Function Saved(ByVal strSql As String, ByVal strKey As String) As Decimal
+        Return CDec(StandInDb.Scalar(strSql, New SqlClient.SqlParameter("@p", strKey)))
+    End Function
+
+    <Fact>
+    Public Sub DrivenPile_EditedFromHistory()
+        Dim strPile As String = NewPile(), chn As Chain
+        DriveNewPile(strPile)
+        Using frm As New frmTabletReOpenPileHis(strPile)
+            frm.Show()
+            UserActions.ClickCell(frm.dgPileRecord, "PileNumber", strPile)
+            chn = New Chain().On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList) _
+                             .On(Of frmTabletFinalDrive)(Sub(f)
+                                                             f.txtDrivenLength.Text = "9.5"
+                                                             FillFinalDrive(f)
+                                                         End Sub).Run(Bar(frm, "View / Edit"))
+        End Using
+        Assert.True(9.5D = Saved("SELECT DrivenLength FROM PileInstallationRecord WHERE PileNumber = @p", strPile), String.Join(" | ", chn.Messages))
+    End Sub
+
+    <Fact>
+    Public Sub PileExtension_EditedFromHistory()
+        Dim strPile As String = NewPile(), chn As Chain
+        DriveNewPile(strPile)
+        Dim guidInstall As Guid = CType(Driven(strPile).Rows(0)("PipeRecordID"), Guid)
+        clsDBPipeExtension.Insert(guidInstall, strPile, "EX" & strPile, New Guid(g_strCurrentLocationID), "4.5", "", Now, Now, "0.1", "Tester", "TP" & strPile)
+        Using frm As New frmTabletPileExtHis("TP" & strPile, strPile, guidInstall)
+            frm.Show()
+            UserActions.ClickCell(frm.dgPileExt, "PipeNumber", "EX" & strPile)
+            chn = New Chain().On(Of frmTabletPileExt)(Sub(f)
+                                                          f.txtLength.Text = "5.5"
+                                                          Bar(f, "Save & Close").PerformClick()
+                                                      End Sub).Run(Bar(frm, "Edit"))
+        End Using
+        Assert.True(5.5D = Saved("SELECT Length FROM PipeExtension WHERE PileNumber = @p", strPile), String.Join(" | ", chn.Messages))
+    End Sub
+
+    <Fact>
+    Public Sub CutOff_EditedFromHistory()
+        Dim strPile As String = NewPile(), chn As Chain
+        DriveNewPile(strPile)
+        Using frm As New frmTabletPileCutOff(Guid.Empty, strPile, "2.0", "1.0", "0.5")
+            frm.Show()
+            frm.txtActualOffCutLength.Text = "0.45"
+            Call New Chain().Run(Bar(frm, "Save & Close"))
+        End Using
+        Using frm As New frmTabletPileCutOffHis(strPile)
+            frm.Show()
+            UserActions.ClickCell(frm.dgPileRecord, "PileNumber", strPile)
+            chn = New Chain().On(Of frmTabletPileCutOff)(Sub(f)
+                                                             f.txtActualOffCutLength.Text = "0.6"
+                                                             Bar(f, "Save & Close").PerformClick()
+                                                         End Sub).Run(Bar(frm, "Edit"))
+        End Using
+        Assert.True(0.6D = Saved("SELECT ActualOffCutLength FROM PileCutOff WHERE PileNumber = @p", strPile), String.Join(" | ", chn.Messages))
+    End Sub
+
+    <Fact>
+    Public Sub CoatingRepair_EditedFromHistory()
+        Dim strPile As String = NewPile(), chn As Chain
+        Schedule(strPile)
+        clsDBCoating.InsertCoating(New Guid(g_strCurrentLocationID), strPile, Now, False, False, False, False, "No", "", Now, Now, Now)
+        Using frm As New frmTabletCoatingHis(strPile, False)
+            frm.Show()
+            UserActions.ClickCell(frm.dgPileRecord, "PileNumber", strPile)
+            chn = New Chain().On(Of frmTabletCoating)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP2)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP3)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP4)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP5)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletCoatingP6)(Sub(f)
+                                                            Dim uc As ucTabletCoatingBodyP6 = f.pBody.Controls.OfType(Of ucTabletCoatingBodyP6).First
+                                                            uc.txtActualDryThickness.Text = "400"
+                                                            Sign(uc.InkSecureSignature1)
+                                                            Bar(f, "Finish & Close").PerformClick()
+                                                        End Sub).Run(Bar(frm, "Edit"))
+        End Using
+        Assert.True(400D = Saved("SELECT ActualFirmThickness FROM Coating WHERE PileNumber = @p", strPile), String.Join(" | ", chn.Messages))
+    End Sub
+
 End Class
