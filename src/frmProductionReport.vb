@@ -628,7 +628,7 @@ Public Class frmProductionReport
             ''Delete Duplicate Piles with the same Pile Number and Pile Diamter 
             clsDBPreDrilling.RemoveDuplicatePilePreDrillRecords()
 
-            m_dtReport = clsDBPileInstallationRecord.GetProductionReport(strPileAArea, strPileDiameter, dteStartDriveDate, dteEndDriveDate)
+            m_dtReport = clsDBPileInstallationRecord.GetProductionReportForInvoiceReport(strPileAArea, strPileDiameter, dteStartDriveDate, dteEndDriveDate)
 
             'Set the DataSource
             dgView.DataSource = m_dtReport
@@ -679,6 +679,13 @@ Public Class frmProductionReport
             ' This is the count straight after binding. Once a filter is applied, the filter
             ' handler replaces it with the filtered-in count.
             lblTotalRecord.Text = dgView.Rows.Count.ToString
+
+            dgView.DisplayLayout.Bands(0).Columns("PipeRecordID").Hidden = True
+            dgView.DisplayLayout.Bands(0).Columns("PreDrillingID").Hidden = True
+            dgView.DisplayLayout.Bands(0).Columns("PileCutOffID1").Hidden = True
+            dgView.DisplayLayout.Bands(0).Columns("PileCutOffID2").Hidden = True
+            dgView.DisplayLayout.Bands(0).Columns("PileCutOffID3").Hidden = True
+            dgView.DisplayLayout.Bands(0).Columns("PileCutOffID4").Hidden = True
 
             'Set Number of columns that were not editable
             For i = 0 To 5 - 1

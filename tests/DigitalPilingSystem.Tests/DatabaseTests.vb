@@ -63,15 +63,17 @@ Public Class DatabaseTests
     <Fact>
     Public Sub ProductionReport_SplitsPileNumbersAndJoinsEachStage()
         InsertPiles()
-        Dim dt = clsDBPileInstallationRecord.GetProductionReport("PR-%", "", Nothing, Nothing)
+        Dim dt = clsDBPileInstallationRecord.GetProductionReportForInvoiceReport("PR-%", "", Nothing, Nothing).Select("[Number] LIKE 'PR-*'", "[Number]").CopyToDataTable()
         Assert.Equal({"PR-P-1", "PR-P-2", "PR-Q-3"}, Column(dt, "Number"))
         Assert.Equal({"PR", "P", "1", "2031-03-01 00:00:00", "12.5", "PR-P-1-RD", "2031-03-05 00:00:00", "2031-02-27 00:00:00", "2031-03-10 00:00:00", "0.4", "2031-03-12 00:00:00", Nothing, "Yes", "6"},
                      Cells(dt.Rows(0), "Area", "Type", "No", "Date Installed", "Driven Length", "1st Re-Drive Pile Number", "1st Re-Drive Date", "Date Pre-drilled",
                            "1st Date Trimmed", "1st Lin m Trimmed", "2nd Date Trimmed", "3rd Date Trimmed", "Final Cut", "1st Splice Length"))
         Assert.Equal({Nothing, Nothing, Nothing}, Cells(dt.Rows(1), "Date Installed", "1st Re-Drive Pile Number", "Final Cut"))
         Assert.Equal({"Q", "3", "2031-03-15 00:00:00", "4"}, Cells(dt.Rows(2), "Type", "No", "Drilled out Date", "Plug Depth After"))
-        Assert.Equal({"PR-Q-3"}, Column(clsDBPileInstallationRecord.GetProductionReport("PR-%", "760", Nothing, Nothing), "Number"))
-        Assert.Equal({"PR-P-1"}, Column(clsDBPileInstallationRecord.GetProductionReport("PR-%", "", #3/1/2031#, #3/1/2031 11:59:59 PM#), "Number"))
+        ' The filters limit only the installation columns: every scheduled pile stays listed.
+        Dim Installed = Function(strDia As String, dteStart As Date, dteEnd As Date) clsDBPileInstallationRecord.GetProductionReportForInvoiceReport("PR-%", strDia, dteStart, dteEnd).Select("[Date Installed] IS NOT NULL AND [Number] LIKE 'PR-*'").Select(Function(dr) dr("Number"))
+        Assert.Equal({"PR-Q-3"}, Installed("760", Nothing, Nothing))
+        Assert.Equal({"PR-P-1"}, Installed("", #3/1/2031#, #3/1/2031 11:59:59 PM#))
     End Sub
 
     <Fact>
@@ -97,9 +99,6 @@ Public Class DatabaseTests
         Dim dtCleanOut = clsDBCleanOutBackfill.GetPileCleanOutInvoiceReport(dtStart, dtEnd)
         Assert.Equal({"PR-Q-3", "760", "2.500"}, Cells(dtCleanOut.Rows.Cast(Of DataRow).Single(), "PileNumber", "PileDiameter", "CleanedOutLength"))
         Assert.Empty(clsDBPreDrilling.GetPilePredrilledInvoiceReport(#3/1/2031#, dtEnd).Rows)
-        Dim dtInvoice = clsDBPileInstallationRecord.GetProductionReportForInvoiceReport("PR-P-%", "", Date.MinValue, Date.MinValue)
-        Dim adrPR = dtInvoice.Select("[Number] LIKE 'PR-%'", "[Number]")
-        Assert.Equal({"2031-03-01 00:00:00", Nothing, Nothing}, adrPR.Select(Function(dr) Cells(dr, "Date Installed")(0)))
     End Sub
 
     <Fact>

@@ -65,6 +65,35 @@ Public Class ExportTests
     End Sub
 
     <Fact>
+    Public Sub ProductionReport_ExportWritesTheDriveOfTheRangeWithItsFormulas()
+        Dim strArea As String = NewArea("XR")
+        Dim strPile As String = strArea & "-P-5"
+        InsertDrivenPile(strPile, New Date(2018, 4, 9, 9, 0, 0))
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), strArea & ".xlsx")
+
+        Dim sheet As Worksheet
+        Using frm As New frmProductionReport(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.chkDate.Checked = True
+            frm.dtpStartDate.Value = New Date(2018, 4, 9)
+            frm.dtpEndDate.Value = New Date(2018, 4, 9)
+            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearch))
+            Dim view = UserActions.ViewOf(frm.dgView)
+            Assert.Equal("21.5", view.Rows.Cast(Of DataGridViewRow)().Single(Function(r) Equals(r.Cells("Number").Value, strPile)).Cells("Driven Length").FormattedValue)
+            sheet = Export(frm, frm.UltraExplorerBar1, strFile)
+        End Using
+
+        Assert.Equal("PILE DRIVING - AS BUILT", sheet.Rows(6).Cells(5).Value)
+        Assert.Equal("Tip Elevation", sheet.Rows(7).Cells(13).Value)
+        Dim row As WorksheetRow = RowOf(sheet, 8, 3, strPile)
+        Assert.Equal(New Object() {strArea, "P", 5.0, 21.5, 3.2}, {row.Cells(0).Value, row.Cells(1).Value, row.Cells(2).Value, row.Cells(6).Value, row.Cells(12).Value})
+        ' Tip Elevation is Platform RL less Driven Length; Coating Elevation - Bottom is 6 m above it.
+        Assert.Equal(-18.3, CDbl(row.Cells(13).Value), 6)
+        Assert.Equal(-12.3, CDbl(row.Cells(14).Value), 6)
+    End Sub
+
+    <Fact>
     Public Sub PipeTracking_ExportWritesTheMovementsWithTheirLabels()
         Dim strPipe As String = NewArea("XP")
         Dim guidYard As Guid = Guid.NewGuid(), guidSite As Guid = Guid.NewGuid()

@@ -1,6 +1,6 @@
 ' The office (PC) jobs through their screens against the SQL Server stand-in: a pile added to the schedule
 ' and the schedule imported, the installation-record report shown and a batch exported to PDF, the
-' production and invoice reports built for a date range, a transfer-in entered and listed.
+' the invoice report built for a date range (the production report: ExportTests), a transfer-in entered and listed.
 ' Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 Imports Infragistics.Documents.Excel
@@ -136,26 +136,6 @@ Public Class PcJobTests
         Assert.True(File.Exists(strPdf))
         Assert.Contains(strPile, ReportSyncTests.PdfText(strPdf))
         Directory.Delete(strFolder, True)
-    End Sub
-
-    <Fact>
-    Public Sub ProductionReport_BuiltForADateRange()
-        Dim strPile As String = NewArea("JP") & "-12"
-        InsertPile(strPile, "610")
-        InsertDrive(strPile, New Date(2021, 2, 10, 14, 0, 0))
-        InsertPile(NewArea("JX") & "-13", "610")
-        Using frm As New frmProductionReport(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            frm.chkDate.Checked = True
-            frm.dtpStartDate.Value = New Date(2021, 2, 8)
-            frm.dtpEndDate.Value = New Date(2021, 2, 12)
-            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearch))
-            Dim view = UserActions.ViewOf(frm.dgView)
-            Dim rows = view.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
-            Assert.Equal(strPile, Assert.Single(rows).Cells("Number").FormattedValue)
-            Assert.Equal("21.5", rows(0).Cells("Driven Length").FormattedValue)
-        End Using
     End Sub
 
     <Fact>
