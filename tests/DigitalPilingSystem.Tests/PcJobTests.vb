@@ -155,6 +155,13 @@ Public Class PcJobTests
             Dim view = UserActions.ViewOf(frm.dgWeekly)
             Assert.Equal("610.0mm", view.Rows(3).Cells(2).FormattedValue)
             Assert.Equal("2", view.Rows(3).Cells(6).FormattedValue)
+            Dim strFile As String = Path.Combine(Path.GetTempPath(), strArea & ".xlsx")
+            Using UserActions.AnswerDialogs(strFile)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Export Excel").PerformClick()
+            End Using
+            Dim sheet = Infragistics.Documents.Excel.Workbook.Load(strFile).Worksheets(0)
+            File.Delete(strFile)
+            Assert.Equal(New Object() {"610.0mm", 2.0}, {sheet.Rows(11).Cells(2).Value, sheet.Rows(11).Cells(6).Value})
         End Using
     End Sub
 
