@@ -615,8 +615,8 @@ Public Class frmDailyPilingIssue
         dgView.Refresh()
 
         If m_WatingStatus IsNot Nothing Then
-            m_WatingStatus.Dispose()
             m_WatingStatus.Close()
+            m_WatingStatus.Dispose()
         End If
 
         ' Counts the rows of the loaded table, not the grid rows.

@@ -18,9 +18,9 @@ Partial Public Class frmInvoiceReportNew
     Private Sub bgWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorker.RunWorkerCompleted
         Me.Cursor = Cursors.Default
 
-        ' Disposing the dialog ends its modal loop in the Search handler.
-        m_WatingStatus.Dispose()
+        ' Closing the dialog ends its modal loop in the Search handler.
         m_WatingStatus.Close()
+        m_WatingStatus.Dispose()
     End Sub
 
     ''' <summary>The grid groups are built as in the turnover summary report.</summary>

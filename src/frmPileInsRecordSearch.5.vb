@@ -410,9 +410,9 @@ Partial Public Class frmPileInsRecordSearch
     Private Sub bgWorkerExportBatchPDF_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerExportBatchPDF.RunWorkerCompleted
         Me.Cursor = Cursors.Default
 
-        ' Disposing the dialog ends its modal loop in the Batch Export handler.
-        m_WatingStatus.Dispose()
+        ' Closing the dialog ends its modal loop in the Batch Export handler.
         m_WatingStatus.Close()
+        m_WatingStatus.Dispose()
     End Sub
 
 #End Region

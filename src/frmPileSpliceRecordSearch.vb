@@ -465,8 +465,8 @@ Public Class frmPileSpliceRecordSearch
 
     Private Sub bgWorkerExportBatchPDF_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bgWorkerExportBatchPDF.RunWorkerCompleted
         Me.Cursor = Cursors.Default
-        m_WatingStatus.Dispose()
         m_WatingStatus.Close()
+        m_WatingStatus.Dispose()
     End Sub
 
     Private Sub btnSelectAll_Click(sender As Object, e As EventArgs) Handles btnSelectAll.Click

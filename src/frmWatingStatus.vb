@@ -33,8 +33,8 @@ Public Class frmWatingStatus
             ' passed in must support cancellation and not be Nothing, or this throws.
             m_bgWorkerSyncData.CancelAsync()
 
-            Me.Dispose()
             Me.Close()
+            Me.Dispose()
         End If
 
     End Sub

@@ -9,12 +9,12 @@ Public Class ExportTests
     Public Sub New(ByVal db As StandInDb)
     End Sub
 
-    Private Shared Function NewArea(ByVal strPrefix As String) As String
+    Friend Shared Function NewArea(ByVal strPrefix As String) As String
         Return strPrefix & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper()
     End Function
 
     ''' <summary>A pile of the schedule and its completed drive on dteDriven.</summary>
-    Private Shared Sub InsertDrivenPile(ByVal strPile As String, ByVal dteDriven As Date)
+    Friend Shared Sub InsertDrivenPile(ByVal strPile As String, ByVal dteDriven As Date)
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [PileDiameter], [WallThickness], [TipElevation], [CreatedDate]) VALUES (NEWID(), @Pile, '610', '12.7', '-18', GETDATE())",
                        New SqlParameter("@Pile", strPile))
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileInstallationRecord] ([PipeRecordID], [PipeNumber], [PileNumber], [DrivenLength], [PipeLength], [PlatformRL], [FinalSetPer10Blows], [RigPlantNumber], [IsCompleted], [IsOriginalPipe], [CreatedDate]) " &
@@ -23,7 +23,7 @@ Public Class ExportTests
     End Sub
 
     ''' <summary>Clicks the form's Export Excel item, typing strFile into the save dialog, and loads the workbook.</summary>
-    Private Shared Function Export(ByVal frm As Form, ByVal bar As Control, ByVal strFile As String) As Worksheet
+    Friend Shared Function Export(ByVal frm As Form, ByVal bar As Control, ByVal strFile As String) As Worksheet
         Using UserActions.AnswerDialogs(strFile)
             StandInDb.BarButton(bar, "Export Excel").PerformClick()
         End Using
