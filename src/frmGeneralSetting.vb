@@ -103,7 +103,7 @@ Public Class frmGeneralSetting
         cboLocation.DisplayMember = "StoreName"
         cboLocation.ValueMember = "LocationID"
         ' Set after ValueMember so the saved ID is matched against LocationID.
-        cboLocation.SelectedValue = g_strCurrentLocationID
+        cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
 
 
         ' Reloading ports also applies the saved scanner port.
@@ -241,7 +241,7 @@ Public Class frmGeneralSetting
         cboLocation.DataSource = dt
         cboLocation.DisplayMember = "StoreName"
         cboLocation.ValueMember = "LocationID"
-        cboLocation.SelectedValue = g_strCurrentLocationID
+        cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
 
 
     End Sub

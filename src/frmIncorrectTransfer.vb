@@ -136,7 +136,7 @@ Public Class frmIncorrectTransfer
         ' preselected.
         If g_ApplicationMode = "0" Then
             cboLocation.Enabled = False
-            cboLocation.SelectedValue = g_strCurrentLocationID
+            cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
         Else
             cboLocation.SelectedIndex = 0
         End If

@@ -50,7 +50,7 @@ Public Class frmLocation
         cboLocation.ValueMember = "LocationID"
         ' Must follow DataSource and ValueMember so the stored ID is matched against LocationID
         ' and the current location comes up preselected.
-        cboLocation.SelectedValue = mdlDeclaration.g_strCurrentLocationID
+        cboLocation.SelectedValue = If(mdlDeclaration.g_strCurrentLocationID = "", Nothing, New Guid(mdlDeclaration.g_strCurrentLocationID))
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click

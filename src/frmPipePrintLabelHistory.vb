@@ -87,7 +87,7 @@ Public Class frmPipePrintLabelHistory
         Me.cboSearchMode.SelectedIndex = 0
         ' In mode "0" the location is locked to the current store.
         If g_ApplicationMode = "0" Then
-            Me.cboLocation.SelectedValue = g_strCurrentLocationID
+            Me.cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
             Me.cboLocation.Enabled = False
         Else
             Me.cboLocation.SelectedIndex = 0

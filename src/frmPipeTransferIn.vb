@@ -71,7 +71,7 @@ Public Class frmPipeTransferIn
         ' In mode "0" the user is held to the current location.
         If g_ApplicationMode = "0" Then
             cboLocation.Enabled = False
-            cboLocation.SelectedValue = g_strCurrentLocationID
+            cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
         Else
             cboLocation.SelectedIndex = 0
         End If

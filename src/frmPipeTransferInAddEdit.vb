@@ -96,7 +96,7 @@ Public Class frmPipeTransferInAddEdit
         cboToLocation.DisplayMember = "StoreName"
         cboToLocation.ValueMember = "LocationID"
 
-        cboToLocation.SelectedValue = g_strCurrentLocationID
+        cboToLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
         cboPipeCondition.SelectedIndex = 0
         cboModeOfFailure.SelectedIndex = 0
 

@@ -126,7 +126,7 @@ Public Class frmPipeTransferOut
             cboLocation.Enabled = False
             ' SelectedValue only resolves once ValueMember is set above. In mode "0" the user is
             ' held to the current location.
-            cboLocation.SelectedValue = g_strCurrentLocationID
+            cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
         Else
             cboLocation.SelectedIndex = 0
         End If

@@ -135,7 +135,7 @@ Public Class frmPipeTransferOutAddEdit
         cboModeOfFailure.SelectedIndex = 0
 
         If g_ApplicationMode = "0" Then
-            cboFromLocation.SelectedValue = g_strCurrentLocationID
+            cboFromLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
             cboFromLocation.Enabled = False
         End If
 

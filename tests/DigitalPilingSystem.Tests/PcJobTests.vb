@@ -182,7 +182,9 @@ Public Class PcJobTests
                                                          End Sub)
                 StandInDb.BarButton(frm.UltraExplorerBar1, "Add").PerformClick()
             End Using
-            Assert.Contains(strPipe, GridTexts(frm.gridView))
+            ' Received at the current location, and listed under it.
+            Assert.Equal(guidLocation, frm.cboLocation.SelectedValue)
+            Assert.Equal({strPipe, "Yard " & guidLocation.ToString("N")}, GridTexts(frm.gridView).Where(Function(t) t = strPipe OrElse t.StartsWith("Yard ")))
         End Using
     End Sub
 
