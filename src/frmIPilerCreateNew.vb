@@ -104,7 +104,7 @@ Public Class frmIPilerCreateNew
                     ' Each row becomes one <B>...</B> block of twelve comma-separated fields, with
                     ' some values scaled to integers; for example, decTP = 1.25 gives "125.00" and
                     ' decCL = 3.5 gives "35.0".
-                    jsonString &= "<B>" & Counter & ",0," & (decTP * 100).ToString & ",0," & (strSN * 10).ToString & ",0, " & (decWT * 10).ToString & "," & (decCL * 10).ToString & ",0,0," & (decSP * 100).ToString & ",0" & "</B>"
+                    jsonString &= "<B>" & Counter & ",0," & (decTP * 100).ToString & ",0," & (decSN * 10).ToString & ",0, " & (decWT * 10).ToString & "," & (decCL * 10).ToString & ",0,0," & (decSP * 100).ToString & ",0" & "</B>"
                 Next
 
                 clsDBiPiler.Insert("KW-1000", "SampleContractor", cboPileArea.Text, "", "7000", strPN, Me.dtpStartDate.Value.ToString, Me.dtpStartDate.Value.ToString, "", "", "SampleUser", jsonString, "Created iPiler manually", "" & Counter, "" & 0, "" & 0, "" & 0, Date.Now, Date.Now, True)

@@ -10,7 +10,7 @@ Public Class TabletTests
 
     ' Runs the first form of each given type once it is shown modally; message boxes are answered
     ' Yes (or OK) and their texts kept; anything left open after 30 s is closed so no test blocks.
-    Private Class Chain
+    Friend Class Chain
         Public ReadOnly Messages As New List(Of String)
         Private ReadOnly m_dicSteps As New Dictionary(Of Type, Action(Of Form))
         Private ReadOnly m_setSeen As New HashSet(Of Form)
