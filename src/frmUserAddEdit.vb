@@ -68,7 +68,7 @@ Public Class frmUserAddEdit
                     Me.txtUserName.SelectAll()
                     Exit Sub
                 End If
-                Me.guidID = clsDBUsers.Insert(strUserName, strFirstName, strLastName, strPassword, guidStoreLocationID, "", Me.chkIsActive.Checked, Date.Now(), Nothing)
+                Me.guidID = clsDBUsers.Insert(strUserName, strFirstName, strLastName, strPassword, guidStoreLocationID, strPosition, Me.chkIsActive.Checked, Date.Now(), Nothing)
 
                 Me.cboStoreLocation.SelectedIndex = 0
                 Me.txtUserName.Text = ""

@@ -34,6 +34,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private m_syncing As Boolean
         Private m_binding As Boolean
         Private m_quiet As Integer
+        Private m_editStart As Object
         Private m_groupLevels As Integer
         Private ReadOnly m_hidden As New HashSet(Of Object)
         Private ReadOnly m_collapsed As New HashSet(Of Object)
@@ -69,6 +70,7 @@ Namespace Infragistics.Win.UltraWinGrid
             AddHandler View.CellClick, AddressOf OnCellClick
             AddHandler View.CellValidating, AddressOf OnCellValidating
             AddHandler View.CellValueChanged, AddressOf OnCellValueChanged
+            AddHandler View.CellBeginEdit, Sub(s, e) m_editStart = View.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             AddHandler View.DataBindingComplete, Sub(s, e) ReapplyVisibility()
             AddHandler View.KeyDown, Sub(s, e) If e.KeyCode < Keys.Left OrElse e.KeyCode > Keys.Down Then OnKeyDown(e)
             AddHandler View.MouseUp, Sub(s, e) OnMouseUp(e)
@@ -356,6 +358,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim col = TryCast(View.Columns(e.ColumnIndex).Tag, UltraGridColumn)
             If col Is Nothing Then Return
             Dim r = View.Rows(e.RowIndex)
+            ' Mono commits every ended edit, changed or not; an edit left as it was is no update.
+            If View.IsCurrentCellInEditMode AndAlso Equals(r.Cells(e.ColumnIndex).Value, m_editStart) Then Return
             Dim done As Action = Sub()
                                      If r.Index < 0 OrElse r.DataGridView Is Nothing Then Return
                                      Dim row As New UltraGridRow(Me, r)
@@ -429,12 +433,18 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
             Dim cm = Manager()
             Dim suspend = cm IsNot Nothing AndAlso View.CurrentCell Is Nothing AndAlso want.Any(Function(x) Not x.Value AndAlso x.Key.Visible)
+            ' Mono refuses to hide the row at the binding position even while binding is suspended, so
+            ' the position (CurrencyManager.listposition) is let go of meanwhile.
+            Dim pos = If(suspend, GetType(CurrencyManager).GetField("listposition", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance), Nothing)
+            Dim keep = If(pos Is Nothing, Nothing, pos.GetValue(cm))
             If suspend Then cm.SuspendBinding()
+            If pos IsNot Nothing Then pos.SetValue(cm, -1)
             Try
                 For Each kv In want.Where(Function(x) Not x.Value AndAlso x.Key.Visible)
                     kv.Key.Visible = False
                 Next
             Finally
+                If pos IsNot Nothing Then pos.SetValue(cm, keep)
                 If suspend Then cm.ResumeBinding()
             End Try
         End Sub

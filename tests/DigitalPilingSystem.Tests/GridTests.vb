@@ -97,7 +97,7 @@ Friend Module UserActions
     End Function
 
     ''' <summary>Until disposed, answers each dialog that opens: types fileName into a save dialog and presses
-    ''' Save, presses OK on a message box.</summary>
+    ''' Save, presses OK (or Yes) on a message box.</summary>
     Function AnswerDialogs(fileName As String) As IDisposable
         Dim timer As New Timer() With {.Interval = 100}
         AddHandler timer.Tick, Sub()
@@ -109,7 +109,7 @@ Friend Module UserActions
                                            name.Text = fileName
                                            save.PerformClick()
                                        Else
-                                           Dim ok = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                                           Dim ok = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK" OrElse b.Text.Replace("&", "") = "Yes")
                                            If ok IsNot Nothing Then ok.PerformClick()
                                        End If
                                    Next

@@ -12,7 +12,7 @@ Public Class PcJobTests
     End Sub
 
     ''' <summary>Until disposed, hands the first modal T that opens to act (a dialog a click opens).</summary>
-    Private Shared Function OnDialog(Of T As Form)(ByVal act As Action(Of T)) As IDisposable
+    Friend Shared Function OnDialog(Of T As Form)(ByVal act As Action(Of T)) As IDisposable
         Dim blnDone As Boolean = False
         Dim timer As New Timer() With {.Interval = 100}
         AddHandler timer.Tick, Sub()
@@ -26,7 +26,7 @@ Public Class PcJobTests
     End Function
 
     ''' <summary>The texts of every grid cell inside ctl.</summary>
-    Private Shared Function GridTexts(ByVal ctl As Control) As List(Of String)
+    Friend Shared Function GridTexts(ByVal ctl As Control) As List(Of String)
         Return UserActions.All(ctl).OfType(Of DataGridView)().SelectMany(Function(v) v.Rows.Cast(Of DataGridViewRow)()) _
             .SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).Select(Function(c) CStr(c.FormattedValue)).ToList()
     End Function
