@@ -137,8 +137,8 @@ Public Class frmPileAddEdit
             txtWallThickness.Text = drPile("WallThickness")
             txtLength.Text = drPile("Length")
             txtCoatingLength.Text = drPile("CoatingLength")
-            ' A database null here would fail the Boolean conversion and throw.
-            Dim blnDrivingBand As Boolean = drPile("DrivingBands")
+            ' DrivingBands holds the "Yes"/"No" text that Save writes from the combo box.
+            Dim blnDrivingBand As Boolean = drPile("DrivingBands") & "" <> "No"
             If Not blnDrivingBand Then
                 cboDrivingBand.SelectedIndex = 1
             End If

@@ -326,6 +326,8 @@ Public Class Db
         For ci = 0 To res.Columns.Count - 1
             Dim i = ci, c = res.Columns(ci)
             Dim castType As SqlType = Nothing
+            ' SQLite names the origin of a scalar subquery's column; SQL Server calls it an expression.
+            If tr.Subqueries.Contains(c.Name.ToLowerInvariant()) Then c.BaseTable = Nothing : c.BaseColumn = Nothing : c.IsExpression = True
             If c.Type Is Nothing AndAlso tr.CastTypes.TryGetValue(c.Name.ToLowerInvariant(), castType) Then c.Type = castType
             If c.Type Is Nothing Then c.Type = If(fmtOnly, SqlType.Make("nvarchar", 4000), TypeFromValues(res.Rows, i))
             If c.Name.StartsWith(NoName) Then c.Name = ""

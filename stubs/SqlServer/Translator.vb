@@ -75,6 +75,8 @@ Public Class Translation
     Public Sql As String
     ''' <summary>Result column name (lower case) to the target type of a top-level CAST/CONVERT.</summary>
     Public CastTypes As New Dictionary(Of String, SqlType)
+    ''' <summary>Result column names (lower case) of top-level scalar subqueries: expressions, as SQL Server reports them.</summary>
+    Public Subqueries As New HashSet(Of String)
     Public UsesDatabaseList As Boolean
 End Class
 
@@ -334,6 +336,7 @@ Public Module Translator
             If aliasName IsNot Nothing AndAlso (toks(i).Is("CAST") OrElse toks(i).Is("CONVERT")) AndAlso At(toks, i + 1).Is("(") AndAlso Match(toks, i + 1) = exprEnd Then
                 res.CastTypes(aliasName.ToLowerInvariant()) = CastTarget(toks, i)
             End If
+            If aliasName IsNot Nothing AndAlso toks(i).Is("(") AndAlso At(toks, i + 1).Is("SELECT") AndAlso Match(toks, i) = exprEnd Then res.Subqueries.Add(aliasName.ToLowerInvariant())
             i = e + 1
         End While
     End Sub

@@ -35,12 +35,12 @@ Public Class PcJobTests
         Return strPrefix & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper()
     End Function
 
-    Private Shared Sub InsertPile(ByVal strPile As String, ByVal strDiameter As String)
+    Friend Shared Sub InsertPile(ByVal strPile As String, ByVal strDiameter As String)
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [PileDiameter], [DrivingBands], [CreatedDate]) VALUES (NEWID(), @Pile, @Dia, 'True', GETDATE())",
                        New SqlParameter("@Pile", strPile), New SqlParameter("@Dia", strDiameter))
     End Sub
 
-    Private Shared Sub InsertDrive(ByVal strPile As String, ByVal dteDriven As Date)
+    Friend Shared Sub InsertDrive(ByVal strPile As String, ByVal dteDriven As Date)
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileInstallationRecord] ([PipeRecordID], [PipeNumber], [PileNumber], [DrivenLength], [PipeLength], [PlatformRL], [HammerDrop], [RigPlantNumber], [OperatorName], [Signature], [IsOriginalPipe], [CreatedDate]) " &
                        "VALUES (NEWID(), @Pipe, @Pile, '21.5', '24', '3.2', '1.2', 'R7', 'Op One', '', 1, @Date)",
                        New SqlParameter("@Pipe", "PP" & strPile), New SqlParameter("@Pile", strPile), New SqlParameter("@Date", dteDriven))

@@ -1,0 +1,60 @@
+' Jobs of the PC record screens that failed until mended: a pile of the schedule edited from its list, an
+' installation record removed from the installation-record list. Needs a display (xvfb-run) and the test database.
+Imports System.Data.SqlClient
+
+<Collection("StandInDb")>
+Public Class PcRecordJobTests
+
+    Public Sub New(ByVal db As StandInDb)
+    End Sub
+
+    <Fact>
+    Public Sub PileSchedule_PileEditedFromTheView_KeepsItsDrivingBands()
+        Dim strArea As String = ExportTests.NewArea("RE")
+        ' Driving bands as the add screen saves them: the text of its Yes/No box.
+        StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [PileDiameter], [WallThickness], [Length], [CoatingLength], [DrivingBands], [CreatedDate]) " &
+                       "VALUES (NEWID(), @Pile, '610', '12.7', '24', '18', 'No', GETDATE())", New SqlParameter("@Pile", strArea & "-1"))
+        Using frm As New frmPileScheduleView(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.cboPileArea.SelectedIndex = Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea)
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridView, "PileNumber", strArea & "-1")
+            Using PcJobTests.OnDialog(Of frmPileAddEdit)(Sub(dlg)
+                                                              dlg.txtLength.Text = "30"
+                                                              StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                          End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Edit").PerformClick()
+            End Using
+            Assert.Contains("30", PcJobTests.GridTexts(frm.gridView))
+        End Using
+        Dim dr As DataRow = clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strArea & "-1")}).Rows(0)
+        Assert.Equal({"30", "No"}, {dr("Length"), dr("DrivingBands")})
+    End Sub
+
+    <Fact>
+    Public Sub InstallationRecord_RemovedRecordLeavesTheList()
+        Dim strArea As String = ExportTests.NewArea("RR")
+        For i As Integer = 1 To 2
+            PcJobTests.InsertPile(strArea & "-" & i, "610")
+            PcJobTests.InsertDrive(strArea & "-" & i, New Date(2021, 6, i, 9, 0, 0))
+        Next
+        Using frm As New frmPileInsRecordSearch(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.cboPileArea.SetItemChecked(Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea), True)
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridView, "PileNumber", strArea & "-2")
+            ' The removal is confirmed; the adapter's update that follows finds the record already written by the
+            ' grid's cell-update handler and says so, as in the first commit.
+            Using UserActions.AnswerDialogs(Nothing)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Remove Pile").PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal({strArea & "-1"}, UserActions.ViewOf(frm.gridView).Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells("PileNumber").Value)))
+        End Using
+        Assert.Equal(strArea & "-1", StandInDb.Scalar("SELECT [PileNumber] FROM [PileInstallationRecord] WHERE [PileNumber] LIKE @Area AND [IsActive] = 1", New SqlParameter("@Area", strArea & "-%")))
+        Assert.Equal(1, CInt(StandInDb.Scalar("SELECT COUNT(*) FROM [PileInstallationRecord] WHERE [PileNumber] LIKE @Area AND [IsActive] = 0", New SqlParameter("@Area", strArea & "-%"))))
+    End Sub
+
+End Class
