@@ -20,7 +20,7 @@ Public Class frmTabletSectionAdd
     Public Property SectionPosition As String
     Public Property SectionCastDate As Date
     Public Property SectionNo As String
-    Public Property SectionLength As Integer
+    Public Property SectionLength As Decimal
 
     Private Sub frmTabletSectionAdd_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
