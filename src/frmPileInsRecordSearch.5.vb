@@ -250,7 +250,7 @@ Partial Public Class frmPileInsRecordSearch
                             m_strExportToFolder = folderBrowserDlg.SelectedPath
                             m_WatingStatus = New frmWatingStatus("Exporting Pile Installation Record", bgWorkerExportBatchPDF)
                             ' The worker must be started before the modal dialog opens. ShowDialog
-                            ' blocks until the completed handler disposes the dialog, and only
+                            ' blocks until the completed handler closes the dialog, and only
                             ' then does "Done" appear.
                             bgWorkerExportBatchPDF.RunWorkerAsync()
                             m_WatingStatus.ShowDialog()
