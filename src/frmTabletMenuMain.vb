@@ -66,6 +66,8 @@ Public Class frmTabletMenuMain
         Me.Text = Application.ProductName & "    Version - " & g_AppSettings.DPSVersionName & " " & Application.ProductVersion
         pbLogo.ImageLocation = g_DPSConfiguration.LogoPath
         lblTitle.Text = g_AppSettings.DPSVersionName
+        ' Under Mono a label draws no text line taller than itself, and the fonts run taller there.
+        lblTitle.Height = Math.Max(lblTitle.Height, lblTitle.PreferredHeight)
 
         'CHECK LOCATION
         If g_strCurrentLocationID = String.Empty Or g_strCurrentLocationName = String.Empty Then
