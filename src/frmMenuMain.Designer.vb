@@ -58,6 +58,9 @@ Partial Class frmMenuMain
         Dim UltraExplorerBarItem27 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem()
         Dim UltraExplorerBarGroup8 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup()
         Dim UltraExplorerBarItem28 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem()
+        Dim UltraExplorerBarItem29 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem()
+        Dim UltraExplorerBarItem30 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem()
+        Dim UltraExplorerBarItem31 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem()
         Me.UltraExplorerBar1 = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar()
         Me.panMain = New System.Windows.Forms.Panel()
         Me.panMain.SuspendLayout()
@@ -133,12 +136,18 @@ Partial Class frmMenuMain
         UltraExplorerBarItem25.Text = "Weld Batch List"
         UltraExplorerBarItem26.Key = "WeldProcedureList"
         UltraExplorerBarItem26.Text = "Weld Procedure List"
-        UltraExplorerBarGroup6.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem22, UltraExplorerBarItem23, UltraExplorerBarItem24, UltraExplorerBarItem25, UltraExplorerBarItem26})
+        UltraExplorerBarItem29.Key = "ModeOfFailure"
+        UltraExplorerBarItem29.Text = "Mode of Failure"
+        UltraExplorerBarGroup6.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem22, UltraExplorerBarItem23, UltraExplorerBarItem24, UltraExplorerBarItem25, UltraExplorerBarItem26, UltraExplorerBarItem29})
         UltraExplorerBarGroup6.Key = "OtherManagement"
         UltraExplorerBarGroup6.Text = "Other Management"
         UltraExplorerBarItem27.Key = "PipeTracking"
         UltraExplorerBarItem27.Text = "Pipe Tracking"
-        UltraExplorerBarGroup7.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem27})
+        UltraExplorerBarItem30.Key = "IncorrectTransfer"
+        UltraExplorerBarItem30.Text = "Incorrect Transfer"
+        UltraExplorerBarItem31.Key = "DiscrepancyReport"
+        UltraExplorerBarItem31.Text = "Discrepancy Report"
+        UltraExplorerBarGroup7.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem27, UltraExplorerBarItem30, UltraExplorerBarItem31})
         UltraExplorerBarGroup7.Key = "Tracking"
         UltraExplorerBarGroup7.Text = "Tracking"
         UltraExplorerBarItem28.Key = "GeneralSetting"

@@ -74,7 +74,10 @@ Public Class frmMenuMain
                 Case "WelderList" : ShowForm(New frmWelderListSearch(Me))
                 Case "WeldBatchList" : ShowForm(New frmWeldBatchListSearch(Me))
                 Case "WeldProcedureList" : ShowForm(New frmWeldProcedureListSearch(Me))
+                Case "ModeOfFailure" : ShowForm(New frmModeOfFailureView(Me))
                 Case "PipeTracking" : ShowForm(New frmPipeTrackingView(Me))
+                Case "IncorrectTransfer" : ShowForm(New frmIncorrectTransfer(Me))
+                Case "DiscrepancyReport" : ShowForm(New frmDiscrypancyReport(Me))
                 Case "GeneralSetting" : ShowForm(New frmGeneralSetting(Me))
             End Select
         Catch ex As Exception

@@ -59,6 +59,11 @@ Public Class MenuTests
             Application.DoEvents()
             Assert.True(frmWelders.IsDisposed)
             Assert.True(frm.panMain.Controls.OfType(Of frmUserView)().Single().Visible)
+            ' Screens the first commit gives no menu key: Other Management and Tracking hold them.
+            For Each pair In {Tuple.Create("Mode of Failure", GetType(frmModeOfFailureView)), Tuple.Create("Incorrect Transfer", GetType(frmIncorrectTransfer)), Tuple.Create("Discrepancy Report", GetType(frmDiscrypancyReport))}
+                Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, pair.Item1)))
+                Assert.IsType(pair.Item2, frm.panMain.Controls.OfType(Of Form)().Single(Function(f) Not f.IsDisposed))
+            Next
         End Using
     End Sub
 
