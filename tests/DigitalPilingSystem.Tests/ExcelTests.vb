@@ -44,7 +44,7 @@ Public Class ExcelTests
 
     <Fact>
     Public Sub PileAreaSummary_ExportWritesTheSearchedRows()
-        Dim strArea As String = "GT" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+        Dim strArea As String = ExportTests.NewArea("GT")
         Dim strPile As String = strArea & "-101"
         Dim strPipe As String = "gtp" & Guid.NewGuid().ToString("N").Substring(0, 8)
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [PileDiameter]) VALUES (NEWID(), @Pile, '610')", New SqlParameter("@Pile", strPile))
@@ -53,20 +53,17 @@ Public Class ExcelTests
                        New SqlParameter("@Pipe", strPipe), New SqlParameter("@Pile", strPile), New SqlParameter("@Date", New Date(2024, 3, 5, 10, 0, 0)))
         Dim strFile As String = Path.Combine(Path.GetTempPath(), strArea & ".xlsx")
 
+        Dim sheet As Worksheet
         Using frm As New frmPileAreaSummary(Nothing)
             frm.Show()
             Application.DoEvents()
             frm.btnSearch.PerformClick()
             Application.DoEvents()
-            Using UserActions.AnswerDialogs(strFile)
-                StandInDb.BarButton(frm.UltraExplorerBar1, "Export Excel").PerformClick()
-            End Using
+            sheet = ExportTests.Export(frm, frm.UltraExplorerBar1, strFile)
         End Using
 
-        Dim sheet As Worksheet = Workbook.Load(strFile).Worksheets(0)
-        File.Delete(strFile)
         Assert.Equal("PILE NUMBER", sheet.Rows(6).Cells(1).Value)
-        Dim row = Enumerable.Range(7, sheet.Rows.Count).Select(Function(r) sheet.Rows(r)).First(Function(r) Equals(r.Cells(1).Value, strPile))
+        Dim row = ExportTests.RowOf(sheet, 7, 1, strPile)
         Assert.Equal(strArea, row.Cells(0).Value)
         Assert.Equal(New Date(2024, 3, 5), row.Cells(2).Value)
         Assert.Equal(strPipe.ToUpper(), row.Cells(3).Value)

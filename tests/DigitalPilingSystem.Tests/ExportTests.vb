@@ -22,10 +22,10 @@ Public Class ExportTests
                        New SqlParameter("@Pipe", "PP" & strPile), New SqlParameter("@Pile", strPile), New SqlParameter("@Date", dteDriven))
     End Sub
 
-    ''' <summary>Clicks the form's Export Excel item, typing strFile into the save dialog, and loads the workbook.</summary>
-    Friend Shared Function Export(ByVal frm As Form, ByVal bar As Control, ByVal strFile As String) As Worksheet
+    ''' <summary>Clicks the form's export item (Export Excel unless strItem names another), typing strFile into the save dialog, and loads the workbook.</summary>
+    Friend Shared Function Export(ByVal frm As Form, ByVal bar As Control, ByVal strFile As String, Optional ByVal strItem As String = "Export Excel") As Worksheet
         Using UserActions.AnswerDialogs(strFile)
-            StandInDb.BarButton(bar, "Export Excel").PerformClick()
+            StandInDb.BarButton(bar, strItem).PerformClick()
         End Using
         Dim sheet As Worksheet = Workbook.Load(strFile).Worksheets(0)
         File.Delete(strFile)
@@ -33,7 +33,7 @@ Public Class ExportTests
     End Function
 
     ''' <summary>The sheet row from intFirst on whose cell intCol holds value.</summary>
-    Private Shared Function RowOf(ByVal sheet As Worksheet, ByVal intFirst As Integer, ByVal intCol As Integer, ByVal value As Object) As WorksheetRow
+    Friend Shared Function RowOf(ByVal sheet As Worksheet, ByVal intFirst As Integer, ByVal intCol As Integer, ByVal value As Object) As WorksheetRow
         Return Enumerable.Range(intFirst, sheet.Rows.Count).Select(Function(r) sheet.Rows(r)).First(Function(r) Equals(r.Cells(intCol).Value, value))
     End Function
 

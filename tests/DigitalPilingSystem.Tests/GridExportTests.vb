@@ -18,17 +18,14 @@ Public Class GridExportTests
                        "VALUES (NEWID(), @Pipe, 'CN-77', 'H-5', '610', '12.5', 1, @Date)", New SqlParameter("@Pipe", strPipe), New SqlParameter("@Date", dteCreated))
         Dim strFile As String = Path.Combine(Path.GetTempPath(), strPipe & ".xls")
 
+        Dim sheet As Worksheet
         Using frm As New frmPipeView(Nothing)
             frm.Show()
             Application.DoEvents()
             frm.txtPipeNumber.Text = strPipe
             frm.btnSearch.PerformClick()
-            Using UserActions.AnswerDialogs(strFile)
-                StandInDb.BarButton(frm.UltraExplorerBar1, "Export Pipe").PerformClick()
-            End Using
+            sheet = ExportTests.Export(frm, frm.UltraExplorerBar1, strFile, "Export Pipe")
         End Using
-        Dim sheet As Worksheet = Workbook.Load(strFile).Worksheets(0)
-        File.Delete(strFile)
 
         Assert.Equal(New Object() {"PipeNumber", "ConnoteNo", "HeatNo", "CoilNo", "PipeDiameter", "WallThickness", "Length"}, Enumerable.Range(0, 7).Select(Function(c) sheet.Rows(0).Cells(c).Value))
         Assert.Equal(New Object() {strPipe, "CN-77", "H-5", Nothing, "610", Nothing, "12.5"}, Enumerable.Range(0, 7).Select(Function(c) sheet.Rows(1).Cells(c).Value))

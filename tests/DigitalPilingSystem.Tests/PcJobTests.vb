@@ -31,10 +31,6 @@ Public Class PcJobTests
             .SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).Select(Function(c) CStr(c.FormattedValue)).ToList()
     End Function
 
-    Private Shared Function NewArea(ByVal strPrefix As String) As String
-        Return strPrefix & Guid.NewGuid.ToString("N").Substring(0, 6).ToUpper()
-    End Function
-
     Friend Shared Sub InsertPile(ByVal strPile As String, ByVal strDiameter As String)
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [PileDiameter], [DrivingBands], [CreatedDate]) VALUES (NEWID(), @Pile, @Dia, 'True', GETDATE())",
                        New SqlParameter("@Pile", strPile), New SqlParameter("@Dia", strDiameter))
@@ -48,7 +44,7 @@ Public Class PcJobTests
 
     <Fact>
     Public Sub PileSchedule_PileAddedFromTheViewIsListed()
-        Dim strPile As String = NewArea("JA") & "-101"
+        Dim strPile As String = ExportTests.NewArea("JA") & "-101"
         Using frm As New frmPileScheduleView(Nothing)
             frm.Show()
             Application.DoEvents()
@@ -69,7 +65,7 @@ Public Class PcJobTests
     Public Sub PileSchedule_ImportedFromAWorkbook()
         ' Configuration 1 reads its own layout: a caption row, three rows it skips, then a pile a row in 21 columns.
         Assert.Equal(DPSVersionSystem.Valbedex, CType(g_DPSConfiguration.DPSVersionID, DPSVersionSystem))
-        Dim strPile As String = NewArea("JI") & "-7"
+        Dim strPile As String = ExportTests.NewArea("JI") & "-7"
         Dim strFile As String = Path.Combine(Path.GetTempPath(), strPile & ".xlsx")
         Dim book As New Workbook()
         book.SetCurrentFormat(WorkbookFormat.Excel2007)
@@ -102,7 +98,7 @@ Public Class PcJobTests
 
     <Fact>
     Public Sub InstallationRecord_ReportShown_AndBatchExportedToPdf()
-        Dim strArea As String = NewArea("JR")
+        Dim strArea As String = ExportTests.NewArea("JR")
         Dim strPile As String = strArea & "-5"
         InsertPile(strPile, "610")
         InsertDrive(strPile, New Date(2020, 4, 2, 9, 30, 0))
@@ -140,7 +136,7 @@ Public Class PcJobTests
 
     <Fact>
     Public Sub InvoiceReport_WeeklyCountsTheInstalledPiles()
-        Dim strArea As String = NewArea("JV")
+        Dim strArea As String = ExportTests.NewArea("JV")
         For i As Integer = 1 To 2
             InsertPile(strArea & "-" & i, "610")
             InsertDrive(strArea & "-" & i, New Date(2022, 5, 10 + i, 11, 0, 0))
@@ -155,12 +151,7 @@ Public Class PcJobTests
             Dim view = UserActions.ViewOf(frm.dgWeekly)
             Assert.Equal("610.0mm", view.Rows(3).Cells(2).FormattedValue)
             Assert.Equal("2", view.Rows(3).Cells(6).FormattedValue)
-            Dim strFile As String = Path.Combine(Path.GetTempPath(), strArea & ".xlsx")
-            Using UserActions.AnswerDialogs(strFile)
-                StandInDb.BarButton(frm.UltraExplorerBar1, "Export Excel").PerformClick()
-            End Using
-            Dim sheet = Infragistics.Documents.Excel.Workbook.Load(strFile).Worksheets(0)
-            File.Delete(strFile)
+            Dim sheet = ExportTests.Export(frm, frm.UltraExplorerBar1, Path.Combine(Path.GetTempPath(), strArea & ".xlsx"))
             Assert.Equal(New Object() {"610.0mm", 2.0}, {sheet.Rows(11).Cells(2).Value, sheet.Rows(11).Cells(6).Value})
         End Using
     End Sub
