@@ -10,9 +10,9 @@ Public Class ReportSyncTests
     Public Sub CreateDatabase_CreatesOneThatUpgradesTwice()
         Dim strConn As String = NewDatabase("Created" & Guid.NewGuid.ToString("N"))
         DoUpgradeDatabase(strConn, g_udDPSUpgrades)
-        Assert.Equal("1.0.5.30", ScalarOn(strConn, "SELECT [DatabaseVersion] FROM [zDPSVersion] WHERE [DPSVersionID] = 1"))
-        Assert.Equal(2, CInt(ScalarOn(strConn, "SELECT COUNT(*) FROM [zConfiguration]")))
-        Assert.Equal(3, CInt(ScalarOn(strConn, "SELECT COUNT(*) FROM [zDPSVersion]")))
+        Assert.Equal("1.0.5.30", StandInDb.ScalarOn(strConn, "SELECT [DatabaseVersion] FROM [zDPSVersion] WHERE [DPSVersionID] = 1"))
+        Assert.Equal(2, CInt(StandInDb.ScalarOn(strConn, "SELECT COUNT(*) FROM [zConfiguration]")))
+        Assert.Equal(3, CInt(StandInDb.ScalarOn(strConn, "SELECT COUNT(*) FROM [zDPSVersion]")))
     End Sub
 
     <Fact>
@@ -132,14 +132,6 @@ Public Class ReportSyncTests
     Private Shared Sub Mouse(ByVal ctl As Control, ByVal strEvent As String, ByVal x As Integer, ByVal y As Integer)
         GetType(Control).GetMethod(strEvent, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ctl, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
-
-    Friend Shared Function ScalarOn(ByVal strConn As String, ByVal strSql As String, ParamArray aprm() As SqlClient.SqlParameter) As Object
-        Using cn As New SqlClient.SqlConnection(strConn), cmd As New SqlClient.SqlCommand(strSql, cn)
-            cmd.Parameters.AddRange(aprm)
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Function Cells(ByVal dr As DataRow, ParamArray astrColumns() As String) As String()
         Return astrColumns.Select(Function(c) dr(c).ToString()).ToArray()

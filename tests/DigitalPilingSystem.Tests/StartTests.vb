@@ -42,7 +42,11 @@ Public Class StandInDb
     End Sub
 
     Public Shared Function Scalar(ByVal strSql As String, ParamArray aprm() As SqlClient.SqlParameter) As Object
-        Using cn As New SqlClient.SqlConnection(g_strConnectionString), cmd As New SqlClient.SqlCommand(strSql, cn)
+        Return ScalarOn(g_strConnectionString, strSql, aprm)
+    End Function
+
+    Public Shared Function ScalarOn(ByVal strConn As String, ByVal strSql As String, ParamArray aprm() As SqlClient.SqlParameter) As Object
+        Using cn As New SqlClient.SqlConnection(strConn), cmd As New SqlClient.SqlCommand(strSql, cn)
             cmd.Parameters.AddRange(aprm)
             cn.Open()
             Return cmd.ExecuteScalar()

@@ -37,7 +37,7 @@ Public Class SyncImportTests
         Assert.Contains("Total Changes Uploaded: " & (ScopeRows(strHQ) - intHQBefore), astrLines)
         Assert.Contains("Total Changes Downloaded: " & (ScopeRows(strTablet) - intTabletBefore), astrLines)
         For Each strConn In {strTablet, strHQ}
-            Assert.Equal(2, CInt(ReportSyncTests.ScalarOn(strConn, "SELECT COUNT(*) FROM [PileSchedule] WHERE [PileNumber] IN (@Up, @Down)", New SqlParameter("@Up", strUp), New SqlParameter("@Down", strDown))))
+            Assert.Equal(2, CInt(StandInDb.ScalarOn(strConn, "SELECT COUNT(*) FROM [PileSchedule] WHERE [PileNumber] IN (@Up, @Down)", New SqlParameter("@Up", strUp), New SqlParameter("@Down", strDown))))
         Next
     End Sub
 
@@ -63,7 +63,7 @@ Public Class SyncImportTests
 
     ' The rows of all tables in the sync scope of a database.
     Private Shared Function ScopeRows(ByVal strConn As String) As Integer
-        Return g_strSyncScopeTableNames.Split(","c).Sum(Function(t) CInt(ReportSyncTests.ScalarOn(strConn, "SELECT COUNT(*) FROM [" & t.Trim() & "]")))
+        Return g_strSyncScopeTableNames.Split(","c).Sum(Function(t) CInt(StandInDb.ScalarOn(strConn, "SELECT COUNT(*) FROM [" & t.Trim() & "]")))
     End Function
 
     Private Shared Sub WaitFor(ByVal fnDone As Func(Of Boolean))
