@@ -431,7 +431,8 @@ Module modDbUpgrade
 
     'Standard Table
     Private Sub InitialDataForRigModel(ByVal scConnection As SqlConnection)
-
+        InsertDataForRigModel("26", True, scConnection)
+        InsertDataForRigModel("27", True, scConnection)
     End Sub
 
     ''' <summary>

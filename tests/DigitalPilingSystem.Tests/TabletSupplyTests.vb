@@ -12,7 +12,7 @@ Public Class TabletSupplyTests
         Dim guidID As Guid = clsDBPileInstallationRecord.InsertPreData(New Guid(g_strCurrentLocationID), "", strPile, True, Now, "")
         clsDBPileInstallationRecord.Update(guidID, New SqlClient.SqlParameter("@SectionNo", "1"), New SqlClient.SqlParameter("@PitchedLength", "6.000"), New SqlClient.SqlParameter("@SectionCastDate", Today.AddDays(-3)),
                                            New SqlClient.SqlParameter("@SectionNo2", "2"), New SqlClient.SqlParameter("@PitchedLength2", "5.500"), New SqlClient.SqlParameter("@SectionCastDate2", Today.AddDays(-2)))
-        Using frm As New frmTabletSectionView(guidID, strPile, "RIG-1", "3.0")
+        Using frm As New frmTabletSectionView(guidID, strPile, "26", "3.0")
             frm.Show()
             UserActions.ClickCell(frm.dgSection, "Section No", "2")
             ' Only the section number is changed; the length shown is saved back as it was.

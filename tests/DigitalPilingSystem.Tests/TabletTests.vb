@@ -4,7 +4,6 @@ Public Class TabletTests
 
     Public Sub New(ByVal db As StandInDb)
         If g_strCurrentLocationID = "" Then g_strCurrentLocationID = clsDBStoreLocation.Insert("Site", "S", Nothing, Nothing, "6000", Nothing, Nothing, False, Nothing, Nothing).ToString
-        If clsDBRigModel.LoadRigNo().Rows.Count < 2 Then clsDBRigModel.Insert("RIG-1", True)
         If g_strLogonFullName = "" Then g_strLogonFullName = "Tablet Tester" : g_strLogonShortName = "Tester"
     End Sub
 
@@ -137,7 +136,7 @@ Public Class TabletTests
         Dim chn As Chain = DriveNewPile(strPile)
         Dim dt As DataTable = Driven(strPile)
         Assert.True(dt.Rows.Count = 1 AndAlso CBool(dt.Rows(0)("IsCompleted")), String.Join(" | ", chn.Messages))
-        Assert.Equal("RIG-1", dt.Rows(0)("RigPlantNumber").ToString)
+        Assert.Equal("26", dt.Rows(0)("RigPlantNumber").ToString)
         ' The read-only pipe length is the register length of the matched pipe, shown and saved untyped.
         Assert.Equal("12.000", SavedPipeLength(strPile))
         Using frm As New frmTabletReOpenPileHis(strPile)
