@@ -35,7 +35,7 @@ Public Class frmManufactoryRecordBook
                             Dim id As Guid = CType(gridView.ActiveRow.Cells("ManufactureRecordID").Value, Guid)
 
                             Call clsDBmManufactoryRecord.Delete(id)
-
+                            Call frmManufactoryRecordBook_Load(Nothing, Nothing)
 
                         End If
                     End If

@@ -137,6 +137,12 @@ Public Class frmPileAddEdit
             txtWallThickness.Text = drPile("WallThickness")
             txtLength.Text = drPile("Length")
             txtCoatingLength.Text = drPile("CoatingLength")
+            cboPredrill.Text = drPile("PredrillRequired") & ""
+            txtPredrillDepth.Text = drPile("PredrillDepth") & ""
+            txtPilePlatformLevel.Text = drPile("PilingPlatformLevel") & ""
+            txtPileCutoffLevel.Text = drPile("PileCutOffLevel") & ""
+            txtDesignToe.Text = drPile("PileToeRL") & ""
+            txtTensionPlugLength.Text = drPile("TensionPlugLength") & ""
             ' DrivingBands holds the "Yes"/"No" text that Save writes from the combo box.
             Dim blnDrivingBand As Boolean = drPile("DrivingBands") & "" <> "No"
             If Not blnDrivingBand Then

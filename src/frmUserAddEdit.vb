@@ -126,6 +126,8 @@ Public Class frmUserAddEdit
             If chkPileTesting.Checked Then
                 clsDBUserPrivilages.Insert(Me.guidID, New Guid("e9fbb69e-7cdc-4461-afe2-c178f9cf2bc1"), Date.Now, Nothing)
             End If
+            ' An added user's dialog stays open, cleared: its next Save adds another user.
+            If Me.Text = "User - Add" Then Me.guidID = Guid.Empty
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)

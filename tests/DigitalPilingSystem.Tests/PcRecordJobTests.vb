@@ -1,5 +1,6 @@
-' Jobs of the PC record screens that failed until mended: a pile of the schedule edited from its list, an
-' installation record removed from the installation-record list. Needs a display (xvfb-run) and the test database.
+' Jobs of the PC record screens that failed until mended: a pile added to the schedule and edited from its list
+' keeps what the edit leaves alone, an installation record removed from the installation-record list. Needs a
+' display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 
 <Collection("StandInDb")>
@@ -9,17 +10,22 @@ Public Class PcRecordJobTests
     End Sub
 
     <Fact>
-    Public Sub PileSchedule_PileEditedFromTheView_KeepsItsDrivingBands()
-        Dim strArea As String = ExportTests.NewArea("RE")
-        ' Driving bands as the add screen saves them: the text of its Yes/No box.
-        StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [PileDiameter], [WallThickness], [Length], [CoatingLength], [DrivingBands], [CreatedDate]) " &
-                       "VALUES (NEWID(), @Pile, '610', '12.7', '24', '18', 'No', GETDATE())", New SqlParameter("@Pile", strArea & "-1"))
+    Public Sub PileSchedule_PileEditedFromTheView_KeepsItsDrivingBandsAndLevels()
+        Dim strPile As String = ExportTests.NewArea("RE") & "-1"
         Using frm As New frmPileScheduleView(Nothing)
             frm.Show()
             Application.DoEvents()
-            frm.cboPileArea.SelectedIndex = Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea)
-            frm.btnSearch.PerformClick()
-            UserActions.ClickCell(frm.gridView, "PileNumber", strArea & "-1")
+            Using PcJobTests.OnDialog(Of frmPileAddEdit)(Sub(dlg)
+                                                              dlg.txtPileNo.Text = strPile : dlg.txtDiameter.Text = "610" : dlg.txtWallThickness.Text = "12.7"
+                                                              dlg.txtLength.Text = "24" : dlg.txtCoatingLength.Text = "18" : dlg.cboDrivingBand.SelectedIndex = 1
+                                                              dlg.cboPredrill.SelectedIndex = 0 : dlg.txtPredrillDepth.Text = "2.5" : dlg.txtPilePlatformLevel.Text = "3.2"
+                                                              dlg.txtPileCutoffLevel.Text = "1.5" : dlg.txtDesignToe.Text = "-20" : dlg.txtTensionPlugLength.Text = "1.2"
+                                                              StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                              dlg.Close()
+                                                          End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Add").PerformClick()
+            End Using
+            UserActions.ClickCell(frm.gridView, "PileNumber", strPile)
             Using PcJobTests.OnDialog(Of frmPileAddEdit)(Sub(dlg)
                                                               dlg.txtLength.Text = "30"
                                                               StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
@@ -28,8 +34,9 @@ Public Class PcRecordJobTests
             End Using
             Assert.Contains("30", PcJobTests.GridTexts(frm.gridView))
         End Using
-        Dim dr As DataRow = clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strArea & "-1")}).Rows(0)
-        Assert.Equal({"30", "No"}, {dr("Length"), dr("DrivingBands")})
+        Dim dr As DataRow = clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strPile)}).Rows(0)
+        Assert.Equal({"30", "No", "Yes", "2.5", "3.2", "1.5", "-20", "1.2"},
+                     {dr("Length"), dr("DrivingBands"), dr("PredrillRequired"), dr("PredrillDepth"), dr("PilingPlatformLevel"), dr("PileCutOffLevel"), dr("PileToeRL"), dr("TensionPlugLength")})
     End Sub
 
     <Fact>

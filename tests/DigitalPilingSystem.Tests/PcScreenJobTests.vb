@@ -1,5 +1,6 @@
-' Jobs of PC menu screens that failed until mended: a user added from the user list, pile tests removed
-' from the pile-testing list. Needs a display (xvfb-run) and the test database.
+' Jobs of PC menu screens that failed until mended: two users added in one dialog from the user list, a row
+' deleted from the manufactory record book, pile tests removed from the pile-testing list. Needs a display
+' (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 
 <Collection("StandInDb")>
@@ -9,19 +10,21 @@ Public Class PcScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub User_AddedFromTheView_IsListedWithItsPosition()
+    Public Sub User_TwoAddedInOneDialog_AreListedWithTheirPosition()
         Dim strUser As String = "U" & Guid.NewGuid.ToString("N").Substring(0, 8)
-        StandInDb.Exec(g_strConnectionString, "INSERT INTO [StoreLocation] ([LocationID], [StoreName]) VALUES (NEWID(), @Name)", New SqlParameter("@Name", "Store " & strUser))
         Dim strPosition As String = ""
         Using frm As New frmUserView(Nothing)
             frm.Show()
             Application.DoEvents()
+            ' The dialog is cleared after each insert; the second user is typed into it.
             Using PcJobTests.OnDialog(Of frmUserAddEdit)(Sub(dlg)
-                                                              dlg.txtUserName.Text = strUser : dlg.txtPassword.Text = "pw"
-                                                              dlg.txtFirstName.Text = "F" & strUser : dlg.txtLastName.Text = "Tester"
-                                                              dlg.cboPosition.SelectedIndex = 1 : strPosition = dlg.cboPosition.Text
-                                                              dlg.chkIsActive.Checked = True
-                                                              StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                              For Each strName As String In {strUser & "a", strUser & "b"}
+                                                                  dlg.txtUserName.Text = strName : dlg.txtPassword.Text = "pw"
+                                                                  dlg.txtFirstName.Text = "F" & strUser : dlg.txtLastName.Text = "Tester"
+                                                                  dlg.cboPosition.SelectedIndex = 1 : strPosition = dlg.cboPosition.Text
+                                                                  dlg.chkIsActive.Checked = True
+                                                                  StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                              Next
                                                               dlg.Close()
                                                           End Sub)
                 StandInDb.BarButton(frm.UltraExplorerBar1, "Add").PerformClick()
@@ -30,9 +33,30 @@ Public Class PcScreenJobTests
             frm.chkIsActive.Checked = True
             frm.btnSearch.PerformClick()
             Dim lstShown As List(Of String) = PcJobTests.GridTexts(frm.gridView)
-            Assert.Contains(strUser, lstShown)
+            Assert.Equal({strUser & "a", strUser & "b"}, lstShown.Where(Function(t) t.StartsWith(strUser)).OrderBy(Function(t) t))
             Assert.Contains(strPosition, lstShown)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManufactoryRecordBook_DeletedRowLeavesTheGrid()
+        Dim strConnote As String = "MR" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Using frm As New frmManufactoryRecordBook(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            For Each strName As String In {strConnote & "a", strConnote & "b"}
+                StandInDb.BarButton(frm.UltraExplorerBar1, "New Row").PerformClick()
+                UserActions.ClickCell(frm.gridView, "ConnoteNo", "")
+                UserActions.TypeIntoActiveCell(frm.gridView, strName)
+            Next
+            UserActions.ClickCell(frm.gridView, "ConnoteNo", strConnote & "a")
+            Using UserActions.AnswerDialogs(Nothing)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Delete Row").PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal({strConnote & "b"}, PcJobTests.GridTexts(frm.gridView).Where(Function(t) t.StartsWith(strConnote)))
+        End Using
+        Assert.Equal(strConnote & "b", StandInDb.Scalar("SELECT [ConnoteNo] FROM [mManufactoryRecord] WHERE [ConnoteNo] LIKE @No", New SqlParameter("@No", strConnote & "%")))
     End Sub
 
     <Fact>
