@@ -195,7 +195,7 @@ Partial Class frmDailyProductionReport
         '
         'dtpEndDate
         '
-        Me.dtpEndDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtpEndDate.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.dtpEndDate.Location = New System.Drawing.Point(120, 52)
         Me.dtpEndDate.Margin = New System.Windows.Forms.Padding(2)
         Me.dtpEndDate.Name = "dtpEndDate"
@@ -204,7 +204,7 @@ Partial Class frmDailyProductionReport
         '
         'dtpStartDate
         '
-        Me.dtpStartDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtpStartDate.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.dtpStartDate.Location = New System.Drawing.Point(120, 27)
         Me.dtpStartDate.Margin = New System.Windows.Forms.Padding(2)
         Me.dtpStartDate.Name = "dtpStartDate"

@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports Infragistics.Win
+Imports Infragistics.Documents.Excel
 
 Public Class frmDailyProductionReport
 
@@ -22,6 +23,13 @@ Public Class frmDailyProductionReport
 
             Dim m_UserGroupId As Guid
             Select Case e.Item.Key
+                Case "Export Excel"
+                    ' Export is offered only once a search has bound the row.
+                    If gridView.Rows.Count > 0 Then
+                        ExportToExcel()
+                    Else
+                        clsGeneralMethods.ShowMsg("There is no record on the grid!")
+                    End If
                 Case "Remove"
 
                     ' Deletion needs an active row and at most one selected row; with two or more
@@ -51,33 +59,70 @@ Public Class frmDailyProductionReport
     End Sub
 
     Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
-        Dim band As UltraWinGrid.UltraGridBand
+        Try
+            ' The whole of both days: the start at midnight, the end at 23:59:59.
+            Dim dDateFrom As Date = dtpStartDate.Value.Date
+            Dim dDateTo As Date = dtpEndDate.Value.Date.AddDays(1).AddSeconds(-1)
+            Dim lstValues As New List(Of Object)
 
-        ' Get a typed reference to the first band.
-        band = Me.gridView.DisplayLayout.Bands(0)
+            ' The pipes delivered to this site, counted per diameter and in total with and without
+            ' driving bands as the invoice report counts them.
+            Dim drDelivered() As DataRow = clsDBPipeTransaction.GetPipeDeliveryToSite(New Guid(g_strCurrentLocationID), dDateFrom, dDateTo).Select()
+            For Each strDiameter As String In {"355.6", "457", "610", ""}
+                Dim rows() As DataRow = drDelivered.Where(Function(r) strDiameter = "" OrElse CStr(r("PipeDiameter")) = strDiameter).ToArray()
+                Dim intWBand As Integer = rows.Count(Function(r) CBool(r("DrivingBands")))
+                lstValues.AddRange(New Object() {intWBand, rows.Length - intWBand, rows.Length})
+            Next
 
-        ' RowLayoutStyle of gridView.DisplayLayout.Bands[0] needs to be GroupLayout or 
-        ' the groups by themselves will be grayed out in design mode and this code will not work!
+            ' The active pre-drills of the dates per rig, then of both rigs: their number and linear
+            ' metres (the sum of their actual depths).
+            Dim drPreDrilled() As DataRow = clsDBPreDrilling.GetDataTable(New SqlParameter("@IsActive", True)).Select() _
+                .Where(Function(r) CDate(r("CreatedDate")) >= dDateFrom AndAlso CDate(r("CreatedDate")) <= dDateTo).ToArray()
+            For Each astrRigNo As String() In {New String() {"26"}, New String() {"27"}, New String() {"26", "27"}}
+                Dim rows() As DataRow = drPreDrilled.Where(Function(r) astrRigNo.Contains(r("RigNo") & "")).ToArray()
+                lstValues.AddRange(New Object() {rows.Length, rows.Sum(Function(r) Decimal.Parse(r("ActualDepth") & ""))})
+            Next
 
-        gridView.DisplayLayout.Bands(0).RowLayoutStyle = UltraWinGrid.RowLayoutStyle.GroupLayout
-        ' This lets the user drag columns within the group layout.
-        gridView.DisplayLayout.Override.AllowRowLayoutColMoving = Infragistics.Win.Layout.GridBagLayoutAllowMoving.AllowAll
+            ' One row in the designer's columns, bound as the other report screens bind their table.
+            Dim dt As New DataTable("Daily Summary")
+            For Each col As UltraWinDataSource.UltraDataColumn In UltraDataSource1.Band.Columns
+                dt.Columns.Add(col.Key, GetType(Decimal))
+            Next
+            dt.Rows.Add(lstValues.ToArray())
+            gridView.DataSource = dt
+            lblTotalRecord.Text = dt.Rows.Count.ToString
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
 
-        'Add the three top-level groups
+    ''' <summary>
+    ''' The grid's table under the invoice report's banner: the column captions on row 6 and the
+    ''' rows from row 7, saved where the user chooses.
+    ''' </summary>
+    Private Sub ExportToExcel()
+        Dim dataWorkbook As New Workbook
+        Dim dt As DataTable = CType(gridView.DataSource, DataTable)
+        Dim sheetOne As Worksheet = dataWorkbook.Worksheets.Add("Data Sheet")
 
-        Dim firstGroup As Infragistics.Win.UltraWinGrid.UltraGridGroup = band.Groups.Add("FirstGroup", "2008 (Jan-June)")
-        Dim secondGroup As Infragistics.Win.UltraWinGrid.UltraGridGroup = band.Groups.Add("SecondGroup", "2008 (July-Dec)")
+        frmInvoiceReport.CreateReportBanner(sheetOne, dt.Columns.Count - 1, "DAILY PRODUCTION SUMMARY")
+        For intColumnIndex As Integer = 0 To dt.Columns.Count - 1
+            clsGeneralMethods.SetHeaderCellValue(sheetOne.Rows(6).Cells(intColumnIndex), dt.Columns(intColumnIndex).Caption.ToUpper, CellBorderLineStyle.Thin)
+            For intRowIndex As Integer = 0 To dt.Rows.Count - 1
+                clsGeneralMethods.SetCellValue(sheetOne.Rows(intRowIndex + 7).Cells(intColumnIndex), dt.Rows(intRowIndex)(intColumnIndex), CellBorderLineStyle.Thin)
+            Next
+        Next
 
-        Dim expensesGroup As Infragistics.Win.UltraWinGrid.UltraGridGroup
-
-        ' Add the group for the expense controls
-        expensesGroup = band.Groups.Add("ExpensesGroup", "Expenses")
-
-
-        ' Index 2 is the third column in the band's column list, which places it under the first
-        ' group.
-        band.Columns.Item(2).RowLayoutColumnInfo.ParentGroup = firstGroup
-
+        Dim saveDialog As New SaveFileDialog()
+        saveDialog.Filter = "Excel files|*.xlsx"
+        saveDialog.DefaultExt = "xlsx"
+        dataWorkbook.SetCurrentFormat(WorkbookFormat.Excel2007)
+        If saveDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Using fileStream As IO.Stream = saveDialog.OpenFile
+                dataWorkbook.Save(fileStream)
+            End Using
+            MessageBox.Show("Done")
+        End If
     End Sub
 
     Private Sub frmDailyProductionReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

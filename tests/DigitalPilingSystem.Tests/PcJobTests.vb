@@ -1,6 +1,7 @@
 ' The office (PC) jobs through their screens against the SQL Server stand-in: a pile added to the schedule
 ' and the schedule imported, the installation-record report shown and a batch exported to PDF, the
-' the invoice report built for a date range (the production report: ExportTests), a transfer-in entered and listed.
+' the invoice report built for a date range (the production report: ExportTests), a transfer-in entered and listed,
+' the daily production summary of the pipes transferred in and the pre-drills of its dates, searched and exported.
 ' Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 Imports Infragistics.Documents.Excel
@@ -176,6 +177,59 @@ Public Class PcJobTests
             ' Received at the current location, and listed under it.
             Assert.Equal(guidLocation, frm.cboLocation.SelectedValue)
             Assert.Equal({strPipe, "Yard " & guidLocation.ToString("N")}, GridTexts(frm.gridView).Where(Function(t) t = strPipe OrElse t.StartsWith("Yard ")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DailyProductionSummary_CountsTheDeliveriesAndPreDrillsOfTheDates_AndExportsThem()
+        If g_strCurrentLocationID = "" Then g_strCurrentLocationID = clsDBStoreLocation.Insert("Site", "S", Nothing, Nothing, "6000", Nothing, Nothing, False, Nothing, Nothing).ToString
+        Dim strKey As String = ExportTests.NewArea("DP")
+        Using frm As New frmDailyProductionReport(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            Assert.Equal(1, StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, "Export Excel")))
+            Dim shown = Function() frm.UltraDataSource1.Band.Columns.Select(Function(c) CDec(UserActions.ViewOf(frm.gridView).Rows(0).Cells(c.Key).Value)).ToArray()
+            ' Today's figures so far; the pipes and pre-drills below add to them.
+            frm.btnSearch.PerformClick()
+            Dim adecBefore As Decimal() = shown()
+
+            ' Three pipes delivered today: 610 with and without driving bands, 457 with them.
+            Using frmPipe As New frmPipeAddEdit(Nothing), frmIn As New frmPipeTransferInAddEdit(Guid.Empty)
+                frmPipe.Show() : frmIn.Show()
+                frmPipe.txtWallThickness.Text = "12.7" : frmPipe.txtLength.Text = "12" : frmPipe.txtCoatingLength.Text = "10"
+                frmIn.txtDeliveryNo.Text = "CN-" & strKey
+                For i As Integer = 0 To 2
+                    frmPipe.txtPipeNo.Text = strKey & i : frmPipe.txtDiameter.Text = {"610", "610", "457"}(i) : frmPipe.cboDrivingBand.SelectedIndex = {0, 1, 0}(i)
+                    StandInDb.ClickClosingBoxes(frmPipe, StandInDb.BarButton(frmPipe.UltraExplorerBar1, "Save"))
+                    frmIn.txtPipeCode.Text = strKey & i
+                    StandInDb.ClickClosingBoxes(frmIn, StandInDb.BarButton(frmIn.UltraExplorerBar1, "Save"))
+                Next
+            End Using
+            ' Three pre-drills recorded on the tablet today: two by rig 26, one by rig 27.
+            For Each pair In {Tuple.Create("26", "3.500"), Tuple.Create("26", "2.250"), Tuple.Create("27", "4.000")}
+                Using frmDrill As New frmTabletPreDrilling(Guid.Empty, "DP", strKey & pair.Item2)
+                    frmDrill.Show()
+                    frmDrill.cboRigNo.SelectedIndex = frmDrill.cboRigNo.FindStringExact(pair.Item1)
+                    frmDrill.txtActualDepth.Text = pair.Item2
+                    frmDrill.btnDry.PerformClick()
+                    Call New TabletTests.Chain().Run(StandInDb.BarButton(frmDrill, "Save & Close"))
+                End Using
+            Next
+
+            frm.btnSearch.PerformClick()
+            Dim adecShown As Decimal() = shown()
+            ' 355.6, 457 and 610 with bands, without and in total, the totals, then rig 26, rig 27 and both: number and metres.
+            Assert.Equal(New Decimal() {0, 0, 0, 1, 0, 1, 1, 1, 2, 2, 1, 3, 2, 5.75D, 1, 4, 3, 9.75D}, adecShown.Zip(adecBefore, Function(a, b) a - b))
+            Assert.Equal("1", frm.lblTotalRecord.Text)
+            Dim sheet As Worksheet = ExportTests.Export(frm, frm.UltraExplorerBar1, Path.Combine(Path.GetTempPath(), strKey & ".xlsx"))
+            Assert.Equal("PREDRILLRIG26LINM", sheet.Rows(6).Cells(13).Value)
+            Assert.Equal(adecShown.Select(Function(d) CDbl(d)), Enumerable.Range(0, 18).Select(Function(c) CDbl(sheet.Rows(7).Cells(c).Value)))
+
+            ' A range that holds nothing shows one row of zeros.
+            frm.dtpStartDate.Value = New Date(2001, 3, 5) : frm.dtpEndDate.Value = New Date(2001, 3, 6)
+            frm.btnSearch.PerformClick()
+            Assert.True(shown().All(Function(d) d = 0))
+            Assert.Equal("1", frm.lblTotalRecord.Text)
         End Using
     End Sub
 
