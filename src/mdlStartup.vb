@@ -2,8 +2,9 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Program start: the saved settings, the database connection and upgrade, the application mode on
-''' the first run, the configuration of the chosen DPS version, the login, then the main menu of
-''' the mode (frmTabletMenuMain on the tablet, frmMenuMain on the PC).
+''' the first run, the configuration of the chosen DPS version, the current location while there is
+''' none, the login, then the main menu of the mode (frmTabletMenuMain on the tablet, frmMenuMain on
+''' the PC).
 ''' </summary>
 Module mdlStartup
 
@@ -36,6 +37,13 @@ Module mdlStartup
             If g_DPSConfiguration Is Nothing Then
                 MessageBox.Show("There is no configuration for DPS version ID " & g_AppSettings.DPSVersionID.ToString & vbNewLine & "Please correct it. Application is going to shutdown.", "Error")
                 Exit Sub
+            End If
+
+            ' No current location yet: the user chooses one before any menu works at it.
+            If g_strCurrentLocationID = String.Empty Or g_strCurrentLocationName = String.Empty Then
+                Using frm As New frmLocation(Application.ProductVersion)
+                    frm.ShowDialog()
+                End Using
             End If
 
             Using frm As New frmLogin
@@ -92,6 +100,10 @@ Module mdlStartup
         g_strNoOfCopies = g_AppSettings.NoOfCopies
         g_strScannerPort = g_AppSettings.ScannerPort
         g_strAutoSyncMode = g_AppSettings.AutoSyncMode
+
+        ' The Wheatstone site, whose pipe deliveries the invoice reports count, is the location of that name.
+        Dim drWheatStone As clsDBStoreLocation.clsDrStoreLocation = clsDBStoreLocation.GetDataRow(New SqlParameter("@StoreName", "Wheatstone"))
+        g_guidWheatStoneLocation = If(drWheatStone Is Nothing, Guid.Empty, drWheatStone.LocationID)
 
         ' The PC reaches a handheld device through ActiveSync; its database is the device's SQL CE
         ' file.

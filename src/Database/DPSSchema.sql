@@ -263,12 +263,13 @@ INSERT INTO [Roles] ([RoleID], [Description], [SortOrder]) VALUES
     ('2A32DA56-9F06-4D10-80F7-4AAE4C013072', 'Clean Out', 7), ('36EDCCA1-5029-453B-B6B2-44C2AAA9F29E', 'Coating Repair', 8),
     ('E9FBB69E-7CDC-4461-AFE2-C178F9CF2BC1', 'Pile Testing', 9)
 GO
-INSERT INTO [StoreLocation] ([LocationID], [StoreName], [StoreCode], [IsManufactory], [CreatedDate])
-    VALUES ('6A1D0F3E-2B7C-4E58-9F10-3C0B5D7E8A21', 'Head Office', 'HO', 0, GETDATE())
+-- The first location, its details as the location screen saves them: blank text and a country of its list.
+INSERT INTO [StoreLocation] ([LocationID], [StoreName], [StoreCode], [Address], [State], [PostCode], [Country], [Phone], [IsManufactory], [CreatedDate])
+    VALUES ('6A1D0F3E-2B7C-4E58-9F10-3C0B5D7E8A21', 'Head Office', 'HO', '', '', '', 'AUSTRALIA', '', 0, GETDATE())
 GO
 -- The administrator login: user name admin, password admin (passwords are kept as plain text).
 INSERT INTO [Users] ([UserID], [UserName], [FirstName], [LastName], [Password], [LocationID], [PositionDescription], [IsActive], [CreatedDate])
-    VALUES ('0B9E6C5A-4D3F-4A21-8E7B-1F2C3D4E5F60', 'admin', 'System', 'Administrator', 'admin', '6A1D0F3E-2B7C-4E58-9F10-3C0B5D7E8A21', 'Administrator', 1, GETDATE())
+    VALUES ('0B9E6C5A-4D3F-4A21-8E7B-1F2C3D4E5F60', 'admin', 'System', 'Administrator', 'admin', '6A1D0F3E-2B7C-4E58-9F10-3C0B5D7E8A21', 'Site Administrator', 1, GETDATE())
 GO
 INSERT INTO [UserPrivilages] ([UserPrivilagesID], [UserID], [RoleID], [CreateDate])
     SELECT NEWID(), '0B9E6C5A-4D3F-4A21-8E7B-1F2C3D4E5F60', [RoleID], GETDATE() FROM [Roles]

@@ -79,6 +79,13 @@ Public Class Session
         Dim user = field(40)
         Dim dbName = field(68)
         If dbName = "" Then dbName = "master"
+        ' The one login is sa / sa. The password comes with the halves of each byte swapped, then XOR A5.
+        Dim password = Encoding.Unicode.GetString(msg.Skip(BitConverter.ToUInt16(msg, 44)).Take(BitConverter.ToUInt16(msg, 46) * 2).Select(Function(b) CByte((((b Xor &HA5) >> 4) Or ((b Xor &HA5) << 4)) And &HFF)).ToArray())
+        If Not user.Equals("sa", StringComparison.OrdinalIgnoreCase) OrElse password <> "sa" Then
+            w.Message(True, 18456, 14, "Login failed for user '" & user & "'.")
+            w.Done(&HFD, 2, 0, 0)
+            Return
+        End If
         Try
             OpenDb(dbName)
         Catch ex As TdsException

@@ -24,7 +24,6 @@ Public Class ExcelTests
             Next
         Next
         book.Save(strFile)
-        If String.IsNullOrEmpty(g_strCurrentLocationID) Then g_strCurrentLocationID = Guid.NewGuid().ToString()
 
         Using frm As New frmUserImportStatus(strFile), ctx As New PostsTo(frm)
             frm.Show()

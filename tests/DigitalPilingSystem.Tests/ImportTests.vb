@@ -7,7 +7,6 @@ Imports Infragistics.Documents.Excel
 Public Class ImportTests
 
     Public Sub New(ByVal db As StandInDb)
-        If String.IsNullOrEmpty(g_strCurrentLocationID) Then g_strCurrentLocationID = Guid.NewGuid().ToString()
     End Sub
 
     ''' <summary>Writes the rows (Nothing: an empty row) into the first sheet of a new .xls or .xlsx file.</summary>

@@ -69,8 +69,6 @@ Public Class MenuTests
 
     <Fact>
     Public Sub TabletMenu_EnablesTheButtonsOfTheUsersRoles()
-        If String.IsNullOrEmpty(g_strCurrentLocationID) Then g_strCurrentLocationID = Guid.NewGuid().ToString()
-        If String.IsNullOrEmpty(g_strCurrentLocationName) Then g_strCurrentLocationName = "Yard"
         ' A user holding only the CutOff role.
         Dim guidUser As Guid = Guid.NewGuid()
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [UserPrivilages] ([UserPrivilagesID], [UserID], [RoleID], [CreateDate]) VALUES (NEWID(), @User, '1439B858-24FC-46E0-97C9-416141D6E5F3', GETDATE())",

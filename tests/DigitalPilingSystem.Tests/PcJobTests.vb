@@ -1,6 +1,7 @@
 ' The office (PC) jobs through their screens against the SQL Server stand-in: a pile added to the schedule
 ' and the schedule imported, the installation-record report shown and a batch exported to PDF, the
-' the invoice report built for a date range (the production report: ExportTests), a transfer-in entered and listed.
+' the invoice report built for a date range (the production report: ExportTests) and counting the pipes delivered
+' to the Wheatstone site, a transfer-in entered and listed.
 ' Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 Imports Infragistics.Documents.Excel
@@ -40,6 +41,15 @@ Public Class PcJobTests
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileInstallationRecord] ([PipeRecordID], [PipeNumber], [PileNumber], [DrivenLength], [PipeLength], [PlatformRL], [HammerDrop], [RigPlantNumber], [OperatorName], [Signature], [IsOriginalPipe], [CreatedDate]) " &
                        "VALUES (NEWID(), @Pipe, @Pile, '21.5', '24', '3.2', '1.2', 'R7', 'Op One', '', 1, @Date)",
                        New SqlParameter("@Pipe", "PP" & strPile), New SqlParameter("@Pile", strPile), New SqlParameter("@Date", dteDriven))
+    End Sub
+
+    ''' <summary>Adds a location on Location Area's add screen.</summary>
+    Friend Shared Sub AddLocation(ByVal strName As String)
+        Using frm As New frmLocationAddEdit(Guid.Empty)
+            frm.Show()
+            frm.txtLocationName.Text = strName : frm.txtLocationCode.Text = strName.Substring(0, 2)
+            StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, "Save"))
+        End Using
     End Sub
 
     <Fact>
@@ -157,11 +167,47 @@ Public Class PcJobTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceReport_CountsThePipesTransferredInAtWheatstone()
+        Dim strArea As String = ExportTests.NewArea("WS"), astrKeep() As String = {g_strCurrentLocationID, g_strCurrentLocationName}
+        AddLocation("Wheatstone")
+        ' The next start finds the Wheatstone site; its user receives two 610 pipes there, one without driving bands.
+        LoadConfiguration()
+        StandInDb.ChooseLocation("Wheatstone")
+        Try
+            For i As Integer = 1 To 2
+                Using frm As New frmPipeAddEdit(Guid.Empty)
+                    frm.Show()
+                    frm.txtPipeNo.Text = strArea & "-" & i : frm.txtDiameter.Text = "610" : frm.txtWallThickness.Text = "12.7"
+                    frm.txtLength.Text = "12" : frm.txtCoatingLength.Text = "10" : frm.cboDrivingBand.SelectedIndex = i - 1
+                    StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, "Save"))
+                End Using
+                Using frm As New frmPipeTransferInAddEdit(Guid.Empty)
+                    frm.Show()
+                    frm.txtDeliveryNo.Text = "CN-" & strArea : frm.txtPipeCode.Text = strArea & "-" & i
+                    frm.dtpTransferDate.Value = New Date(2022, 5, 12, 9, 0, 0)
+                    StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, "Save"))
+                End Using
+            Next
+        Finally
+            g_strCurrentLocationID = astrKeep(0) : g_strCurrentLocationName = astrKeep(1)
+        End Try
+        Using frm As New frmInvoiceReport(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.dtpStartDate.Value = New Date(2022, 5, 14)
+            frm.dtpEndDate.Value = New Date(2022, 5, 14)
+            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearchWeeklyReport))
+            ' The week's 610mm row: delivered with bands, without, in all.
+            Assert.Equal({"1", "1", "2"}, Enumerable.Range(3, 3).Select(Function(c) UserActions.ViewOf(frm.dgWeekly).Rows(3).Cells(c).FormattedValue))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PipeTransferIn_EnteredAndListed()
-        Dim guidLocation As Guid = Guid.NewGuid()
-        StandInDb.Exec(g_strConnectionString, "INSERT INTO [StoreLocation] ([LocationID], [StoreName]) VALUES (@ID, @Name)",
-                       New SqlParameter("@ID", guidLocation), New SqlParameter("@Name", "Yard " & guidLocation.ToString("N")))
-        g_strCurrentLocationID = guidLocation.ToString()
+        Dim strYard As String = "Yard " & Guid.NewGuid.ToString("N")
+        AddLocation(strYard)
+        StandInDb.ChooseLocation(strYard)
+        Dim guidLocation As New Guid(g_strCurrentLocationID)
         Dim strPipe As String = "TI" & Guid.NewGuid.ToString("N").Substring(0, 8)
         Using frm As New frmPipeTransferIn(Nothing)
             frm.Show()
@@ -175,7 +221,7 @@ Public Class PcJobTests
             End Using
             ' Received at the current location, and listed under it.
             Assert.Equal(guidLocation, frm.cboLocation.SelectedValue)
-            Assert.Equal({strPipe, "Yard " & guidLocation.ToString("N")}, GridTexts(frm.gridView).Where(Function(t) t = strPipe OrElse t.StartsWith("Yard ")))
+            Assert.Equal({strPipe, strYard}, GridTexts(frm.gridView).Where(Function(t) t = strPipe OrElse t.StartsWith("Yard ")))
         End Using
     End Sub
 

@@ -1,5 +1,6 @@
-' Jobs of PC menu screens that failed until mended: a user added from the user list, pile tests removed
-' from the pile-testing list. Needs a display (xvfb-run) and the test database.
+' Jobs of PC menu screens that failed until mended: a user added from the user list, the seeded administrator
+' and location edited, pile tests removed from the pile-testing list. Needs a display (xvfb-run) and the test
+' database.
 Imports System.Data.SqlClient
 
 <Collection("StandInDb")>
@@ -11,7 +12,6 @@ Public Class PcScreenJobTests
     <Fact>
     Public Sub User_AddedFromTheView_IsListedWithItsPosition()
         Dim strUser As String = "U" & Guid.NewGuid.ToString("N").Substring(0, 8)
-        StandInDb.Exec(g_strConnectionString, "INSERT INTO [StoreLocation] ([LocationID], [StoreName]) VALUES (NEWID(), @Name)", New SqlParameter("@Name", "Store " & strUser))
         Dim strPosition As String = ""
         Using frm As New frmUserView(Nothing)
             frm.Show()
@@ -32,6 +32,41 @@ Public Class PcScreenJobTests
             Dim lstShown As List(Of String) = PcJobTests.GridTexts(frm.gridView)
             Assert.Contains(strUser, lstShown)
             Assert.Contains(strPosition, lstShown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub User_SeededAdminEditedAndSaved()
+        Using frm As New frmUserView(Nothing)
+            frm.Show()
+            frm.chkIsActive.Checked = True
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridView, "UserName", "admin")
+            Using PcJobTests.OnDialog(Of frmUserAddEdit)(Sub(dlg)
+                                                              StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                              dlg.Close()
+                                                          End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Edit").PerformClick()
+            End Using
+        End Using
+        Assert.IsType(Of Date)(StandInDb.Scalar("SELECT [ModifiedDate] FROM [Users] WHERE [UserName] = 'admin'"))
+    End Sub
+
+    <Fact>
+    Public Sub Location_SeededHeadOfficeEditedAndSaved()
+        Dim strAddress As String = Guid.NewGuid.ToString("N").Substring(0, 4) & " Quay St"
+        Using frm As New frmLocationView(Nothing)
+            frm.Show()
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridLocation, "StoreName", "Head Office")
+            Using PcJobTests.OnDialog(Of frmLocationAddEdit)(Sub(dlg)
+                                                                  dlg.txtAddress.Text = strAddress
+                                                                  StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                                  dlg.Close()
+                                                              End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Edit").PerformClick()
+            End Using
+            Assert.Contains(strAddress, PcJobTests.GridTexts(frm.gridLocation))
         End Using
     End Sub
 

@@ -1,4 +1,5 @@
-' The start of the program: login, settings between loads, the PC menu of each configuration.
+' The start of the program: the location asked on a first start, the connection screen's test, login, settings
+' between loads.
 ' StandInDb starts the SQL Server stand-in once and creates the database the way a first start does.
 Public Class StandInDb
     Implements IDisposable
@@ -29,8 +30,11 @@ Public Class StandInDb
         g_AppSettings.DPSVersionID = 1
         g_AppSettings.AppMode = ApplicationMode.LocalStores
         g_ApplicationMode = ApplicationMode.LocalStores
+        g_AppSettings.CurrentLocationID = "" : g_AppSettings.CurrentLocationName = ""
         DoUpgradeDatabase(g_strConnectionString, g_udDPSUpgrades)
         LoadConfiguration()
+        ' The first start asks for the location: the seeded one.
+        ChooseLocation("Head Office")
     End Sub
 
     Public Shared Sub Exec(ByVal strConn As String, ByVal strSql As String, ParamArray aprm() As SqlClient.SqlParameter)
@@ -66,6 +70,13 @@ Public Class StandInDb
         Application.DoEvents()
         Return intClosed
     End Function
+
+    ' Sets the current location as the user does: chosen on frmLocation (a new one when frm is Nothing) and saved.
+    Public Shared Sub ChooseLocation(ByVal strName As String, Optional ByVal frm As frmLocation = Nothing)
+        If frm Is Nothing Then frm = New frmLocation() : frm.Show()
+        frm.cboLocation.SelectedIndex = frm.cboLocation.FindStringExact(strName)
+        frm.btnSave.PerformClick()
+    End Sub
 
     ' The button of an explorer-bar item, found by its text.
     Public Shared Function BarButton(ByVal ctl As Control, ByVal strText As String) As Button
@@ -145,6 +156,33 @@ Public Class StartTests
             Assert.Equal(DialogResult.None, frm.DialogResult)
         End Using
         Assert.Equal(Guid.Empty, g_guidUserLogonID)
+    End Sub
+
+    <Fact>
+    Public Sub FirstStart_AsksForTheLocationBeforeTheLogin()
+        g_AppSettings.ConnectionString = g_strConnectionString
+        g_AppSettings.CurrentLocationID = "" : g_AppSettings.CurrentLocationName = ""
+        Dim lblStart As New Label()
+        AddHandler lblStart.Click, Sub() mdlStartup.Main()
+        ' The login is closed, which ends the start there.
+        Dim chn = New TabletTests.Chain().On(Of frmLocation)(Sub(f) StandInDb.ChooseLocation("Head Office", f)).On(Of frmLogin)(Sub(f) f.Close()).Run(lblStart)
+        Assert.Empty(chn.Messages)
+        Assert.Equal(New Guid("6A1D0F3E-2B7C-4E58-9F10-3C0B5D7E8A21").ToString, g_AppSettings.CurrentLocationID)
+        Assert.Equal("Head Office", g_strCurrentLocationName)
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseConnection_TestRefusesAWrongPassword()
+        g_AppSettings.ConnectionString = g_strConnectionString
+        Dim lstShown As New List(Of String)
+        Using frm As New frmDatabaseConnection()
+            frm.Show()
+            For Each strPassword In {"wrong", "sa"}
+                frm.txtPassword.Text = strPassword
+                lstShown.AddRange(New TabletTests.Chain().Run(frm.btnTest).Messages)
+            Next
+        End Using
+        Assert.Equal({"Connection Failure", "Connection Successful"}, lstShown)
     End Sub
 
     <Fact>

@@ -3,7 +3,6 @@
 Public Class TabletTests
 
     Public Sub New(ByVal db As StandInDb)
-        If g_strCurrentLocationID = "" Then g_strCurrentLocationID = clsDBStoreLocation.Insert("Site", "S", Nothing, Nothing, "6000", Nothing, Nothing, False, Nothing, Nothing).ToString
         If g_strLogonFullName = "" Then g_strLogonFullName = "Tablet Tester" : g_strLogonShortName = "Tester"
     End Sub
 
