@@ -65,9 +65,9 @@ Public Class frmDailyProductionReport
             Dim dDateTo As Date = dtpEndDate.Value.Date.AddDays(1).AddSeconds(-1)
             Dim lstValues As New List(Of Object)
 
-            ' The pipes delivered to this site, counted per diameter and in total with and without
-            ' driving bands as the invoice report counts them.
-            Dim drDelivered() As DataRow = clsDBPipeTransaction.GetPipeDeliveryToSite(New Guid(g_strCurrentLocationID), dDateFrom, dDateTo).Select()
+            ' The pipes delivered to the Wheatstone site, counted per diameter and in total with and
+            ' without driving bands as the invoice report counts them.
+            Dim drDelivered() As DataRow = clsDBPipeTransaction.GetPipeDeliveryToSite(g_guidWheatStoneLocation, dDateFrom, dDateTo).Select()
             For Each strDiameter As String In {"355.6", "457", "610", ""}
                 Dim rows() As DataRow = drDelivered.Where(Function(r) strDiameter = "" OrElse CStr(r("PipeDiameter")) = strDiameter).ToArray()
                 Dim intWBand As Integer = rows.Count(Function(r) CBool(r("DrivingBands")))

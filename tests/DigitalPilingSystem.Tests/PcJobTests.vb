@@ -1,7 +1,8 @@
 ' The office (PC) jobs through their screens against the SQL Server stand-in: a pile added to the schedule
 ' and the schedule imported, the installation-record report shown and a batch exported to PDF, the
-' the invoice report built for a date range (the production report: ExportTests), a transfer-in entered and listed,
-' the daily production summary of the pipes transferred in and the pre-drills of its dates, searched and exported.
+' the invoice report built for a date range (the production report: ExportTests) and counting the pipes delivered
+' to the Wheatstone site, a transfer-in entered and listed, the daily production summary of the pipes transferred
+' in and the pre-drills of its dates, searched and exported.
 ' Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 Imports Infragistics.Documents.Excel
@@ -41,6 +42,42 @@ Public Class PcJobTests
         StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileInstallationRecord] ([PipeRecordID], [PipeNumber], [PileNumber], [DrivenLength], [PipeLength], [PlatformRL], [HammerDrop], [RigPlantNumber], [OperatorName], [Signature], [IsOriginalPipe], [CreatedDate]) " &
                        "VALUES (NEWID(), @Pipe, @Pile, '21.5', '24', '3.2', '1.2', 'R7', 'Op One', '', 1, @Date)",
                        New SqlParameter("@Pipe", "PP" & strPile), New SqlParameter("@Pile", strPile), New SqlParameter("@Date", dteDriven))
+    End Sub
+
+    ''' <summary>Adds a location on Location Area's add screen.</summary>
+    Friend Shared Sub AddLocation(ByVal strName As String)
+        Using frm As New frmLocationAddEdit(Guid.Empty)
+            frm.Show()
+            frm.txtLocationName.Text = strName : frm.txtLocationCode.Text = strName.Substring(0, 2)
+            StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, "Save"))
+        End Using
+    End Sub
+
+    ' Pipes of the given diameters and driving-band choices added on the pipe screen, then transferred in on the
+    ' given date at the Wheatstone site by its user, after a start that finds the site; the location is kept.
+    Friend Shared Sub ReceiveAtWheatstone(ByVal strArea As String, ByVal dteIn As Date, ByVal astrDiameter() As String, ByVal aintBand() As Integer)
+        Dim astrKeep() As String = {g_strCurrentLocationID, g_strCurrentLocationName}
+        AddLocation("Wheatstone")
+        LoadConfiguration()
+        StandInDb.ChooseLocation("Wheatstone")
+        Try
+            For i As Integer = 0 To astrDiameter.Length - 1
+                Using frm As New frmPipeAddEdit(Guid.Empty)
+                    frm.Show()
+                    frm.txtPipeNo.Text = strArea & "-" & i : frm.txtDiameter.Text = astrDiameter(i) : frm.txtWallThickness.Text = "12.7"
+                    frm.txtLength.Text = "12" : frm.txtCoatingLength.Text = "10" : frm.cboDrivingBand.SelectedIndex = aintBand(i)
+                    StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, "Save"))
+                End Using
+                Using frm As New frmPipeTransferInAddEdit(Guid.Empty)
+                    frm.Show()
+                    frm.txtDeliveryNo.Text = "CN-" & strArea : frm.txtPipeCode.Text = strArea & "-" & i
+                    frm.dtpTransferDate.Value = dteIn
+                    StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, "Save"))
+                End Using
+            Next
+        Finally
+            g_strCurrentLocationID = astrKeep(0) : g_strCurrentLocationName = astrKeep(1)
+        End Try
     End Sub
 
     <Fact>
@@ -158,11 +195,26 @@ Public Class PcJobTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceReport_CountsThePipesTransferredInAtWheatstone()
+        ' Two 610 pipes received at the Wheatstone site, one without driving bands.
+        ReceiveAtWheatstone(ExportTests.NewArea("WS"), New Date(2022, 5, 12, 9, 0, 0), {"610", "610"}, {0, 1})
+        Using frm As New frmInvoiceReport(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.dtpStartDate.Value = New Date(2022, 5, 14)
+            frm.dtpEndDate.Value = New Date(2022, 5, 14)
+            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearchWeeklyReport))
+            ' The week's 610mm row: delivered with bands, without, in all.
+            Assert.Equal({"1", "1", "2"}, Enumerable.Range(3, 3).Select(Function(c) UserActions.ViewOf(frm.dgWeekly).Rows(3).Cells(c).FormattedValue))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PipeTransferIn_EnteredAndListed()
-        Dim guidLocation As Guid = Guid.NewGuid()
-        StandInDb.Exec(g_strConnectionString, "INSERT INTO [StoreLocation] ([LocationID], [StoreName]) VALUES (@ID, @Name)",
-                       New SqlParameter("@ID", guidLocation), New SqlParameter("@Name", "Yard " & guidLocation.ToString("N")))
-        g_strCurrentLocationID = guidLocation.ToString()
+        Dim strYard As String = "Yard " & Guid.NewGuid.ToString("N")
+        AddLocation(strYard)
+        StandInDb.ChooseLocation(strYard)
+        Dim guidLocation As New Guid(g_strCurrentLocationID)
         Dim strPipe As String = "TI" & Guid.NewGuid.ToString("N").Substring(0, 8)
         Using frm As New frmPipeTransferIn(Nothing)
             frm.Show()
@@ -176,13 +228,12 @@ Public Class PcJobTests
             End Using
             ' Received at the current location, and listed under it.
             Assert.Equal(guidLocation, frm.cboLocation.SelectedValue)
-            Assert.Equal({strPipe, "Yard " & guidLocation.ToString("N")}, GridTexts(frm.gridView).Where(Function(t) t = strPipe OrElse t.StartsWith("Yard ")))
+            Assert.Equal({strPipe, strYard}, GridTexts(frm.gridView).Where(Function(t) t = strPipe OrElse t.StartsWith("Yard ")))
         End Using
     End Sub
 
     <Fact>
     Public Sub DailyProductionSummary_CountsTheDeliveriesAndPreDrillsOfTheDates_AndExportsThem()
-        If g_strCurrentLocationID = "" Then g_strCurrentLocationID = clsDBStoreLocation.Insert("Site", "S", Nothing, Nothing, "6000", Nothing, Nothing, False, Nothing, Nothing).ToString
         Dim strKey As String = ExportTests.NewArea("DP")
         Using frm As New frmDailyProductionReport(Nothing)
             frm.Show()
@@ -194,17 +245,7 @@ Public Class PcJobTests
             Dim adecBefore As Decimal() = shown()
 
             ' Three pipes delivered today: 610 with and without driving bands, 457 with them.
-            Using frmPipe As New frmPipeAddEdit(Nothing), frmIn As New frmPipeTransferInAddEdit(Guid.Empty)
-                frmPipe.Show() : frmIn.Show()
-                frmPipe.txtWallThickness.Text = "12.7" : frmPipe.txtLength.Text = "12" : frmPipe.txtCoatingLength.Text = "10"
-                frmIn.txtDeliveryNo.Text = "CN-" & strKey
-                For i As Integer = 0 To 2
-                    frmPipe.txtPipeNo.Text = strKey & i : frmPipe.txtDiameter.Text = {"610", "610", "457"}(i) : frmPipe.cboDrivingBand.SelectedIndex = {0, 1, 0}(i)
-                    StandInDb.ClickClosingBoxes(frmPipe, StandInDb.BarButton(frmPipe.UltraExplorerBar1, "Save"))
-                    frmIn.txtPipeCode.Text = strKey & i
-                    StandInDb.ClickClosingBoxes(frmIn, StandInDb.BarButton(frmIn.UltraExplorerBar1, "Save"))
-                Next
-            End Using
+            ReceiveAtWheatstone(strKey, Date.Now, {"610", "610", "457"}, {0, 1, 0})
             ' Three pre-drills recorded on the tablet today: two by rig 26, one by rig 27.
             For Each pair In {Tuple.Create("26", "3.500"), Tuple.Create("26", "2.250"), Tuple.Create("27", "4.000")}
                 Using frmDrill As New frmTabletPreDrilling(Guid.Empty, "DP", strKey & pair.Item2)

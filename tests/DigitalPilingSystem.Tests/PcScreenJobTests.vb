@@ -1,6 +1,6 @@
-' Jobs of PC menu screens that failed until mended: two users added in one dialog from the user list, a row
-' deleted from the manufactory record book, pile tests removed from the pile-testing list. Needs a display
-' (xvfb-run) and the test database.
+' Jobs of PC menu screens that failed until mended: two users added in one dialog from the user list, the seeded
+' administrator and location edited, a row deleted from the manufactory record book, pile tests removed from the
+' pile-testing list. Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 
 <Collection("StandInDb")>
@@ -57,6 +57,41 @@ Public Class PcScreenJobTests
             Assert.Equal({strConnote & "b"}, PcJobTests.GridTexts(frm.gridView).Where(Function(t) t.StartsWith(strConnote)))
         End Using
         Assert.Equal(strConnote & "b", StandInDb.Scalar("SELECT [ConnoteNo] FROM [mManufactoryRecord] WHERE [ConnoteNo] LIKE @No", New SqlParameter("@No", strConnote & "%")))
+    End Sub
+
+    <Fact>
+    Public Sub User_SeededAdminEditedAndSaved()
+        Using frm As New frmUserView(Nothing)
+            frm.Show()
+            frm.chkIsActive.Checked = True
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridView, "UserName", "admin")
+            Using PcJobTests.OnDialog(Of frmUserAddEdit)(Sub(dlg)
+                                                              StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                              dlg.Close()
+                                                          End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Edit").PerformClick()
+            End Using
+        End Using
+        Assert.IsType(Of Date)(StandInDb.Scalar("SELECT [ModifiedDate] FROM [Users] WHERE [UserName] = 'admin'"))
+    End Sub
+
+    <Fact>
+    Public Sub Location_SeededHeadOfficeEditedAndSaved()
+        Dim strAddress As String = Guid.NewGuid.ToString("N").Substring(0, 4) & " Quay St"
+        Using frm As New frmLocationView(Nothing)
+            frm.Show()
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridLocation, "StoreName", "Head Office")
+            Using PcJobTests.OnDialog(Of frmLocationAddEdit)(Sub(dlg)
+                                                                  dlg.txtAddress.Text = strAddress
+                                                                  StandInDb.ClickClosingBoxes(dlg, StandInDb.BarButton(dlg.UltraExplorerBar1, "Save"))
+                                                                  dlg.Close()
+                                                              End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Edit").PerformClick()
+            End Using
+            Assert.Contains(strAddress, PcJobTests.GridTexts(frm.gridLocation))
+        End Using
     End Sub
 
     <Fact>
