@@ -25,14 +25,12 @@ Partial Module clsGeneralMethods
     End Sub
 
     ''' <summary>
-    ''' The decimal in a cell or text, e.g. "1,234.500" gives 1234.5; Nothing, DBNull, blank or
-    ''' non-numeric text gives 0.
+    ''' The decimal in a cell or text, e.g. "1,234.500" gives 1234.5; Nothing, DBNull or blank
+    ''' gives 0, and text that is no number fails (FormatException).
     ''' </summary>
     Public Function ParseDecimal(ByVal objValue As Object) As Decimal
-        Dim decValue As Decimal
-        If objValue Is Nothing OrElse IsDBNull(objValue) Then Return 0
-        If Decimal.TryParse(objValue.ToString.Trim, decValue) Then Return decValue
-        Return 0
+        If objValue Is Nothing OrElse IsDBNull(objValue) OrElse objValue.ToString.Trim = "" Then Return 0
+        Return Decimal.Parse(objValue.ToString.Trim)
     End Function
 
     Public Function FormatDecimal(ByVal objValue As Object) As Decimal

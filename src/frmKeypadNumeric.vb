@@ -29,7 +29,9 @@ Public Class frmKeypadNumeric
     ''' </summary>
     Public Property Value() As Decimal
         Get
-            Return clsGeneralMethods.ParseDecimal(txtText.Text)
+            Dim decValue As Decimal
+            Decimal.TryParse(txtText.Text.Trim, decValue)
+            Return decValue
         End Get
         Set(ByVal value As Decimal)
             txtText.Text = value.ToString

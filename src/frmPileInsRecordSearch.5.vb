@@ -219,6 +219,9 @@ Partial Public Class frmPileInsRecordSearch
                 If gridView.ActiveRow IsNot Nothing AndAlso gridView.Selected.Rows.Count <= 1 AndAlso Not gridView.ActiveRow.IsGroupByRow Then
                     If MessageBox.Show("Are you sure you want to delete this record?", "Confirmation", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                         Dim lcb As SqlCommandBuilder = New SqlCommandBuilder(m_daAdapter)
+                        ' The cell-update handler has already written each edited cell, so the
+                        ' update finds its row by key alone, not by the values first read.
+                        lcb.ConflictOption = ConflictOption.OverwriteChanges
 
                         ' Add the UpdateCommand for demonstration purposes 
                         lcb.GetUpdateCommand()

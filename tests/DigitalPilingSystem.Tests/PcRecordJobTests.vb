@@ -1,5 +1,6 @@
 ' Jobs of the PC record screens that failed until mended: a pile of the schedule edited from its list, an
-' installation record removed from the installation-record list. Needs a display (xvfb-run) and the test database.
+' installation record removed from the installation-record list, a rake correction that is no number refused there.
+' Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 
 <Collection("StandInDb")>
@@ -45,16 +46,32 @@ Public Class PcRecordJobTests
             frm.cboPileArea.SetItemChecked(Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea), True)
             frm.btnSearch.PerformClick()
             UserActions.ClickCell(frm.gridView, "PileNumber", strArea & "-2")
-            ' The removal is confirmed; the adapter's update that follows finds the record already written by the
-            ' grid's cell-update handler and says so, as in the first commit.
-            Using UserActions.AnswerDialogs(Nothing)
-                StandInDb.BarButton(frm.UltraExplorerBar1, "Remove Pile").PerformClick()
-                Application.DoEvents()
-            End Using
+            ' The removal is confirmed and nothing else is shown.
+            Dim chn As TabletTests.Chain = New TabletTests.Chain().Run(StandInDb.BarButton(frm.UltraExplorerBar1, "Remove Pile"))
+            Assert.Equal({"Are you sure you want to delete this record?"}, chn.Messages)
             Assert.Equal({strArea & "-1"}, UserActions.ViewOf(frm.gridView).Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells("PileNumber").Value)))
         End Using
         Assert.Equal(strArea & "-1", StandInDb.Scalar("SELECT [PileNumber] FROM [PileInstallationRecord] WHERE [PileNumber] LIKE @Area AND [IsActive] = 1", New SqlParameter("@Area", strArea & "-%")))
         Assert.Equal(1, CInt(StandInDb.Scalar("SELECT COUNT(*) FROM [PileInstallationRecord] WHERE [PileNumber] LIKE @Area AND [IsActive] = 0", New SqlParameter("@Area", strArea & "-%"))))
+    End Sub
+
+    <Fact>
+    Public Sub InstallationRecord_RakeCorrectionThatIsNoNumberRefused()
+        Dim strArea As String = ExportTests.NewArea("RC")
+        PcJobTests.InsertPile(strArea & "-1", "610")
+        PcJobTests.InsertDrive(strArea & "-1", New Date(2021, 6, 3, 9, 0, 0))
+        Using frm As New frmPileInsRecordSearch(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.cboPileArea.SetItemChecked(Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea), True)
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridView, "PileNumber", strArea & "-1")
+            Using UserActions.AnswerDialogs(Nothing)
+                frm.gridView.ActiveRow.Cells("RakeCorrection").Value = "0.5"
+                frm.gridView.ActiveRow.Cells("RakeCorrection").Value = "abc"
+            End Using
+        End Using
+        Assert.Equal("0.5", StandInDb.Scalar("SELECT [RakeCorrection] FROM [RakeCorrection] WHERE [PileNumber] = @Pile", New SqlParameter("@Pile", strArea & "-1")))
     End Sub
 
 End Class
