@@ -6,13 +6,15 @@ Partial Public Class frmPileInsRecordSearch
 
 #Region "Pile Installed List"
     ''' <summary>
-    ''' One row per drive record. [Pile ID] is the zone (if any) and the pile number without its
-    ''' "-RD" re-drive mark, so a pile's first drive and its re-drive share it. The computed
-    ''' columns are filled by the grid or by the search; only the record's own columns are written
-    ''' back through m_daAdapter.
+    ''' One row per drive record. [Area] is the zone, or where it is empty (version 1) the pile
+    ''' number's area, its text before the first "-". [Pile ID] is the zone (if any) and the pile
+    ''' number without its "-RD" re-drive mark, so a pile's first drive and its re-drive share it.
+    ''' The computed columns are filled by the grid or by the search; only the record's own columns
+    ''' are written back through m_daAdapter.
     ''' </summary>
     Private Const c_strPileInstalledSelect As String = _
-        "SELECT pir.[PipeRecordID], pir.[LocationID], pir.[Zone] AS [Area], " & _
+        "SELECT pir.[PipeRecordID], pir.[LocationID], CASE WHEN ISNULL(pir.[Zone], '') <> '' THEN pir.[Zone] " & _
+        "ELSE REVERSE(PARSENAME(REPLACE(REVERSE(pir.[PileNumber]), '-', '.'), 1)) END AS [Area], " & _
         "CASE WHEN ISNULL(pir.[Zone], '') = '' THEN '' ELSE pir.[Zone] + '-' END + REPLACE(pir.[PileNumber], '-RD', '') AS [Pile ID], " & _
         "pir.[PileNumber], pir.[PipeNumber], pir.[CreatedDate], pir.[PipeLength], pir.[DrivenLength], pir.[PlatformRL], " & _
         "(SELECT TOP 1 rc.[RakeCorrection] FROM [RakeCorrection] AS rc WHERE rc.[PileNumber] = pir.[PileNumber]) AS [RakeCorrection], " & _

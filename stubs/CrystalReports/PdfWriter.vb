@@ -52,7 +52,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Function
 
         Private Shared Function Jpeg(ByVal strPath As String, ByRef intWidth As Integer, ByRef intHeight As Integer) As Byte()
-            Using src = Image.FromFile(strPath), bmp As New Bitmap(src.Width, src.Height, PixelFormat.Format24bppRgb), ms As New MemoryStream()
+            Using src = New Bitmap(strPath), bmp As New Bitmap(src.Width, src.Height, PixelFormat.Format24bppRgb), ms As New MemoryStream()
                 Using g = Graphics.FromImage(bmp)
                     g.Clear(Color.White)
                     g.DrawImage(src, 0, 0, src.Width, src.Height)

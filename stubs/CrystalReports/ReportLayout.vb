@@ -62,12 +62,19 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Next
         End Sub
 
-        Private Shared Function ImageFile(ByVal value As Object) As String
+        ''' <summary>The value when it names an image file that loads. A Bitmap is opened by GDI+ with
+        ''' the path as it is written (Mono's File.Exists and Image.FromFile take "\" for a folder
+        ''' separator), so a path built with "\" as on Windows finds the file the program saved there.</summary>
+        Friend Shared Function ImageFile(ByVal value As Object) As String
             Dim strPath = TryCast(value, String)
             If String.IsNullOrEmpty(strPath) Then Return Nothing
             Select Case Path.GetExtension(strPath).ToLowerInvariant()
                 Case ".jpg", ".jpeg", ".png", ".bmp", ".gif"
-                    If File.Exists(strPath) Then Return strPath
+                    Try
+                        Call New Bitmap(strPath).Dispose()
+                        Return strPath
+                    Catch ex As Exception
+                    End Try
             End Select
             Return Nothing
         End Function
@@ -122,7 +129,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
                     Else
                         Line(dc.ColumnName & ":", 8, False, 10)
                         Room(ImageHeight + 4)
-                        Using img = Image.FromFile(strImage)
+                        Using img = New Bitmap(strImage)
                             Dim sngW As Single = Math.Min(ImageHeight * img.Width / Math.Max(1, img.Height), PageWidth - 2 * Margin - 20)
                             m_lstPages(m_lstPages.Count - 1).Items.Add(New ReportItem With {.X = Margin + 20, .Y = m_sngY, .W = sngW, .H = ImageHeight, .ImagePath = strImage})
                         End Using
@@ -136,7 +143,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Shared Sub Draw(ByVal page As ReportPage, ByVal g As Graphics)
             For Each it In page.Items
                 If it.ImagePath IsNot Nothing Then
-                    Using img = Image.FromFile(it.ImagePath)
+                    Using img = New Bitmap(it.ImagePath)
                         g.DrawImage(img, it.X, it.Y, it.W, it.H)
                     End Using
                 Else

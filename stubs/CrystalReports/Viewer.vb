@@ -1,5 +1,6 @@
 ' Stand-in for the Crystal Reports viewer control (CrystalDecisions.Windows.Forms): shows the
-' report it is given as its title and parameters over a grid of its rows.
+' report it is given as its title and parameters over a grid of its rows; a cell naming an image
+' file shows that image.
 Imports CrystalDecisions.CrystalReports.Engine
 
 Namespace CrystalDecisions.Windows.Forms
@@ -18,6 +19,18 @@ Namespace CrystalDecisions.Windows.Forms
         Public Sub New()
             Controls.Add(m_dgvRows)
             Controls.Add(m_txtHeader)
+            AddHandler m_dgvRows.CellPainting, AddressOf PaintImage
+        End Sub
+
+        Private Sub PaintImage(ByVal sender As Object, ByVal e As DataGridViewCellPaintingEventArgs)
+            Dim strImage = If(e.RowIndex < 0, Nothing, ReportLayout.ImageFile(e.Value))
+            If strImage Is Nothing Then Return
+            e.PaintBackground(e.CellBounds, False)
+            Using img = New Bitmap(strImage)
+                Dim dblScale = Math.Min(e.CellBounds.Width / img.Width, e.CellBounds.Height / img.Height)
+                e.Graphics.DrawImage(img, e.CellBounds.X, e.CellBounds.Y, CSng(img.Width * dblScale), CSng(img.Height * dblScale))
+            End Using
+            e.Handled = True
         End Sub
 
         Public Property ActiveViewIndex As Integer

@@ -131,7 +131,51 @@ Public Class PcJobTests
         Dim strPdf As String = Path.Combine(strFolder, strPile & ".pdf")
         Assert.True(File.Exists(strPdf))
         Assert.Contains(strPile, ReportSyncTests.PdfText(strPdf))
+        ' The piling engineer's signature is drawn as an image, not printed as its file's path.
+        Assert.Contains("/Subtype /Image", File.ReadAllText(strPdf))
+        Assert.DoesNotContain(".jpg", ReportSyncTests.PdfText(strPdf))
         Directory.Delete(strFolder, True)
+    End Sub
+
+    <Fact>
+    Public Sub InstallationRecord_PdfHoldsTheBlowCountsOfTheIPilerCreatedForThePile()
+        Dim strArea As String = ExportTests.NewArea("JB")
+        Dim strPile As String = strArea & "-1"
+        InsertPile(strPile, "610")
+        InsertDrive(strPile, New Date(2020, 4, 3, 9, 30, 0))
+        ' The template's first three blows typed at depths 10, 20 and 30: two fall in the first band.
+        Using dlg As New frmIPilerCreateNew(Nothing)
+            Using New ImportTests.Answerer(dlg, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "iPilerTemplate.xls"))
+                dlg.btnLoadFromExcel.PerformClick()
+            End Using
+            dlg.cboPileArea.SelectedIndex = dlg.cboPileArea.FindStringExact(strArea)
+            Dim view As DataGridView = UserActions.ViewOf(dlg.gridView)
+            For r As Integer = 0 To 2
+                view.CurrentCell = view.Rows(r).Cells("TP")
+                UserActions.TypeIntoActiveCell(dlg.gridView, CStr(10 * (r + 1)))
+            Next
+            dlg.txtPileNumber.Text = strPile
+            Using UserActions.AnswerDialogs(Nothing)
+                dlg.btnSave.PerformClick()
+            End Using
+        End Using
+        Dim strPdf As String = Path.Combine(Path.GetTempPath(), strPile & ".pdf")
+        Using frm As New frmPileInsRecordSearch(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.cboPileArea.SetItemChecked(Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea), True)
+            frm.btnSearch.PerformClick()
+            UserActions.ClickCell(frm.gridView, "PileNumber", strPile)
+            Using OnDialog(Of frmPileInsllRecordViewer)(Sub(dlg)
+                                                             dlg.ExportToPDF(strPdf)
+                                                             dlg.btnClose.PerformClick()
+                                                         End Sub)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "View Report").PerformClick()
+            End Using
+        End Using
+        Dim strText As String = ReportSyncTests.PdfText(strPdf)
+        File.Delete(strPdf)
+        Assert.Contains("BlowCount1: 2", strText)
     End Sub
 
     <Fact>

@@ -65,16 +65,22 @@ Public Class ReportSyncTests
             g_strLogonFullName = "System Administrator"
         End Try
         Dim colInk, colBlank As Drawing.Color, strSigner As String = Nothing
+        Dim strPdf As String = Path.Combine(Path.GetTempPath(), strPile & ".pdf")
         OpenSpliceReport(strPile, Sub(frmViewer)
                                       Dim drShown = CType(UserActions.All(frmViewer.crvReport).OfType(Of DataGridView)().Single().DataSource, DataTable).Rows(0)
                                       strSigner = drShown("SupervisorName")
                                       Using bmp As New Drawing.Bitmap(CStr(drShown("SupervisorSignature")))
                                           colInk = bmp.GetPixel(181, 61) : colBlank = bmp.GetPixel(181, 10)
                                       End Using
+                                      frmViewer.ExportToPDF(strPdf)
                                   End Sub)
         Assert.Equal("Quality Inspector", strSigner)
         Assert.True(colInk.GetBrightness() < 0.4, colInk.ToString())
         Assert.True(colBlank.GetBrightness() > 0.9, colBlank.ToString())
+        ' In the PDF the signature is drawn as an image, not printed as its file's path.
+        Assert.Contains("/Subtype /Image", File.ReadAllText(strPdf))
+        Assert.DoesNotContain(".jpg", PdfText(strPdf))
+        File.Delete(strPdf)
     End Sub
 
     <Fact>
