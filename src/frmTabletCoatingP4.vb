@@ -59,7 +59,7 @@ Public Class frmTabletCoatingP4
         Me.lblUserName.Text = g_strLogonShortName
 
         For Each strCoatingGUID In m_hashtbPileList.Keys
-            Dim monitor As New ucTabletCoatingBodyP4(m_guidID, m_strPileNo)
+            Dim monitor As New ucTabletCoatingBodyP4(CType(m_hashtbPileList(strCoatingGUID), Guid), CStr(strCoatingGUID))
 
             ' Each panel is named after its pile number so it can be found by name later.
             monitor.Name = strCoatingGUID

@@ -68,7 +68,7 @@ Public Class frmTabletCoatingP5
     Private Sub frmTabletCoatingP4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblUserName.Text = g_strLogonShortName
         For Each objKey As Object In m_hashtbPileList.Keys
-            Dim ucLoad As ucTabletCoatingBodyP5 = New ucTabletCoatingBodyP5(m_guidID, m_strPileNo)
+            Dim ucLoad As ucTabletCoatingBodyP5 = New ucTabletCoatingBodyP5(CType(m_hashtbPileList(objKey), Guid), CStr(objKey))
             ' The pile number is used as the control name so piles can be found by name later.
             ucLoad.Name = objKey
             pBody.Controls.Add(ucLoad)

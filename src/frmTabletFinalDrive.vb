@@ -16,8 +16,8 @@ Public Class frmTabletFinalDrive
 #End Region
 
     ''' <summary>
-    ''' Hides or relabels controls for the configured version. Hidden text boxes still take part in
-    ''' CheckHasData.
+    ''' Hides or relabels controls for the configured version. CheckHasData exempts the boxes hidden
+    ''' here: the temporary compression, and the soil depth through "Can't Reach".
     ''' </summary>
     Private Sub DPSLayoutVersioning()
         Select Case g_DPSConfiguration.DPSVersionID
@@ -425,14 +425,16 @@ Public Class frmTabletFinalDrive
         ' if a text box is blank disable the save button
         For Each ctrl As Control In Me.gbFinalDrive.Controls
             ' This is an exact type match over gbFinalDrive only, so the comment boxes and the
-            ' check editor are not checked. Hidden, read-only and disabled boxes still count, so
-            ' txtPipeLength, txtFinalSet and txtTempCompression must all hold text.
+            ' check editor are not checked. Read-only and disabled boxes still count, so
+            ' txtPipeLength and txtFinalSet must hold text.
             If ctrl.GetType Is GetType(TextBox) Then
                 Dim txtbox As TextBox = CType(ctrl, TextBox)
                 If txtbox.Text.Trim.Length <= 0 Then
-                    ' This empty branch is the one exemption: a blank soil depth is allowed while
-                    ' "Can't Reach" is checked.
+                    ' This empty branch is the exemption: a blank soil depth is allowed while
+                    ' "Can't Reach" is checked, and a blank temporary compression where the version
+                    ' hides it.
                     If chkCannotReach.Checked And txtbox Is txtDepthToTopOfSoil Then
+                    ElseIf g_DPSConfiguration.DPSVersionID = DPSVersionType.GroundBase_White And txtbox Is txtTempCompression Then
                     Else
                         Me.btnSave.Enabled = False
                         Exit Sub

@@ -73,7 +73,6 @@ Public Class frmTabletMenuMain
         If g_strCurrentLocationID = String.Empty Or g_strCurrentLocationName = String.Empty Then
             m_frm = New frmLocation
             m_frm.ShowDialog()
-            Return
         End If
 
         Dim prmUserID As New SqlClient.SqlParameter("@UserID", g_guidUserLogonID)
@@ -93,9 +92,6 @@ Public Class frmTabletMenuMain
                     btnCutOff.Enabled = True
                     btnCoatingRepair.Enabled = True
                     btnPileTesting.Enabled = True
-                    ' This Return leaves Load at once, so the greeting and LoadDPSMenu are not run
-                    ' for this role.
-                    Return
                 Case Is = "818b87dc-3d69-4c37-91f0-bc0977015b14" 'SteelSupply
                     btnSteelPipeSupply.Enabled = True
 

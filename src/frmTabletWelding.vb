@@ -14,6 +14,10 @@ Public Class frmTabletWelding
     Private m_guidID As Guid = Guid.Empty
     Private m_pipeExtensionID As Guid = Guid.Empty
     ''' <summary>
+    ''' The procedure picked in cboWeldProcedure, which SaveData saves; empty for "Select...".
+    ''' </summary>
+    Private m_strWeldProcedure As String = ""
+    ''' <summary>
     ''' Used as the cut-off for finding the pile's earlier extensions when the current pile length
     ''' is worked out.
     ''' </summary>
@@ -331,10 +335,11 @@ Public Class frmTabletWelding
         dateStart = dtpDate.Value
 
         ' The welder name and batch number come from the text boxes. SelectionChanged fills these
-        ' from the combo, or leaves them for free text when "Other" is picked.
+        ' from the combo, or leaves them for free text when "Other" is picked. The procedure is the
+        ' one cboWeldProcedure_SelectionChanged kept.
         strWelderName = txtWelderNameOther.Text.Trim
         strWeldBatchNo = txtWeldBatchOther.Text.Trim
-        strWeldProcedure = cboWeldProcedure.Text.Trim
+        strWeldProcedure = m_strWeldProcedure.Trim
 
         strVerticalityH = txtWeldVerticalityH.Text.Trim
         strVerticalityV = txtWeldVerticalityV.Text.Trim
@@ -579,6 +584,16 @@ Public Class frmTabletWelding
         Else
             txtWeldBatchOther.Text = cboWeldBatchNo.Text
             txtWeldBatchOther.Visible = False
+        End If
+    End Sub
+
+    Private Sub cboWeldProcedure_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboWeldProcedure.SelectionChanged
+        ' The procedure list has no "Other" row and the form no free-text box for it, so the
+        ' picked row is kept as it is; "Select..." keeps none.
+        If cboWeldProcedure.SelectedIndex > 0 Then
+            m_strWeldProcedure = cboWeldProcedure.Text
+        Else
+            m_strWeldProcedure = ""
         End If
     End Sub
 

@@ -129,6 +129,7 @@ Public Class ucTabletCoatingBodyP3
         gParam.Add(New SqlClient.SqlParameter("@PaintTemp", txtPaintTemp.Text))
         gParam.Add(New SqlClient.SqlParameter("@PaintPotLife", txtPaintPotLife.Text))
         gParam.Add(New SqlClient.SqlParameter("@TouchUpType", cboTypeOfTouchUp.Text))
+        gParam.Add(New SqlClient.SqlParameter("@MixingFinishTime", DateTime.Parse(DateTime.Now.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text)))
 
         clsDBCoating.Update(m_guidID, gParam.ToArray)
         ' Flags unsaved changes to the rest of the program after the update.

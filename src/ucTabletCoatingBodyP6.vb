@@ -162,6 +162,16 @@ Public Class ucTabletCoatingBodyP6
         InkSecureSignature1.SignersName = g_strLogonFullName
     End Sub
 
+    Private Sub cboCorrectiveAction_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCorrectiveAction.SelectedIndexChanged
+        If cboCorrectiveAction.Text = "Other" Then
+            txtCorrectiveAction.Visible = True
+        Else
+            ' SaveData reads the action only from txtCorrectiveAction.
+            txtCorrectiveAction.Text = cboCorrectiveAction.Text
+            txtCorrectiveAction.Visible = False
+        End If
+    End Sub
+
     Private Sub txtActualDryThickness_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtActualDryThickness.Click
         Dim txt As TextBox = sender
         ' The typed value replaces the text only when the keypad closes with OK.

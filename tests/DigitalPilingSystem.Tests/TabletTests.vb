@@ -23,10 +23,15 @@ Public Class TabletTests
 
         ' Clicks a button, or any other control (such as a text box that opens a picker), and runs the chain.
         Public Function Run(ByVal ctl As Control) As Chain
+            Return Run(Sub() If TypeOf ctl Is Button Then CType(ctl, Button).PerformClick() Else GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty}))
+        End Function
+
+        ' Does what opens the chain's first screen (a click, a screen shown) and runs the chain.
+        Public Function Run(ByVal act As Action) As Chain
             m_datEnd = Now.AddSeconds(30)
             m_tmr.Start()
             Try
-                If TypeOf ctl Is Button Then CType(ctl, Button).PerformClick() Else GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
+                act()
                 Application.DoEvents()
             Finally
                 m_tmr.Stop()
@@ -64,8 +69,8 @@ Public Class TabletTests
         Return "T-" & Guid.NewGuid.ToString("N").Substring(0, 6)
     End Function
 
-    Private Shared Sub Schedule(ByVal strPile As String)
-        clsDBPileSchedule.Insert(strPile, "No", Nothing, Nothing, Nothing, "610", "12.7", Nothing, Nothing, "3.0", "2.0", Nothing, Nothing, "1.0", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "12", Nothing,
+    Private Shared Sub Schedule(ByVal strPile As String, Optional ByVal strPredrill As String = "No")
+        clsDBPileSchedule.Insert(strPile, strPredrill, Nothing, Nothing, Nothing, "610", "12.7", Nothing, Nothing, "3.0", "2.0", Nothing, Nothing, "1.0", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "12", Nothing,
                                  Now, "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
     End Sub
 
@@ -77,9 +82,10 @@ Public Class TabletTests
         Bar(frm, "Next Page").PerformClick()
     End Sub
 
+    ' Only the boxes the version shows are filled.
     Private Shared Sub FillFinalDrive(ByVal frm As frmTabletFinalDrive)
         For Each txt As TextBox In {frm.txtFinalSetPer10Blows, frm.txtFinalSet, frm.txtOffsetX, frm.txtOffsetY, frm.txtDrivenLength, frm.txtDepthToTopOfSoil, frm.txtTempCompression}
-            If txt.Text = "" Then txt.Text = "1.5"
+            If txt.Visible AndAlso txt.Text = "" Then txt.Text = "1.5"
         Next
         frm.cboHammerDrop.SelectedIndex = 1 : frm.cboVerticalityX.SelectedIndex = 1 : frm.cboVerticalityY.SelectedIndex = 1
         frm.btnSave.PerformClick()
@@ -91,14 +97,14 @@ Public Class TabletTests
     End Function
 
     ' A driven pile, through START NEW of the pipe-register version.
-    Private Shared Function DriveNewPile(ByVal strPile As String) As Chain
+    Private Shared Function DriveNewPile(ByVal strPile As String, Optional ByVal strPredrill As String = "No", Optional ByVal stepCheckList As Action(Of frmTabletDrivingCheckList) = Nothing) As Chain
         Dim strPipe As String = "TP" & strPile
-        Schedule(strPile)
+        Schedule(strPile, strPredrill)
         clsDBPipe.Insert(strPipe, "CN", Nothing, Nothing, "610", "12.7", "12", Nothing, Nothing, True, Nothing, Nothing, Now, Nothing)
         Using frm As New frmTabletMatchingPipe()
             frm.Show()
             frm.txtPileNo.Text = strPile : frm.txtPipeNo.Text = strPipe
-            Return New Chain().On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList).On(Of frmTabletFinalDrive)(AddressOf FillFinalDrive).Run(Bar(frm, "Next Page"))
+            Return New Chain().On(Of frmTabletDrivingCheckList)(If(stepCheckList, AddressOf AnswerCheckList)).On(Of frmTabletFinalDrive)(AddressOf FillFinalDrive).Run(Bar(frm, "Next Page"))
         End Using
     End Function
 
@@ -129,6 +135,42 @@ Public Class TabletTests
     Private Shared Function Driven(ByVal strPile As String) As DataTable
         Return clsDBPileInstallationRecord.GetPileInstallationRecord(New Guid(g_strCurrentLocationID), strPile)
     End Function
+
+    <Fact>
+    Public Sub Menu_FirstLoginAsksTheLocationThenEnablesTheRolesAndGreets()
+        Dim astrKeep() As String = {g_strCurrentLocationID, g_strCurrentLocationName, g_AppSettings.CurrentLocationID, g_AppSettings.CurrentLocationName}
+        Using frm As New frmLogin()
+            frm.Show()
+            frm.txtUserName.Text = "admin" : frm.txtPassword.Text = "admin"
+            frm.btnLogin.PerformClick()
+        End Using
+        g_strCurrentLocationID = "" : g_strCurrentLocationName = ""
+        Try
+            Using frm As New frmTabletMenuMain()
+                Call New Chain().On(Of frmLocation)(Sub(f)
+                                                      f.cboLocation.SelectedIndex = f.cboLocation.FindStringExact("Head Office")
+                                                      f.btnSave.PerformClick()
+                                                  End Sub).Run(AddressOf frm.Show)
+                Assert.Equal("Head Office", g_strCurrentLocationName)
+                Assert.True(frm.btnPileDriving.Enabled AndAlso frm.btnCoatingRepair.Enabled)
+                Assert.Equal("Hi, System", frm.lblUserName.Text)
+            End Using
+        Finally
+            g_strCurrentLocationID = astrKeep(0) : g_strCurrentLocationName = astrKeep(1)
+            g_AppSettings.CurrentLocationID = astrKeep(2) : g_AppSettings.CurrentLocationName = astrKeep(3)
+            g_AppSettings.SaveSettings()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewPile_PreDrillOfferedWhereTheScheduleAsksForIt()
+        Dim blnOffered As Boolean
+        DriveNewPile(NewPile(), "Yes", Sub(f)
+                                            blnOffered = f.chkPredrillComplete.Enabled
+                                            AnswerCheckList(f)
+                                        End Sub)
+        Assert.True(blnOffered)
+    End Sub
 
     <Fact>
     Public Sub NewPile_MatchedPipeDrivenAndShownInHistory()
@@ -277,9 +319,13 @@ Public Class TabletTests
             chn = New Chain().On(Of frmTabletWelding)(Sub(f)
                                                           f.cboWelderName.SelectedIndex = f.cboWelderName.FindStringExact(strWelder)
                                                           f.cboWeldBatchNo.SelectedIndex = f.cboWeldBatchNo.FindStringExact("B" & strPile)
-                                                          f.cboWeldProcedure.SelectedIndex = f.cboWeldProcedure.FindStringExact("WPS" & strPile)
                                                           f.txtWeldVerticalityH.Text = "1.000" : f.txtWeldVerticalityV.Text = "2.000"
                                                           f.chkWeldVerticalityHYes.Checked = True : f.chkWeldVerticalityVYes.Checked = True
+                                                          ' A procedure picked and then put back to "Select..." is refused.
+                                                          f.cboWeldProcedure.SelectedIndex = f.cboWeldProcedure.FindStringExact("WPS" & strPile)
+                                                          f.cboWeldProcedure.SelectedIndex = 0
+                                                          Bar(f, "Do Inspection").PerformClick()
+                                                          f.cboWeldProcedure.SelectedIndex = f.cboWeldProcedure.FindStringExact("WPS" & strPile)
                                                           Bar(f, "Do Inspection").PerformClick()
                                                       End Sub) _
                              .On(Of frmTabletWeldingInspection)(Sub(f)
@@ -293,36 +339,75 @@ Public Class TabletTests
                                                     f.Close()
                                                 End Sub).Run(frm.btnSearch)
         End Using
-        Dim strSig As Object = StandInDb.Scalar("SELECT InspectorSignature FROM Welding WHERE PileNumber = @p AND WelderName = @w", New SqlClient.SqlParameter("@p", strPile), New SqlClient.SqlParameter("@w", strWelder))
+        Dim strSig As Object = StandInDb.Scalar("SELECT InspectorSignature FROM Welding WHERE PileNumber = @p AND WelderName = @w AND WeldProcedure = @wp", New SqlClient.SqlParameter("@p", strPile), New SqlClient.SqlParameter("@w", strWelder), New SqlClient.SqlParameter("@wp", "WPS" & strPile))
         Assert.True(Signature().Equals(strSig), String.Join(" | ", chn.Messages))
+        Assert.Contains("Please select Weld Procedure!", chn.Messages)
         Assert.Equal(strWelder, strShown)
     End Sub
 
+    ' The panel of the pile picked on the pile bar of a coating page.
+    Private Shared Function Shown(Of T As Control)(ByVal frm As Form) As T
+        Return frm.Controls.Find("pBody", True)(0).Controls.OfType(Of T).Single(Function(c) c.Visible)
+    End Function
+
+    Private Shared Function PileBar(ByVal frm As Form) As ucTabletCoatingMenuBar
+        Return frm.Controls.Find("pMenu", True)(0).Controls.OfType(Of ucTabletCoatingMenuBar).Single
+    End Function
+
     <Fact>
-    Public Sub CoatingRepair_SignedAndShownInHistory()
-        Dim strPile As String = NewPile(), chn As Chain
-        Schedule(strPile)
+    Public Sub CoatingRepair_TwoPilesSignedAndShownInHistory()
+        Dim strPile As String = NewPile(), strPile2 As String = NewPile(), chn As New Chain()
+        Schedule(strPile) : Schedule(strPile2)
         Using frm As New frmTabletMenuCoating()
             frm.Show()
-            chn = New Chain().On(Of frmTabletCoatingSearch)(Sub(f)
-                                                                PickDriven(f.pBody, strPile)
-                                                                Bar(f, "New Record").PerformClick()
-                                                            End Sub) _
-                             .On(Of frmTabletCoating)(Sub(f) Bar(f, "Next Page").PerformClick()) _
-                             .On(Of frmTabletCoatingP2)(Sub(f) Bar(f, "Next Page").PerformClick()) _
-                             .On(Of frmTabletCoatingP3)(Sub(f) Bar(f, "Next Page").PerformClick()) _
-                             .On(Of frmTabletCoatingP4)(Sub(f) Bar(f, "Next Page").PerformClick()) _
-                             .On(Of frmTabletCoatingP5)(Sub(f) Bar(f, "Next Page").PerformClick()) _
-                             .On(Of frmTabletCoatingP6)(Sub(f)
-                                                            Dim uc As ucTabletCoatingBodyP6 = f.pBody.Controls.OfType(Of ucTabletCoatingBodyP6).First
-                                                            uc.txtActualDryThickness.Text = "350"
-                                                            Sign(uc.InkSecureSignature1)
-                                                            Bar(f, "Finish & Close").PerformClick()
-                                                        End Sub).Run(frm.btnCoating)
+            chn.On(Of frmTabletCoatingSearch)(Sub(f)
+                                                  PickDriven(f.pBody, strPile)
+                                                  Bar(f, "New Record").PerformClick()
+                                              End Sub) _
+               .On(Of frmTabletCoating)(Sub(f)
+                                            ' The second pile is picked through the pile bar.
+                                            chn.On(Of frmTabletCoatingSearch)(Sub(s)
+                                                                                  PickDriven(s.pBody, strPile2)
+                                                                                  Bar(s, "New Record").PerformClick()
+                                                                              End Sub)
+                                            PileBar(f).btnPileNo2.PerformClick()
+                                            Bar(f, "Next Page").PerformClick()
+                                        End Sub) _
+               .On(Of frmTabletCoatingP2)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+               .On(Of frmTabletCoatingP3)(Sub(f)
+                                              Shown(Of ucTabletCoatingBodyP3)(f).cboFinishHour.Text = "09"
+                                              Shown(Of ucTabletCoatingBodyP3)(f).cboFinishMin.Text = "30"
+                                              Bar(f, "Next Page").PerformClick()
+                                          End Sub) _
+               .On(Of frmTabletCoatingP4)(Sub(f)
+                                              Shown(Of ucTabletCoatingBodyP4)(f).txtDryBulbTemp.Text = "22"
+                                              PileBar(f).btnPileNo1.PerformClick()
+                                              Shown(Of ucTabletCoatingBodyP4)(f).txtDryBulbTemp.Text = "11"
+                                              Bar(f, "Next Page").PerformClick()
+                                          End Sub) _
+               .On(Of frmTabletCoatingP5)(Sub(f)
+                                              Shown(Of ucTabletCoatingBodyP5)(f).cboFinishHour.Text = "11"
+                                              PileBar(f).btnPileNo2.PerformClick()
+                                              Shown(Of ucTabletCoatingBodyP5)(f).cboFinishHour.Text = "12"
+                                              Bar(f, "Next Page").PerformClick()
+                                          End Sub) _
+               .On(Of frmTabletCoatingP6)(Sub(f)
+                                              Dim uc As ucTabletCoatingBodyP6 = Shown(Of ucTabletCoatingBodyP6)(f)
+                                              uc.txtActualDryThickness.Text = "350"
+                                              uc.cboCorrectiveAction.Text = "Remove Coating + Re-paint"
+                                              Sign(uc.InkSecureSignature1)
+                                              Bar(f, "Finish & Close").PerformClick()
+                                          End Sub).Run(frm.btnCoating)
         End Using
-        Dim strSig As Object = StandInDb.Scalar("SELECT OperatorSignature FROM Coating WHERE PileNumber = @p AND ActualFirmThickness = '350'", New SqlClient.SqlParameter("@p", strPile))
+        Dim strSig As Object = StandInDb.Scalar("SELECT OperatorSignature FROM Coating WHERE PileNumber = @p AND ActualFirmThickness = '350'", New SqlClient.SqlParameter("@p", strPile2))
         Assert.True(Signature().Equals(strSig), String.Join(" | ", chn.Messages))
-        Using frm As New frmTabletCoatingHis(strPile, False)
+        Dim Coating = Function(strColumn As String, strKey As String) StandInDb.Scalar("SELECT " & strColumn & " FROM Coating WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strKey))
+        ' Each pile keeps its own page 4 and 5 readings; the second pile, shown on pages 3 and 6, its mixing time and action.
+        Assert.Equal({"11", "22"}, {Coating("PaintingDryBulbTemp", strPile), Coating("PaintingDryBulbTemp", strPile2)})
+        Assert.Equal({11, 12}, {CDate(Coating("PaintingFinishTime2", strPile)).Hour, CDate(Coating("PaintingFinishTime2", strPile2)).Hour})
+        Assert.Equal("09:30", CDate(Coating("MixingFinishTime", strPile2)).ToString("HH:mm"))
+        Assert.Equal("Remove Coating + Re-paint", Coating("CorrectiveAction", strPile2))
+        Using frm As New frmTabletCoatingHis(strPile2, False)
             frm.Show()
             Assert.Equal(1, frm.dgPileRecord.Rows.Count)
         End Using
