@@ -53,6 +53,17 @@ Public Class PcJobTests
         End Using
     End Sub
 
+    ''' <summary>The installation-record search shown, the area's records searched and the pile's row clicked.</summary>
+    Friend Shared Function SearchInstallationRecords(ByVal strArea As String, ByVal strPile As String) As frmPileInsRecordSearch
+        Dim frm As New frmPileInsRecordSearch(Nothing)
+        frm.Show()
+        Application.DoEvents()
+        frm.cboPileArea.SetItemChecked(Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea), True)
+        frm.btnSearch.PerformClick()
+        UserActions.ClickCell(frm.gridView, "PileNumber", strPile)
+        Return frm
+    End Function
+
     ' Pipes of the given diameters and driving-band choices added on the pipe screen, then transferred in on the
     ' given date at the Wheatstone site by its user, after a start that finds the site; the location is kept.
     Friend Shared Sub ReceiveAtWheatstone(ByVal strArea As String, ByVal dteIn As Date, ByVal astrDiameter() As String, ByVal aintBand() As Integer)
@@ -143,14 +154,7 @@ Public Class PcJobTests
         Dim strFolder As String = Path.Combine(Path.GetTempPath(), strArea)
         Directory.CreateDirectory(strFolder)
 
-        Using frm As New frmPileInsRecordSearch(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            Dim intArea As Integer = Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea)
-            frm.cboPileArea.SetItemChecked(intArea, True)
-            frm.btnSearch.PerformClick()
-            UserActions.ClickCell(frm.gridView, "PileNumber", strPile)
-
+        Using frm As frmPileInsRecordSearch = SearchInstallationRecords(strArea, strPile)
             Dim lstShown As New List(Of String)
             Using OnDialog(Of frmPileInsllRecordViewer)(Sub(dlg)
                                                              lstShown.AddRange(GridTexts(dlg))
@@ -198,12 +202,7 @@ Public Class PcJobTests
             End Using
         End Using
         Dim strPdf As String = Path.Combine(Path.GetTempPath(), strPile & ".pdf")
-        Using frm As New frmPileInsRecordSearch(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            frm.cboPileArea.SetItemChecked(Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea), True)
-            frm.btnSearch.PerformClick()
-            UserActions.ClickCell(frm.gridView, "PileNumber", strPile)
+        Using frm As frmPileInsRecordSearch = SearchInstallationRecords(strArea, strPile)
             Using OnDialog(Of frmPileInsllRecordViewer)(Sub(dlg)
                                                              dlg.ExportToPDF(strPdf)
                                                              dlg.btnClose.PerformClick()

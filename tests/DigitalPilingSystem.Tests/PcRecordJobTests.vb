@@ -46,12 +46,7 @@ Public Class PcRecordJobTests
             PcJobTests.InsertPile(strArea & "-" & i, "610")
             PcJobTests.InsertDrive(strArea & "-" & i, New Date(2021, 6, i, 9, 0, 0))
         Next
-        Using frm As New frmPileInsRecordSearch(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            frm.cboPileArea.SetItemChecked(Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea), True)
-            frm.btnSearch.PerformClick()
-            UserActions.ClickCell(frm.gridView, "PileNumber", strArea & "-2")
+        Using frm As frmPileInsRecordSearch = PcJobTests.SearchInstallationRecords(strArea, strArea & "-2")
             ' The removal is confirmed and nothing else is shown.
             Dim chn As TabletTests.Chain = New TabletTests.Chain().Run(StandInDb.BarButton(frm.UltraExplorerBar1, "Remove Pile"))
             Assert.Equal({"Are you sure you want to delete this record?"}, chn.Messages)
@@ -66,12 +61,7 @@ Public Class PcRecordJobTests
         Dim strArea As String = ExportTests.NewArea("RC")
         PcJobTests.InsertPile(strArea & "-1", "610")
         PcJobTests.InsertDrive(strArea & "-1", New Date(2021, 6, 3, 9, 0, 0))
-        Using frm As New frmPileInsRecordSearch(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            frm.cboPileArea.SetItemChecked(Enumerable.Range(0, frm.cboPileArea.Items.Count).First(Function(i) frm.cboPileArea.GetItemText(frm.cboPileArea.Items(i)) = strArea), True)
-            frm.btnSearch.PerformClick()
-            UserActions.ClickCell(frm.gridView, "PileNumber", strArea & "-1")
+        Using frm As frmPileInsRecordSearch = PcJobTests.SearchInstallationRecords(strArea, strArea & "-1")
             Using UserActions.AnswerDialogs(Nothing)
                 frm.gridView.ActiveRow.Cells("RakeCorrection").Value = "0.5"
                 frm.gridView.ActiveRow.Cells("RakeCorrection").Value = "abc"
