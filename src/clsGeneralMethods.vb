@@ -84,10 +84,19 @@ Partial Module clsGeneralMethods
         End Using
     End Sub
 
-    Private Sub DrawLabel(ByVal g As Graphics, ByVal rect As Rectangle, ByVal strPipeNumber As String, ByVal astrLines() As String)
-        rect.Inflate(-rect.Width \ 20, -rect.Height \ 20)
+    ''' <summary>
+    ''' Draws the label inside the page (its bounds in hundredths of an inch), in points: the line
+    ''' height comes from the page's height and is made smaller where the number or a line would be
+    ''' wider than the page.
+    ''' </summary>
+    Private Sub DrawLabel(ByVal g As Graphics, ByVal rectPage As Rectangle, ByVal strPipeNumber As String, ByVal astrLines() As String)
+        g.PageUnit = GraphicsUnit.Point
+        Dim rect As New RectangleF(rectPage.X * 0.72F, rectPage.Y * 0.72F, rectPage.Width * 0.72F, rectPage.Height * 0.72F)
+        rect.Inflate(-rect.Width / 20, -rect.Height / 20)
         Dim sngLine As Single = rect.Height / (astrLines.Length + 5)
-        Using fntNumber As New Font("Arial", sngLine * 1.2F, FontStyle.Bold, GraphicsUnit.Pixel), fntText As New Font("Arial", sngLine * 0.6F, GraphicsUnit.Pixel)
+        Dim sngWidest As Single = LabelWidth(g, sngLine, strPipeNumber, astrLines)
+        If sngWidest > rect.Width Then sngLine *= rect.Width / sngWidest
+        Using fntNumber As New Font("Arial", sngLine * 1.2F, FontStyle.Bold, GraphicsUnit.Point), fntText As New Font("Arial", sngLine * 0.6F, GraphicsUnit.Point)
             g.DrawString(strPipeNumber, fntNumber, Brushes.Black, rect.Left, rect.Top)
             DrawCode39(g, strPipeNumber.ToUpper, New RectangleF(rect.Left, rect.Top + sngLine * 1.6F, rect.Width, sngLine * 2.4F))
             For i As Integer = 0 To astrLines.Length - 1
@@ -95,6 +104,16 @@ Partial Module clsGeneralMethods
             Next
         End Using
     End Sub
+
+    ''' <summary>The width of the widest of the number and the lines, drawn with a line height of sngLine.</summary>
+    Private Function LabelWidth(ByVal g As Graphics, ByVal sngLine As Single, ByVal strPipeNumber As String, ByVal astrLines() As String) As Single
+        Using fntNumber As New Font("Arial", sngLine * 1.2F, FontStyle.Bold, GraphicsUnit.Point), fntText As New Font("Arial", sngLine * 0.6F, GraphicsUnit.Point)
+            LabelWidth = g.MeasureString(strPipeNumber, fntNumber).Width
+            For Each strLine As String In astrLines
+                LabelWidth = Math.Max(LabelWidth, g.MeasureString(strLine, fntText).Width)
+            Next
+        End Using
+    End Function
 
     ' Code 39: per character 9 elements (bar, space, ... bar), 1 = wide; "*" starts and ends.
     Private Const m_strCODE39CHARS As String = "0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ-. *"

@@ -169,7 +169,7 @@ Partial Class frmDailyPilingIssue
         '
         'dtpEndDate
         '
-        Me.dtpEndDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtpEndDate.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.dtpEndDate.Location = New System.Drawing.Point(120, 107)
         Me.dtpEndDate.Margin = New System.Windows.Forms.Padding(2)
         Me.dtpEndDate.Name = "dtpEndDate"

@@ -216,7 +216,7 @@ Partial Class frmInvoiceReport
         '
         'dtpEndDate
         '
-        Me.dtpEndDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtpEndDate.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.dtpEndDate.Location = New System.Drawing.Point(142, 50)
         Me.dtpEndDate.Margin = New System.Windows.Forms.Padding(2)
         Me.dtpEndDate.Name = "dtpEndDate"
@@ -225,7 +225,7 @@ Partial Class frmInvoiceReport
         '
         'dtpStartDate
         '
-        Me.dtpStartDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.dtpStartDate.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.dtpStartDate.Location = New System.Drawing.Point(142, 26)
         Me.dtpStartDate.Margin = New System.Windows.Forms.Padding(2)
         Me.dtpStartDate.Name = "dtpStartDate"

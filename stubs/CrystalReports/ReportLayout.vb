@@ -63,18 +63,20 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         ''' <summary>The value when it names an image file that loads. A Bitmap is opened by GDI+ with
-        ''' the path as it is written (Mono's File.Exists and Image.FromFile take "\" for a folder
-        ''' separator), so a path built with "\" as on Windows finds the file the program saved there.</summary>
+        ''' the path as it is written, so a path built with "\" as on Windows is tried as written (the
+        ''' file the program saved there) and then with "/" for each "\" (a file beside the program).</summary>
         Friend Shared Function ImageFile(ByVal value As Object) As String
             Dim strPath = TryCast(value, String)
             If String.IsNullOrEmpty(strPath) Then Return Nothing
             Select Case Path.GetExtension(strPath).ToLowerInvariant()
                 Case ".jpg", ".jpeg", ".png", ".bmp", ".gif"
-                    Try
-                        Call New Bitmap(strPath).Dispose()
-                        Return strPath
-                    Catch ex As Exception
-                    End Try
+                    For Each strTry In {strPath, strPath.Replace("\"c, "/"c)}
+                        Try
+                            Call New Bitmap(strTry).Dispose()
+                            Return strTry
+                        Catch ex As Exception
+                        End Try
+                    Next
             End Select
             Return Nothing
         End Function

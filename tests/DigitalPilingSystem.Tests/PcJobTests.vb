@@ -2,7 +2,7 @@
 ' and the schedule imported, the installation-record report shown and a batch exported to PDF, the
 ' the invoice report built for a date range (the production report: ExportTests) and counting the pipes delivered
 ' to the Wheatstone site, a transfer-in entered and listed, the daily production summary of the pipes transferred
-' in and the pre-drills of its dates, searched and exported.
+' in and the pre-drills of its dates, searched and exported, and a pipe's label printed to an A4 queue.
 ' Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 Imports Infragistics.Documents.Excel
@@ -316,5 +316,49 @@ Public Class PcJobTests
             Assert.Equal("1", frm.lblTotalRecord.Text)
         End Using
     End Sub
+
+    ' A pipe added on the pipe screen and its label printed on Print Pipe Label to the printer chosen in the
+    ' settings, the A4 CUPS-PDF queue DPS-A4 that .ci/run makes (it writes ~/PDF): the whole number and every
+    ' line lie inside the page.
+    <Fact>
+    Public Sub PipeLabel_PrintedWholeInsideThePage()
+        Dim strPipe As String = ExportTests.NewArea("PL")
+        g_strPrinterName = "DPS-A4"
+        Using frm As New frmPipeAddEdit(Guid.Empty)
+            frm.Show()
+            frm.txtPipeNo.Text = strPipe : frm.txtHeatNo.Text = "H" & strPipe : frm.txtCoilNo.Text = "C" & strPipe : frm.txtDiameter.Text = "1219"
+            frm.txtWallThickness.Text = "19.05" : frm.txtLength.Text = "12.345" : frm.txtCoatingLength.Text = "10.5" : frm.cboDrivingBand.SelectedIndex = 0
+            StandInDb.ClickClosingBoxes(frm, StandInDb.BarButton(frm.UltraExplorerBar1, "Save"))
+        End Using
+        Dim dirPdf As New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+        Dim dteSent As Date = Date.Now.AddSeconds(-1)
+        Using frm As New frmPipePrintLabel(Nothing)
+            frm.Show()
+            frm.txtPipeNumber.Text = strPipe
+            Assert.Empty(New TabletTests.Chain().Run(frm.btnPrint).Messages)
+        End Using
+        Dim fiPdf As FileInfo = Nothing
+        Dim dteWait As Date = Date.Now.AddSeconds(60)
+        Do Until fiPdf IsNot Nothing OrElse Date.Now > dteWait
+            Threading.Thread.Sleep(1000)
+            If dirPdf.Exists Then fiPdf = dirPdf.GetFiles("*.pdf").FirstOrDefault(Function(f) f.LastWriteTime > dteSent AndAlso f.Length > 0)
+        Loop
+        Assert.NotNull(fiPdf)
+        Dim strBoxes As String = PdfBoxes(fiPdf.FullName)
+        Dim mPage = Text.RegularExpressions.Regex.Match(strBoxes, "<page width=""([\d.]+)"" height=""([\d.]+)""")
+        Dim words = Text.RegularExpressions.Regex.Matches(strBoxes, "<word xMin=""([-\d.]+)"" yMin=""([-\d.]+)"" xMax=""([-\d.]+)"" yMax=""([-\d.]+)"">([^<]*)<").Cast(Of Text.RegularExpressions.Match)().ToList()
+        Dim astrWanted() As String = {strPipe, "C" & strPipe, "Thickness:", "19.05", "Length:", "12.345", "10.5"}
+        Assert.Equal(astrWanted, astrWanted.Where(Function(t) words.Any(Function(w) w.Groups(5).Value = t)))
+        Assert.All(words, Sub(w) Assert.True(CDbl(w.Groups(1).Value) >= 0 AndAlso CDbl(w.Groups(2).Value) >= 0 AndAlso
+                                             CDbl(w.Groups(3).Value) <= CDbl(mPage.Groups(1).Value) AndAlso CDbl(w.Groups(4).Value) <= CDbl(mPage.Groups(2).Value), w.Value))
+    End Sub
+
+    Private Shared Function PdfBoxes(ByVal strPdf As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", $"-bbox ""{strPdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim strText As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return strText
+        End Using
+    End Function
 
 End Class
