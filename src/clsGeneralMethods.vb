@@ -44,6 +44,16 @@ Partial Module clsGeneralMethods
         Return Regex.IsMatch(strPipeNumber & "", "^[A-Za-z]{3}[0-9]{4}$")
     End Function
 
+    ''' <summary>
+    ''' "YES" when the pile's schedule asks for pre-drilling (any case, spaces ignored), else "No";
+    ''' the driving check list asks for the pre-drill only on "YES".
+    ''' </summary>
+    Public Function GetPredrillRequired(ByVal strPileNumber As String) As String
+        Dim dt As DataTable = clsDBPileSchedule.GetDataTable(New SqlClient.SqlParameter("@PileNumber", strPileNumber))
+        If dt.Rows.Count > 0 AndAlso (dt.Rows(0).Item("PredrillRequired") & "").Trim.ToUpper = "YES" Then Return "YES"
+        Return "No"
+    End Function
+
     Public Sub DeleteFile(ByVal strFileName As String)
         If File.Exists(strFileName) Then File.Delete(strFileName)
     End Sub

@@ -38,17 +38,10 @@ Public Class frmTabletMatchingPipe
                         Exit Select
                     End If
 
-                    ' Pre-drilling is asked for in the check list only when the schedule requires it.
-                    Dim strPredrillRequired As String = "No"
-                    Dim dt As DataTable = clsDBPileSchedule.GetDataTable(New SqlParameter("@PileNumber", strPileNo))
-                    If dt.Rows.Count > 0 AndAlso (dt.Rows(0).Item("PredrillRequired") & "").Trim.ToUpper = "YES" Then
-                        strPredrillRequired = "YES"
-                    End If
-
                     Dim guidInstallID As Guid = clsDBPileInstallationRecord.InsertPreData(New Guid(g_strCurrentLocationID), strPipeNo, strPileNo, True, Now(), "")
                     clsGeneralMethods.SetDataMofified(True)
 
-                    m_form = New frmTabletDrivingCheckList(strPipeNo, strPileNo, guidInstallID, strPredrillRequired, "", "", False)
+                    m_form = New frmTabletDrivingCheckList(strPipeNo, strPileNo, guidInstallID, clsGeneralMethods.GetPredrillRequired(strPileNo), "", "", False)
                     If m_form.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Me.Close()
                     End If

@@ -48,18 +48,11 @@ Public Class frmTabletPileInspection
                         Exit Select
                     End Try
 
-                    ' Pre-drilling is asked for in the check list only when the schedule requires it.
-                    Dim strPredrillRequired As String = "No"
-                    Dim dt As DataTable = clsDBPileSchedule.GetDataTable(New SqlParameter("@PileNumber", strPileNo))
-                    If dt.Rows.Count > 0 AndAlso (dt.Rows(0).Item("PredrillRequired") & "").Trim.ToUpper = "YES" Then
-                        strPredrillRequired = "YES"
-                    End If
-
                     Dim guidInstallID As Guid = clsDBPileInstallationRecord.InsertPreDataStadiumRail(New Guid(g_strCurrentLocationID), "", strPileNo, True, Now(), "", _
                                                                                                      strSectionNo, strSectionLength, Me.dtpSectionCastDate.Value, m_strPileArea, True)
                     clsGeneralMethods.SetDataMofified(True)
 
-                    m_form = New frmTabletDrivingCheckList("", strPileNo, guidInstallID, strPredrillRequired, "", "", False)
+                    m_form = New frmTabletDrivingCheckList("", strPileNo, guidInstallID, clsGeneralMethods.GetPredrillRequired(strPileNo), "", "", False)
                     If m_form.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Me.Close()
                     End If

@@ -344,7 +344,7 @@ Public Class PcJobTests
             If dirPdf.Exists Then fiPdf = dirPdf.GetFiles("*.pdf").FirstOrDefault(Function(f) f.LastWriteTime > dteSent AndAlso f.Length > 0)
         Loop
         Assert.NotNull(fiPdf)
-        Dim strBoxes As String = PdfBoxes(fiPdf.FullName)
+        Dim strBoxes As String = ReportSyncTests.PdfText(fiPdf.FullName, "-bbox")
         Dim mPage = Text.RegularExpressions.Regex.Match(strBoxes, "<page width=""([\d.]+)"" height=""([\d.]+)""")
         Dim words = Text.RegularExpressions.Regex.Matches(strBoxes, "<word xMin=""([-\d.]+)"" yMin=""([-\d.]+)"" xMax=""([-\d.]+)"" yMax=""([-\d.]+)"">([^<]*)<").Cast(Of Text.RegularExpressions.Match)().ToList()
         Dim astrWanted() As String = {strPipe, "C" & strPipe, "Thickness:", "19.05", "Length:", "12.345", "10.5"}
@@ -352,13 +352,5 @@ Public Class PcJobTests
         Assert.All(words, Sub(w) Assert.True(CDbl(w.Groups(1).Value) >= 0 AndAlso CDbl(w.Groups(2).Value) >= 0 AndAlso
                                              CDbl(w.Groups(3).Value) <= CDbl(mPage.Groups(1).Value) AndAlso CDbl(w.Groups(4).Value) <= CDbl(mPage.Groups(2).Value), w.Value))
     End Sub
-
-    Private Shared Function PdfBoxes(ByVal strPdf As String) As String
-        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", $"-bbox ""{strPdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim strText As String = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return strText
-        End Using
-    End Function
 
 End Class

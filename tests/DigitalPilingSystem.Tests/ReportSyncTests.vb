@@ -143,8 +143,8 @@ Public Class ReportSyncTests
         Return astrColumns.Select(Function(c) dr(c).ToString()).ToArray()
     End Function
 
-    Friend Shared Function PdfText(ByVal strPdf As String) As String
-        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{strPdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+    Friend Shared Function PdfText(ByVal strPdf As String, Optional ByVal strOption As String = "-layout") As String
+        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", $"{strOption} ""{strPdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim strText As String = p.StandardOutput.ReadToEnd()
             p.WaitForExit()
             Return strText
