@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Globalization
 
 Public Class UpgradeDatabase 'All properties are public to allow calls using: New UpgradeDatabase(SelectVersionSql:= "SELECT VersionNumber FROM Version", UpdateVersionSql:= "UPDATE Version SET VersionNumber = @DatabaseVersion", InsertVersionSql:= "INSERT INTO Version (VersionNumber) VALUES (@DatabaseVersion)", New UpgradeVersion(...), New UpgradeVersion(...))
 
@@ -119,7 +120,7 @@ Public Class UpgradeField
 
     Friend Function GetCreateTableColumnDefinition() As String
         ' The enum name is used as the SQL type, so SqlDbType.NVarChar becomes NVARCHAR.
-        Dim strColumnDefinition As String = "[" & FieldName & "] " & FieldType.ToString.ToUpper
+        Dim strColumnDefinition As String = "[" & FieldName & "] " & If(FieldType = SqlDbType.Variant, "SQL_VARIANT", FieldType.ToString.ToUpper)
         ' Scale without precision is dropped. Precision 50 alone gives NVARCHAR(50).
         If PrecisionSpecified And ScaleSpecified Then
             strColumnDefinition &= "(" & Precision & "," & Scale & ")"
@@ -141,7 +142,7 @@ Public Class UpgradeField
                 strColumnDefinition &= " DEFAULT '" & CStr(DefaultValue).Replace("'", "''") & "'"
             ElseIf TypeOf DefaultValue Is Date Then
                 ' Fractional seconds are not written, so milliseconds in the default are lost.
-                strColumnDefinition &= " DEFAULT '" & CDate(DefaultValue).ToString("yyyy-MM-dd HH:mm:ss") & "'"
+                strColumnDefinition &= " DEFAULT '" & CDate(DefaultValue).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
             ElseIf TypeOf DefaultValue Is Guid Then
                 strColumnDefinition &= " DEFAULT NEWID()" 'We assume that if a GUID is passed as default value we wish to generate a unique GUID (if we wanted to set a specific GUID, I'd have to be passed in some format, so I don't wish to decide on that for now, so for GUIDs the only default is NEWID())
             ElseIf TypeOf DefaultValue Is Boolean Then
@@ -151,7 +152,7 @@ Public Class UpgradeField
                     strColumnDefinition &= " DEFAULT 0"
                 End If
             ElseIf TypeOf DefaultValue Is Byte OrElse TypeOf DefaultValue Is SByte OrElse TypeOf DefaultValue Is Short OrElse TypeOf DefaultValue Is UShort OrElse TypeOf DefaultValue Is Integer OrElse TypeOf DefaultValue Is UInteger OrElse TypeOf DefaultValue Is Long OrElse TypeOf DefaultValue Is ULong OrElse TypeOf DefaultValue Is Single OrElse TypeOf DefaultValue Is Double OrElse TypeOf DefaultValue Is Decimal Then
-                strColumnDefinition &= " DEFAULT " & CStr(DefaultValue)
+                strColumnDefinition &= " DEFAULT " & Convert.ToString(DefaultValue, CultureInfo.InvariantCulture)
             Else
                 strColumnDefinition &= " DEFAULT " & CStr(DefaultValue)
             End If
@@ -173,7 +174,7 @@ Public Class UpgradeField
     ''' whatever IsNullable says.
     ''' </summary>
     Friend Function GetAlterTableColumnDefinition() As String
-        Dim strColumnDefinition As String = "[" & FieldName & "] " & FieldType.ToString.ToUpper
+        Dim strColumnDefinition As String = "[" & FieldName & "] " & If(FieldType = SqlDbType.Variant, "SQL_VARIANT", FieldType.ToString.ToUpper)
         If PrecisionSpecified And ScaleSpecified Then
             strColumnDefinition &= "(" & Precision & "," & Scale & ")"
         ElseIf PrecisionSpecified And Not ScaleSpecified Then
@@ -198,7 +199,9 @@ Public Class UpgradeField
             ElseIf TypeOf DefaultValue Is String Then
                 strColumnDefinition &= " DEFAULT '" & CStr(DefaultValue).Replace("'", "''") & "'"
             ElseIf TypeOf DefaultValue Is Date Then
-                strColumnDefinition &= " DEFAULT '" & CDate(DefaultValue).ToString("yyyy-MM-dd HH:mm:ss") & "'"
+                strColumnDefinition &= " DEFAULT '" & CDate(DefaultValue).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
+            ElseIf TypeOf DefaultValue Is Guid Then
+                strColumnDefinition &= " DEFAULT NEWID()"
             ElseIf TypeOf DefaultValue Is Boolean Then
                 If CBool(DefaultValue) = True Then
                     strColumnDefinition &= " DEFAULT 1"
@@ -206,7 +209,7 @@ Public Class UpgradeField
                     strColumnDefinition &= " DEFAULT 0"
                 End If
             ElseIf TypeOf DefaultValue Is Byte OrElse TypeOf DefaultValue Is SByte OrElse TypeOf DefaultValue Is Short OrElse TypeOf DefaultValue Is UShort OrElse TypeOf DefaultValue Is Integer OrElse TypeOf DefaultValue Is UInteger OrElse TypeOf DefaultValue Is Long OrElse TypeOf DefaultValue Is ULong OrElse TypeOf DefaultValue Is Single OrElse TypeOf DefaultValue Is Double OrElse TypeOf DefaultValue Is Decimal Then
-                strColumnDefinition &= " DEFAULT " & CStr(DefaultValue)
+                strColumnDefinition &= " DEFAULT " & Convert.ToString(DefaultValue, CultureInfo.InvariantCulture)
             Else
                 strColumnDefinition &= " DEFAULT " & CStr(DefaultValue)
             End If
