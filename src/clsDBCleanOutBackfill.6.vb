@@ -90,7 +90,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
       If aryWhere.Count > 0 Then strSQL &= " WHERE " & Join(aryWhere.ToArray, " AND ")
       ' ORDER BY must follow WHERE. The clause is spliced into the SQL verbatim once
       ' ValidatedOrderBy accepts it, because column names cannot be passed as parameters.
-      strSQL &= " ORDER BY " & ValidatedOrderBy(strOrderBy)
+      If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidatedOrderBy(strOrderBy)
       Using cmSELECT As New SqlCommand(strSQL, scConnection, stTransaction)
         cmSELECT.Parameters.AddRange(aspParams)
         Using daCleanOutBackfill As New SqlDataAdapter(cmSELECT)
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
       Next
       If aryWhere.Count > 0 Then strSQL &= " WHERE " & Join(aryWhere.ToArray, " AND ")
       ' Sorting is applied after the mixed LIKE and equality conditions.
-      strSQL &= " ORDER BY " & ValidatedOrderBy(strOrderBy)
+      If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidatedOrderBy(strOrderBy)
       Using cmSELECT As New SqlCommand(strSQL, scConnection, stTransaction)
         cmSELECT.Parameters.AddRange(aspParams)
         Using daCleanOutBackfill As New SqlDataAdapter(cmSELECT)
@@ -257,8 +257,8 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
       Dim strSQL As String = "SELECT" & _
                 " [CleanOutBackfillID], [PileNumber], [LocationID], [SpecifiedLength], [ActualLength], [ProcessDate], [DrillRigNo], [Spoil], [OperatorName], [CreatedDate], [ModifiedDate], [PlugDepthBefore], [PlugDepthAfter], [Comment]" & _
                 " FROM [CleanOutBackfill]" & _
-                " WHERE [CleanOutBackfillID] = @CleanOutBackfillID" & _
-                " ORDER BY " & ValidatedOrderBy(strOrderBy)
+                " WHERE [CleanOutBackfillID] = @CleanOutBackfillID"
+      If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidatedOrderBy(strOrderBy)
 
       Using cmSELECT As New SqlCommand(strSQL, scConnection, stTransaction)
         cmSELECT.Parameters.AddWithValue("@CleanOutBackfillID", guidCleanOutBackfillID)
@@ -327,8 +327,8 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
       ' Sorting applies to the whole table because this overload takes no filter.
       Dim strSQL As String = "SELECT" & _
                 " [CleanOutBackfillID], [PileNumber], [LocationID], [SpecifiedLength], [ActualLength], [ProcessDate], [DrillRigNo], [Spoil], [OperatorName], [CreatedDate], [ModifiedDate], [PlugDepthBefore], [PlugDepthAfter], [Comment]" & _
-                " FROM [CleanOutBackfill]" & _
-                " ORDER BY " & ValidatedOrderBy(strOrderBy)
+                " FROM [CleanOutBackfill]"
+      If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidatedOrderBy(strOrderBy)
       Using cmSELECT As New SqlCommand(strSQL, scConnection, stTransaction)
         Using daCleanOutBackfill As New SqlDataAdapter(cmSELECT)
           Dim ds As New clsDsCleanOutBackfill
@@ -413,7 +413,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
       Next
       If aryWhere.Count > 0 Then strSQL &= " WHERE " & Join(aryWhere.ToArray, " AND ")
       ' The validated sort clause follows the WHERE conditions.
-      strSQL &= " ORDER BY " & ValidatedOrderBy(strOrderBy)
+      If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidatedOrderBy(strOrderBy)
 
       Using cmSELECT As New SqlCommand(strSQL, scConnection, stTransaction)
         cmSELECT.Parameters.AddRange(aspParams)
@@ -485,11 +485,13 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
   ''' </summary>
   Private Shared Function ValidatedOrderBy(ByVal strOrderBy As String) As String
     ' Nothing skips the check and is returned unchanged, and an empty string also matches because
-    ' the pattern allows zero characters. Otherwise only word characters, whitespace, square
-    ' brackets, commas and dots are admitted. "[ProcessDate] DESC, [PileNumber]" passes, while
-    ' anything with quotes, parentheses, semicolons or dashes, such as "ISNULL([Spoil], 0)", is
-    ' rejected.
-    If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+    ' the pattern allows zero items. Otherwise only a comma-separated list of column names (plain
+    ' or bracketed, optionally dotted), each optionally followed by ASC or DESC, is admitted.
+    ' "[ProcessDate] DESC, [PileNumber]" passes, while anything with quotes, parentheses,
+    ' semicolons, dashes or further words, such as "ISNULL([Spoil], 0)", is rejected.
+    Dim strName As String = "(?:\[[\w\s]*\]|\w+)"
+    Dim strItem As String = strName & "(?:\." & strName & ")*(?:\s+(?:ASC|DESC))?"
+    If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*(?:" & strItem & "(?:\s*,\s*" & strItem & ")*)?\s*$", RegexOptions.IgnoreCase) Then
       Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
     End If
     Return strOrderBy
