@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class clsDBCoating
             If arrsWherein.Count > 0 Then strSqlCmd &= " WHERE " & Join(arrsWherein.ToArray, " AND ")
 
             ' Only column names, brackets, commas and sort keywords are allowed in the sort expression
-            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             ' The sort text must be non-empty, because Nothing or "" fails the pattern check, so
             ' this method always sorts. Example: "[PileNumber] DESC, CoatingDate" passes, while
@@ -176,7 +176,7 @@ Partial Friend NotInheritable Class clsDBCoating
     Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal guidCoatingID As System.Guid) As clsDsCoating
         Try
             ' Only column names, brackets, commas and sort keywords are allowed in the sort expression
-            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             ' Example: "PileNumber DESC" yields "... WHERE [CoatingID] = @CoatingID ORDER BY
             ' PileNumber DESC". The text is concatenated, so the pattern check above must stay

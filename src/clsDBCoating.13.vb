@@ -367,11 +367,11 @@ Partial Friend NotInheritable Class clsDBCoating
 
     ''' <summary>
     ''' Returns every Coating row sorted by strOrderBy, which is appended as raw text. The check
-    ''' below only limits the characters to word characters, brackets, whitespace, commas and dots.
-    ''' "[PileNumber] DESC, [CoatingDate]" passes. Anything containing a quote, semicolon, dash or
-    ''' parenthesis is rejected. An empty string fails the "+" and Nothing makes Regex.IsMatch
-    ''' throw; both end as an ApplicationException. Column names are not checked against the table,
-    ''' so an unknown name fails at the server instead.
+    ''' below admits only a comma-separated list of column names, each optionally followed by ASC
+    ''' or DESC. "[PileNumber] DESC, [CoatingDate]" passes. Anything containing a quote, semicolon,
+    ''' dash, parenthesis or further words is rejected. An empty string fails the check and Nothing
+    ''' makes Regex.IsMatch throw; both end as an ApplicationException. Column names are not checked
+    ''' against the table, so an unknown name fails at the server instead.
     ''' </summary>
     Public Shared Function GetDataTableSort(ByVal strOrderBy As String, _
                                             ByVal scConnection As SqlConnection) As clsDtCoating
@@ -381,7 +381,7 @@ Partial Friend NotInheritable Class clsDBCoating
         Try
 
             ' Allow only column names, brackets, commas and sort directions in the ORDER BY clause.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New _
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New _
                 ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 
             ' Build SQL string.
@@ -579,7 +579,7 @@ Partial Friend NotInheritable Class clsDBCoating
             End If
 
             ' Allow only column names, brackets, commas and sort directions in the ORDER BY clause.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New _
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New _
                 ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 
             ' Add order by command

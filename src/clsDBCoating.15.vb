@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class clsDBCoating
             ' ORDER BY has to follow WHERE in SQL, so the sort is appended last and is added even
             ' when there is no WHERE clause. ValidateOrderBy_P15 runs inside the Try, so a rejected
             ' sort reaches the caller wrapped like any other error.
-            strSql &= " ORDER BY " & ValidateOrderBy_P15(strOrderBy)        'Create the sort string to sort the DataTable
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSql &= " ORDER BY " & ValidateOrderBy_P15(strOrderBy)        'Create the sort string to sort the DataTable
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
                 ' A SqlParameter can belong to only one SqlParameterCollection at a time, so
                 ' callers must pass new parameter objects on each call rather than reusing ones
@@ -236,8 +236,8 @@ Partial Friend NotInheritable Class clsDBCoating
                     "[CorrectiveAction], [InspectionComment], [OperatorSignature], " & _
                     "[OperatorName], [CreatedDate], [ModifiedDate] " & _
                     "FROM [Coating] " & _
-                    "WHERE [CoatingID] = @CoatingID" & _
-                    " ORDER BY " & ValidateOrderBy_P15(strOrderBy)        'Create the sort string to sort the DataTable
+                    "WHERE [CoatingID] = @CoatingID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSql &= " ORDER BY " & ValidateOrderBy_P15(strOrderBy)
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
                 ' This command is created fresh on each call, so the parameter added here cannot
                 ' collide with another collection.
@@ -264,12 +264,15 @@ Partial Friend NotInheritable Class clsDBCoating
     '''	<summary>Returns the supplied ORDER BY clause after checking that it holds only
     '''	column names, brackets, commas, dots and sort directions.</summary>
     Private Shared Function ValidateOrderBy_P15(ByVal strOrderBy As String) As String
-        ' Only letters, digits, underscore, whitespace, square brackets, commas and dots are
-        ' allowed, which still lets ASC and DESC through. "[PileNumber] DESC, [CoatingDate]"
+        ' Each comma-separated item must be a column name (plain or in square brackets, with
+        ' optional dotted parts) followed by nothing or by ASC or DESC. "[PileNumber] DESC, [CoatingDate]"
         ' passes, while "LEN(PileNumber)" fails on the parentheses. Quotes, semicolons and hyphens
         ' are rejected as well. Nothing skips the check and is returned as is, and an empty string
-        ' also passes, because the pattern allows zero characters.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        ' also passes, because the pattern allows zero items.
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, _
+                "^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?" & _
+                "(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$", _
+                RegexOptions.IgnoreCase) Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         ' The text is returned unchanged, not rebuilt, so whatever passes the pattern goes

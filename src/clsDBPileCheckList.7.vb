@@ -78,15 +78,15 @@ Partial Friend NotInheritable Class clsDBPileCheckList
                 strSQL &= " WHERE " & Join(lstrParams.ToArray, " AND ")
             End If
 
-            ' Only letters, digits, underscores, brackets, dots, whitespace and commas pass. For
+            ' Only column names, each with an optional ASC or DESC, separated by commas pass. For
             ' example, "[PileNumber] DESC, [CreatedDate]" is accepted, while anything containing
             ' ';', quotes, '-' or parentheses is rejected. The check runs before the command is
             ' created, so a rejected clause never reaches the server.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlComm As New SqlCommand(strSQL, scConnection, stTransaction)
                 sqlComm.Parameters.AddRange(aspParams)
@@ -181,11 +181,11 @@ Partial Friend NotInheritable Class clsDBPileCheckList
                 strSQL &= " WHERE " & Join(lstrParams.ToArray, " AND ")
             End If
 
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlComm As New SqlCommand(strSQL, scConnection, stTransaction)
                 sqlComm.Parameters.AddRange(aspParams)
@@ -247,11 +247,12 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 
         Try
 
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList] WHERE [PileCheckListID] = @PileCheckListID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList] WHERE [PileCheckListID] = @PileCheckListID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using CommSP As New SqlCommand(strSQL, scConnection, stTransaction)
                 CommSP.Parameters.AddWithValue("@PileCheckListID", guidPileCheckListID)
@@ -310,11 +311,12 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 
         Try
 
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PileCheckListID], [PipeRecordID], [LocationID], [PileNumber], [IpilerReady], [PredrillComplete], [OffsetsChecked], [VerticalityChecked], [CutOffLevelKnown], [ExclusionZone], [ClampInPlace], [HelmetOK], [DepthMarkOK], [CreatedDate], [ModifiedDate] FROM [PileCheckList]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using CommSP As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using dsSP As New SqlDataAdapter(CommSP)
@@ -398,11 +400,11 @@ Partial Friend NotInheritable Class clsDBPileCheckList
 
             ' The same character check as the other sort methods. It must run before the command
             ' is created.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlComm As New SqlCommand(strSQL, scConnection, stTransaction)
                 sqlComm.Parameters.AddRange(aspParams)

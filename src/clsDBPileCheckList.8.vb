@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class clsDBPileCheckList
             End If
 
             ' The sort clause cannot be passed as a parameter, so only column lists are accepted
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
 
             ' The pattern accepts letters, digits, underscores, brackets, dots, commas and
             ' whitespace. "[PileNumber] DESC, CreatedDate" passes, but quotes, parentheses and

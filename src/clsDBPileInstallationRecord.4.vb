@@ -6,14 +6,14 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 #Region "Data retrieval methods"
 
   ''' <summary>
-  ''' Allows only word characters, square brackets, whitespace, commas and dots, so "[PileNumber]
+  ''' Allows only column names with an optional ASC or DESC, separated by commas, so "[PileNumber]
   ''' DESC, [PipeNumber]" passes but anything with a quote, semicolon, hyphen or parenthesis fails.
   ''' Nothing returns False, and so does an empty string, because the pattern needs at least one
-  ''' character.
+  ''' column.
   ''' </summary>
   Private Shared Function IsSafeOrderByClause(ByVal strOrderBy As String) As Boolean
     If strOrderBy Is Nothing Then Return False
-    Return Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$")
+    Return Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$")
   End Function
 
   Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPileInstallationRecord

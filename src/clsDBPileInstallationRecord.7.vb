@@ -81,14 +81,14 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
         'Develop the SQL Query
         Dim strSQL As String = "SELECT [PipeRecordID], [LocationID], [PipeNumber], [PileNumber], [FinalSetPer10Blows], [FinalSet], [VerticalityX], [VerticalityY], [PipeOffsetX], [PipeOffsetY], [Comment], [OperatorName], [Signature], [HammerDrop], [PipeLength], [DrivenLength], [RigPlantNumber], [TotalDropCount], [DepthToTopOfSoil], [IsCompleted], [IsOriginalPipe], [CreatedDate], [ModifiedDate], [PlatformRL], [TerminationComment], [PitchedLength], [PitchedLength2], [PitchedLength3], [SectionCastDate], [SectionCastDate2], [SectionCastDate3], [SectionNo], [SectionNo2], [SectionNo3], [TempCompression], [Zone], [IsActive] FROM [PileInstallationRecord] WHERE [PipeRecordID] = @PipeRecordID ORDER BY " & strOrderBy
 
-        ' The pattern passes word characters, whitespace, square brackets, commas and periods,
+        ' The pattern passes column names with an optional ASC or DESC, separated by commas,
         ' e.g. "[PileNumber] DESC, [PipeNumber]"; a quote, semicolon, dash or parenthesis
         ' fails. An empty string passes the pattern and Nothing skips the check. The exception
         ' is raised inside the Try, so the caller receives it wrapped in the
         ' ApplicationException below.
         Try
             'Only column names, brackets, commas and sort directions are allowed in the ORDER BY clause
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             'Setup the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)

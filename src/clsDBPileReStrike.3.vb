@@ -788,12 +788,12 @@ Partial Friend NotInheritable Class clsDBPileReStrike
     ''' </summary>
     ''' --------------------------------------------------------------------
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-		' Only word characters, whitespace, square brackets, periods and commas pass. "[Zone]
+		' Only column names with an optional ASC or DESC, separated by commas, pass. "[Zone]
 		' DESC, PileNumber" passes, but "Zone;" or "Zone-1" throws. Nothing and "" also pass; they
 		' leave "ORDER BY " with no column, which the server rejects, and the caller receives that
 		' as ApplicationException.
 		If strOrderBy IsNot Nothing AndAlso _
-			Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\]\.,]*$") Then
+			Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
 			Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 		End If
 		' Returned unchanged; the check neither quotes nor rewrites the column names.

@@ -42,18 +42,19 @@ Partial Friend NotInheritable Class clsDBPileReStrike
     Public Shared Function [GetDataSetSort](ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsPileReStrike
         Dim dsDataSet As clsDsPileReStrike
         Try
-            ' Only letters, digits, underscore, whitespace, square brackets, commas and dots pass,
+            ' Only column names with an optional ASC or DESC, separated by commas, pass,
             ' so "[PileNumber] DESC, [Zone]" is accepted but quotes, semicolons, hyphens and
             ' parentheses are not. Nothing or an empty string also passes and leaves a bare ORDER
             ' BY, which SQL Server rejects, so the caller gets the wrapped error.
-            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 ' Thrown inside the Try, so the caller sees it wrapped and prefixed by the general
                 ' retrieval message.
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
             Dim strSQL As String
-            strSQL = "SELECT [PileReStrikeID], [PileNumber], [LocationID], [RigPlantNumber], [HammerDrop], [TotalDropCount], [ReStrikeMovement], [OperatorName], [OperationDate], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PileReStrike] ORDER BY " & strOrderBy
+            strSQL = "SELECT [PileReStrikeID], [PileNumber], [LocationID], [RigPlantNumber], [HammerDrop], [TotalDropCount], [ReStrikeMovement], [OperatorName], [OperationDate], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PileReStrike]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -140,10 +141,10 @@ Partial Friend NotInheritable Class clsDBPileReStrike
             End If
             ' Checked after the WHERE text is built, but still before any command exists, so a
             ' rejected order clause never reaches the server.
-            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -233,10 +234,10 @@ Partial Friend NotInheritable Class clsDBPileReStrike
             If (lst_strWhere.Count > 0) Then
                 strSQL &= " WHERE " & Join(lst_strWhere.ToArray, " AND ")
             End If
-            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -291,12 +292,13 @@ Partial Friend NotInheritable Class clsDBPileReStrike
     Public Shared Function [GetDataSetSort](ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidPileReStrikeID As Guid) As clsDsPileReStrike
         Dim dsDataSet As clsDsPileReStrike
         Try
-            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
             Dim strSQL As String
-            strSQL = "SELECT [PileReStrikeID], [PileNumber], [LocationID], [RigPlantNumber], [HammerDrop], [TotalDropCount], [ReStrikeMovement], [OperatorName], [OperationDate], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PileReStrike] WHERE [PileReStrikeID] = @PileReStrikeID ORDER BY " & strOrderBy
+            strSQL = "SELECT [PileReStrikeID], [PileNumber], [LocationID], [RigPlantNumber], [HammerDrop], [TotalDropCount], [ReStrikeMovement], [OperatorName], [OperationDate], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PileReStrike] WHERE [PileReStrikeID] = @PileReStrikeID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddWithValue("@PileReStrikeID", guidPileReStrikeID)

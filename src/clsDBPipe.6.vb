@@ -51,11 +51,11 @@ Partial Friend NotInheritable Class clsDBPipe
             ' All filters are joined with AND. With no parameters there is no WHERE clause and
             ' every Pipe row is returned.
             If lstWhere.Count > 0 Then strCmd &= " WHERE " & String.Join(" AND ", lstWhere.ToArray)
-            ' The sort text is pasted into the command, so only word characters, brackets, spaces,
-            ' commas and dots pass. "[PipeNumber] DESC, [Length]" is accepted, while quotes,
+            ' The sort text is pasted into the command, so only column names with an optional
+            ' ASC or DESC, separated by commas, pass. "[PipeNumber] DESC, [Length]" is accepted, while quotes,
             ' semicolons, dashes or parentheses are refused. An empty string fails the pattern and
             ' Nothing makes IsMatch throw; either way the Catch below wraps the error.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             ' ORDER BY is appended after the WHERE clause because T-SQL requires it last.
             strCmd &= " ORDER BY " & strOrderBy
 
@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class clsDBPipe
 
         Try
 
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             Dim strCmd As String = "SELECT [PipeID], [PipeNumber], [ConnoteNo], [HeatNo], [CoilNo], " & _
             "[PipeDiameter], [WallThickness], [Length], [Remark], [CoatingLength], [DrivingBands], [ProductionDate], " & _
             "[ManufacturedBy], [CreatedDate], [ModifiedDate] FROM [Pipe] WHERE [PipeID] = @PipeID ORDER BY " & strOrderBy
@@ -184,7 +184,7 @@ Partial Friend NotInheritable Class clsDBPipe
 
         Try
 
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             Dim strCmd As String = "SELECT [PipeID], [PipeNumber], [ConnoteNo], [HeatNo], [CoilNo], " & _
                 "[PipeDiameter], [WallThickness], [Length], [Remark], [CoatingLength], [DrivingBands], [ProductionDate], " & _
                 "[ManufacturedBy], [CreatedDate], [ModifiedDate] FROM [Pipe] ORDER BY " & strOrderBy
@@ -259,7 +259,7 @@ Partial Friend NotInheritable Class clsDBPipe
                 lstWhere.Add("[" & sqlParam.ParameterName.Trim("@"c) & "] = " & sqlParam.ParameterName)
             Next
             If lstWhere.Count > 0 Then strCmd &= " WHERE " & String.Join(" AND ", lstWhere.ToArray)
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             strCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSql As New SqlCommand(strCmd, scConnection, stTransaction)
@@ -342,7 +342,7 @@ Partial Friend NotInheritable Class clsDBPipe
                 End If
             Next
             If lstWhere.Count > 0 Then strCmd &= " WHERE " & String.Join(" AND ", lstWhere.ToArray)
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             strCmd &= " ORDER BY " & strOrderBy
 
             Using cmdSql As New SqlCommand(strCmd, scConnection, stTransaction)

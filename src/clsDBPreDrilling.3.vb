@@ -10,10 +10,10 @@ Partial Friend NotInheritable Class clsDBPreDrilling
     ''' <param name="strOrderBy">Field to sort by.</param>
     ''' <returns></returns>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Only word characters, whitespace, square brackets, commas and dots may appear. "[Zone]
+        ' Only column names with an optional ASC or DESC, separated by commas, may appear. "[Zone]
         ' DESC, PileNumber" passes, but any semicolon, quote, dash or parenthesis is rejected.
         ' Nothing is not checked and is returned as is.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
             ' Callers invoke this inside their Try, so this exception reaches them wrapped in the
             ' general catch's ApplicationException, with this one as the inner exception.
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
@@ -229,7 +229,8 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Try
 
             ' SQL command.
-            Dim strQuery As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & CheckOrderBy(strOrderBy)
+            Dim strQuery As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             ' Create objects.
             Using objConnection As New SqlConnection(g_strConnectionString)
@@ -353,7 +354,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
             End If
             ' ORDER BY must follow the WHERE clause, so it is appended only after the conditions
             ' are joined.
-            strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             ' Create objects.
             Using objConnection As New SqlConnection(g_strConnectionString)
@@ -487,7 +488,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
                 strQuery &= " WHERE " & Join(lstWhere.ToArray, " AND ")
             End If
             ' The sort is appended after the WHERE clause and validated by CheckOrderBy first.
-            strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             ' Create objects.
             Using objConnection As New SqlConnection(g_strConnectionString)
@@ -586,7 +587,8 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Try
 
             ' SQL command.
-            Dim strQuery As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID ORDER BY " & CheckOrderBy(strOrderBy)
+            Dim strQuery As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             ' Create objects.
             Using objConnection As New SqlConnection(g_strConnectionString)
@@ -681,7 +683,8 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Try
 
             ' SQL command.
-            Dim strQuery As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & CheckOrderBy(strOrderBy)
+            Dim strQuery As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             ' Create objects.
             Using objConnection As New SqlConnection(g_strConnectionString)

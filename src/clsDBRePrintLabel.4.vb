@@ -65,7 +65,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
             ' same character whitelist used in GetDataTableSort. Because the check is inside the
             ' Try, a rejected expression reaches the caller wrapped in the outer
             ' ApplicationException.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ApplicationException("Invalid sort expression.")
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression.")
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
 
@@ -425,11 +425,11 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
 
         Try
             ' ORDER BY cannot be passed as a parameter, so the text is appended to the statement
-            ' as is. The pattern allows only letters, digits, underscore, brackets, dots, commas
-            ' and whitespace, so "[PipeNumber] DESC, CreatedDate" passes but anything with a
+            ' as is. The pattern allows only column names with an optional ASC or DESC,
+            ' separated by commas, so "[PipeNumber] DESC, CreatedDate" passes but anything with a
             ' quote, semicolon, parenthesis or hyphen is rejected. An empty string fails the
             ' pattern, and Nothing makes Regex.IsMatch throw before any SQL runs.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ApplicationException("Invalid sort expression.")
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression.")
             Using scCommand As New SqlCommand(strSQL & strOrderBy, scConnection)
                 Using sdaDataAdapter As New SqlDataAdapter(scCommand)
                     Dim dtDataTable As New clsDtRePrintLabel
@@ -506,7 +506,7 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
             If lsFields.Count > 0 Then strSQL &= " WHERE " & Join(lsFields.ToArray, " AND ")
             ' The WHERE clause is built first because ORDER BY has to follow it in the statement.
             ' The sort text is still checked before any connection work starts.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ApplicationException("Invalid sort expression.")
+            If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid sort expression.")
             strSQL &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)

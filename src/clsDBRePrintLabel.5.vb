@@ -8,12 +8,12 @@ Partial Friend NotInheritable Class clsDBRePrintLabel
     ''' <param name="strOrderBy">The list of fields to order by.</param>
     ''' <returns>The unchanged list of fields.</returns>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Nothing skips the pattern test and is returned as is. Any other value may hold only word
-        ' characters, whitespace, square brackets, commas and dots. So "[PipeNumber] DESC,
+        ' Nothing skips the pattern test and is returned as is. Any other value may hold only column
+        ' names with an optional ASC or DESC, separated by commas. So "[PipeNumber] DESC,
         ' CreatedDate" passes, while text with a quote, semicolon, hyphen or parenthesis is
-        ' rejected. The test looks only at characters, so a name that is not a column still passes
+        ' rejected. The test looks only at the form, so a name that is not a column still passes
         ' and fails only when the server runs the command.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
             ' Every caller runs this inside its own Try block. This exception therefore reaches
             ' their callers as the InnerException of an ApplicationException, not as an
             ' ArgumentException.

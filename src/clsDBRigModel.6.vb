@@ -671,11 +671,11 @@ Partial Friend NotInheritable Class clsDBRigModel
 
     ' Accepts only column names, brackets, commas and sort directions in an ORDER BY clause.
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' The pattern allows only letters, digits, underscores, whitespace, square brackets,
-        ' commas and dots, so "[RigNo] ASC, IsActive DESC" passes while anything with a quote,
+        ' The pattern allows only column names with an optional ASC or DESC, separated by
+        ' commas, so "[RigNo] ASC, IsActive DESC" passes while anything with a quote,
         ' semicolon, dash or parenthesis raises before it reaches the SQL text. Nothing skips the
         ' check and is returned as it is.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         Return strOrderBy

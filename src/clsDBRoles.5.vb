@@ -12,10 +12,10 @@ Partial Friend NotInheritable Class clsDBRoles
 		' SqlCommand refuses to run a command that is not enlisted in it.
 		Try
 			' strOrderBy is pasted into the SQL text rather than sent as a parameter, so it is
-			' limited to word characters, whitespace, square brackets, commas and dots. For
+			' limited to column names with an optional ASC or DESC, separated by commas. For
 			' example "[SortOrder] DESC, [Description]" passes, while any text holding a quote,
 			' semicolon, dash or parenthesis is rejected before SQL is built.
-			If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 
 			' Initialize SQL.
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] WHERE [RoleID] = @RoleID ORDER BY " & strOrderBy
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clsDBRoles
 		Try
 			' Same ORDER BY character rule as GetDataSetSort. It is checked before the text is
 			' joined onto the SQL.
-			If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 
 			' Initialize SQL.
 			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] ORDER BY " & strOrderBy
@@ -444,7 +444,7 @@ Partial Friend NotInheritable Class clsDBRoles
 			' The sort check runs after the WHERE clause is built but before ORDER BY is appended,
 			' because ORDER BY must come last in the statement. It uses the same character rule as
 			' the other sort methods.
-			If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			strSQL &= " ORDER BY " & strOrderBy
 
 			' Initialize SqlCommand and SqlDataAdapter.

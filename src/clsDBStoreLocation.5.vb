@@ -9,11 +9,11 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 	''' Ensures that a sort expression holds only column names, brackets, dots, commas and spaces.
 	''' </summary>
 	Private Shared Function CheckStoreLocationOrderBy(ByVal strOrderBy As String) As String
-		' Only letters, digits, underscores, square brackets, dots, commas and spaces are allowed,
+		' Only column names with an optional ASC or DESC, separated by commas, are allowed,
 		' so "[StoreName] DESC, StoreCode" passes while "StoreName--" or anything containing a
 		' quote, semicolon or parenthesis throws. The empty string also matches because the
-		' pattern uses "*".
-		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\., ]*$") Then
+		' pattern makes the column list optional.
+		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
 			Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
 		End If
 		' The text is returned unchanged and is pasted straight after " ORDER BY " by every Sort
@@ -161,8 +161,8 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 			' The sort text is checked before the SQL is built, so an invalid expression raises
 			' ArgumentException. The catch below then wraps it in ApplicationException.
 			strSQL = "SELECT [LocationID], [StoreName], [StoreCode], [Address], [State], [PostCode], [Country]," _
-				& " [Phone], [IsManufactory], [CreatedDate], [ModifiedDate] FROM [StoreLocation]" _
-				& " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
+				& " [Phone], [IsManufactory], [CreatedDate], [ModifiedDate] FROM [StoreLocation]"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
 
 			scmdSQL = New SqlCommand(strSQL, scConnection)
 			Using scmdSQL
@@ -298,7 +298,7 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 
 			' ORDER BY has to come after the WHERE clause, so it is appended only after the filter
 			' is complete.
-			strSQL = strSQL & " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
 
 			scmdSQL = New SqlCommand(strSQL, scConnection)
 			Using scmdSQL
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 
 			' The sort is applied after the mixed LIKE and "=" filter, and the same sort-text
 			' rules apply.
-			strSQL = strSQL & " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
 
 			scmdSQL = New SqlCommand(strSQL, scConnection)
 			Using scmdSQL
@@ -540,8 +540,8 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 			' The ORDER BY is appended after the ID filter, and the sort text passes the same
 			' check as the other Sort methods.
 			strSQL = "SELECT [LocationID], [StoreName], [StoreCode], [Address], [State], [PostCode], [Country]," _
-				& " [Phone], [IsManufactory], [CreatedDate], [ModifiedDate] FROM [StoreLocation] WHERE [LocationID] = @LocationID" _
-				& " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
+				& " [Phone], [IsManufactory], [CreatedDate], [ModifiedDate] FROM [StoreLocation] WHERE [LocationID] = @LocationID"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
 
 			scmdSQL = New SqlCommand(strSQL, scConnection)
 			Using scmdSQL
@@ -644,8 +644,8 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 			' Same sort-text rules as GetDataTableSort, but the rows go into the "StoreLocation"
 			' table of a new data set.
 			strSQL = "SELECT [LocationID], [StoreName], [StoreCode], [Address], [State], [PostCode], [Country]," _
-				& " [Phone], [IsManufactory], [CreatedDate], [ModifiedDate] FROM [StoreLocation]" _
-				& " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
+				& " [Phone], [IsManufactory], [CreatedDate], [ModifiedDate] FROM [StoreLocation]"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
 
 			scmdSQL = New SqlCommand(strSQL, scConnection)
 			Using scmdSQL
@@ -775,7 +775,7 @@ Partial Friend NotInheritable Class clsDBStoreLocation
 
 			' The sort text is checked here, after the parameter names, so a bad parameter name is
 			' reported before a bad sort expression.
-			strSQL = strSQL & " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckStoreLocationOrderBy(strOrderBy)
 
 			scmdSQL = New SqlCommand(strSQL, scConnection)
 			Using scmdSQL

@@ -548,15 +548,15 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
         Try
 
             ' ORDER BY cannot take a SQL parameter, so the text is joined into the statement.
-            ' Before that it is limited to word characters, brackets, whitespace, commas and dots.
+            ' Before that it is limited to column names with an optional ASC or DESC, separated by commas.
             ' For example, "[RoleID], CreateDate DESC" passes, while text with a semicolon, a
             ' quote or a hyphen is refused.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
 
             strSQL = "SELECT [UserPrivilagesID], [UserID], [RoleID], [CreateDate], [ModifiedDate] " & _
-                     "FROM [UserPrivilages] " & _
-                     "ORDER BY " & strOrderBy
+                     "FROM [UserPrivilages] "
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scnConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 With scnConnection
@@ -711,10 +711,10 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
                 strSQL &= " WHERE " & Join(aList.ToArray(), " AND ")
 
             ' This is the same character check as in the single-argument GetDataTableSort.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scnConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 With scnConnection

@@ -407,17 +407,18 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
         ) As clsDtUserPrivilages
 
         Try
-            ' The pattern admits only letters, digits, underscore, brackets, whitespace, commas
-            ' and dots. So "[CreateDate] DESC, UserID" passes, while text with a quote, semicolon,
+            ' The pattern admits only column names with an optional ASC or DESC, separated by
+            ' commas. So "[CreateDate] DESC, UserID" passes, while text with a quote, semicolon,
             ' hyphen or parenthesis is rejected before the database is reached. Nothing skips the
             ' check, and both Nothing and an empty string leave "ORDER BY" with no column list,
             ' which SQL Server rejects; that error comes back wrapped in the ApplicationException
             ' below.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
 
             Dim strSQL As String = _
-                "SELECT [UserPrivilagesID], [UserID], [RoleID], [CreateDate], [ModifiedDate] FROM [UserPrivilages] ORDER BY " & strOrderBy
+                "SELECT [UserPrivilagesID], [UserID], [RoleID], [CreateDate], [ModifiedDate] FROM [UserPrivilages]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 Using sdaDataAdapter As New SqlDataAdapter(scCommand)
@@ -527,10 +528,10 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
             ' This check runs after the WHERE clause is built but before any command is created,
             ' so an invalid sort throws without touching the database. The same Nothing and
             ' empty-string behaviour applies as in the unfiltered sort.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             ' ORDER BY is appended last because SQL requires it after the WHERE clause.
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -646,9 +647,9 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
 
             If slstParamList.Count > 0 Then _
                 strSQL = strSQL & " WHERE " & Join(slstParamList.ToArray, " AND ")
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)

@@ -17,7 +17,7 @@ Partial Friend NotInheritable Class clsDBUsers
 		' ArgumentNullException, which is wrapped the same way.
 		Try
 			' Only allow column names, commas and sort directions in the ORDER BY clause
-			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 
 			' Create the command string
 			Dim strCmd As String = "SELECT [UserID], [UserName], [FirstName], [LastName], [Password], [LocationID], [PositionDescription], [IsActive], [CreatedDate], [ModifiedDate] FROM [Users] WHERE [UserID] = @UserID ORDER BY " & strOrderBy
@@ -422,7 +422,7 @@ Partial Friend NotInheritable Class clsDBUsers
 
 		Try
 			' Only allow column names, commas and sort directions in the ORDER BY clause
-			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 
 			' Create the command string
 			Dim strCmd As String = "SELECT [UserID], [UserName], [FirstName], [LastName], [Password], [LocationID], [PositionDescription], [IsActive], [CreatedDate], [ModifiedDate] FROM [Users] ORDER BY " & strOrderBy
@@ -514,7 +514,7 @@ Partial Friend NotInheritable Class clsDBUsers
 			If listConditions.Count > 0 Then strCmd &= " WHERE " & Join(listConditions.ToArray, " AND ")
 
 			' Only allow column names, commas and sort directions in the ORDER BY clause
-			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 
 			' "@IsActive" with "[LastName]" gives "... WHERE [IsActive] = @IsActive ORDER BY
 			' [LastName]".

@@ -4,17 +4,17 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class clsDBUsers
 
        ''' <summary>
-       ''' Rejects any sort text containing characters other than word characters, square brackets,
-       ''' dots, whitespace and commas. Quotes, semicolons, parentheses and dashes therefore never
-       ''' reach the ORDER BY. ASC and DESC pass as plain words. For example, "[LastName] DESC,
+       ''' Rejects any sort text other than column names with an optional ASC or DESC, separated by
+       ''' commas. Quotes, semicolons, parentheses and dashes therefore never
+       ''' reach the ORDER BY. Other words after a name fail. For example, "[LastName] DESC,
        ''' [FirstName]" passes, while "LastName; x" fails on the semicolon. An empty string fails
-       ''' because the pattern needs at least one character, and Nothing makes Regex.IsMatch throw
+       ''' because the pattern needs at least one column, and Nothing makes Regex.IsMatch throw
        ''' ArgumentNullException. Column names are not checked against the table, so an unknown
        ''' name fails only when the command runs.
        ''' </summary>
        Private Shared Sub ValidateOrderByClause(ByVal strOrderBy As String)
            'Only column names, brackets, dots, commas, spaces and sort directions are allowed
-           If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]+$") Then
+           If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then
                ' This is raised inside the callers' Try blocks, so callers receive it wrapped as
                ' the InnerException of another ApplicationException.
                Throw New ApplicationException("Invalid sort expression: " & strOrderBy)

@@ -797,7 +797,7 @@ Partial Friend NotInheritable Class clsDBWelding
         Try
 
             'Allow only column names, brackets, commas, dots and sort keywords in the sort expression
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             'Build the SQL statement
             Dim strSQL As String = "SELECT [WeldingID]" & _

@@ -13,11 +13,11 @@ Partial Friend NotInheritable Class clsDBWelding
 	Public Shared Overloads Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsWelding
 
 		Try
-			' Only word characters, square brackets, whitespace, commas and dots pass, so quotes,
+			' Only column names with an optional ASC or DESC, separated by commas, pass, so quotes,
 			' semicolons, dashes and parentheses are rejected before strOrderBy is appended to the
-			' SQL. An empty string also fails, because the pattern needs at least one character. A
+			' SQL. An empty string also fails, because the pattern needs at least one column. A
 			' Nothing value makes Regex.IsMatch throw, and the catch below wraps that.
-			If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+			If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			End If
 
@@ -145,7 +145,7 @@ Partial Friend NotInheritable Class clsDBWelding
 		Try
 			' This is the same sort-expression check as GetDataSetLikeSort, and it must run before
 			' strOrderBy is joined onto the query.
-			If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+			If Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$") Then
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			End If
 
