@@ -655,13 +655,15 @@ Partial Friend NotInheritable Class clsDBCoating
                 ' LIKE or = is chosen by the runtime type of Value, not by SqlDbType. A String
                 ' value is compared with LIKE, so the caller supplies any wildcards: a value of
                 ' "P1%" for "@PileNumber" matches every pile number that starts with P1, while
-                ' "P1" matches only that text. Guids, dates, numbers and DBNull are compared with
-                ' =.
+                ' "P1" matches only that text. Guids, dates and numbers are compared with =, and
+                ' DBNull with IS NULL.
                 If TypeOf spParam.Value Is String Then
                     ' For a string value, the caller's wildcards decide how much text matches.
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                ElseIf TypeOf spParam.Value Is DBNull Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
-                    ' Values that are not strings, such as Guid, Date, numbers and DBNull, use
+                    ' Other values that are not strings, such as Guid, Date and numbers, use
                     ' plain equality.
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
@@ -775,8 +777,10 @@ Partial Friend NotInheritable Class clsDBCoating
                 ' String values need their own % or _ wildcards to match more than the exact text.
                 If TypeOf spParam.Value Is String Then
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                ElseIf TypeOf spParam.Value Is DBNull Then
+                    strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] IS NULL")
                 Else
-                    ' Values that are not strings use equality, as in GetDataSetLike.
+                    ' Other values that are not strings use equality, as in GetDataSetLike.
                     strWhere.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                 End If
             Next
