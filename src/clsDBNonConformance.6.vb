@@ -46,7 +46,9 @@ Partial Friend NotInheritable Class clsDBNonConformance
 			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
-			strSelect &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+				strSelect &= " ORDER BY " & strOrderBy
+			End If
 			Using cmdCommand As New SqlCommand(strSelect, scConnection)
 				' 	Put the params in array into the command
 				cmdCommand.Parameters.AddRange(aspParams)
@@ -103,7 +105,10 @@ Partial Friend NotInheritable Class clsDBNonConformance
 			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
-			Dim strSelect As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] WHERE [NCRID] = @NCRID ORDER BY " + strOrderBy
+			Dim strSelect As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] WHERE [NCRID] = @NCRID"
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+				strSelect &= " ORDER BY " + strOrderBy
+			End If
 
 			Using cmdCommand As New SqlCommand(strSelect, scConnection)
 				cmdCommand.Parameters.AddWithValue("@NCRID", guidNCRID)
@@ -402,7 +407,10 @@ Partial Friend NotInheritable Class clsDBNonConformance
 			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
-			Dim strSelect As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] ORDER BY " + strOrderBy
+			Dim strSelect As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance]"
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+				strSelect &= " ORDER BY " + strOrderBy
+			End If
 
 			Using comCommand As New SqlCommand(strSelect, scConnection, stTransaction)
 				Using daAdapter As New SqlDataAdapter(comCommand)

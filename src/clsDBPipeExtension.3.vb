@@ -428,7 +428,8 @@ Partial Friend NotInheritable Class clsDBPipeExtension
                 ", [LengthTrimmedForWeldPrep]" & _
                 ", [OperatorName]" & _
                 ", [FirstPipeNumber] " & _
-                "FROM [PipeExtension] ORDER BY " & ValidatePipeExtensionOrderBy(strOrderBy)
+                "FROM [PipeExtension]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidatePipeExtensionOrderBy(strOrderBy)
 
             cnDb = New SqlClient.SqlConnection(g_strConnectionString)
             Try
@@ -582,7 +583,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
 
             ' Validation happens here, after the filter is built but before the connection opens,
             ' so a rejected sort fails without a database call.
-            strSQL &= " ORDER BY " & ValidatePipeExtensionOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidatePipeExtensionOrderBy(strOrderBy)
 
             cnDb = New SqlClient.SqlConnection(g_strConnectionString)
             Try
@@ -752,7 +753,7 @@ Partial Friend NotInheritable Class clsDBPipeExtension
 
             ' ORDER BY goes after the WHERE clause, and the sort is validated before the
             ' connection opens.
-            strSQL &= " ORDER BY " & ValidatePipeExtensionOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidatePipeExtensionOrderBy(strOrderBy)
 
             cnDb = New SqlClient.SqlConnection(g_strConnectionString)
             Try

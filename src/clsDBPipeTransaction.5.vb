@@ -102,7 +102,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
             ' The leading space is needed because the base query ends without trailing whitespace.
-            strSelect &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using scSelect As New SqlCommand(strSelect, scConnection, stTransaction)
                 scSelect.Parameters.AddRange(aspParams)
@@ -191,7 +191,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            strSelect &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using scSelect As New SqlCommand(strSelect, scConnection, stTransaction)
                 scSelect.Parameters.AddRange(aspParams)
@@ -242,7 +242,8 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID ORDER BY " & strOrderBy
+            Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
             Using scSelect As New SqlCommand(strSelect, scConnection, stTransaction)
                 scSelect.Parameters.AddWithValue("@PipeTransactionID", guidPipeTransactionID)
                 Using daAdapter As New SqlDataAdapter(scSelect)
@@ -295,7 +296,8 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] ORDER BY " & strOrderBy
+            Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
             Using scSelect As New SqlCommand(strSelect, scConnection, stTransaction)
                 Using daAdapter As New SqlDataAdapter(scSelect)
                     Dim dsData As New clsDsPipeTransaction
@@ -369,7 +371,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[^\]]+\]|\w+)(\.(\[[^\]]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            strSelect &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using scSelect As New SqlCommand(strSelect, scConnection, stTransaction)
                 scSelect.Parameters.AddRange(aspParams)

@@ -7,8 +7,8 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     '''</summary>
     Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
         ' Only these four sequences are refused. Anything else, including Nothing or an empty
-        ' string, is returned unchanged and appended after " ORDER BY ". For example "[Name]
-        ' DESC, [LastName]" passes and "[Name]; SELECT 1" throws.
+        ' string, is returned unchanged; callers append " ORDER BY " only for non-empty text. For
+        ' example "[Name] DESC, [LastName]" passes and "[Name]; SELECT 1" throws.
         If strOrderBy IsNot Nothing AndAlso (strOrderBy.Contains(";") OrElse strOrderBy.Contains("'") OrElse strOrderBy.Contains("--") OrElse strOrderBy.Contains("/*")) Then
             ' Every caller invokes this inside its Try block, so callers receive the wrapping
             ' ApplicationException, with this message in InnerException.
@@ -88,7 +88,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             ' The ORDER BY text is validated before the command is built, so a rejected clause
             ' fails without any query being sent. Column names and ASC/DESC go to the server
             ' as written.
-            strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
             Using cmdSelect As New SqlCommand(strSQL, scConnection)
                 cmdSelect.Parameters.AddRange(aspParams)
                 Using daSelect As New SqlDataAdapter(cmdSelect)
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
                 End If
             Next
             If alstrFields.Count > 0 Then strSQL &= " WHERE " & Join(alstrFields.ToArray, " AND ")
-            strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
             Using cmdSelect As New SqlCommand(strSQL, scConnection)
                 cmdSelect.Parameters.AddRange(aspParams)
                 Using daSelect As New SqlDataAdapter(cmdSelect)
@@ -215,7 +215,8 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
         Try
             ' The clause is validated while the SQL string is built, before the command or
             ' connection is used.
-            Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID" & " ORDER BY " & ValidateOrderBy(strOrderBy)
+            Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
             Using cmdSelect As New SqlCommand(strSQL, scConnection)
                 cmdSelect.Parameters.AddWithValue("@PipeTransactionID", guidPipeTransactionID)
 
@@ -266,7 +267,8 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
         Try
             ' The clause is validated before the command is created, so a rejected clause
             ' never reaches the database.
-            Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]" & " ORDER BY " & ValidateOrderBy(strOrderBy)
+            Dim strSQL As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection)
                 Using daSelect As New SqlDataAdapter(cmdSelect)
@@ -342,7 +344,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             Next
             If alstrFields.Count > 0 Then strSQL &= " WHERE " & Join(alstrFields.ToArray, " AND ")
             ' The clause is validated before any database work starts.
-            strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
             Using cmdSelect As New SqlCommand(strSQL, scConnection)
                 cmdSelect.Parameters.AddRange(aspParams)
                 Using daSelect As New SqlDataAdapter(cmdSelect)

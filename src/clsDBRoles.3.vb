@@ -49,7 +49,7 @@ Partial Friend NotInheritable Class clsDBRoles
             If lstrWhere.Count > 0 Then lstrSQL &= " WHERE " & Join(lstrWhere.ToArray, " AND ")
             ' The validated clause is concatenated into the SQL text, not bound as a parameter, so
             ' it is checked before any connection is opened.
-            lstrSQL &= " ORDER BY " & ValidateRolesOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then lstrSQL &= " ORDER BY " & ValidateRolesOrderBy(strOrderBy)
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -150,7 +150,7 @@ Partial Friend NotInheritable Class clsDBRoles
             Next
 
             If lstrWhere.Count > 0 Then lstrSQL &= " WHERE " & Join(lstrWhere.ToArray, " AND ")
-            lstrSQL &= " ORDER BY " & ValidateRolesOrderBy(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then lstrSQL &= " ORDER BY " & ValidateRolesOrderBy(strOrderBy)
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -218,8 +218,8 @@ Partial Friend NotInheritable Class clsDBRoles
             ' throws before the connection is opened.
             Dim lstrSQL As String = "SELECT [RoleID], [Description], [SortOrder]" _
                                 & " FROM [Roles]" _
-                                & " WHERE [RoleID] = @RoleID" _
-                                & " ORDER BY " & ValidateRolesOrderBy(strOrderBy)
+                                & " WHERE [RoleID] = @RoleID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then lstrSQL &= " ORDER BY " & ValidateRolesOrderBy(strOrderBy)
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()

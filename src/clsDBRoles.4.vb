@@ -8,7 +8,8 @@ Partial Friend NotInheritable Class clsDBRoles
 		Try
 			' The sort text is checked before it is joined into the SQL, because a column list
 			' cannot be passed as a parameter.
-			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] ORDER BY " & ValidateOrderBy(strOrderBy)
+			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles]"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
 					Dim dtData As New clsDtRoles
@@ -83,7 +84,7 @@ Partial Friend NotInheritable Class clsDBRoles
 			If alFilters.Count > 0 Then strSQL = strSQL & " WHERE " & Join(alFilters.ToArray, " AND ")
 			' ORDER BY must follow the WHERE clause, so it is appended only after the filters are
 			' joined.
-			strSQL = strSQL & " ORDER BY " & ValidateOrderBy(strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -158,7 +159,7 @@ Partial Friend NotInheritable Class clsDBRoles
 				End If
 			Next
 			If alFilters.Count > 0 Then strSQL = strSQL & " WHERE " & Join(alFilters.ToArray, " AND ")
-			strSQL = strSQL & " ORDER BY " & ValidateOrderBy(strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -201,7 +202,8 @@ Partial Friend NotInheritable Class clsDBRoles
 	Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidRoleID As Guid) As clsDtRoles
 		Try
 			' RoleID is bound as a parameter; only the checked sort text is joined into the SQL.
-			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] WHERE [RoleID] = @RoleID ORDER BY " & ValidateOrderBy(strOrderBy)
+			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] WHERE [RoleID] = @RoleID"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddWithValue("@RoleID", guidRoleID)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -244,7 +246,8 @@ Partial Friend NotInheritable Class clsDBRoles
 	''' <summary>Gets table "Roles" data ordered by strOrderBy.</summary>
 	Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsRoles
 		Try
-			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles] ORDER BY " & ValidateOrderBy(strOrderBy)
+			Dim strSQL As String = "SELECT [RoleID], [Description], [SortOrder] FROM [Roles]"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
 					Dim dsData As New clsDsRoles
@@ -299,7 +302,7 @@ Partial Friend NotInheritable Class clsDBRoles
 				alFilters.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
 			Next
 			If alFilters.Count > 0 Then strSQL = strSQL & " WHERE " & Join(alFilters.ToArray, " AND ")
-			strSQL = strSQL & " ORDER BY " & ValidateOrderBy(strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -369,7 +372,7 @@ Partial Friend NotInheritable Class clsDBRoles
 				End If
 			Next
 			If alFilters.Count > 0 Then strSQL = strSQL & " WHERE " & Join(alFilters.ToArray, " AND ")
-			strSQL = strSQL & " ORDER BY " & ValidateOrderBy(strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & ValidateOrderBy(strOrderBy)
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)

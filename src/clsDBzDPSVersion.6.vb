@@ -64,7 +64,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             End If
             ' CheckOrderBy_P6 runs inside the Try, so a rejected sort expression comes back wrapped
             ' in the ApplicationException below.
-            strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 ' The caller's SqlParameter objects are attached to this command. A parameter
                 ' already held by another command's collection makes AddRange throw, so callers
@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             If lststrAnd.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lststrAnd.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdToExecute.Parameters.AddRange(aspParams)
                 Using daTemp As New SqlDataAdapter(cmdToExecute)
@@ -193,7 +193,8 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
     ''' </summary>
     Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intDPSVersionID As Integer) As clsDBzDPSVersion.clsDtzDPSVersion
         Try
-            Dim strSQL As String = "SELECT [DPSVersionID], [DPSVersionName], [DatabaseVersion], [IsActive] FROM [zDPSVersion] WHERE [DPSVersionID] = @DPSVersionID ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            Dim strSQL As String = "SELECT [DPSVersionID], [DPSVersionName], [DatabaseVersion], [IsActive] FROM [zDPSVersion] WHERE [DPSVersionID] = @DPSVersionID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckOrderBy_P6(strOrderBy)
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdToExecute.Parameters.AddWithValue("@DPSVersionID", intDPSVersionID)
                 Using daTemp As New SqlDataAdapter(cmdToExecute)
@@ -241,7 +242,8 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
     ''' </summary>
     Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszDPSVersion
         Try
-            Dim strSQL As String = "SELECT [DPSVersionID], [DPSVersionName], [DatabaseVersion], [IsActive] FROM [zDPSVersion] ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            Dim strSQL As String = "SELECT [DPSVersionID], [DPSVersionName], [DatabaseVersion], [IsActive] FROM [zDPSVersion]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckOrderBy_P6(strOrderBy)
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 Using daTemp As New SqlDataAdapter(cmdToExecute)
                     Dim dsReturn As New clsDszDPSVersion
@@ -305,7 +307,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             If lststrAnd.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lststrAnd.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
 
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdToExecute.Parameters.AddRange(aspParams)
@@ -380,7 +382,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             If lststrAnd.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lststrAnd.ToArray, " AND ")
             End If
-            strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
 
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdToExecute.Parameters.AddRange(aspParams)
