@@ -53,14 +53,13 @@ Partial Friend NotInheritable Class clsDBNonConformance
             ' every condition must hold, since they are joined with AND.
             If (strWhereClauseItems.Count > 0) Then strSQL &= " WHERE " & Join(strWhereClauseItems.ToArray, " AND ")
 
-            ' Only word characters, whitespace, square brackets, commas and dots are accepted, so
-            ' "[NCRDate] DESC, [PileNumber]" passes. The ApplicationException thrown here is
-            ' caught below and re-wrapped as the inner exception.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            ' Only a comma-separated list of column names, each optionally followed by ASC or DESC,
+            ' is accepted, so "[NCRDate] DESC, [PileNumber]" passes. The ApplicationException
+            ' thrown here is caught below and re-wrapped as the inner exception.
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, mstrOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             ' The sort text is appended verbatim. Nothing or an empty string passes the check
-            ' above but leaves a bare ORDER BY, which SQL Server rejects. Callers must supply a
-            ' column list.
-            strSQL &= " ORDER BY " & strOrderBy
+            ' above and leaves the rows unsorted.
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             ' Create a database connection object using the connection string defined in the Class Code section of this form/report.
             Using scConnection As New SqlConnection(g_strConnectionString)
@@ -184,9 +183,10 @@ Partial Friend NotInheritable Class clsDBNonConformance
             Dim strSQL As String
 
             ' The sort text is checked before it is concatenated into the statement. Nothing or
-            ' empty leaves a bare ORDER BY that the server rejects.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            strSQL = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] WHERE [NCRID] = @NCRID ORDER BY " & strOrderBy
+            ' empty leaves the rows unsorted.
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, mstrOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            strSQL = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] WHERE [NCRID] = @NCRID"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             ' Create a database connection object using the connection string defined in the Class Code section of this form/report.
             Using scConnection As New SqlConnection(g_strConnectionString)

@@ -38,12 +38,12 @@ Partial Friend NotInheritable Class clsDBNonConformance
 				strSelect &= " WHERE " & Join(strSQL.ToArray, " AND ")
 			End If
 
-			' The ORDER BY text is pasted into the SQL, so it must consist only of letters,
-			' digits, underscores, whitespace, square brackets, commas and dots. For example,
-			' "[PileNumber] DESC, [NCRDate]" passes, while quotes, semicolons, dashes and
-			' parentheses throw before any SQL is built. A null argument is checked as an empty
-			' string.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
+			' The ORDER BY text is pasted into the SQL, so it must be a comma-separated list of
+			' column names, each optionally followed by ASC or DESC. For example,
+			' "[PileNumber] DESC, [NCRDate]" passes, while quotes, semicolons, dashes,
+			' parentheses and further words throw before any SQL is built. A null argument is
+			' checked as an empty string.
+			If Not Regex.IsMatch(If(strOrderBy, ""), mstrOrderByPattern) Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
@@ -100,9 +100,9 @@ Partial Friend NotInheritable Class clsDBNonConformance
 	''' </summary>
 	Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidNCRID As Guid) As clsDsNonConformance
 		Try
-			' The ORDER BY text is validated before it is concatenated, using the same character
-			' rule as the pattern-matched overload.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
+			' The ORDER BY text is validated before it is concatenated, using the same rule as the
+			' pattern-matched overload.
+			If Not Regex.IsMatch(If(strOrderBy, ""), mstrOrderByPattern) Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 			Dim strSelect As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] WHERE [NCRID] = @NCRID"
@@ -402,9 +402,9 @@ Partial Friend NotInheritable Class clsDBNonConformance
 
 	Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtNonConformance
 		Try
-			' The same character rule applies here; the sort text is added after the FROM clause
+			' The same rule applies here; the sort text is added after the FROM clause
 			' with no filtering.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then
+			If Not Regex.IsMatch(If(strOrderBy, ""), mstrOrderByPattern) Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 			Dim strSelect As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance]"

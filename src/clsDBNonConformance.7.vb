@@ -3,6 +3,9 @@ Imports System.Text.RegularExpressions
 
 Partial Friend NotInheritable Class clsDBNonConformance
 
+   ' Sort text: a comma-separated list of column names, each optionally followed by ASC or DESC.
+   Private Const mstrOrderByPattern As String = "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?\s*(?:,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?\s*)*)?$"
+
    '''<summary>
    '''Get data from table 'NonConformance' for all records that match the supplied named parameters
    '''</summary>
@@ -88,12 +91,12 @@ Partial Friend NotInheritable Class clsDBNonConformance
          If lstWhere.Count > 0 Then
             strSQL &= " WHERE " & System.String.Join(" AND ", lstWhere.ToArray)
          End If
-         ' The sort text is added to the SQL as it stands, so only word characters, whitespace,
-         ' square brackets, commas and dots are allowed. "[NCRDate] DESC, PileNumber" passes. Any
+         ' The sort text is added to the SQL as it stands, so it must be a comma-separated list of
+         ' column names, each optionally followed by ASC or DESC. "[NCRDate] DESC, PileNumber" passes. Any
          ' quote, semicolon, hyphen or parenthesis is rejected.
-         If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+         If Not Regex.IsMatch(If(strOrderBy, ""), mstrOrderByPattern) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
          ' ORDER BY comes after the WHERE clause, as SQL requires.
-         strSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
          ' Define Command 
          Using cmdTableSelect As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -194,10 +197,10 @@ Partial Friend NotInheritable Class clsDBNonConformance
          If lstWhere.Count > 0 Then
             strSQL &= " WHERE " & System.String.Join(" AND ", lstWhere.ToArray)
          End If
-         ' The sort text has the same character check as in GetDataTableSort: word characters,
-         ' whitespace, square brackets, commas and dots only.
-         If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
-         strSQL &= " ORDER BY " & strOrderBy
+         ' The sort text has the same check as in GetDataTableSort: column names, each
+         ' optionally followed by ASC or DESC, separated by commas.
+         If Not Regex.IsMatch(If(strOrderBy, ""), mstrOrderByPattern) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
          ' Define Command 
          Using cmdTableSelect As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -261,9 +264,10 @@ Partial Friend NotInheritable Class clsDBNonConformance
       Try
          ' The sort text is checked before the SQL is built, so an invalid value never reaches the
          ' command.
-         If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+         If Not Regex.IsMatch(If(strOrderBy, ""), mstrOrderByPattern) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
          ' Sorting a lookup on one NCRID affects order only if more than one row shares that id.
-         Dim strSQL As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] WHERE [NCRID] = @NCRID" & " ORDER BY " & strOrderBy
+         Dim strSQL As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance] WHERE [NCRID] = @NCRID"
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
          ' Define Command 
          Using cmdTableSelect As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -319,11 +323,12 @@ Partial Friend NotInheritable Class clsDBNonConformance
    '''<returns>clsDsNonConformance</returns>
    Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDsNonConformance
       Try
-         ' The sort text has the same character check as the other Sort methods, and it is done
+         ' The sort text has the same check as the other Sort methods, and it is done
          ' before the SQL is built.
-         If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+         If Not Regex.IsMatch(If(strOrderBy, ""), mstrOrderByPattern) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
          ' The ORDER BY follows directly after the FROM clause because this method has no filter.
-         Dim strSQL As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance]" & " ORDER BY " & strOrderBy
+         Dim strSQL As String = "SELECT [NCRID], [LocationID], [PileNumber], [NCRRefPre], [NCRRefSuf], [NCRCategory], [NCRDescription], [NCRPhotoPath], [RemedialType], [RemedialDetails], [RootCause], [PreventativeDetails], [NCRBy], [NCRSignature], [NCRDate], [NCRCloseOutBy], [NCRCloseOutSignature], [NCRCloseOutDate], [CreatedDate], [ModifiedDate] FROM [NonConformance]"
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
          ' Define Command 
          Using cmdTableSelect As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             ' Get table 
@@ -404,9 +409,9 @@ Partial Friend NotInheritable Class clsDBNonConformance
          End If
          ' The sort text is checked after the WHERE clause is built, but before anything is sent
          ' to the server.
-         If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+         If Not Regex.IsMatch(If(strOrderBy, ""), mstrOrderByPattern) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
          ' ORDER BY goes after WHERE.
-         strSQL &= " ORDER BY " & strOrderBy
+         If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
          Using cmdTableSelect As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             cmdTableSelect.Parameters.AddRange(aspParams)
