@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 			End If
 			' ORDER BY must follow the WHERE clause, so it is appended only after the filters are
 			' joined.
-			strSQL &= " ORDER BY " & strOrderBy
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -166,7 +166,8 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 				 "[CutOffLevelAboveSite], [CutOffLevelAbovePlatform], [MarkedLevelOnPile], " & _
 				 "[ExpectedOffCutLength], [ActualOffCutLength], [ExpectedNActLengthMatch], " & _
 				 "[MarkedPileNoOnOffCut], [CutOffBy], [CutOffDate], [CreatedDate], " & _
-				 "[ModifiedDate], [TypeOfCut], [FinalCut], [PlugDepthFromTOL], [Comment] FROM [PileCutOff] WHERE [PileCutOffID] = @PileCutOffID ORDER BY " & strOrderBy
+				 "[ModifiedDate], [TypeOfCut], [FinalCut], [PlugDepthFromTOL], [Comment] FROM [PileCutOff] WHERE [PileCutOffID] = @PileCutOffID"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddWithValue("@PileCutOffID", guidPileCutOffID)
@@ -228,7 +229,8 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 				 "[CutOffLevelAboveSite], [CutOffLevelAbovePlatform], [MarkedLevelOnPile], " & _
 				 "[ExpectedOffCutLength], [ActualOffCutLength], [ExpectedNActLengthMatch], " & _
 				 "[MarkedPileNoOnOffCut], [CutOffBy], [CutOffDate], [CreatedDate], " & _
-				 "[ModifiedDate], [TypeOfCut], [FinalCut], [PlugDepthFromTOL], [Comment] FROM [PileCutOff] ORDER BY " & strOrderBy
+				 "[ModifiedDate], [TypeOfCut], [FinalCut], [PlugDepthFromTOL], [Comment] FROM [PileCutOff]"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -314,7 +316,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 			If lstWheres.Count > 0 Then
 				strSQL &= " WHERE " & Join(lstWheres.ToArray(), " AND ")
 			End If
-			strSQL &= " ORDER BY " & strOrderBy
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -409,7 +411,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 			If lstWheres.Count > 0 Then
 				strSQL &= " WHERE " & Join(lstWheres.ToArray(), " AND ")
 			End If
-			strSQL &= " ORDER BY " & strOrderBy
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -471,7 +473,8 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 				 "[CutOffLevelAboveSite], [CutOffLevelAbovePlatform], [MarkedLevelOnPile], " & _
 				 "[ExpectedOffCutLength], [ActualOffCutLength], [ExpectedNActLengthMatch], " & _
 				 "[MarkedPileNoOnOffCut], [CutOffBy], [CutOffDate], [CreatedDate], " & _
-				 "[ModifiedDate], [TypeOfCut], [FinalCut], [PlugDepthFromTOL], [Comment] FROM [PileCutOff] WHERE [PileCutOffID] = @PileCutOffID ORDER BY " & strOrderBy
+				 "[ModifiedDate], [TypeOfCut], [FinalCut], [PlugDepthFromTOL], [Comment] FROM [PileCutOff] WHERE [PileCutOffID] = @PileCutOffID"
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddWithValue("@PileCutOffID", guidPileCutOffID)
@@ -492,15 +495,15 @@ Partial Friend NotInheritable Class clsDBPileCutOff
 #End Region
 
 	''' <summary>
-	''' Accepts only column names, brackets, commas, periods and whitespace (including ASC / DESC) in a sort clause.
+	''' Accepts only a comma-separated list of column names, each optionally followed by ASC or DESC, in a sort clause.
 	''' </summary>
 	Private Shared Sub CheckOrderByClause(strOrderBy As String)
 		' Nothing skips the check entirely. An empty string also matches, because the pattern
-		' allows zero characters. Only letters, digits, underscore, whitespace, square brackets,
-		' commas and periods are accepted. "[PileNumber] DESC, [CutOffDate]" passes, while any
-		' quote, semicolon, hyphen or parenthesis throws. This text is pasted into the SQL as is,
-		' so widening the pattern widens what can reach the statement.
-		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+		' allows zero items. Only column names (plain or bracketed, optionally dotted), each with
+		' an optional ASC or DESC, separated by commas are accepted. "[PileNumber] DESC, [CutOffDate]"
+		' passes, while any quote, semicolon, hyphen, parenthesis or further word throws. This text
+		' is pasted into the SQL as is, so widening the pattern widens what can reach the statement.
+		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w ]+\]|\w+)(\.(\[[\w ]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w ]+\]|\w+)(\.(\[[\w ]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
 			Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 		End If
 	End Sub

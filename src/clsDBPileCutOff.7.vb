@@ -492,12 +492,12 @@ Partial Friend NotInheritable Class clsDBPileCutOff
         Dim strSql As String
 
         Try
-            ' Only word characters, whitespace, square brackets, commas and dots are accepted. For
-            ' example, "[PileNumber] ASC, CutOffDate DESC" passes, while text containing a
-            ' semicolon, quote, dash or parenthesis is refused. Nothing or an empty string passes
-            ' the pattern but leaves ORDER BY with no column, which the server rejects, so at
-            ' least one column must be given.
-            If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],\.]*$") Then
+            ' Only a comma-separated list of column names, each optionally followed by ASC or DESC,
+            ' is accepted. For example, "[PileNumber] ASC, CutOffDate DESC" passes, while text
+            ' containing a semicolon, quote, dash, parenthesis or further words is refused. Nothing
+            ' or an empty string passes the pattern but leaves ORDER BY with no column, which the
+            ' server rejects, so at least one column must be given.
+            If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*((\[[\w ]+\]|\w+)(\.(\[[\w ]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w ]+\]|\w+)(\.(\[[\w ]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
@@ -519,8 +519,8 @@ Partial Friend NotInheritable Class clsDBPileCutOff
                             "[FinalCut], " & _
                             "[PlugDepthFromTOL], " & _
                             "[Comment] " & _
-                     "FROM [PileCutOff] " & _
-                     "ORDER BY " & strOrderBy
+                     "FROM [PileCutOff] "
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSql, scConnection, stTransaction)
                 Using daAdapter As New SqlDataAdapter(scCommand)
@@ -639,11 +639,11 @@ Partial Friend NotInheritable Class clsDBPileCutOff
             ' Same check as the unfiltered sort. It runs before the command is built, so a refused
             ' expression never reaches the server and the caller's parameters are not yet attached
             ' to any command.
-            If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*((\[[\w ]+\]|\w+)(\.(\[[\w ]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w ]+\]|\w+)(\.(\[[\w ]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
-            strSql &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(strSql, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
