@@ -426,7 +426,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
                 Using scCommand As New SqlCommand(strSQL, scConnection)
 
                     With scCommand
-                        .Parameters.AddWithValue("@PileDiameter", strPileDiameter)
+                        .Parameters.AddWithValue("@PileDiameter", If(CObj(strPileDiameter), DBNull.Value))
                         .Parameters.AddWithValue("@PileNumber", strPileNumber)
                     End With
 
