@@ -329,11 +329,11 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 
             ' wd1 and wd2 are the first two Welding rows per pile. Each carries its pipe's details
             ' and, when one exists, its manufactory record.
-            strSQL = strSQL & " LEFT JOIN (SELECT * FROM(Select ROW_NUMBER() OVER (Partition by PileNumber ORDER BY w.PileNumber ASC) AS [RowIndex], w.PileNumber, w.PipeNumber, p.ManufacturedBy, p.HeatNo, p.[CoilNo], p.[ConnoteNo], mr.[MDRReference] " & _
+            strSQL = strSQL & " LEFT JOIN (SELECT * FROM(Select ROW_NUMBER() OVER (Partition by PileNumber ORDER BY w.StartDate ASC, w.PipeExtensionID ASC, w.PipeNumber ASC) AS [RowIndex], w.PileNumber, w.PipeNumber, p.ManufacturedBy, p.HeatNo, p.[CoilNo], p.[ConnoteNo], mr.[MDRReference] " & _
                                          " from Welding as w INNER JOIN [Pipe] as p ON w.[PipeNumber] = p.[PipeNumber] LEFT JOIN [mManufactoryRecord] as mr ON p.[ConnoteNo] = mr.[ConnoteNo]) as weld " & _
                                          " Where RowIndex =1) as wd1 ON ps.[PileNumber] = wd1.[PileNumber]"
 
-            strSQL = strSQL & " LEFT JOIN (SELECT * FROM(Select ROW_NUMBER() OVER (Partition by PileNumber ORDER BY w.PileNumber ASC) AS [RowIndex], w.PileNumber, w.PipeNumber, p.ManufacturedBy, p.HeatNo, p.[CoilNo], p.[ConnoteNo], mr.[MDRReference] " & _
+            strSQL = strSQL & " LEFT JOIN (SELECT * FROM(Select ROW_NUMBER() OVER (Partition by PileNumber ORDER BY w.StartDate ASC, w.PipeExtensionID ASC, w.PipeNumber ASC) AS [RowIndex], w.PileNumber, w.PipeNumber, p.ManufacturedBy, p.HeatNo, p.[CoilNo], p.[ConnoteNo], mr.[MDRReference] " & _
                                          " from Welding as w INNER JOIN [Pipe] as p ON w.[PipeNumber] = p.[PipeNumber] LEFT JOIN [mManufactoryRecord] as mr ON p.[ConnoteNo] = mr.[ConnoteNo]) as weld " & _
                                          " Where RowIndex =2) as wd2 ON ps.[PileNumber] = wd2.[PileNumber]"
 
