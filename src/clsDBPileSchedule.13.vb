@@ -91,7 +91,9 @@ Partial Friend NotInheritable Class clsDBPileSchedule
             End If
             ' The WHERE clause must already be in place, because ORDER BY has to come after it in
             ' the statement.
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -148,7 +150,10 @@ Partial Friend NotInheritable Class clsDBPileSchedule
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.\(\)]*$") Then
                 Throw New ApplicationException("Invalid sort expression. Sort: " & strOrderBy)
             End If
-            Dim strSQL As String = "SELECT [PileID], [PileNumber], [PredrillRequired], [PredrillDepth], [DrivingBands], [FixedFreeHead], [PileDiameter], [WallThickness], [Easting], [Northing], [PilingPlatformLevel], [PileCutOffLevel], [PileEmbedment], [LevelAtUnderside], [CutOffLevelAbovePlatform], [Volume], [MinCoatingEmbedment], [MinBaseOfCoatingLevel], [TensionPlugLength], [RequiredTopOfSoilPlug], [TipElevation], [Length], [CoatingLength], [CreatedDate], [Zone], [PileCapRef], [NoOfPiles], [PileReInfType], [AssumedTopOfPileRL], [ProposedPitchedLength], [PileToeRL], [MaxTopPileRL], [NewPileLength], [PileLoad], [TargetDepth], [PileLayoutDrawing], [ModifiedDate], [IsActive] FROM [PileSchedule] WHERE [PileID] = @PileID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PileID], [PileNumber], [PredrillRequired], [PredrillDepth], [DrivingBands], [FixedFreeHead], [PileDiameter], [WallThickness], [Easting], [Northing], [PilingPlatformLevel], [PileCutOffLevel], [PileEmbedment], [LevelAtUnderside], [CutOffLevelAbovePlatform], [Volume], [MinCoatingEmbedment], [MinBaseOfCoatingLevel], [TensionPlugLength], [RequiredTopOfSoilPlug], [TipElevation], [Length], [CoatingLength], [CreatedDate], [Zone], [PileCapRef], [NoOfPiles], [PileReInfType], [AssumedTopOfPileRL], [ProposedPitchedLength], [PileToeRL], [MaxTopPileRL], [NewPileLength], [PileLoad], [TargetDepth], [PileLayoutDrawing], [ModifiedDate], [IsActive] FROM [PileSchedule] WHERE [PileID] = @PileID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddWithValue("@PileID", guidPileID)
@@ -203,7 +208,10 @@ Partial Friend NotInheritable Class clsDBPileSchedule
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.\(\)]*$") Then
                 Throw New ApplicationException("Invalid sort expression. Sort: " & strOrderBy)
             End If
-            Dim strSQL As String = "SELECT [PileID], [PileNumber], [PredrillRequired], [PredrillDepth], [DrivingBands], [FixedFreeHead], [PileDiameter], [WallThickness], [Easting], [Northing], [PilingPlatformLevel], [PileCutOffLevel], [PileEmbedment], [LevelAtUnderside], [CutOffLevelAbovePlatform], [Volume], [MinCoatingEmbedment], [MinBaseOfCoatingLevel], [TensionPlugLength], [RequiredTopOfSoilPlug], [TipElevation], [Length], [CoatingLength], [CreatedDate], [Zone], [PileCapRef], [NoOfPiles], [PileReInfType], [AssumedTopOfPileRL], [ProposedPitchedLength], [PileToeRL], [MaxTopPileRL], [NewPileLength], [PileLoad], [TargetDepth], [PileLayoutDrawing], [ModifiedDate], [IsActive] FROM [PileSchedule] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PileID], [PileNumber], [PredrillRequired], [PredrillDepth], [DrivingBands], [FixedFreeHead], [PileDiameter], [WallThickness], [Easting], [Northing], [PilingPlatformLevel], [PileCutOffLevel], [PileEmbedment], [LevelAtUnderside], [CutOffLevelAbovePlatform], [Volume], [MinCoatingEmbedment], [MinBaseOfCoatingLevel], [TensionPlugLength], [RequiredTopOfSoilPlug], [TipElevation], [Length], [CoatingLength], [CreatedDate], [Zone], [PileCapRef], [NoOfPiles], [PileReInfType], [AssumedTopOfPileRL], [ProposedPitchedLength], [PileToeRL], [MaxTopPileRL], [NewPileLength], [PileLoad], [TargetDepth], [PileLayoutDrawing], [ModifiedDate], [IsActive] FROM [PileSchedule]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
 
@@ -283,7 +291,9 @@ Partial Friend NotInheritable Class clsDBPileSchedule
                 Throw New ApplicationException("Invalid sort expression. Sort: " & strOrderBy)
             End If
             ' The ORDER BY goes after the WHERE clause built above.
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -369,7 +379,9 @@ Partial Friend NotInheritable Class clsDBPileSchedule
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.\(\)]*$") Then
                 Throw New ApplicationException("Invalid sort expression. Sort: " & strOrderBy)
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
