@@ -99,12 +99,14 @@ Partial Friend NotInheritable Class clsDBPileSchedule
         ' Same as GetDataSet, with the rows sorted by strOrderBy.
         Try
             ' strOrderBy is spliced into the SQL text because ORDER BY cannot take a parameter.
-            ' Only word characters, whitespace, square brackets and commas pass, so "[Zone],
-            ' [PileNumber] DESC" is accepted. Text with a quote, semicolon, dash, dot or
-            ' parenthesis is rejected before any query is built. Nothing is tested as an empty
-            ' string. The ArgumentException is raised inside the Try, so it reaches the caller
-            ' wrapped in an ApplicationException.
-            If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],]*$") Then Throw New ArgumentException( _
+            ' Only a comma-separated list of column names, each optionally in square brackets and
+            ' followed by ASC or DESC, passes, so "[Zone], [PileNumber] DESC" is accepted. Text with
+            ' a quote, semicolon, dash, dot or parenthesis is rejected before any query is built.
+            ' Nothing or blank text adds no ORDER BY clause. The ArgumentException is raised inside
+            ' the Try, so it reaches the caller wrapped in an ApplicationException.
+            If Not String.IsNullOrEmpty(If(strOrderBy, "").Trim()) AndAlso Not Regex.IsMatch(strOrderBy, _
+                    "^\s*(\[[\w\s]+\]|\w+)(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\s+(ASC|DESC))?)*\s*$", _
+                    RegexOptions.IgnoreCase) Then Throw New ArgumentException( _
                     "Invalid sort expression: " & strOrderBy)
             ' Not a Const like the other queries, because it ends with the caller's sort text.
             Dim strSELECT As String = "SELECT " & _
@@ -147,8 +149,8 @@ Partial Friend NotInheritable Class clsDBPileSchedule
                     "[ModifiedDate], " & _
                     "[IsActive] " & _
                 "FROM [PileSchedule] " & _
-                "WHERE [PileID] = @PileID " & _
-                "ORDER BY " & strOrderBy
+                "WHERE [PileID] = @PileID" & _
+                If(String.IsNullOrEmpty(If(strOrderBy, "").Trim()), "", " ORDER BY " & strOrderBy)
 
             Using scSELECT As New SqlCommand(strSELECT, scConnection)
                 scSELECT.Parameters.AddWithValue("@PileID", guidPileID)
