@@ -471,8 +471,9 @@ Partial Friend NotInheritable Class clsDBPipe
     ''' Accepts only sort orders made of Pipe columns, each optionally followed by ASC or DESC.
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' A null or empty sort order is handed back unchanged, without any of the checks below.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' A null or empty sort order means no particular order and yields a neutral sort
+        ' expression, without any of the checks below.
+        If String.IsNullOrEmpty(strOrderBy) Then Return "(SELECT NULL)"
         Dim listOrder As New List(Of String)
         For Each strItem As String In strOrderBy.Split(","c)
             ' Passing Nothing as the separator splits on any whitespace, and RemoveEmptyEntries
