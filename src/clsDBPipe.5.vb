@@ -468,8 +468,8 @@ Partial Friend NotInheritable Class clsDBPipe
     ''' empty string fails because its single empty term does not match.
     ''' </summary>
     Private Shared Function IsValidPipeOrderBy(ByVal strOrderBy As String) As Boolean
-        ' Nothing is reported valid without further checks.
-        If strOrderBy Is Nothing Then Return True
+        ' Nothing is reported invalid without further checks.
+        If strOrderBy Is Nothing Then Return False
         For Each strTerm As String In strOrderBy.Split(","c)
             Dim mMatch As Match = Regex.Match(strTerm, "^\s*(?:\[(\w+)\]|(\w+))(?:\s+(?:ASC|DESC))?\s*$", RegexOptions.IgnoreCase)
             If Not mMatch.Success Then Return False
