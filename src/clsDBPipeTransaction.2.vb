@@ -38,7 +38,8 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
-            strSql &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
+                strSql &= " ORDER BY " & strOrderBy
 
             Dim cnTemp As New SqlConnection(g_strConnectionString)
             Using cnTemp
@@ -158,7 +159,8 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
-            strSql &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
+                strSql &= " ORDER BY " & strOrderBy
 
             Dim cnTemp As New SqlConnection(g_strConnectionString)
             Using cnTemp
@@ -228,7 +230,9 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
-            Dim strSql As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID ORDER BY " & strOrderBy
+            Dim strSql As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
+                strSql &= " ORDER BY " & strOrderBy
 
             Dim cnTemp As New SqlConnection(g_strConnectionString)
             Using cnTemp
@@ -297,7 +301,9 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
-            Dim strSql As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] ORDER BY " & strOrderBy
+            Dim strSql As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
+                strSql &= " ORDER BY " & strOrderBy
 
             Dim cnTemp As New SqlConnection(g_strConnectionString)
             Using cnTemp
@@ -396,7 +402,8 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
-            strSql &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
+                strSql &= " ORDER BY " & strOrderBy
 
             Dim cnTemp As New SqlConnection(g_strConnectionString)
             Using cnTemp
