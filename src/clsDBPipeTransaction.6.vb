@@ -38,7 +38,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
 			' example "[TransactionDate] DESC, PipeNumber" passes, while any quote, semicolon,
 			' dash or parenthesis is rejected before the query is built.
 			If Not Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-			strSQL &= " ORDER BY " & strOrderBy
+			If If(strOrderBy, "").Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
 			' stTransaction may be Nothing. When it is set, it must belong to scConnection, or
 			' SqlClient throws when the command runs.
