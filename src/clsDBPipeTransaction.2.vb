@@ -32,10 +32,10 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If lstrParams.Count > 0 Then _
                 strSql &= " WHERE " & Join(lstrParams.ToArray, " AND ")
 
-            ' The sort text is joined straight into the SQL, so only word characters, brackets,
-            ' whitespace, commas and dots are allowed. "[TransactionDate] DESC, PipeNumber"
+            ' The sort text is joined straight into the SQL, so only column names with an
+            ' optional ASC or DESC, separated by commas, are allowed. "[TransactionDate] DESC, PipeNumber"
             ' passes; anything with a semicolon, quote or parenthesis throws.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
@@ -156,7 +156,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
 
             ' The sort check comes after the WHERE clause is built. It still runs before any
             ' connection is opened.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
@@ -227,7 +227,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
         Try
             ' The sort text is validated before the SQL string is built, because it is
             ' concatenated into that string.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             Dim strSql As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] WHERE [PipeTransactionID] = @PipeTransactionID"
@@ -298,7 +298,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String) As clsDsPipeTransaction
 
         Try
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             Dim strSql As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]"
@@ -399,7 +399,7 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
             If lstrParams.Count > 0 Then _
                 strSql &= " WHERE " & Join(lstrParams.ToArray, " AND ")
 
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then _
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then _
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
             If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _

@@ -33,11 +33,11 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
 			' All filters are joined with AND. Passing no parameters leaves out the WHERE clause
 			' and returns every row in the table.
 			If arlParams.Count > 0 Then strSQL &= " WHERE " & Join(arlParams.ToArray, " AND ")
-			' Only word characters, square brackets, dots, whitespace and commas may appear in the
+			' Only column names with an optional ASC or DESC, separated by commas, may appear in the
 			' sort text, because it is joined into the SQL rather than passed as a parameter. For
 			' example "[TransactionDate] DESC, PipeNumber" passes, while any quote, semicolon,
 			' dash or parenthesis is rejected before the query is built.
-			If Not Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+			If Not Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
 			If If(strOrderBy, "").Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
 			' stTransaction may be Nothing. When it is set, it must belong to scConnection, or

@@ -394,15 +394,15 @@ Partial Friend NotInheritable Class clsDBPipeTransaction
     Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtPipeTransaction
         Dim dtData As clsDtPipeTransaction
         Try
-            ' Allows only word characters, brackets, whitespace, commas and dots, as in
+            ' Allows only column names with an optional ASC or DESC, separated by commas, as in
             ' "[TransactionDate] DESC, [PipeNumber]". Quotes, semicolons, dashes and parentheses
             ' are rejected.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid sort expression.")
             End If
-            ' strOrderBy is inserted verbatim after ORDER BY, so it must be the complete sort
-            ' list.
-            Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction] ORDER BY " + strOrderBy
+            ' When given, strOrderBy is inserted verbatim after ORDER BY, so it must be the complete
+            ' sort list.
+            Dim strSelect As String = "SELECT [PipeTransactionID], [ConnoteNo], [PipeNumber], [TransactionType], [SourceLocationID], [DestinationLocationID], [PipeCondition], [TransactionDescription], [ModeOfFailure], [UserID], [TransactionDate], [TransactionUTCDate], [SyncedUTCDate], [LocationID] FROM [PipeTransaction]" + If(strOrderBy Is Nothing OrElse strOrderBy.Trim() = "", "", " ORDER BY " + strOrderBy)
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using cmSelect As New SqlCommand(strSelect, scConnection)
