@@ -3,13 +3,15 @@ Option Explicit On
 Option Compare Binary
 
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 
 Partial Friend NotInheritable Class clsDBPreDrilling
 
     ''' <summary>
     ''' The ORDER BY text is spliced into the SQL rather than sent as a parameter, so it is checked
     ''' here first. Only letters, digits, whitespace, square brackets, underscore, comma and period
-    ''' pass, e.g. "[Zone], PileNumber DESC". Any other character throws. Null or empty text returns
+    ''' are allowed, and each comma-separated item must be a column name with optional ASC or DESC,
+    ''' e.g. "[Zone], PileNumber DESC". Anything else throws. Null or empty text returns
     ''' without a check.
     ''' </summary>
     Private Shared Sub CheckOrderByClause(ByVal strOrderBy As String)
@@ -17,6 +19,11 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         For Each chrOrderBy As Char In strOrderBy
             If Not (Char.IsLetterOrDigit(chrOrderBy) OrElse Char.IsWhiteSpace(chrOrderBy) OrElse "[]_,.".IndexOf(chrOrderBy) >= 0) Then
                 Throw New System.ApplicationException("Invalid character in ORDER BY clause: " & strOrderBy)
+            End If
+        Next
+        For Each strItem As String In strOrderBy.Split(","c)
+            If Not Regex.IsMatch(strItem, "^\s*(\[[^\[\]]+\]|\w+)(\.(\[[^\[\]]+\]|\w+))*(\s+(ASC|DESC))?\s*$", RegexOptions.IgnoreCase) Then
+                Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
         Next
     End Sub
@@ -55,7 +62,8 @@ Partial Friend NotInheritable Class clsDBPreDrilling
             ' The check runs inside the Try, so a rejected clause reaches the caller wrapped in
             ' ApplicationException like any other failure.
             CheckOrderByClause(strOrderBy)
-            Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using sdaSelect As New SqlDataAdapter(cmdSelect)
@@ -125,7 +133,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
             ' WHERE must come before ORDER BY, so the sort clause is appended only after the
             ' filters are built.
             CheckOrderByClause(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdSelect.Parameters.AddRange(aspParams)
@@ -203,7 +211,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
             ' The clause is checked and appended only after the WHERE text, matching the order SQL
             ' requires.
             CheckOrderByClause(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdSelect.Parameters.AddRange(aspParams)
@@ -251,7 +259,8 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Try
             CheckOrderByClause(strOrderBy)
             ' The id filter is fixed in the text, and the sort clause follows it.
-            Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdSelect.Parameters.AddWithValue("@PreDrillingID", guidPreDrillingID)
@@ -302,7 +311,8 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Try
             ' A rejected clause throws before any SQL is sent.
             CheckOrderByClause(strOrderBy)
-            Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using sdaSelect As New SqlDataAdapter(cmdSelect)
@@ -372,7 +382,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 
             ' The sort clause is appended after the filters because ORDER BY must follow WHERE.
             CheckOrderByClause(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdSelect.Parameters.AddRange(aspParams)
