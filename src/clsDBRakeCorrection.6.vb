@@ -45,10 +45,12 @@ Partial Friend NotInheritable Class clsDBRakeCorrection
                 strSQL &= " WHERE " & Strings.Join(arrWhere.ToArray(), " AND ")
             End If
             ' Only column names, brackets, commas and sort directions are allowed in the sort expression
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            strSQL += " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim() <> "" Then
+                strSQL += " ORDER BY " & strOrderBy
+            End If
             ' Add Select command to DataAdapter
             Using daAdapter As New SqlDataAdapter(New SqlCommand(strSQL, scConnection, stTransaction))
                 ' AddRange attaches the caller's own SqlParameter objects to this command. A
