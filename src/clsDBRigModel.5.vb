@@ -560,6 +560,8 @@ Partial Friend NotInheritable Class clsDBRigModel
     Private Shared Function IsValidOrderBy(ByVal strOrderBy As String) As Boolean
 
         Dim chrValue As Char
+        Dim strItem As String
+        Dim astrWords() As String
 
         ' A missing sort expression fails the check, so the sort methods throw instead of
         ' running unsorted.
@@ -570,10 +572,21 @@ Partial Friend NotInheritable Class clsDBRigModel
         ' Only letters, digits, white space, "_", brackets, commas and periods pass. "[RigNo]
         ' DESC, IsActive" is accepted. Anything with quotes, semicolons, dashes or parentheses
         ' is rejected, which also rules out function calls. Letters include any Unicode
-        ' letter. An empty string passes the check, and the query then ends in a bare ORDER BY
-        ' that the server rejects.
+        ' letter. An empty string passes the check and adds no ORDER BY.
         For Each chrValue In strOrderBy
             If Not (Char.IsLetterOrDigit(chrValue) OrElse Char.IsWhiteSpace(chrValue) OrElse "_[],.".IndexOf(chrValue) >= 0) Then
+                Return False
+            End If
+        Next
+
+        ' Each comma-separated item must be one column name, optionally followed by ASC or
+        ' DESC.
+        For Each strItem In strOrderBy.Split(","c)
+            astrWords = strItem.Split(New Char() {}, StringSplitOptions.RemoveEmptyEntries)
+            If astrWords.Length > 2 Then
+                Return False
+            End If
+            If astrWords.Length = 2 AndAlso Not (String.Equals(astrWords(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(astrWords(1), "DESC", StringComparison.OrdinalIgnoreCase)) Then
                 Return False
             End If
         Next
@@ -662,7 +675,8 @@ Partial Friend NotInheritable Class clsDBRigModel
             End If
 
             ' For example, "RigNo DESC" gives "... FROM [RigModel] ORDER BY RigNo DESC".
-            strSQL = "SELECT [RigModelID], [RigNo], [IsActive] FROM [RigModel] ORDER BY " & strOrderBy
+            strSQL = "SELECT [RigModelID], [RigNo], [IsActive] FROM [RigModel]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             scCommand = New SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -823,7 +837,7 @@ Partial Friend NotInheritable Class clsDBRigModel
             End If
             ' For example, @IsActive with "RigNo" gives "... WHERE [IsActive] = @IsActive
             ' ORDER BY RigNo".
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
             scCommand = New SqlCommand(strSQL, scConnection, stTransaction)
 
             Try
@@ -997,7 +1011,7 @@ Partial Friend NotInheritable Class clsDBRigModel
             End If
             ' For example, @RigNo = "R%" with "RigNo DESC" gives "... WHERE [RigNo] LIKE
             ' @RigNo ORDER BY RigNo DESC".
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
             scCommand = New SqlCommand(strSQL, scConnection, stTransaction)
 
             Try
