@@ -655,8 +655,9 @@ ByVal guidUserPrivilagesID As Guid) As clsDtUserPrivilages
     ''' accepts non-ASCII letters and digits.
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Nothing or an empty string is returned as it is, without the character check.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' Nothing, an empty or a blank string gives a neutral sort term, without the character
+        ' check, so the rows come back unsorted.
+        If String.IsNullOrEmpty(strOrderBy) OrElse strOrderBy.Trim().Length = 0 Then Return "(SELECT NULL)"
 
         For Each chChar As Char In strOrderBy
             If Not (Char.IsLetterOrDigit(chChar) OrElse "_[] ,.".IndexOf(chChar) >= 0) Then
