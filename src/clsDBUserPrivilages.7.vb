@@ -90,16 +90,16 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
                 strSQL &= " WHERE " & Join(alsWhere.ToArray, " AND ")
             End If
 
-            ' Only letters, digits, underscore, square brackets, whitespace, commas and dots are
+            ' Only column names with an optional ASC or DESC, separated by commas, are
             ' accepted; e.g. "[CreateDate] DESC, [RoleID]" passes, while anything with quotes,
             ' parentheses, dashes or semicolons throws before any SQL runs.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
             ' The sort is added as text because SQL Server cannot take column names in ORDER BY as
             ' parameters.
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scComm As New SqlCommand(strSQL, scConnection, stTransaction)
                 scComm.Parameters.AddRange(aspParams)
@@ -199,11 +199,11 @@ Partial Friend NotInheritable Class clsDBUserPrivilages
                 strSQL &= " WHERE " & Join(alsWhere.ToArray, " AND ")
             End If
 
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scComm As New SqlCommand(strSQL, scConnection, stTransaction)
                 scComm.Parameters.AddRange(aspParams)
