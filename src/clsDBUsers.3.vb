@@ -92,18 +92,18 @@ Partial Friend NotInheritable Class clsDBUsers
     Public Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDtUsers
 
         Try
-            ' Only letters, digits, underscore, whitespace, square brackets, commas and dots pass,
-            ' so "[LastName], [FirstName] DESC" is accepted and any text with a semicolon, quote,
-            ' dash or parenthesis is rejected before any SQL is built. Appending "" turns Nothing
+            ' Only a comma-separated list of column names, each optionally bracketed or dotted and
+            ' followed by ASC or DESC, passes, so "[LastName], [FirstName] DESC" is accepted and any
+            ' other text is rejected before any SQL is built. Appending "" turns Nothing
             ' into an empty string, so Regex.IsMatch gets no null argument. An empty clause passes
             ' this check, and the server then rejects the bare ORDER BY, which reaches the caller
             ' as the wrapped ApplicationException below.
-            If Not Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy & "", "^\s*(?:(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            Dim strSelect As String = "SELECT [UserID], [UserName], [FirstName], [LastName], [Password], [LocationID], [PositionDescription], [IsActive], [CreatedDate], [ModifiedDate] FROM [Users]" & _
-                " ORDER BY " & strOrderBy
+            Dim strSelect As String = "SELECT [UserID], [UserName], [FirstName], [LastName], [Password], [LocationID], [PositionDescription], [IsActive], [CreatedDate], [ModifiedDate] FROM [Users]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -214,11 +214,11 @@ Partial Friend NotInheritable Class clsDBUsers
 
             ' This check runs after the WHERE clause is built but before a connection is opened,
             ' so a rejected sort clause costs no round trip.
-            If Not Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy & "", "^\s*(?:(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSelect &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -333,11 +333,11 @@ Partial Friend NotInheritable Class clsDBUsers
 
             ' This check runs before the connection opens, so a rejected sort clause never reaches
             ' the server.
-            If Not Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy & "", "^\s*(?:(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSelect &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -411,13 +411,13 @@ Partial Friend NotInheritable Class clsDBUsers
 
         Try
             ' The sort clause is checked before it is concatenated into the statement below.
-            If Not Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy & "", "^\s*(?:(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
             Dim strSelect As String = "SELECT [UserID], [UserName], [FirstName], [LastName], [Password], [LocationID], [PositionDescription], [IsActive], [CreatedDate], [ModifiedDate] FROM [Users]" & _
-                " WHERE [UserID] = @UserID" & _
-                " ORDER BY " & strOrderBy
+                " WHERE [UserID] = @UserID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -489,12 +489,12 @@ Partial Friend NotInheritable Class clsDBUsers
     Public Shared Function GetDataSetSort(ByVal strOrderBy As String) As clsDsUsers
 
         Try
-            If Not Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy & "", "^\s*(?:(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            Dim strSelect As String = "SELECT [UserID], [UserName], [FirstName], [LastName], [Password], [LocationID], [PositionDescription], [IsActive], [CreatedDate], [ModifiedDate] FROM [Users]" & _
-                " ORDER BY " & strOrderBy
+            Dim strSelect As String = "SELECT [UserID], [UserName], [FirstName], [LastName], [Password], [LocationID], [PositionDescription], [IsActive], [CreatedDate], [ModifiedDate] FROM [Users]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -596,11 +596,11 @@ Partial Friend NotInheritable Class clsDBUsers
             End If
 
             ' An invalid sort clause is rejected here, before any connection is opened.
-            If Not Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy & "", "^\s*(?:(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:(?:\[[\w ]+\]|\w+)\.)*(?:\[[\w ]+\]|\w+)(?:\s+(?:ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSelect &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
