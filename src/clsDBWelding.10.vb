@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class clsDBWelding
 
         Try
             'allow only column names, sort directions and separators in the ORDER BY clause
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 ' The pattern admits only word characters, square brackets, whitespace, commas and
                 ' dots. A sort such as "[PileNumber] ASC, [StartDate] DESC" passes, while text
                 ' holding a quote, semicolon, dash or parenthesis is refused here, before it is
@@ -43,8 +43,8 @@ Partial Friend NotInheritable Class clsDBWelding
                 "[SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], " & _
                 "[IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] " & _
                 "FROM [Welding] " & _
-                "WHERE [WeldingID] = @WeldingID " & _
-                "ORDER BY " & strOrderBy
+                "WHERE [WeldingID] = @WeldingID"
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             'wrap the SqlCommand in a using statement to properly dispose object
             Using oConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -164,7 +164,7 @@ Partial Friend NotInheritable Class clsDBWelding
 
         Try
             'allow only column names, sort directions and separators in the ORDER BY clause
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 ' Same ORDER BY rule as the other sortable loads: only word characters, brackets,
                 ' whitespace, commas and dots get through to the SQL text.
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
@@ -180,8 +180,8 @@ Partial Friend NotInheritable Class clsDBWelding
                 "[WeldVerticalityH], [WeldVerticalityV], [WeldWithInToleranceH], [WeldWithInToleranceV], " & _
                 "[SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], " & _
                 "[IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] " & _
-                "FROM [Welding] " & _
-                "ORDER BY " & strOrderBy
+                "FROM [Welding]"
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             'wrap the SqlCommand in a using statement to properly dispose object
             Using oConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -353,7 +353,7 @@ Partial Friend NotInheritable Class clsDBWelding
             End If
 
             'allow only column names, sort directions and separators in the ORDER BY clause
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 ' The sort text is checked only after the WHERE arguments are built, so a bad
                 ' parameter name is reported before a bad ORDER BY.
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
@@ -362,7 +362,7 @@ Partial Friend NotInheritable Class clsDBWelding
             ' ORDER BY is appended last because SQL Server requires it after the WHERE clause. The
             ' check above has already limited strOrderBy to letters, digits, underscores, square
             ' brackets, whitespace, commas and dots, so "[StartDate] DESC, [PileNumber]" passes.
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             'wrap the SqlCommand in a using statement to properly dispose object
             Using oConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -547,13 +547,13 @@ Partial Friend NotInheritable Class clsDBWelding
             End If
 
             'allow only column names, sort directions and separators in the ORDER BY clause
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 ' Same ORDER BY rule as the other sortable loads, checked after the WHERE
                 ' arguments so a bad parameter name is reported first.
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            strSql &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             'wrap the SqlCommand in a using statement to properly dispose object
             Using oConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -658,7 +658,7 @@ Partial Friend NotInheritable Class clsDBWelding
 
         Try
             'allow only column names, sort directions and separators in the ORDER BY clause
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "(?i)^\s*(?:(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$") Then
                 ' Same ORDER BY rule as the other sortable loads; the check runs before the SELECT
                 ' text is put together.
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
@@ -675,8 +675,8 @@ Partial Friend NotInheritable Class clsDBWelding
                 "[SpliceVerticalityH], [SpliceVerticalityV], [SpliceWithInToleranceH], [SpliceWithInToleranceV], " & _
                 "[IsWeldInspected], [PipeExtensionID], [PileLength], [PileDiameter] " & _
                 "FROM [Welding] " & _
-                "WHERE [WeldingID] = @WeldingID " & _
-                "ORDER BY " & strOrderBy
+                "WHERE [WeldingID] = @WeldingID"
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSql &= " ORDER BY " & strOrderBy
 
             'wrap the SqlCommand in a using statement to properly dispose object
             Using oConnection As New SqlClient.SqlConnection(g_strConnectionString)
