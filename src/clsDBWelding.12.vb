@@ -11,10 +11,10 @@ Partial Friend NotInheritable Class clsDBWelding
     ''' </summary>
     Private Shared Function CheckWeldingOrderBy(strOrderBy As String) As String
 
-        ' A null or empty sort expression is returned unchanged without being matched. Callers
-        ' append the result directly after " ORDER BY ".
+        ' A null or empty sort expression is not matched; it yields "(SELECT NULL)", which
+        ' imposes no particular order. Callers append the result directly after " ORDER BY ".
         If String.IsNullOrEmpty(strOrderBy) Then
-            Return strOrderBy
+            Return "(SELECT NULL)"
         End If
 
         ' Accepts comma-separated items. Each item is a column name with at most one dot-qualified
