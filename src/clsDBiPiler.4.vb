@@ -485,12 +485,12 @@ Partial Friend Class clsDBiPiler
 	Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtiPiler
 
 		Try
-			' The sort text is appended to the SQL as it is, so only word characters, square
-			' brackets, whitespace, commas and dots are let through. "[JobNumber] DESC,
-			' PileNumber" passes. Quotes, semicolons, parentheses and hyphens are rejected. An
+			' The sort text is appended to the SQL as it is, so only a list of column names with
+			' ASC or DESC is let through. "[JobNumber] DESC,
+			' PileNumber" passes. Quotes, semicolons, parentheses, hyphens and other words are rejected. An
 			' empty string also passes, but it leaves a bare ORDER BY that SQL Server rejects, so
 			' callers must supply at least one column.
-			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			Dim strSQL As String = _
 			 "SELECT" _
@@ -635,7 +635,7 @@ Partial Friend Class clsDBiPiler
 			End If
 			' This is the same check as in the unfiltered sort overload. It runs after the WHERE
 			' clause is built, but it still happens before anything is sent to the server.
-			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)

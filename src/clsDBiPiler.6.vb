@@ -388,18 +388,18 @@ Partial Friend NotInheritable Class clsDBiPiler
         Try
 
             ' Only column names, brackets, commas and sort keywords are allowed in the sort clause.
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
-                ' The pattern allows only word characters, whitespace, square brackets, commas and
-                ' periods. "[PileNumber] DESC, [JobNumber]" passes, while any quote, semicolon or
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
+                ' The pattern allows only a comma-separated list of plain, bracketed or dotted
+                ' column names, each with an optional ASC or DESC.
+                ' "[PileNumber] DESC, [JobNumber]" passes, while any quote, semicolon or
                 ' dash fails. Nothing skips the check and an empty string passes it, and both
-                ' leave ORDER BY with no column. The server rejects that, and the error comes back
-                ' wrapped as a GetDataTable failure.
+                ' leave the rows unsorted.
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 
             '  Create the select statement.
-            Dim strSelect As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler]" _
-                            & " ORDER BY " & strOrderBy
+            Dim strSelect As String = "SELECT [iPilerID], [JobNumber], [JobName], [JobPosition], [MachineName], [HammerWeight], [PileNumber], [StartTme], [PilingTime], [Length], [Diameter], [Manufacturer], [BlowXMLData], [Comment], [BlowNro], [PileLevel], [LocCoordsX], [LocCoordsY], [CreatedDate], [ModifiedDate], [IsActive] FROM [iPiler]"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
             ' Create the SqlCommand and SqlDataAdapter.
             Using scCommand As New SqlCommand(strSelect, scConnection, stTransaction)
@@ -536,13 +536,13 @@ Partial Friend NotInheritable Class clsDBiPiler
             End If
 
             ' Only column names, brackets, commas and sort keywords are allowed in the sort clause.
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 
             ' strOrderBy was checked just above and goes into the SQL text as written, not as a
             ' parameter.
-            strSelect &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
             ' Create the SqlCommand and SqlDataAdapter.
             Using scCommand As New SqlCommand(strSelect, scConnection, stTransaction)
@@ -697,11 +697,11 @@ Partial Friend NotInheritable Class clsDBiPiler
             End If
 
             ' Only column names, brackets, commas and sort keywords are allowed in the sort clause.
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 
-            strSelect &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSelect &= " ORDER BY " & strOrderBy
 
             ' Create the SqlCommand and SqlDataAdapter.
             Using scCommand As New SqlCommand(strSelect, scConnection, stTransaction)

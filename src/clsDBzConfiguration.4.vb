@@ -8,16 +8,16 @@ Partial Friend NotInheritable Class clsDBzConfiguration
 #Region " Method:  CheckOrderBy() "
 
  ''' <summary>
- ''' Checks a caller-supplied sort expression before it is pasted after ORDER BY. Only word
- ''' characters, whitespace, square brackets, commas and dots pass, so "[LogoPath] DESC, ConfigID"
- ''' is accepted and anything with quotes, semicolons, parentheses or hyphens is refused.
+ ''' Checks a caller-supplied sort expression before it is pasted after ORDER BY. Only a list of
+ ''' column names with ASC or DESC passes, so "[LogoPath] DESC, ConfigID" is accepted and
+ ''' anything with quotes, semicolons, parentheses, hyphens or other words is refused.
  ''' </summary>
  Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
 
    ' Nothing skips the pattern test and is returned as is. An empty string also matches because
    ' the pattern allows zero characters. Either leaves a bare "ORDER BY" that SQL Server rejects.
    If (strOrderBy IsNot Nothing) AndAlso _
-       Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+       Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
      ' Every caller evaluates this inside its own Try, so this exception reaches callers wrapped
      ' in a second ApplicationException, with this one as InnerException.
      Throw New System.ApplicationException("Invalid sort expression: " & strOrderBy)
