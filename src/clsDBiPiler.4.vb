@@ -486,10 +486,9 @@ Partial Friend Class clsDBiPiler
 
 		Try
 			' The sort text is appended to the SQL as it is, so only a list of column names with
-			' ASC or DESC is let through. "[JobNumber] DESC,
-			' PileNumber" passes. Quotes, semicolons, parentheses, hyphens and other words are rejected. An
-			' empty string also passes, but it leaves a bare ORDER BY that SQL Server rejects, so
-			' callers must supply at least one column.
+			' ASC or DESC is let through. "[JobNumber] DESC, PileNumber" passes. Quotes,
+			' semicolons, parentheses, hyphens and other words are rejected. An empty string also
+			' passes and leaves the rows unsorted.
 			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			Dim strSQL As String = _
@@ -515,8 +514,8 @@ Partial Friend Class clsDBiPiler
 			 & ", [CreatedDate]" _
 			 & ", [ModifiedDate]" _
 			 & ", [IsActive]" _
-			 & " FROM [iPiler]" _
-			 & " ORDER BY " & strOrderBy
+			 & " FROM [iPiler]"
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 
@@ -636,7 +635,7 @@ Partial Friend Class clsDBiPiler
 			' This is the same check as in the unfiltered sort overload. It runs after the WHERE
 			' clause is built, but it still happens before anything is sent to the server.
 			If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-			strSQL &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 

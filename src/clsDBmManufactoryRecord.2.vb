@@ -8,11 +8,11 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
      ''' </summary>
     Private Shared Function IsSafeOrderBy(ByVal strOrderBy As String) As Boolean
         ' Nothing is accepted without running the regex, which would throw on a null input. The
-        ' pattern also accepts the empty string and allows letters, digits, underscores,
-        ' whitespace, square brackets, commas and periods; \w includes Unicode letters. For
-        ' example, "[ConnoteNo] DESC, MDRReference" passes, while any quote, parenthesis,
-        ' semicolon or dash fails the check.
-        Return strOrderBy Is Nothing OrElse Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$")
+        ' pattern also accepts the empty string and allows a comma-separated list of plain,
+        ' bracketed or dotted column names, each with an optional ASC or DESC; \w includes
+        ' Unicode letters. For example, "[ConnoteNo] DESC, MDRReference" passes, while any quote,
+        ' parenthesis, semicolon, dash or other word fails the check.
+        Return strOrderBy Is Nothing OrElse Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$")
     End Function
 
 
@@ -265,7 +265,8 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
-            Dim strSqlCommand As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord] ORDER BY " & strOrderBy
+            Dim strSqlCommand As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord]"
+            If Len(Trim(strOrderBy)) > 0 Then strSqlCommand &= " ORDER BY " & strOrderBy
 
             Using objConnection As New SqlConnection(g_strConnectionString)
                 objConnection.Open()
@@ -396,7 +397,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
 
             ' ORDER BY must follow the WHERE clause, which is why it is appended only after all
             ' conditions are joined.
-            strSqlCommand &= " ORDER BY " & strOrderBy
+            If Len(Trim(strOrderBy)) > 0 Then strSqlCommand &= " ORDER BY " & strOrderBy
 
             Using objConnection As New SqlConnection(g_strConnectionString)
                 objConnection.Open()
@@ -533,7 +534,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             End If
 
             ' ORDER BY has to follow the WHERE clause in the SQL text.
-            strSqlCommand &= " ORDER BY " & strOrderBy
+            If Len(Trim(strOrderBy)) > 0 Then strSqlCommand &= " ORDER BY " & strOrderBy
 
             Using objConnection As New SqlConnection(g_strConnectionString)
                 objConnection.Open()
@@ -623,7 +624,8 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
 
             ' The key condition stays parameterised; only the validated sort expression is
             ' concatenated.
-            Dim strSqlCommand As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord] WHERE [ManufactureRecordID] = @ManufactureRecordID ORDER BY " & strOrderBy
+            Dim strSqlCommand As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord] WHERE [ManufactureRecordID] = @ManufactureRecordID"
+            If Len(Trim(strOrderBy)) > 0 Then strSqlCommand &= " ORDER BY " & strOrderBy
 
             Using objConnection As New SqlConnection(g_strConnectionString)
                 objConnection.Open()

@@ -355,13 +355,11 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             CheckOrderBy(strOrderBy)
 
             ' The sort text is joined into the SQL as text because ORDER BY cannot take column
-            ' names from parameters. An empty or Nothing value leaves " ORDER BY " with nothing
-            ' after it, which the server rejects; that error reaches the caller wrapped as an
-            ' ApplicationException.
+            ' names from parameters. An empty or Nothing value leaves the rows unsorted.
             Dim strSQL As String = "SELECT " & _
              "[ManufactureRecordID], [ConnoteNo], [MDRReference] " & _
-             "FROM [mManufactoryRecord]" & _
-             " ORDER BY " & strOrderBy
+             "FROM [mManufactoryRecord]"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
              
 
             Using sqlcmdSelect As New SqlCommand(strSQL, scConnection)
@@ -514,7 +512,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             ' ORDER BY is appended only after the WHERE clause is complete, because it must come
             ' last in the statement.
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             ' Execute query to get a list of matching rows...
 
@@ -689,7 +687,7 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             ' The order text is checked and appended after the WHERE clause, for the same reasons
             ' as in GetDataTableSort.
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             ' Execute query to get a list of matching rows...
 
@@ -806,8 +804,8 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             Dim strSQL As String = "SELECT " & _
              "[ManufactureRecordID], [ConnoteNo], [MDRReference] " & _
              "FROM [mManufactoryRecord] " & _
-             "WHERE [ManufactureRecordID] = @ManufactureRecordID" & _
-             " ORDER BY " & strOrderBy
+             "WHERE [ManufactureRecordID] = @ManufactureRecordID"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
             ' Using statements here ensure objects are disposed, even if an error
             ' occurs.
 
@@ -906,8 +904,8 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
 
             Dim strSQL As String = "SELECT " & _
              "[ManufactureRecordID], [ConnoteNo], [MDRReference] " & _
-             "FROM [mManufactoryRecord]" & _
-             " ORDER BY " & strOrderBy
+             "FROM [mManufactoryRecord]"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlcmdSelect As New SqlCommand(strSQL, scConnection)
                 Using sdaSelect As New SqlDataAdapter(sqlcmdSelect)

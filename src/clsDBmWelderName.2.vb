@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
             ' before a connection is opened.
             If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             ' Appended after the WHERE clause because ORDER BY must come last in the statement.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 cnnConnect.Open()
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
             ' Same sort validation as GetDataTableSort, run after the WHERE clause is built and
             ' before connecting.
             If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 cnnConnect.Open()
@@ -287,7 +287,8 @@ Partial Friend NotInheritable Class clsDBmWelderName
             If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             Dim strSQL As String = "SELECT [WelderName], [SortOrder] " & _
                                      "FROM [mWelderName] " & _
-                                     "WHERE [WelderName] = @WelderName ORDER BY " & strOrderBy
+                                     "WHERE [WelderName] = @WelderName"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 cnnConnect.Open()
@@ -359,7 +360,8 @@ Partial Friend NotInheritable Class clsDBmWelderName
             ' brackets, commas and dots only.
             If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             Dim strSQL As String = "SELECT [WelderName], [SortOrder] " & _
-                                     "FROM [mWelderName] ORDER BY " & strOrderBy
+                                     "FROM [mWelderName]"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 cnnConnect.Open()
@@ -457,7 +459,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
             End If
 
             If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 cnnConnect.Open()
@@ -567,7 +569,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
             ' Checked after the WHERE clause is built and before connecting, so rejected sort text
             ' never opens a connection.
             If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 cnnConnect.Open()

@@ -583,7 +583,8 @@ Partial Friend NotInheritable Class clsDBmWelderName
 
             '  Create a string to hold the sql.
             Dim strSQL As String = _
-              "SELECT [WelderName], [SortOrder] FROM [mWelderName] ORDER BY " & CheckOrderBy(strOrderBy)
+              "SELECT [WelderName], [SortOrder] FROM [mWelderName]"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             '  Create a new SqlCommand object.
             Using scCommand As New SqlCommand _
@@ -778,7 +779,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
             ' ORDER BY is appended only after the WHERE join, because SQL Server requires WHERE
             ' before ORDER BY. Moving this line above the join would produce invalid SQL whenever
             ' parameters are given.
-            strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             '  Create a new SqlCommand object.
             Using scCommand As New SqlCommand _
@@ -1002,7 +1003,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
             End If
 
             ' ORDER BY must follow the WHERE clause, so this append stays after the join above.
-            strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             '  Create a new SqlCommand object.
             Using scCommand As New SqlCommand _
@@ -1145,8 +1146,8 @@ Partial Friend NotInheritable Class clsDBmWelderName
             '  Create a string to hold the sql.
             Dim strSQL As String = _
               "SELECT [WelderName], [SortOrder] FROM [mWelderName]" & _
-                " WHERE [WelderName] = @WelderName" & _
-                " ORDER BY " & CheckOrderBy(strOrderBy)
+                " WHERE [WelderName] = @WelderName"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
             '  Create a new SqlCommand object.
             Using scCommand As New SqlCommand _
