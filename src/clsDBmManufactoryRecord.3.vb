@@ -2,6 +2,10 @@ Imports System.Data.SqlClient
 
 Partial Friend NotInheritable Class clsDBmManufactoryRecord
 
+    ' A comma-separated list of column names, each optionally qualified and optionally followed
+    ' by ASC or DESC.
+    Private Const mc_strOrderByPattern As String = "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$"
+
     Public Shared Overloads Function GetDataSet() As DigitalPilingSystem.clsDsmManufactoryRecord
 
         Dim dsDataSet As clsDsmManufactoryRecord
@@ -47,15 +51,15 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
         Dim dsDataSet As clsDsmManufactoryRecord
 
         Try
-            ' The pattern allows only word characters, square brackets, whitespace, commas and
-            ' periods. Because of the "*", an empty string also passes, which leaves a bare "ORDER
-            ' BY" that SQL Server rejects when the query runs. A Nothing value makes Regex.IsMatch
-            ' throw. Both failures surface through the general Catch below as an
-            ' ApplicationException.
-            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            ' The pattern allows only a comma-separated list of column names, each optionally
+            ' followed by ASC or DESC. An empty string also passes and leaves the rows unsorted.
+            ' A Nothing value makes Regex.IsMatch throw, which surfaces through the general Catch
+            ' below as an ApplicationException.
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, mc_strOrderByPattern) Then
                 Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            Dim strSQL As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord]"
+            If strOrderBy.Trim.Length > 0 Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -153,13 +157,13 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
                 strSQL = strSQL & " WHERE " & Join(slstParts.ToArray, " AND ")
             End If
             ' The WHERE clause must be appended before this check and the ORDER BY text, because
-            ' SQL Server needs WHERE ahead of ORDER BY. The pattern allows only word characters,
-            ' square brackets, whitespace, commas and periods, so "[ConnoteNo] DESC,
-            ' [MDRReference]" passes and anything with quotes, semicolons or dashes is rejected.
-            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            ' SQL Server needs WHERE ahead of ORDER BY. The pattern allows only a list of column
+            ' names with ASC or DESC, so "[ConnoteNo] DESC, [MDRReference]" passes and anything
+            ' with quotes, semicolons, dashes or other words is rejected.
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, mc_strOrderByPattern) Then
                 Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If strOrderBy.Trim.Length > 0 Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -263,10 +267,10 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             If slstParts.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(slstParts.ToArray, " AND ")
             End If
-            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, mc_strOrderByPattern) Then
                 Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            If strOrderBy.Trim.Length > 0 Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -331,13 +335,14 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
         Dim dsDataSet As clsDsmManufactoryRecord
 
         Try
-            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, mc_strOrderByPattern) Then
                 Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
             ' With a single ID the result is at most one row when ManufactureRecordID is unique,
             ' so the sort has little effect. It is validated the same way as in the other
             ' overloads.
-            Dim strSQL As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord] WHERE [ManufactureRecordID] = @ManufactureRecordID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord] WHERE [ManufactureRecordID] = @ManufactureRecordID"
+            If strOrderBy.Trim.Length > 0 Then strSQL = strSQL & " ORDER BY " & strOrderBy
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)

@@ -936,12 +936,11 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     ''' </summary>
     ''' <param name="strOrderBy">The ORDER BY clause, without the words "ORDER BY".</param>
     Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' The pattern allows only word characters (letters, digits, underscore), whitespace,
-        ' square brackets, commas and dots, so quotes, semicolons, hyphens and parentheses are
-        ' rejected. For example, "[ConnoteNo] DESC, MDRReference" passes and "ConnoteNo;x" fails.
-        ' A Nothing value skips the check entirely, and an empty string matches the pattern.
-        If strOrderBy IsNot Nothing AndAlso _
-         Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+        ' IsSafeOrderBy allows only a list of column names with ASC or DESC, so quotes,
+        ' semicolons, hyphens, parentheses and other words are rejected. For example,
+        ' "[ConnoteNo] DESC, MDRReference" passes and "ConnoteNo;x" fails. A Nothing value and
+        ' an empty string pass.
+        If Not IsSafeOrderBy(strOrderBy) Then
             ' The rejected text is put into the message, and this exception is then wrapped by the
             ' handler below like any other failure.
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
