@@ -69,13 +69,13 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             Next
 
             If strParams.Count > 0 Then strSQL &= " WHERE " & Join(strParams.ToArray, " AND ")
-            ' Only letters, digits, underscore, whitespace, square brackets, commas and dots pass,
-            ' so "[ConnoteNo] DESC, MDRReference" is accepted and anything with a quote, semicolon
-            ' or dash is rejected before it reaches the SQL text.
-            If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+            ' Only a list of column names with ASC or DESC passes, so "[ConnoteNo] DESC,
+            ' MDRReference" is accepted and anything with a quote, semicolon, dash or other word
+            ' is rejected before it reaches the SQL text.
+            If Not IsSafeOrderBy(strOrderBy) Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             ' The sort text is appended verbatim after the WHERE clause, so the check above must
             ' stay ahead of this line.
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
 
             Using objCommand As New SqlCommand(strSQL, scConnection)
@@ -160,8 +160,8 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             Next
 
             If strParams.Count > 0 Then strSQL &= " WHERE " & Join(strParams.ToArray, " AND ")
-            If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not IsSafeOrderBy(strOrderBy) Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using objCommand As New SqlCommand(strSQL, scConnection)
                 objCommand.Parameters.AddRange(aspParams)
@@ -216,10 +216,11 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
     Public Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidManufactureRecordID As Guid) As clsDsmManufactoryRecord
         Try
 
-            If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+            If Not IsSafeOrderBy(strOrderBy) Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             ' The id filter is fixed, so only strOrderBy is added as text and the id goes in as a
             ' parameter.
-            Dim strSQL As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord] WHERE [ManufactureRecordID] = @ManufactureRecordID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [ManufactureRecordID], [ConnoteNo], [MDRReference] FROM [mManufactoryRecord] WHERE [ManufactureRecordID] = @ManufactureRecordID"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using objCommand As New SqlCommand(strSQL, scConnection)
                 objCommand.Parameters.AddWithValue("@ManufactureRecordID", guidManufactureRecordID)
