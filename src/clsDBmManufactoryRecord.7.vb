@@ -159,12 +159,14 @@ Partial Friend NotInheritable Class clsDBmManufactoryRecord
             End If
 
             ' Only column names, commas and sort directions are allowed in the sort clause
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+            If Not IsSafeOrderBy(strOrderBy) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
             ' Add order by paramter
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
 
             ' Execute query
             Using sqlCmd As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
