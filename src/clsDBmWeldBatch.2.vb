@@ -14,6 +14,10 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
     ' This partial class contains common data access methods
     ' for accessing rows in the database.
 
+    ' Comma separated column names, each optionally bracketed or dot qualified and followed by ASC or DESC,
+    ' or no text at all, which leaves the rows unsorted.
+    Private Const c_strOrderByPattern As String = "^\s*((\[[\w ]+\]|\w+)(\.(\[[\w ]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w ]+\]|\w+)(\.(\[[\w ]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$"
+
 #Region " Row Methods "
 
 
@@ -231,9 +235,9 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
 
     Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtmWeldBatch
 
-        ' strOrderBy is checked before any SQL is built. The pattern accepts only word characters,
-        ' whitespace, square brackets, commas and dots, so "[WeldBatchName] DESC, WeldBatchID"
-        ' passes. Quotes, semicolons, parentheses and dashes are rejected. The text is
+        ' strOrderBy is checked before any SQL is built. The pattern accepts only column names
+        ' with ASC or DESC, so "[WeldBatchName] DESC, WeldBatchID" passes. Quotes, semicolons,
+        ' parentheses, dashes and other words are rejected. The text is
         ' concatenated into the SQL because ORDER BY column names cannot be passed as
         ' SqlParameters.
         Dim dtmData As clsDtmWeldBatch
@@ -241,7 +245,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
 
         Try
             ' Only column names, brackets, commas and sort directions are allowed
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 ' Like the other errors, this ArgumentException is wrapped by the Catch below, so
                 ' callers see an ApplicationException with this one as InnerException.
                 Throw New ArgumentException("Invalid ORDER BY expression.")
@@ -251,8 +255,8 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
             ' appear in the returned table. Be sure to modify FillDb to set
             ' the table columns in the same order, as strings.
 
-            strSQL = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch]" _
-             & " ORDER BY " & strOrderBy
+            strSQL = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch]"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -408,14 +412,14 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
             End If
 
             ' Only column names, brackets, commas and sort directions are allowed
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 ' This check runs before any connection is opened, so a rejected sort string never
                 ' reaches the database.
                 Throw New ArgumentException("Invalid ORDER BY expression.")
             End If
 
             ' Format an ORDER BY clause
-            strSQL &= " ORDER BY " _
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " _
              & strOrderBy
 
 
@@ -586,14 +590,14 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
             End If
 
             ' Only column names, brackets, commas and sort directions are allowed
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 ' The sort text is checked only after the WHERE clause is built, but still before
                 ' any connection is opened.
                 Throw New ArgumentException("Invalid ORDER BY expression.")
             End If
 
             ' Format an ORDER BY clause
-            strSQL &= " ORDER BY " _
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " _
              & strOrderBy
 
 
@@ -688,7 +692,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
 
         Try
             ' Only column names, brackets, commas and sort directions are allowed
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 Throw New ArgumentException("Invalid ORDER BY expression.")
             End If
 
@@ -697,8 +701,8 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
             ' the table columns in the same order, as strings.
 
             strSQL = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch]" _
-             & " WHERE [WeldBatchID] = @WeldBatchID" _
-             & " ORDER BY " & strOrderBy
+             & " WHERE [WeldBatchID] = @WeldBatchID"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
@@ -794,7 +798,7 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
 
         Try
             ' Only column names, brackets, commas and sort directions are allowed
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 Throw New ArgumentException("Invalid ORDER BY expression.")
             End If
 
@@ -802,8 +806,8 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
             ' appear in the returned table. Be sure to modify FillDb to set
             ' the table columns in the same order, as strings.
 
-            strSQL = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch]" _
-             & " ORDER BY " & strOrderBy
+            strSQL = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch]"
+            If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using sqlConnection As New SqlConnection(g_strConnectionString)
                 sqlConnection.Open()
