@@ -102,15 +102,15 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
                 lstrSQL &= " WHERE " & Join(lstrCriteria.ToArray(), " AND ")
             End If
 
-            ' The ORDER BY text cannot be parameterised, so it is limited to word characters,
-            ' square brackets, whitespace, commas and dots. "[WeldBatchName] DESC,
-            ' [WeldBatchID]" passes, but any quote, semicolon, dash or parenthesis is rejected
-            ' before the command is built.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            ' The ORDER BY text cannot be parameterised, so it is limited to a comma-separated
+            ' list of column names, plain or in square brackets, each optionally followed by
+            ' ASC or DESC. "[WeldBatchName] DESC, [WeldBatchID]" passes, but any quote,
+            ' semicolon, dash, parenthesis or other word is rejected before the command is built.
+            If Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            lstrSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy.Trim.Length > 0 Then lstrSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(lstrSQL, scConnection)
 
@@ -172,11 +172,12 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
         Try
             ' The sort text is checked with the same pattern as GetDataSetLikeSort before it
             ' is appended to the SQL.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            Dim lstrSQL As String = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch] WHERE [WeldBatchID] = @WeldBatchID ORDER BY " & strOrderBy
+            Dim lstrSQL As String = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch] WHERE [WeldBatchID] = @WeldBatchID"
+            If strOrderBy.Trim.Length > 0 Then lstrSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(lstrSQL, scConnection)
 
@@ -547,11 +548,12 @@ Partial Friend NotInheritable Class clsDBmWeldBatch
         Try
             ' The sort text is checked with the same pattern as the other Sort methods before
             ' it is appended to the SQL.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
             End If
 
-            Dim lstrSQL As String = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch] ORDER BY " & strOrderBy
+            Dim lstrSQL As String = "SELECT [WeldBatchID], [WeldBatchName] FROM [mWeldBatch]"
+            If strOrderBy.Trim.Length > 0 Then lstrSQL &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(lstrSQL, scConnection, stTransaction)
 
