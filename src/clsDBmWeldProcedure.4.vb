@@ -24,8 +24,9 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
 		' accepted. So "[WeldProcedure] DESC, WeldProcedureID" passes, while any quote,
 		' semicolon, parenthesis or hyphen fails. Nothing and the empty string also fail,
 		' since the pattern needs at least one character. Column names are not checked here;
-		' an unknown name only fails when the server runs the query.
-		If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+		' an unknown name only fails when the server runs the query. Each comma-separated item
+		' must be a name, optionally dotted, followed by nothing or by ASC or DESC.
+		If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
 			Throw New ApplicationException("Invalid ORDER BY expression: " & strOrderBy)
 		End If
 
