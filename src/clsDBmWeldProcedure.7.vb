@@ -33,12 +33,13 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
 
             ' Predicates are joined with AND. With no parameters the whole table is read.
             If lstPredicates.Count > 0 Then strSelect &= " WHERE " & Join(lstPredicates.ToArray, " AND ")
-            ' The sort text is pasted into the SQL rather than passed as a parameter, so only word
-            ' characters, spaces, brackets, dots and commas are allowed. For example,
+            ' The sort text is pasted into the SQL rather than passed as a parameter, so only a list
+            ' of column names with ASC or DESC is allowed. For example,
             ' "[WeldProcedure] DESC, [WeldProcedureID]" passes, while anything containing ';', a
-            ' quote or '--' is rejected. An empty string also passes.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\]\.,]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-            strSelect &= " ORDER BY " & strOrderBy
+            ' quote, '--' or other words is rejected. An empty string also passes and leaves the
+            ' rows unsorted.
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSelect &= " ORDER BY " & strOrderBy
 
             Using cmdSelect As New SqlCommand(strSelect, scConnection, stTransaction)
                 ' The caller's own SqlParameter objects are attached here. A SqlParameter can
