@@ -564,13 +564,16 @@ Partial Friend NotInheritable Class clsDBmWelder
     ''' ASC/DESC in an ORDER BY list.
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' \w covers letters, digits and underscores, so words such as ASC and DESC pass along with
-        ' the column names. Parentheses, quotes, semicolons and hyphens are rejected, so
+        ' \w covers letters, digits and underscores. Each comma-separated item must be one column
+        ' name, plain or bracketed and optionally dotted, followed by at most ASC or DESC.
+        ' Parentheses, quotes, semicolons and hyphens are rejected, so
         ' "[WelderName] DESC, WelderID" passes while "LEN(WelderName)" fails. Nothing and the
         ' empty string are also rejected, because the pattern needs at least one character. Column
         ' names are not checked against the table here, so an unknown one fails only when the
         ' query runs.
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]+$") Then Throw New ApplicationException("Invalid ORDER BY list: " & strOrderBy)
+        Dim strName As String = "(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*"
+        Dim strItem As String = "\s*" & strName & "(?:\s+(?:ASC|DESC))?\s*"
+        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^" & strItem & "(?:," & strItem & ")*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid ORDER BY list: " & strOrderBy)
         Return strOrderBy
     End Function
 
