@@ -427,15 +427,15 @@ Partial Friend NotInheritable Class clsDBmWelder
         ' it is checked first.
         Try
             'Only column names, brackets, commas and sort directions are allowed in the order by statement
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid order by statement: " & strOrderBy)
             End If
 
             'Query
             Dim strSQL As String = _
                 "SELECT [WelderID], [WelderName] " & _
-                "FROM [mWelder] " & _
-                "ORDER BY " & strOrderBy
+                "FROM [mWelder]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim.Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             'Create command
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -536,12 +536,12 @@ Partial Friend NotInheritable Class clsDBmWelder
             End If
 
             'Only column names, brackets, commas and sort directions are allowed in the order by statement
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid order by statement: " & strOrderBy)
             End If
             ' ORDER BY must follow the WHERE text, so this append has to stay after the clause
             ' is joined.
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim.Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             'Create command
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -651,10 +651,10 @@ Partial Friend NotInheritable Class clsDBmWelder
             End If
 
             'Only column names, brackets, commas and sort directions are allowed in the order by statement
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
                 Throw New ApplicationException("Invalid order by statement: " & strOrderBy)
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim.Length > 0 Then strSQL &= " ORDER BY " & strOrderBy
 
             'Create command
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
