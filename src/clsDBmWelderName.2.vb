@@ -89,11 +89,11 @@ Partial Friend NotInheritable Class clsDBmWelderName
                 strSQL &= " WHERE " & Join(lstConditions.ToArray, " AND ")
             End If
 
-            ' The sort text is placed into the SQL as written, so it is limited to word
-            ' characters, spaces, square brackets, commas and dots. "[SortOrder] DESC, WelderName"
-            ' passes, while anything with quotes, parentheses, semicolons or dashes is rejected
-            ' before a connection is opened.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            ' The sort text is placed into the SQL as written, so it is limited to a list of
+            ' column names with ASC or DESC. "[SortOrder] DESC, WelderName" passes, while anything
+            ' with quotes, parentheses, semicolons, dashes or other words is rejected before a
+            ' connection is opened.
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             ' Appended after the WHERE clause because ORDER BY must come last in the statement.
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
@@ -208,7 +208,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
 
             ' Same sort validation as GetDataTableSort, run after the WHERE clause is built and
             ' before connecting.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
@@ -284,7 +284,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
 
             ' Validated before the SQL string is built, so an invalid sort never reaches a
             ' command.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             Dim strSQL As String = "SELECT [WelderName], [SortOrder] " & _
                                      "FROM [mWelderName] " & _
                                      "WHERE [WelderName] = @WelderName"
@@ -356,9 +356,8 @@ Partial Friend NotInheritable Class clsDBmWelderName
         Dim dtsDataset As clsDsmWelderName
         Try
 
-            ' Same character rule as the other sort methods: word characters, spaces, square
-            ' brackets, commas and dots only.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            ' Same rule as the other sort methods: column names with ASC or DESC only.
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             Dim strSQL As String = "SELECT [WelderName], [SortOrder] " & _
                                      "FROM [mWelderName]"
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
@@ -458,7 +457,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
                 strSQL &= " WHERE " & Join(lstConditions.ToArray, " AND ")
             End If
 
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
@@ -568,7 +567,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
 
             ' Checked after the WHERE clause is built and before connecting, so rejected sort text
             ' never opens a connection.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & strOrderBy
 
             Using cnnConnect As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)

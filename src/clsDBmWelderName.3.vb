@@ -46,11 +46,12 @@ Partial Friend NotInheritable Class clsDBmWelderName
         Dim dsDataSet As clsDsmWelderName
         Try
             ' ORDER BY cannot take a parameter, so the sort text is pasted into the SQL and must
-            ' first match this pattern. It allows one or more letters, digits, underscores, square
-            ' brackets, spaces, commas or dots. For example "[SortOrder] DESC, WelderName" passes,
+            ' first match this pattern. It allows a comma-separated list of column names, each plain
+            ' or in square brackets, optionally dot-qualified and followed by ASC or DESC. For
+            ' example "[SortOrder] DESC, WelderName" passes,
             ' while "SortOrder;" or an empty string fails. The ArgumentException is thrown inside
             ' the Try, so callers receive it wrapped in an ApplicationException.
-            If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+            If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\w+|\[[\w\s]+\])(?:\.(?:\w+|\[[\w\s]+\]))*(?:\s+(?:ASC|DESC))?)(?:\s*,\s*(?:\w+|\[[\w\s]+\])(?:\.(?:\w+|\[[\w\s]+\]))*(?:\s+(?:ASC|DESC))?)*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ArgumentException("Invalid sort expression.")
             End If
             ' Rows are filtered on the exact name only; the sort expression just orders the
@@ -373,7 +374,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
     Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtmWelderName
         Dim dtTable As clsDtmWelderName
         Try
-            If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+            If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\w+|\[[\w\s]+\])(?:\.(?:\w+|\[[\w\s]+\]))*(?:\s+(?:ASC|DESC))?)(?:\s*,\s*(?:\w+|\[[\w\s]+\])(?:\.(?:\w+|\[[\w\s]+\]))*(?:\s+(?:ASC|DESC))?)*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ArgumentException("Invalid sort expression.")
             End If
             Dim strSql As String = "SELECT [WelderName], " & _
@@ -451,7 +452,7 @@ Partial Friend NotInheritable Class clsDBmWelderName
 
             ' The sort text is checked after the WHERE text is built but before any command is
             ' created, so a rejected sort expression never reaches the server.
-            If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+            If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\w+|\[[\w\s]+\])(?:\.(?:\w+|\[[\w\s]+\]))*(?:\s+(?:ASC|DESC))?)(?:\s*,\s*(?:\w+|\[[\w\s]+\])(?:\.(?:\w+|\[[\w\s]+\]))*(?:\s+(?:ASC|DESC))?)*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ArgumentException("Invalid sort expression.")
             End If
             ' The WHERE clause must come before ORDER BY, so the sort is appended last.

@@ -1199,10 +1199,10 @@ Partial Friend NotInheritable Class clsDBmWelderName
         If strOrderBy Is Nothing Then Return strOrderBy
 
         ' The sort expression is pasted into the SQL text, because ORDER BY cannot take a column
-        ' name through a SqlParameter. This pattern is the only check on it. It admits word
-        ' characters, square brackets, whitespace, commas and dots. For example, "[SortOrder]
-        ' DESC, WelderName" passes, while any quote, semicolon, dash or parenthesis makes it fail.
-        If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+        ' name through a SqlParameter. This pattern is the only check on it. It admits a list of
+        ' column names with ASC or DESC. For example, "[SortOrder] DESC, WelderName" passes,
+        ' while any quote, semicolon, dash, parenthesis or other word makes it fail.
+        If Not Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
             ' Every caller reaches this from inside its own Try. The rejection therefore comes
             ' back wrapped in a second ApplicationException whose message starts
             ' "clsDBmWelderName.GetDataTable: Error retrieving data", with this exception kept as
