@@ -442,11 +442,13 @@ Partial Friend NotInheritable Class clsDBmWelderName
     Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String) As clsDtmWelderName
         Dim dtmWelderName As clsDtmWelderName
         Try
-            ' The pattern admits only word characters, square brackets, whitespace, commas and
-            ' dots, so "[SortOrder], [WelderName] DESC" passes, while anything with a quote,
-            ' semicolon, parenthesis or dash is rejected before any connection is opened. The text
+            ' The pattern admits only a comma-separated list of plain or bracketed, optionally
+            ' dotted column names, each with an optional COLLATE name and ASC or DESC, so
+            ' "[SortOrder], [WelderName] DESC" passes, while anything with a quote, semicolon,
+            ' parenthesis, dash or other extra words is rejected before any connection is opened. The text
             ' is still spliced straight into ORDER BY, so it must name real columns.
-            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            Dim strSortItem As String = "(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+COLLATE\s+\w+)?(\s+(ASC|DESC))?"
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*" & strSortItem & "\s*(,\s*" & strSortItem & "\s*)*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             Dim strSqlCmd As String = _
                 "SELECT [WelderName], [SortOrder]" & _
                 " FROM [mWelderName]" & _
