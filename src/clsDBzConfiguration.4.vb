@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
  Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
 
    ' Nothing skips the pattern test and is returned as is. An empty string also matches because
-   ' the pattern allows zero characters. Either leaves a bare "ORDER BY" that SQL Server rejects.
+   ' the pattern allows zero characters. Callers add no ORDER BY for either.
    If (strOrderBy IsNot Nothing) AndAlso _
        Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?i:ASC|DESC))?)*)?\s*$") Then
      ' Every caller evaluates this inside its own Try, so this exception reaches callers wrapped
@@ -49,8 +49,8 @@ Partial Friend NotInheritable Class clsDBzConfiguration
                 "[HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], " & _
                 "[SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] " & _
                 "FROM [zConfiguration] " & _
-                "WHERE [ConfigID] = @ConfigID " & _
-                "ORDER BY " & CheckOrderBy(strOrderBy)
+                "WHERE [ConfigID] = @ConfigID"
+     If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
      thisConnection = New SqlConnection(g_strConnectionString)
 
      thisConnection.Open()
@@ -160,8 +160,8 @@ Partial Friend NotInheritable Class clsDBzConfiguration
      strSQL = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], " & _
                 "[HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], " & _
                 "[SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] " & _
-                "FROM [zConfiguration] " & _
-                "ORDER BY " & CheckOrderBy(strOrderBy)
+                "FROM [zConfiguration]"
+     If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
      thisConnection = New SqlConnection(g_strConnectionString)
 
      thisConnection.Open()
@@ -299,7 +299,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
      End If
 
      ' ORDER BY must follow the WHERE clause, so it is appended only after the filter is built.
-     strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+     If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
      thisConnection = New SqlConnection(g_strConnectionString)
 
@@ -443,7 +443,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
      End If
 
      ' Appended after the WHERE clause, as SQL requires.
-     strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+     If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
      thisConnection = New SqlConnection(g_strConnectionString)
 
@@ -547,8 +547,8 @@ Partial Friend NotInheritable Class clsDBzConfiguration
                 "[HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], " & _
                 "[SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] " & _
                 "FROM [zConfiguration] " & _
-                "WHERE [ConfigID] = @ConfigID " & _
-                "ORDER BY " & CheckOrderBy(strOrderBy)
+                "WHERE [ConfigID] = @ConfigID"
+     If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
      thisConnection = New SqlConnection(g_strConnectionString)
 
      thisConnection.Open()

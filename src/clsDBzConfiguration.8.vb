@@ -56,8 +56,10 @@ Partial Friend NotInheritable Class clsDBzConfiguration
                 "[SyncScopeTableNames], " & _
                 "[SyncReScopeTableNames], " & _
                 "[LogoPath] " & _
-                "FROM [zConfiguration] " & _
-                "ORDER BY " & strOrderBy
+                "FROM [zConfiguration]"
+            If (Not String.IsNullOrEmpty(strOrderBy)) Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
             ' Fill opens a closed connection and closes it again afterwards. When a transaction is
             ' passed, it must belong to this connection, which is then already open.
             Using cmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -196,7 +198,9 @@ Partial Friend NotInheritable Class clsDBzConfiguration
                 strSQL &= " WHERE " & Join(aryAndClauses.ToArray, " AND ")
             End If
             ' Appended after the WHERE clause, verbatim. Only ValidateOrderBy limits its content.
-            strSQL &= " ORDER BY " & strOrderBy
+            If (Not String.IsNullOrEmpty(strOrderBy)) Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
             Using cmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmCommand.Parameters.AddRange(aspParams)
                 Using daAdapter As New SqlDataAdapter(cmCommand)
@@ -328,7 +332,9 @@ Partial Friend NotInheritable Class clsDBzConfiguration
             If (aryAndClauses.Count > 0) Then
                 strSQL &= " WHERE " & Join(aryAndClauses.ToArray, " AND ")
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            If (Not String.IsNullOrEmpty(strOrderBy)) Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
             Using cmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 cmCommand.Parameters.AddRange(aspParams)
                 Using daAdapter As New SqlDataAdapter(cmCommand)
