@@ -37,10 +37,10 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             If zDPSVersionParams.Count > 0 Then strSQL &= " WHERE " & Join(zDPSVersionParams.ToArray, " AND ")
 
             ' strOrderBy is pasted into the SQL text rather than passed as a parameter, so only
-            ' word characters, whitespace, square brackets, commas and dots are allowed, e.g.
+            ' a list of column names, each optionally followed by ASC or DESC, is allowed, e.g.
             ' "[DPSVersionName] DESC, [DPSVersionID]". An empty string fails the match and throws.
             ' Nothing makes Regex.IsMatch throw ArgumentNullException, which is wrapped below.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             ' ORDER BY must follow the WHERE clause, so this is appended only after the filters.
             strSQL &= " ORDER BY " & strOrderBy
 
@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
 
             ' This check runs after the WHERE clause is built but before any connection is opened,
             ' so an invalid sort expression never reaches the server.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            If Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             strSQL &= " ORDER BY " & strOrderBy
 
             Using scConnection As New SqlConnection(g_strConnectionString)
@@ -281,8 +281,8 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
 
         Try
             ' The sort expression is checked before the SQL string is built, using the same
-            ' character rule as the other sorted methods.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]+$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+            ' pattern as the other sorted methods.
+            If Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             Dim strSQL As String = "SELECT [DPSVersionID], [DPSVersionName], [DatabaseVersion], [IsActive] FROM [zDPSVersion] WHERE " & _
                     "[DPSVersionID] = @DPSVersionID ORDER BY " & strOrderBy
 

@@ -7,6 +7,11 @@ Imports System.Data.SqlClient
 Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class clsDBzDPSVersion
 
+    ' The sort check of every Sort overload: a comma-separated list of column names, each plain
+    ' or in square brackets, optionally dotted and followed by ASC or DESC, so
+    ' "[DPSVersionName] DESC, zDPSVersion.DPSVersionID" passes while an empty text or any quote,
+    ' semicolon, dash, parenthesis or further word fails it.
+    Private Const c_strOrderByPattern As String = "^\s*(\[\w+\]|\w+)(\.(\[\w+\]|\w+))*(\s+(ASC|DESC))?\s*(,\s*(\[\w+\]|\w+)(\.(\[\w+\]|\w+))*(\s+(ASC|DESC))?\s*)*$"
 
 #Region " Methods "
 
@@ -82,11 +87,9 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
         Dim dsTable As clsDtzDPSVersion
 
         Try
-            ' The pattern admits only word characters, square brackets, whitespace, commas and
-            ' dots, so "[DPSVersionName] DESC, zDPSVersion.DPSVersionID" passes while any
-            ' quote, semicolon, dash or parenthesis fails it. Nothing skips the check and is
-            ' appended as is.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            ' The text must match c_strOrderByPattern. Nothing skips the check and is appended
+            ' as is.
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
@@ -96,7 +99,8 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
                     "[DPSVersionName], " & _
                     "[DatabaseVersion], " & _
                     "[IsActive] " & _
-                "FROM [zDPSVersion] ORDER BY " & strOrderBy
+                "FROM [zDPSVersion]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then sbSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSql, scConnection)
                 Using daAdapter As New SqlDataAdapter(scCommand)
@@ -230,13 +234,13 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
 
             ' The sort text is checked after the WHERE clause is built but before the command
             ' is created, so a rejected expression never reaches the server.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
             ' ORDER BY comes after WHERE, as SQL requires, so the filter has to be finished
             ' before this line.
-            sbSql = sbSql & " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then sbSql = sbSql & " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSql, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -368,11 +372,11 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
 
             ' As in the other Sort overloads, a failed check throws before the command is
             ' created.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
-            sbSql = sbSql & " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then sbSql = sbSql & " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSql, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -461,7 +465,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
         Try
             ' The sort text is checked before the SQL string is built, so a rejected
             ' expression never reaches the server.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
@@ -473,8 +477,8 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
                     "[IsActive] " & _
                 "FROM [zDPSVersion] " & _
                 "WHERE " & _
-                    "[DPSVersionID] = @DPSVersionID" & _
-                " ORDER BY " & strOrderBy
+                    "[DPSVersionID] = @DPSVersionID"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then sbSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSql, scConnection)
                 scCommand.Parameters.AddWithValue("@DPSVersionID", intDPSVersionID)
@@ -559,9 +563,8 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
         Dim dsTable As clsDszDPSVersion
 
         Try
-            ' The same pattern as in GetDataTableSort applies: word characters, brackets,
-            ' whitespace, commas and dots only.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            ' The same pattern as in GetDataTableSort applies.
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
@@ -571,7 +574,8 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
                     "[DPSVersionName], " & _
                     "[DatabaseVersion], " & _
                     "[IsActive] " & _
-                "FROM [zDPSVersion] ORDER BY " & strOrderBy
+                "FROM [zDPSVersion]"
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then sbSql &= " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSql, scConnection)
                 Using daAdapter As New SqlDataAdapter(scCommand)
@@ -690,11 +694,11 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
 
             ' Checked after the WHERE clause is built and before the command exists; Nothing
             ' is not checked and is appended as is.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, c_strOrderByPattern, RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
 
-            sbSql = sbSql & " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then sbSql = sbSql & " ORDER BY " & strOrderBy
 
             Using scCommand As New SqlCommand(sbSql, scConnection)
                 scCommand.Parameters.AddRange(aspParams)

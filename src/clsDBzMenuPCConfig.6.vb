@@ -1,7 +1,6 @@
 #Region " Imports "
 
 Imports System.Data.SqlClient
-Imports System.Text.RegularExpressions
 
 #End Region
 
@@ -54,10 +53,10 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDtzMenuPCConfig
 
     Try
-      ' The sort text cannot be passed as a parameter, so it is limited to letters, digits,
-      ' underscore, brackets, whitespace, commas and dots. For example "[MenuName] DESC, [MenuID]"
-      ' passes, while quotes, dashes, semicolons and parentheses are rejected.
-      If (Not String.IsNullOrEmpty(strOrderBy)) AndAlso (Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]+$")) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+      ' The sort text cannot be passed as a parameter, so it is limited to a list of column
+      ' names, each optionally followed by ASC or DESC. For example "[MenuName] DESC, [MenuID]"
+      ' passes, while quotes, dashes, semicolons, parentheses and further words are rejected.
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then CheckOrderBy(strOrderBy)
       Dim strSELECTCmd As String = "SELECT " & _
                   "[MenuID], " & _
                   "[MenuConfigID], " & _
@@ -131,13 +130,13 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   End Function
 
   ''' <summary>
-  ''' Equality filter plus sort. The sort text passes the same character check as the other Sort
+  ''' Equality filter plus sort. The sort text passes the same check as the other Sort
   ''' variants.
   ''' </summary>
   Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtzMenuPCConfig
 
     Try
-      If (Not String.IsNullOrEmpty(strOrderBy)) AndAlso (Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]+$")) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then CheckOrderBy(strOrderBy)
       Dim lstSELECTWhereComps As New List(Of String)
       Dim strSELECTCmd As String = "SELECT " & _
                   "[MenuID], " & _
@@ -225,7 +224,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   Public Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDtzMenuPCConfig
 
     Try
-      If (Not String.IsNullOrEmpty(strOrderBy)) AndAlso (Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]+$")) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then CheckOrderBy(strOrderBy)
       Dim lstSELECTWhereComps As New List(Of String)
       Dim strSELECTCmd As String = "SELECT " & _
                   "[MenuID], " & _
@@ -300,7 +299,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidMenuID As Guid) As clsDtzMenuPCConfig
 
     Try
-      If (Not String.IsNullOrEmpty(strOrderBy)) AndAlso (Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]+$")) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then CheckOrderBy(strOrderBy)
       Dim strSELECTCmd As String = "SELECT " & _
                   "[MenuID], " & _
                   "[MenuConfigID], " & _
@@ -367,7 +366,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszMenuPCConfig
 
     Try
-      If (Not String.IsNullOrEmpty(strOrderBy)) AndAlso (Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]+$")) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then CheckOrderBy(strOrderBy)
       Dim strSELECTCmd As String = "SELECT " & _
                   "[MenuID], " & _
                   "[MenuConfigID], " & _
@@ -437,7 +436,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDszMenuPCConfig
 
     Try
-      If (Not String.IsNullOrEmpty(strOrderBy)) AndAlso (Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]+$")) Then Throw New System.ApplicationException("Invalid sort order: " & strOrderBy)
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then CheckOrderBy(strOrderBy)
       Dim lstSELECTWhereComps As New List(Of String)
       Dim strSELECTCmd As String = "SELECT " & _
                   "[MenuID], " & _
