@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
                   "[MenuName], " & _
                   "[IsActive] " & _
              "FROM [zMenuPCConfig]" & _
-             " ORDER BY " & strOrderBy
+             If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using cmSELECT As New SqlCommand(strSELECTCmd, scConnection, stTransaction)
         Using daTable As New SqlDataAdapter(cmSELECT)
@@ -154,7 +154,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
       Next
       If (lstSELECTWhereComps.Count > 0) Then strSELECTCmd &= " WHERE " & Join(lstSELECTWhereComps.ToArray, " AND ")
       ' Appended after the WHERE clause, because SQL requires ORDER BY to follow WHERE.
-      strSELECTCmd &= " ORDER BY " & strOrderBy
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then strSELECTCmd &= " ORDER BY " & strOrderBy
 
       Using cmSELECT As New SqlCommand(strSELECTCmd, scConnection, stTransaction)
         cmSELECT.Parameters.AddRange(aspParams)
@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
         End If
       Next
       If (lstSELECTWhereComps.Count > 0) Then strSELECTCmd &= " WHERE " & Join(lstSELECTWhereComps.ToArray, " AND ")
-      strSELECTCmd &= " ORDER BY " & strOrderBy
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then strSELECTCmd &= " ORDER BY " & strOrderBy
 
       Using cmSELECT As New SqlCommand(strSELECTCmd, scConnection, stTransaction)
         cmSELECT.Parameters.AddRange(aspParams)
@@ -307,7 +307,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
                   "[IsActive] " & _
              "FROM [zMenuPCConfig]" & _
              " WHERE [MenuID] = @MenuID" & _
-             " ORDER BY " & strOrderBy
+             If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using cmSELECT As New SqlCommand(strSELECTCmd, scConnection, stTransaction)
         cmSELECT.Parameters.AddWithValue("@MenuID", guidMenuID)
@@ -373,7 +373,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
                   "[MenuName], " & _
                   "[IsActive] " & _
              "FROM [zMenuPCConfig]" & _
-             " ORDER BY " & strOrderBy
+             If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & strOrderBy)
 
       Using cmSELECT As New SqlCommand(strSELECTCmd, scConnection, stTransaction)
         Using daTable As New SqlDataAdapter(cmSELECT)
@@ -453,7 +453,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
         End If
       Next
       If (lstSELECTWhereComps.Count > 0) Then strSELECTCmd &= " WHERE " & Join(lstSELECTWhereComps.ToArray, " AND ")
-      strSELECTCmd &= " ORDER BY " & strOrderBy
+      If (Not String.IsNullOrEmpty(strOrderBy)) Then strSELECTCmd &= " ORDER BY " & strOrderBy
 
       Using cmSELECT As New SqlCommand(strSELECTCmd, scConnection, stTransaction)
         cmSELECT.Parameters.AddRange(aspParams)
