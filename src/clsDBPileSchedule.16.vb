@@ -722,7 +722,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
 
             Get
                 Dim value As Object = Me(Me.m_dtPileSchedule.PileIDColumn)
-                If value Is Nothing Then
+                If value Is Nothing OrElse System.Convert.IsDBNull(value) Then
                     Return Nothing
                 Else
                     Return CType(value, System.Guid)

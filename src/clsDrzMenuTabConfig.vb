@@ -22,7 +22,7 @@ Partial Class clsDBzMenuTabConfig
 		Public Property MenuID() As System.Guid
 			Get
 				Dim value As Object = Me(Me.m_dtzMenuTabConfig.MenuIDColumn)
-				If value Is Nothing Then
+				If value Is Nothing OrElse System.Convert.IsDBNull(value) Then
 					Return Nothing
 				Else
 					Return CType(value, System.Guid)
