@@ -27,6 +27,7 @@ Public Class clsWifi
 		Dim output As String = interPrc.StandardOutput.ReadToEnd()
 		' ... Wait for exit. 
 		interPrc.WaitForExit()
+		interPrc.Dispose()
 		Dim sr As StringReader = New StringReader(output.ToString)
 		Dim line As String = Nothing 'defining a variable to hold the line information 
 		While (InlineAssignHelper(line, sr.ReadLine) IsNot Nothing)
