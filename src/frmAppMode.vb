@@ -15,9 +15,9 @@ Partial Class frmAppMode
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' The first row of the version list counts as no choice and is refused, so nothing is
-        ' saved.
-        If cboAppVersion.SelectedIndex = 0 Then
+        ' The first row of the version list ("Select") and no selected row count as no choice
+        ' and are refused, so nothing is saved.
+        If cboAppVersion.SelectedIndex <= 0 Then
             MessageBox.Show("Please select DPS version", "Error")
             Exit Sub
         End If
