@@ -64,10 +64,10 @@ Public Class frmDatabaseConnection
             ' A key missing from the saved string leaves its variable empty, Split gives one
             ' element, and indexing (1) below throws; the catch shows the message, and fields
             ' already assigned keep their values.
-            Dim ServerName() As String = Split(ServerName_Access, "=")
-            Dim DatabaseName() As String = Split(DatabaseName_Access, "=")
-            Dim LoginName() As String = Split(LoginName_Access, "=")
-            Dim Password() As String = Split(Password_Access, "=")
+            Dim ServerName() As String = Split(ServerName_Access, "=", 2)
+            Dim DatabaseName() As String = Split(DatabaseName_Access, "=", 2)
+            Dim LoginName() As String = Split(LoginName_Access, "=", 2)
+            Dim Password() As String = Split(Password_Access, "=", 2)
 
             cmbServerNames.Text = ServerName(1)
             cmbDatabaseNames.Text = DatabaseName(1)
@@ -186,6 +186,7 @@ Public Class frmDatabaseConnection
             ' Passing False asks SMO to browse the network as well as the local machine, which can
             ' take a while; hence the wait cursor.
             Dim dtServers As DataTable = SmoApplication.EnumAvailableSqlServers(False)
+            cmbServerNames.Items.Clear()
             For Each drServer As DataRow In dtServers.Rows
                 cmbServerNames.Items.Add(drServer("Server").ToString())
             Next
@@ -287,12 +288,14 @@ Public Class frmDatabaseConnection
         Try
             server.ConnectionContext.Connect()
 
+            Me.cmbDatabaseNames.Items.Clear()
             For Each dbItem As Database In server.Databases
                 Me.cmbDatabaseNames.Items.Add(dbItem.Name)
             Next
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
+            If server.ConnectionContext.IsOpen Then server.ConnectionContext.Disconnect()
             Me.Cursor = Cursors.Default
         End Try
     End Sub

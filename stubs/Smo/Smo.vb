@@ -104,9 +104,22 @@ Namespace Microsoft.SqlServer.Management.Common
             Return cn
         End Function
 
-        ''' <summary>Checks that the server takes the login; an error if not.</summary>
+        ''' <summary>Opens a connection to the server, kept until Disconnect; an error if the login is refused.</summary>
         Public Sub Connect()
-            OpenMaster().Dispose()
+            m_cnOpen = OpenMaster()
+        End Sub
+
+        Private m_cnOpen As SqlConnection
+
+        Public ReadOnly Property IsOpen As Boolean
+            Get
+                Return m_cnOpen IsNot Nothing AndAlso m_cnOpen.State = ConnectionState.Open
+            End Get
+        End Property
+
+        Public Sub Disconnect()
+            If m_cnOpen IsNot Nothing Then m_cnOpen.Dispose()
+            m_cnOpen = Nothing
         End Sub
     End Class
 
