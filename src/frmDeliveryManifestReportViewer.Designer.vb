@@ -6,6 +6,14 @@ Partial Class frmDeliveryManifestReportViewer
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
+            If disposing AndAlso crvReport IsNot Nothing Then
+                Dim doc As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(crvReport.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                If doc IsNot Nothing Then
+                    crvReport.ReportSource = Nothing
+                    doc.Close()
+                    doc.Dispose()
+                End If
+            End If
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If

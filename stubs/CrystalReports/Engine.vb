@@ -80,6 +80,10 @@ Namespace CrystalDecisions.CrystalReports.Engine
             End Using
         End Sub
 
+        Public Sub Close()
+            m_lstTables.Clear()
+        End Sub
+
         Public Sub Dispose() Implements IDisposable.Dispose
             m_lstTables.Clear()
         End Sub
