@@ -27,8 +27,8 @@ Public Class frmDeliveryManifestReportViewer
         LoadReport()
     End Sub
     ''' <summary>
-    ''' The constructor has already loaded the report, so a printer set here goes straight onto the
-    ''' report's print options.
+    ''' The constructor has already loaded the report, so a printer set here, other than the
+    ''' "(Default)" placeholder, goes straight onto the report's print options.
     ''' </summary>
     Public Property Printer() As String
         Get
@@ -36,7 +36,7 @@ Public Class frmDeliveryManifestReportViewer
         End Get
         Set(ByVal Value As String)
             m_strPrinter = Value
-            If m_rdReport IsNot Nothing Then
+            If m_rdReport IsNot Nothing AndAlso Value IsNot Nothing AndAlso Value <> "(Default)" Then
                 m_rdReport.PrintOptions.PrinterName = Value
             End If
         End Set
@@ -160,7 +160,7 @@ Public Class frmDeliveryManifestReportViewer
             crvReport.Refresh()
             Me.WindowState = FormWindowState.Maximized
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
