@@ -29,8 +29,8 @@ Public Class frmDiscrepancyReportViewer
         LoadReport()
     End Sub
     ''' <summary>
-    ''' The constructor has already loaded the report, so a printer set here goes straight onto the
-    ''' report's print options.
+    ''' The constructor has already loaded the report, so a printer set here, other than the
+    ''' "(Default)" placeholder, goes straight onto the report's print options.
     ''' </summary>
     Public Property Printer() As String
         Get
@@ -38,7 +38,7 @@ Public Class frmDiscrepancyReportViewer
         End Get
         Set(ByVal Value As String)
             m_strPrinter = Value
-            If m_rdReport IsNot Nothing Then
+            If m_rdReport IsNot Nothing AndAlso Value IsNot Nothing AndAlso Value <> "(Default)" Then
                 m_rdReport.PrintOptions.PrinterName = Value
             End If
         End Set
@@ -157,9 +157,16 @@ Public Class frmDiscrepancyReportViewer
             crvReport.Refresh()
             Me.WindowState = FormWindowState.Maximized
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
+    End Sub
+    Private Sub frmReportViewer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If m_rdReport IsNot Nothing Then
+            m_rdReport.Close()
+            m_rdReport.Dispose()
+            m_rdReport = Nothing
+        End If
     End Sub
     ''' <summary>
     ''' Builds a Code 128 string: the start character, the mapped text, a mod 103 check character,

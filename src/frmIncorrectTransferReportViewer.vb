@@ -51,7 +51,7 @@ Public Class frmIncorrectTransferReportViewer
 
         Set(Value As String)
             m_strPrinter = Value
-            If Not m_rdReport Is Nothing Then
+            If Not m_rdReport Is Nothing AndAlso Value IsNot Nothing AndAlso Value <> "(Default)" Then
                 m_rdReport.PrintOptions.PrinterName = Value
             End If
         End Set
