@@ -64,7 +64,7 @@ Public Class frmGeneralSetting
             strPassword = txtPassword.Text
 
             ' Values go in unquoted. ExtractServerConnectionString depends on these exact key
-            ' names and on no value containing ';' or '='.
+            ' names and on no value containing ';'.
             strConnectionString = "Data Source=" & strServernName & ";Initial Catalog=" & strDBName & ";Persist Security Info=True;User ID=" & strUsername & ";Password=" & strPassword
             Return strConnectionString
 
@@ -128,11 +128,35 @@ Public Class frmGeneralSetting
             Select Case e.Item.Key
                 Case "Save"
 
-                    ' Only the location is checked before the globals below are assigned. The URI,
-                    ' user and password checks come after, so an early exit leaves those globals
-                    ' changed in memory although nothing is saved.
+                    ' The location, web service and HQ server boxes are all checked before the
+                    ' globals below are assigned.
                     If cboLocation.SelectedValue Is Nothing Then
                         MessageBox.Show("Please select your current location!", "Information")
+                        Exit Sub
+                    End If
+
+                    If txtWebServiceURI.Text.Trim().Length = 0 Then
+                        MessageBox.Show("Please enter Web Service URI!")
+                        Exit Sub
+                    End If
+
+                    If txtWebServiceUserName.Text.Trim().Length = 0 Then
+                        MessageBox.Show("Please enter Web Service Username!")
+                        Exit Sub
+                    End If
+
+                    If txtWebServicePassword.Text.Trim().Length = 0 Then
+                        MessageBox.Show("Please enter Web Service Password!")
+                        Exit Sub
+                    End If
+
+                    ' GetServerConnection shows its own message and returns "" when a box is
+                    ' empty, so the user sees two messages in that case.
+                    Dim strServerConnection As String = GetServerConnection()
+
+
+                    If strServerConnection.Length = 0 Then
+                        clsGeneralMethods.ShowMsg("Please enter HQ Server detail!")
                         Exit Sub
                     End If
 
@@ -144,37 +168,13 @@ Public Class frmGeneralSetting
                     g_strWebServiceUser = txtWebServiceUserName.Text.Trim()
                     g_strWebServicePass = txtWebServicePassword.Text.Trim()
 
-                    If g_strWebServiceURI.Length = 0 Then
-                        MessageBox.Show("Please enter Web Service URI!")
-                        Exit Sub
-                    End If
-
-                    If g_strWebServiceUser.Length = 0 Then
-                        MessageBox.Show("Please enter Web Service Username!")
-                        Exit Sub
-                    End If
-
-                    If g_strWebServicePass.Length = 0 Then
-                        MessageBox.Show("Please enter Web Service Password!")
-                        Exit Sub
-                    End If
-
                     'Update to app seting file
                     MyAppSettingsModule.g_AppSettings.CurrentLocationID = g_strCurrentLocationID
                     MyAppSettingsModule.g_AppSettings.PrinterName = g_strPrinterName
                     MyAppSettingsModule.g_AppSettings.NoOfCopies = g_strNoOfCopies
                     MyAppSettingsModule.g_AppSettings.ScannerPort = g_strScannerPort
 
-
-                    ' GetServerConnection shows its own message and returns "" when a box is
-                    ' empty, so the user sees two messages in that case.
-                    g_strServerConnectionString = GetServerConnection()
-
-
-                    If g_strServerConnectionString.Length = 0 Then
-                        clsGeneralMethods.ShowMsg("Please enter HQ Server detail!")
-                        Exit Sub
-                    End If
+                    g_strServerConnectionString = strServerConnection
 
                     'sync re-scope tables
                     g_strSyncReScopeTableNames = txtReScopeTables.Text.Trim()
@@ -248,8 +248,8 @@ Public Class frmGeneralSetting
 
     ''' <summary>
     ''' Reads back the string that GetServerConnection builds. Each ';' part is matched by key name,
-    ''' and only the text between its first and second '=' is used, so "Password=a=b" loads as "a"
-    ''' and a value holding ';' is cut short. If a key is missing, Split of the empty value gives a
+    ''' and all the text after its first '=' is used, so "Password=a=b" loads as "a=b", while a
+    ''' value holding ';' is cut short. If a key is missing, Split of the empty value gives a
     ''' single element and index 1 throws, so that box and the boxes filled after it keep their old
     ''' text.
     ''' </summary>
@@ -283,10 +283,10 @@ Public Class frmGeneralSetting
                 End If
             Next
 
-            arrServer = Split(strServer, "=")
-            arrDB = Split(strDB, "=")
-            arrUser = Split(strUser, "=")
-            arrPass = Split(strPass, "=")
+            arrServer = Split(strServer, "=", 2)
+            arrDB = Split(strDB, "=", 2)
+            arrUser = Split(strUser, "=", 2)
+            arrPass = Split(strPass, "=", 2)
 
             txtServerName.Text = arrServer(1)
             txtDatabaseName.Text = arrDB(1)
@@ -434,7 +434,9 @@ Public Class frmGeneralSetting
             m_sScanner.EmitBeep()
             Return True
         Catch ex As Exception
-            m_sScanner.EmitBeep()
+            If m_sScanner IsNot Nothing AndAlso m_sScanner.IsOpen Then
+                m_sScanner.EmitBeep()
+            End If
             MessageBox.Show("Cannot open COM port for scanner. Please configure Scanner Port. " & ex.Message)
             Return False
         End Try
