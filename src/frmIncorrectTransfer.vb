@@ -23,7 +23,7 @@ Public Class frmIncorrectTransfer
                     If gridView.Rows.Count > 0 Then
                         ' Every result row stores the searched location, so any row's "Source
                         ' Location ID" gives the location the search ran for.
-                        Dim locationID As Guid = New Guid((gridView.ActiveRow.Cells("Source Location ID").Value.ToString))
+                        Dim locationID As Guid = New Guid((gridView.Rows(0).Cells("Source Location ID").Value.ToString))
                         ' The grid's DataSource is the DataTable built by btnSearch_Click.
                         Using frm As New frmIncorrectTransferReportViewer("IncorrectTransfer.rpt", GetReport(gridView.DataSource), locationID)
                             frm.ShowDialog()
@@ -74,6 +74,7 @@ Public Class frmIncorrectTransfer
         Catch ex As IOException
             If ex.Message.Contains("it is being used by another process.") Then
             End If
+            MsgBox(ex.Message)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try

@@ -58,6 +58,7 @@ Public Class frmiPilerView
             If ioEx.Message.Contains("it is being used by another process.") Then
                 '' The file is currently open.
             End If
+            MsgBox(ioEx.Message)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
