@@ -175,8 +175,16 @@ Public Class frmIncorrectTransferReportViewer
             crvReport.Refresh()
             Me.WindowState = FormWindowState.Maximized
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+    End Sub
+
+    Private Sub frmReportViewer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If Not m_rdReport Is Nothing Then
+            m_rdReport.Close()
+            m_rdReport.Dispose()
+            m_rdReport = Nothing
+        End If
     End Sub
 
     ''' <summary>
