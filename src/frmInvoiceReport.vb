@@ -23,6 +23,8 @@ Public Class frmInvoiceReport
     ''' </summary>
     Dim m_dataWorkbookWeekly As Workbook
     Dim m_dataWorkbookMonthly As Workbook
+    Dim m_blnWeeklyFooterAdded As Boolean = False
+    Dim m_blnMonthlyFooterAdded As Boolean = False
     ''' <summary>
     ''' InitializeComponent must run before anything touches the designer controls.
     ''' </summary>
@@ -46,35 +48,40 @@ Public Class frmInvoiceReport
                     If tabMain.SelectedIndex = 0 And m_dataWorkbookWeekly IsNot Nothing Then
                         'This section is to format Excel export file
                         Dim x As Worksheet = m_dataWorkbookWeekly.Worksheets(0) 'we will take just sheet number 1, not care any other sheet in that file
-                        ' Rows 0-8 are banner and header, so data starts at row 9. Columns 3-18
-                        ' are the weekly figure columns.
-                        For i As Integer = 9 To x.Rows.Count - 1
-                            For j As Integer = 3 To 18
-                                SetCellFormatting(x.Rows(i).Cells(j), CellBorderLineStyle.Thin)
+                        ' Footer and formatting are written into the stored workbook itself, once
+                        ' per search, so a second export of the same search saves the same sheet.
+                        If Not m_blnWeeklyFooterAdded Then
+                            ' Rows 0-8 are banner and header, so data starts at row 9. Columns 3-18
+                            ' are the weekly figure columns.
+                            For i As Integer = 9 To x.Rows.Count - 1
+                                For j As Integer = 3 To 18
+                                    SetCellFormatting(x.Rows(i).Cells(j), CellBorderLineStyle.Thin)
+                                Next
+                                ' Column 2 holds the diameter labels.
+                                x.Rows(i).Cells(2).CellFormat.Fill = CellFill.CreateSolidFill(Color.FromArgb(196, 215, 155))
                             Next
-                            ' Column 2 holds the diameter labels.
-                            x.Rows(i).Cells(2).CellFormat.Fill = CellFill.CreateSolidFill(Color.FromArgb(196, 215, 155))
-                        Next
-                        ' Passing Rows.Count - 1 puts the totals row directly under the last data
-                        ' row.
-                        CreateReportFooter4Weekly(x, x.Rows.Count - 1)
+                            ' Passing Rows.Count - 1 puts the totals row directly under the last data
+                            ' row.
+                            CreateReportFooter4Weekly(x, x.Rows.Count - 1)
+                            m_blnWeeklyFooterAdded = True
+                        End If
                         Call WorkSheetFormatting(x)
-                        ' Footer and formatting are written into the stored workbook itself. A
-                        ' second export of the same search starts from the sheet as this export
-                        ' left it.
                         Call SaveExport(m_dataWorkbookWeekly)
                     ElseIf tabMain.SelectedIndex = 1 And m_dataWorkbookMonthly IsNot Nothing Then
                         Dim x As Worksheet = m_dataWorkbookMonthly.Worksheets(0) 'we will take just sheet number 1, not care any other sheet in that file
-                        For i As Integer = 9 To x.Rows.Count - 1
-                            ' 3 To 20 covers the figure columns of the 21-column monthly layout.
-                            For j As Integer = 3 To 20
-                                SetCellFormatting(x.Rows(i).Cells(j), CellBorderLineStyle.Thin)
+                        If Not m_blnMonthlyFooterAdded Then
+                            For i As Integer = 9 To x.Rows.Count - 1
+                                ' 3 To 20 covers the figure columns of the 21-column monthly layout.
+                                For j As Integer = 3 To 20
+                                    SetCellFormatting(x.Rows(i).Cells(j), CellBorderLineStyle.Thin)
+                                Next
+                                x.Rows(i).Cells(2).CellFormat.Fill = CellFill.CreateSolidFill(Color.FromArgb(196, 215, 155))
                             Next
-                            x.Rows(i).Cells(2).CellFormat.Fill = CellFill.CreateSolidFill(Color.FromArgb(196, 215, 155))
-                        Next
-                        ' Gets Rows.Count itself, which leaves one blank row before the repeated
-                        ' header.
-                        CreateReportFooter(x, x.Rows.Count)
+                            ' Gets Rows.Count itself, which leaves one blank row before the repeated
+                            ' header.
+                            CreateReportFooter(x, x.Rows.Count)
+                            m_blnMonthlyFooterAdded = True
+                        End If
                         Call WorkSheetFormatting(x)
                         Call SaveExport(m_dataWorkbookMonthly)
                     Else
@@ -228,6 +235,7 @@ Public Class frmInvoiceReport
             SetHeaderCellValue(sheetOne.Rows(6).Cells(currCol), "")
             SetHeaderCellValue(sheetOne.Rows(7).Cells(currCol), "")
             SetHeaderCellValue(sheetOne.Rows(8).Cells(currCol), "")
+            currCol = currCol + 1
         Next
         'SUPPLY & INSTALL PILINGS banner
         Dim mergedCellRegion As WorksheetMergedCellsRegion = _
@@ -632,15 +640,18 @@ Public Class frmInvoiceReport
                     currRow = currRow + 1
             End Select
             'Fill data here
+            Dim intWBand As Integer = 0
+            Dim intWOBand As Integer = 0
             For j As Integer = 0 To pileDelivered.Count - 1
                 ' pileDelivered is a deferred query, so Count and each index rerun it over the
                 ' whole table. Any cast error is raised here, inside the caller's Try.
                 Dim F4 = pileDelivered(j)
-                currRow = currRow + j
-                SetCellValue(sheetOne.Rows(currRow).Cells(3), F4.WBand, CellBorderLineStyle.Thin)
-                SetCellValue(sheetOne.Rows(currRow).Cells(4), F4.WOBand, CellBorderLineStyle.Thin)
+                intWBand = intWBand + F4.WBand
+                intWOBand = intWOBand + F4.WOBand
+                SetCellValue(sheetOne.Rows(currRow).Cells(3), intWBand, CellBorderLineStyle.Thin)
+                SetCellValue(sheetOne.Rows(currRow).Cells(4), intWOBand, CellBorderLineStyle.Thin)
                 ' Total is the two band counts added. Example: 7 with bands + 3 without = 10.
-                SetCellValue(sheetOne.Rows(currRow).Cells(5), F4.WBand + F4.WOBand, CellBorderLineStyle.Thin)
+                SetCellValue(sheetOne.Rows(currRow).Cells(5), intWBand + intWOBand, CellBorderLineStyle.Thin)
             Next
         Next
     End Sub
@@ -672,16 +683,25 @@ Public Class frmInvoiceReport
                     currRow = currRow + 1
             End Select
             'Fill data here
+            Dim intIndicator As Integer = 0
+            Dim intPDA As Integer = 0
+            Dim intCompressive As Integer = 0
+            Dim intTensile As Integer = 0
+            Dim intLateral As Integer = 0
             For j As Integer = 0 To pileTesting.Count - 1
                 Dim F2 = pileTesting(j)
-                currRow = currRow + j
+                intIndicator = intIndicator + F2.Indicator
+                intPDA = intPDA + F2.PDA
+                intCompressive = intCompressive + F2.Compressive
+                intTensile = intTensile + F2.Tensile
+                intLateral = intLateral + F2.Lateral
                 ' Testing counts go to columns 8-12, under the Indicator to Lateral captions in
                 ' both layouts.
-                SetCellValue(sheetOne.Rows(currRow).Cells(8), F2.Indicator, CellBorderLineStyle.Thin)
-                SetCellValue(sheetOne.Rows(currRow).Cells(9), F2.PDA, CellBorderLineStyle.Thin)
-                SetCellValue(sheetOne.Rows(currRow).Cells(10), F2.Compressive, CellBorderLineStyle.Thin)
-                SetCellValue(sheetOne.Rows(currRow).Cells(11), F2.Tensile, CellBorderLineStyle.Thin)
-                SetCellValue(sheetOne.Rows(currRow).Cells(12), F2.Lateral, CellBorderLineStyle.Thin)
+                SetCellValue(sheetOne.Rows(currRow).Cells(8), intIndicator, CellBorderLineStyle.Thin)
+                SetCellValue(sheetOne.Rows(currRow).Cells(9), intPDA, CellBorderLineStyle.Thin)
+                SetCellValue(sheetOne.Rows(currRow).Cells(10), intCompressive, CellBorderLineStyle.Thin)
+                SetCellValue(sheetOne.Rows(currRow).Cells(11), intTensile, CellBorderLineStyle.Thin)
+                SetCellValue(sheetOne.Rows(currRow).Cells(12), intLateral, CellBorderLineStyle.Thin)
             Next
         Next
     End Sub
@@ -708,10 +728,11 @@ Public Class frmInvoiceReport
                     currRow = currRow + 1
             End Select
             'Fill data here
+            Dim intPilesInstalled As Integer = 0
             For j As Integer = 0 To pilesInstalled.Count - 1
                 Dim F1 = pilesInstalled(j)
-                currRow = currRow + j
-                SetCellValue(sheetOne.Rows(currRow).Cells(6), F1.PileNumber, CellBorderLineStyle.Thin)
+                intPilesInstalled = intPilesInstalled + F1.PileNumber
+                SetCellValue(sheetOne.Rows(currRow).Cells(6), intPilesInstalled, CellBorderLineStyle.Thin)
             Next
         Next
     End Sub
@@ -738,10 +759,11 @@ Public Class frmInvoiceReport
                     currRow = currRow + 1
             End Select
             'Fill data here
+            Dim decPreDrillLength As Decimal = 0
             For j As Integer = 0 To pilesPredrilled.Count - 1
                 Dim F3 = pilesPredrilled(j)
-                currRow = currRow + j
-                SetCellValue(sheetOne.Rows(currRow).Cells(7), F3.SumPreDrillPiles, CellBorderLineStyle.Thin)
+                decPreDrillLength = decPreDrillLength + F3.SumPreDrillPiles
+                SetCellValue(sheetOne.Rows(currRow).Cells(7), decPreDrillLength, CellBorderLineStyle.Thin)
             Next
         Next
     End Sub
@@ -776,11 +798,12 @@ Public Class frmInvoiceReport
                 cellPlace = sheetOne.Rows(currRow).Cells(19)
             End If
             'Fill data here
+            Dim decCutOffLength As Decimal = 0
             If pilesCutoff.Count > 0 Then
                 For j As Integer = 0 To pilesCutoff.Count - 1
                     Dim F4 = pilesCutoff(j)
-                    currRow = currRow + j
-                    SetCellValue(cellPlace, F4.SumCutOffLength, CellBorderLineStyle.Thin)
+                    decCutOffLength = decCutOffLength + F4.SumCutOffLength
+                    SetCellValue(cellPlace, decCutOffLength, CellBorderLineStyle.Thin)
                 Next
             End If
         Next
@@ -815,10 +838,11 @@ Public Class frmInvoiceReport
                 cellPlace = sheetOne.Rows(currRow).Cells(20)
             End If
             'Fill data here
+            Dim decCleanedOutLength As Decimal = 0
             For j As Integer = 0 To pilesCleanOut.Count - 1
                 Dim F4 = pilesCleanOut(j)
-                currRow = currRow + j
-                SetCellValue(cellPlace, F4.SumCleanedOutLength, CellBorderLineStyle.Thin)
+                decCleanedOutLength = decCleanedOutLength + F4.SumCleanedOutLength
+                SetCellValue(cellPlace, decCleanedOutLength, CellBorderLineStyle.Thin)
             Next
         Next
     End Sub
@@ -847,6 +871,7 @@ Public Class frmInvoiceReport
 
     Private Sub btnSearchWeeklyReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearchWeeklyReport.Click
         m_dataWorkbookWeekly = New Workbook
+        m_blnWeeklyFooterAdded = False
         Dim sheetOne As Worksheet = m_dataWorkbookWeekly.Worksheets.Add("Data Sheet")
         ' ToShortDateString followed by Date.Parse drops the time of day, both steps using the
         ' current culture, so the range starts at midnight.
@@ -982,6 +1007,7 @@ Public Class frmInvoiceReport
     Private Sub btnSearchMonthlyReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearchMonthlyReport.Click
 
         m_dataWorkbookMonthly = New Workbook
+        m_blnMonthlyFooterAdded = False
         Dim sheetOne As Worksheet = m_dataWorkbookMonthly.Worksheets.Add("Data Sheet")
         ' SelectedIndex + 1 is the month number, so the month lists must stay in
         ' January-to-December order. Example: March 2024 gives "3/2024".
