@@ -57,9 +57,10 @@ Partial Public Class frmInvoiceReportNew
         normalFontFormat.Height = 9 * 20
         If (sfd.ShowDialog() = DialogResult.OK) Then
             Try
-                Dim stream As Stream = sfd.OpenFile()
-                dataWorkbook.Save(stream)
-                stream.Close()
+                Using stream As Stream = sfd.OpenFile()
+                    dataWorkbook.Save(stream)
+                    stream.Close()
+                End Using
                 MessageBox.Show("Done")
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -105,11 +106,11 @@ Partial Public Class frmInvoiceReportNew
     ''' </summary>
     Private Sub LoadPipeDelivery(ByVal e As DoWorkEventArgs)
         Dim tempDataTable As DataTable = New DataTable
-        dgPipeDelivery.DataSource = tempDataTable
+        Me.Invoke(New MethodInvoker(Sub() dgPipeDelivery.DataSource = tempDataTable))
 
         ' The groups are built only once and reused on later searches, because columns are
         ' attached to them by position.
-        If (m_listGroupPipeDelivery.Count = 0) Then CreatHeaderForDGPipeDelivery()
+        If (m_listGroupPipeDelivery.Count = 0) Then Me.Invoke(New MethodInvoker(AddressOf CreatHeaderForDGPipeDelivery))
 
         Dim worksheet As Worksheet = Me.m_dataWorkbook.Worksheets.Item("Pipe Delivery")
 
@@ -125,6 +126,9 @@ Partial Public Class frmInvoiceReportNew
         Dim pilesDeliveredDataTableDaysN As DataTable = clsDBPipeTransaction.GetPipeDeliveryToSite(g_guidWheatStoneLocation, m_startDate.AddHours(23).AddMinutes(59).AddSeconds(59))
 
         'Create Report Banner
+        ' The banner blanks rows 0-8 of columns 0-23 (day, date and the 22 figure columns), so it
+        ' goes in before the row 6 caption below is written.
+        CreateReportBanner(worksheet, 23, "YARD TRACKING")
         clsGeneralMethods.SetHeaderCellValue(worksheet.Rows(m_lastHeaderRowIndexPipeDelivery).Cells(0), "Day", CellBorderLineStyle.Thin, System.Drawing.Color.FromArgb(217, 217, 217))
         clsGeneralMethods.SetHeaderCellValue(worksheet.Rows(m_lastHeaderRowIndexPipeDelivery).Cells(1), "Date", CellBorderLineStyle.Thin, System.Drawing.Color.FromArgb(217, 217, 217))
 
@@ -176,10 +180,7 @@ Partial Public Class frmInvoiceReportNew
             Me.bgWorker.ReportProgress(System.Convert.ToInt32(i * (100 / daysDiff)))
         Next
 
-        ' After the loop the index is 24, so the banner goes at column 23, the last filled column.
-        CreateReportBanner(worksheet, rightCellDisplayIndexPipeDelivery - 1, "YARD TRACKING")
-
-        LoadWorkbookToGridDGPipeDelivery(worksheet, dgPipeDelivery)
+        Me.Invoke(New Action(Of Worksheet, UltraGrid)(AddressOf LoadWorkbookToGridDGPipeDelivery), worksheet, dgPipeDelivery)
         WorkSheetFormatting(worksheet)
     End Sub
     Private Sub CreatHeaderForDGPipeDelivery()
