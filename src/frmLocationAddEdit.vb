@@ -63,6 +63,7 @@ Public Class frmLocationAddEdit
                 ' The form stays open after an insert, with the fields cleared for the next entry.
                 cboCountry.SelectedIndex = 0
                 txtLocationName.Text = ""
+                txtLocationCode.Text = ""
                 txtAddress.Text = ""
                 txtState.Text = ""
                 txtPostCode.Text = ""
