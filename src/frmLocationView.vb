@@ -18,6 +18,8 @@ Public Class frmLocationView
                 Case "Add"
                     frm = New frmLocationAddEdit(Guid.Empty)
                     frm.ShowDialog()
+                    frm.Dispose()
+                    Me.btnSearch_Click(Nothing, Nothing)
 
                 Case "Edit"
 
@@ -27,6 +29,7 @@ Public Class frmLocationView
                         Dim strLocationID As Guid = If(Me.gridLocation.ActiveRow.Cells("LocationID").Value Is Nothing, Guid.Empty, CType(Me.gridLocation.ActiveRow.Cells("LocationID").Value, Guid))
                         frm = New frmLocationAddEdit((strLocationID))
                         frm.ShowDialog()
+                        frm.Dispose()
                         ' Refreshes with the current filter once the dialog closes. The handler
                         ' ignores its arguments, so Nothing is fine.
                         Me.btnSearch_Click(Nothing, Nothing)
