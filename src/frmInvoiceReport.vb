@@ -202,9 +202,10 @@ Public Class frmInvoiceReport
         ' Cancelling writes nothing, but the formatting already applied stays in the workbook.
         If (saveFileDialog.ShowDialog() = DialogResult.OK) Then
             Try
-                Dim outputStream As Stream = saveFileDialog.OpenFile()
-                dataWorkbook.Save(outputStream)
-                outputStream.Close()
+                Using outputStream As Stream = saveFileDialog.OpenFile()
+                    dataWorkbook.Save(outputStream)
+                    outputStream.Close()
+                End Using
                 ' "Done" appears only after Save returns without error.
                 MessageBox.Show("Done")
             Catch ex As Exception

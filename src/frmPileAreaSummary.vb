@@ -211,7 +211,7 @@ Public Class frmPileAreaSummary
         sheetOne.Rows(intLastRowIndex).Cells(5).CellFormat.LeftBorderStyle = CellBorderLineStyle.None
         sheetOne.Rows(intLastRowIndex).Cells(5).CellFormat.RightBorderStyle = CellBorderLineStyle.None
         clsGeneralMethods.SetCellValue(sheetOne.Rows(intLastRowIndex).Cells(6), "Revised", CellBorderLineStyle.Thin)
-        sheetOne.Rows(intLastRowIndex).Cells(6).CellFormat.RightBorderStyle = CellBorderLineStyle.Thin
+        sheetOne.Rows(intLastRowIndex).Cells(6).CellFormat.RightBorderStyle = CellBorderLineStyle.None
         sheetOne.Rows(intLastRowIndex).Cells(6).CellFormat.Alignment = HorizontalCellAlignment.Left
         clsGeneralMethods.SetCellValue(sheetOne.Rows(intLastRowIndex).Cells(7), "", CellBorderLineStyle.Thin)
         sheetOne.Rows(intLastRowIndex).Cells(7).CellFormat.RightBorderStyle = CellBorderLineStyle.None
@@ -410,9 +410,10 @@ Public Class frmPileAreaSummary
         If saveDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Try
                 ' OpenFile opens the file the user picked, creating or overwriting it.
-                Dim fileStream As Global.System.IO.Stream = saveDialog.OpenFile
-                dataWorkbook.Save(fileStream)
-                fileStream.Close()
+                Using fileStream As Global.System.IO.Stream = saveDialog.OpenFile
+                    dataWorkbook.Save(fileStream)
+                    fileStream.Close()
+                End Using
 
                 MessageBox.Show("Done")
 

@@ -416,9 +416,10 @@ Public Class frmTurnoverSummaryReport
         ' If the dialog is cancelled, nothing is written and no message is shown.
         If (saveFile.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
             Try
-                Dim stream As Stream = saveFile.OpenFile()
-                dataWorkbook.Save(stream)
-                stream.Close()
+                Using stream As Stream = saveFile.OpenFile()
+                    dataWorkbook.Save(stream)
+                    stream.Close()
+                End Using
                 MessageBox.Show("Done")
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
