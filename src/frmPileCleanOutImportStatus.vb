@@ -65,9 +65,10 @@ Public Class frmPileCleanOutImportStatus
                                 Dim strOperationName As String = "" 'Operator
                                 Dim strDrillRigNo As String = "" 'Rig No.
                                 Me.m_strPileNo = clsDBPileSchedule.GetFullPileNumber(strInfraFileNo, strPrefix)
-                                ' Rows whose pile number cannot be resolved are skipped without
-                                ' any message.
-                                If Me.m_strPileNo <> String.Empty Then
+                                ' Rows whose pile number cannot be resolved, or whose completion
+                                ' date is not a valid date, are skipped without any message.
+                                Dim dtProcessDate As Date
+                                If Me.m_strPileNo <> String.Empty AndAlso Date.TryParse(strProcessDate, dtProcessDate) Then
                                     Dim parameters1(0) As SqlParameter
                                     parameters1(0) = New SqlParameter("@PileNumber", (Me.m_strPileNo))
                                     Dim dtCleanOutBackfill As DataTable = clsDBCleanOutBackfill.GetDataTable(parameters1)
@@ -84,9 +85,7 @@ Public Class frmPileCleanOutImportStatus
                                         parameters.Add(New SqlParameter("@Comment", (strComment)))
                                         parameters.Add(New SqlParameter("@OperatorName", (strOperationName)))
                                         parameters.Add(New SqlParameter("@DrillRigNo", (strDrillRigNo)))
-                                        ' An empty or unparseable date throws here, which ends the
-                                        ' whole import in the Catch; rows already written stay in
-                                        ' the database.
+                                        ' The date was checked above, so it parses here.
                                         parameters.Add(New SqlParameter("@ProcessDate", Date.Parse(strProcessDate)))
                                         parameters.Add(New SqlParameter("@ModifiedDate", Date.Now))
                                         clsDBCleanOutBackfill.Update(strID, parameters.ToArray())
