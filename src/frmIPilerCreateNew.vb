@@ -172,9 +172,7 @@ Public Class frmIPilerCreateNew
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim strFileName As String = OpenFileDialog1.FileName
-            Dim strExt As String = IO.Path.GetExtension(strFileName)
-            ' The extension comparison is case-sensitive, so ".XLS" is treated as not an Excel
-            ' file.
+            Dim strExt As String = IO.Path.GetExtension(strFileName).ToLowerInvariant()
             If IO.File.Exists(strFileName) AndAlso (strExt = ".xls" Or strExt = ".xlsx") Then
                 Me.LoadTemplate(strFileName)
             Else
@@ -208,6 +206,9 @@ Public Class frmIPilerCreateNew
             ' The match depends on the text of the exception message.
             If io.Message.Contains("it is being used by another process.") Then
                 MessageBox.Show("Unable to replace file. Please close Excel file then try again.", "Information")
+                UltraGridExcelExporter1 = New Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter
+            Else
+                MsgBox(io.ToString())
                 UltraGridExcelExporter1 = New Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter
             End If
         Catch ex As Exception

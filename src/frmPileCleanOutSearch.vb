@@ -44,7 +44,7 @@ Public Class frmPileCleanOutSearch
                     btnClick = fileDialogBox.ShowDialog() = System.Windows.Forms.DialogResult.OK
                     If btnClick Then
                         ImportFilePath = fileDialogBox.FileName
-                        FileExtension = IO.Path.GetExtension(ImportFilePath)
+                        FileExtension = IO.Path.GetExtension(ImportFilePath).ToLowerInvariant()
                         If System.IO.File.Exists(ImportFilePath) AndAlso (FileExtension = ".xls" Or FileExtension = ".xlsx") Then
                             frmImportStatus = New frmPileCleanOutImportStatus(ImportFilePath)
                             frmImportStatus.ShowDialog()
@@ -86,6 +86,9 @@ Public Class frmPileCleanOutSearch
         Catch ioEx As System.IO.IOException
             If ioEx.Message.Contains("it is being used by another process.") Then
                 MessageBox.Show("Unable to replace file. Please close Excel file then try again.", "Information")
+                UltraGridExcelExporter1 = New Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter()
+            Else
+                MsgBox(ioEx.ToString())
                 UltraGridExcelExporter1 = New Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter()
             End If
         Catch ex As Exception
@@ -268,7 +271,7 @@ Public Class frmPileCleanOutSearch
                 ' The grid is searched again so removed duplicates drop out of the view.
                 btnSearch_Click(Nothing, Nothing)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
         End If
 

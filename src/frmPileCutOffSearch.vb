@@ -48,7 +48,7 @@ Public Class frmPileCutOffSearch
                     Dim dlg As DialogResult = fileDialogBox.ShowDialog()
                     If dlg = Windows.Forms.DialogResult.OK Then
                         Dim fileName As String = fileDialogBox.FileName
-                        Dim extension As String = Path.GetExtension(fileName)
+                        Dim extension As String = Path.GetExtension(fileName).ToLowerInvariant()
                         If File.Exists(fileName) AndAlso (extension = ".xls" Or extension = ".xlsx") Then
 
                             Dim frmImport As New frmPileCutOffImportStatus(fileName)

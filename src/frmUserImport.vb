@@ -38,9 +38,8 @@ Public Class frmUserImport
 
         'Check excel validity
         excelPath = Me.txtPath.Text
-        excelExtension = Path.GetExtension(excelPath)
-        ' The extension match is case-sensitive, so ".XLS" is rejected, and an empty or missing
-        ' path fails File.Exists and shows the message instead.
+        excelExtension = Path.GetExtension(excelPath).ToLowerInvariant()
+        ' An empty or missing path fails File.Exists and shows the message instead.
         If File.Exists(excelPath) AndAlso (excelExtension = ".xls" Or excelExtension = ".xlsx") Then
             Dim userStatus As New frmUserImportStatus(excelPath)
             ' ShowDialog blocks until the status window closes, so the path is cleared only after
