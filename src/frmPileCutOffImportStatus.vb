@@ -84,6 +84,7 @@ Public Class frmPileCutOffImportStatus
                                     param.Add(New SqlClient.SqlParameter("@FinalCut", blnFinalCut))
                                     param.Add(New SqlClient.SqlParameter("@CutOffDate", Date.Parse(strTOP)))
                                     param.Add(New SqlClient.SqlParameter("@PlugDepthFromTOL", strPlugDepth))
+                                    param.Add(New SqlClient.SqlParameter("@Comment", strRemarks))
                                     param.Add(New SqlClient.SqlParameter("@ModifiedDate", Date.Now))
                                     clsDBPileCutOff.Update(pileCutOffID, param.ToArray)
                                 End If
