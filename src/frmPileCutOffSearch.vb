@@ -7,6 +7,7 @@ Public Class frmPileCutOffSearch
     Private frm As Form
     Private m_strPileNumber As String = ""
     Private m_daAdapter As SqlDataAdapter
+    Private m_blnCompletedShown As Boolean = False
 
     Public Sub New(ByVal frm As Form)
 
@@ -24,8 +25,8 @@ Public Class frmPileCutOffSearch
                     ' Remove works only on the active row, and only while no more than one row is
                     ' selected.
                     If gridView.ActiveRow IsNot Nothing AndAlso gridView.Selected.Rows.Count <= 1 Then
-                        ' Index 1 is "Remaining", and records are not deleted under that status.
-                        If cboCutOffStatus.SelectedIndex = 1 Then
+                        ' Records are not deleted while the grid shows the result of a Remaining search.
+                        If Not m_blnCompletedShown Then
                             MessageBox.Show("Cannot delete remaining record")
                             Exit Sub
                         End If
@@ -125,6 +126,7 @@ Public Class frmPileCutOffSearch
             dtPileCutOff = GetPileCutOffList(strPileArea, strPileDiameter, startDate, endDate)
 
             gridView.DataSource = dtPileCutOff
+            m_blnCompletedShown = True
 
             ' The ID columns are hidden but stay in the table, because Remove reads PileCutOffID
             ' and the generated update command needs the key.
@@ -135,6 +137,7 @@ Public Class frmPileCutOffSearch
         Else
             dtPileCutOff = clsDBPileCutOff.GetRemainingPileCutOff(strPileArea, strPileDiameter)
             gridView.DataSource = dtPileCutOff
+            m_blnCompletedShown = False
             ' Columns are locked by position, so this depends on the column order
             ' GetRemainingPileCutOff returns.
             gridView.DisplayLayout.Bands(0).Columns(0).CellActivation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
@@ -213,6 +216,9 @@ Public Class frmPileCutOffSearch
             If ioEx.Message.Contains("it is being used by another process.") Then
                 MessageBox.Show("Unable to replace file. Please close Excel file then try again.", "Information")
                 UltraGridExcelExporter1 = New UltraGridExcelExporter
+            Else
+                MsgBox(ioEx.ToString())
+                UltraGridExcelExporter1 = New UltraGridExcelExporter
             End If
         Catch ex As Exception
             MsgBox(ex.ToString())
@@ -262,13 +268,14 @@ Public Class frmPileCutOffSearch
     End Sub
 
     ''' <summary>
-    ''' Every cell edit commits the row and writes it straight to the database. The update command
+    ''' Every cell edit commits the row, and while a Completed search is shown it writes the row straight to the database. The update command
     ''' is built from the select query of the last Completed search.
     ''' </summary>
     Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridView.AfterCellUpdate
 
         gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
         gridView.UpdateData()
+        If Not m_blnCompletedShown Then Exit Sub
 
         Dim cmdBuilder As New SqlCommandBuilder(m_daAdapter)
         ' Forces the builder to generate the update command from m_daAdapter's select query before
