@@ -182,6 +182,9 @@ Public Class frmPileExtensionSearch
             If ex1.Message.Contains("it is being used by another process.") Then
                 MessageBox.Show("Unable to replace file. Please close Excel file then try again.", "Information")
                 UltraGridExcelExporter1 = New Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter
+            Else
+                MsgBox(ex1.ToString())
+                UltraGridExcelExporter1 = New Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter
             End If
         Catch ex As Exception
             MsgBox(ex.ToString())
