@@ -228,7 +228,7 @@ Partial Public Class frmPileInsRecSearch
                 End If
 
                 'Piling Engineer Name
-                Dim strPilingEngName As String = drPile("OperatorName")
+                Dim strPilingEngName As String = drPile("OperatorName") & ""
                 drMain("PilingEngineerName") = strPilingEngName
 
                 'Piling Engineer Signature
@@ -253,6 +253,7 @@ Partial Public Class frmPileInsRecSearch
 
                         m_strTempSignatureFile = System.IO.Path.GetTempPath() & "\" & Guid.NewGuid.ToString & ".jpg"
                         bmp.Save(m_strTempSignatureFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        bmp.Dispose()
 
                 End Select
 
