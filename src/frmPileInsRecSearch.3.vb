@@ -44,6 +44,7 @@ Partial Public Class frmPileInsRecSearch
 
                 Dim reDriveDrivenLength As Decimal = 0I
                 Dim reDriveToeRL As Decimal = 0I
+                Dim reDriveToeSet As Boolean = False
                 Dim totalSpliceLenOfPile As Decimal = 0I
                 Dim totalLenTrimmedForWeldPrep As Decimal = 0I
 
@@ -173,9 +174,12 @@ Partial Public Class frmPileInsRecSearch
 
                 Dim drWeld As DataTable = clsDBWelding.GetRecordByPileNumber(pileNumber)
                 If drWeld.Rows.Count > 0 Then
-                    ' This parse is not wrapped in a Try, so an unreadable weld StartDate throws
-                    ' out of the whole method.
-                    existedRow("SpliceDate") = DateTime.Parse(drWeld.Rows(0).Item("StartDate")).ToString("dd-MMM-yyyy hh:mm tt")
+                    ' An unreadable weld StartDate leaves SpliceDate empty and the row is still
+                    ' added.
+                    Try
+                        existedRow("SpliceDate") = DateTime.Parse(drWeld.Rows(0).Item("StartDate")).ToString("dd-MMM-yyyy hh:mm tt")
+                    Catch ex As Exception
+                    End Try
                 Else
                     existedRow("SpliceDate") = "N/A"
                 End If
@@ -246,10 +250,10 @@ Partial Public Class frmPileInsRecSearch
                         ' Re-drive toe level uses the source row's platform RL, the re-drive
                         ' driven length and the rake correction found by the re-drive row's pile
                         ' number. For example, 5.000 - 31.200 + 0.150 = -26.050. If this step
-                        ' fails, reDriveToeRL stays 0 and the cut-off length below is computed
-                        ' from 0.
+                        ' fails, the cut-off length below is left unset.
                         reDriveToeRL = clsGeneralMethods.ParseDecimal(pipeToeRL) - reDriveDrivenLength + clsGeneralMethods.ParseDecimal(strRakeCorrection)
                         existedRow("ReDriveToeRL") = reDriveToeRL
+                        reDriveToeSet = True
                     End If
                 Catch ex As Exception
 
@@ -297,7 +301,7 @@ Partial Public Class frmPileInsRecSearch
                     ' length minus the cut-off RL. For example, 20 + 12 - 0.05 = 31.95, and -26.05
                     ' + 31.95 - 4.50 = 1.40.
                     Dim calDepthCutOff As Decimal = Decimal.Subtract(Decimal.Add(clsGeneralMethods.ParseDecimal(pitchedLength), totalSpliceLenOfPile), totalLenTrimmedForWeldPrep)
-                    existedRow("LengthCutOffPile") = Decimal.Subtract(Decimal.Add(reDriveToeRL, calDepthCutOff), clsGeneralMethods.ParseDecimal(cutOffRL))
+                    If reDriveToeSet Then existedRow("LengthCutOffPile") = Decimal.Subtract(Decimal.Add(reDriveToeRL, calDepthCutOff), clsGeneralMethods.ParseDecimal(cutOffRL))
                 Catch ex As Exception
 
                 End Try
@@ -358,7 +362,7 @@ Partial Public Class frmPileInsRecSearch
 
 
                 'Added on 05-Jun-2014
-                Dim strPilingEngineerName As String = CStr(tempDataRow("OperatorName"))
+                Dim strPilingEngineerName As String = tempDataRow("OperatorName") & ""
                 existedRow("PilingEngineerName") = strPilingEngineerName
 
                 ' One operator name maps to a stored signature image file. Every other name has
@@ -369,7 +373,7 @@ Partial Public Class frmPileInsRecSearch
                         File.Copy(Path.Combine(Path.Combine(AppPath, "Images\Signature"), "Sam Porter.PNG"), m_strTempSignatureFile)
                     Case Else
                         Dim m_inkSecureSign As New Microsoft.TabletPC.InkSecureSignature.InkSecureSignature()
-                        m_inkSecureSign.Value = CStr(tempDataRow("Signature"))
+                        m_inkSecureSign.Value = tempDataRow("Signature") & ""
 
                         ' The ink is drawn at (1,1) on a 369 x 142 bitmap and saved as JPEG under
                         ' a new GUID name in the temp folder. The row keeps only the path, so the
@@ -381,6 +385,7 @@ Partial Public Class frmPileInsRecSearch
 
                         m_strTempSignatureFile = System.IO.Path.GetTempPath & "\" & Guid.NewGuid.ToString & ".jpg"
                         bitmap.Save(m_strTempSignatureFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        bitmap.Dispose()
                 End Select
 
                 existedRow("PilingEngineerSignature") = m_strTempSignatureFile
@@ -407,6 +412,7 @@ Partial Public Class frmPileInsRecSearch
 
                                 m_strTempSignatureFile2 = System.IO.Path.GetTempPath & "\" & Guid.NewGuid.ToString & ".jpg"
                                 bitmap2.Save(m_strTempSignatureFile2, System.Drawing.Imaging.ImageFormat.Jpeg)
+                                bitmap2.Dispose()
                         End Select
 
                         existedRow("PilingEngineerSignature2") = m_strTempSignatureFile2
