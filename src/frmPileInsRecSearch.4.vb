@@ -37,7 +37,7 @@ Partial Public Class frmPileInsRecSearch
         dt = clsDBiPiler.GetAllIPilersPerPileNo(strPileNumber)
         Dim strXS As String = "" ' xml string
         Dim intTotalBCONT As Integer = 0
-        Dim intTotalDEPTH As Integer = 0
+        Dim intTotalDEPTH As Decimal = 0
         Dim intIndex As Integer = 0
 
         ' The first recording is kept as is and its last blow seeds the running totals. Each later
@@ -71,7 +71,7 @@ Partial Public Class frmPileInsRecSearch
                 Dim nodelist1 As XmlNodeList = xmlDoc.DocumentElement.SelectNodes("./B")
                 If Not nodelist1 Is Nothing Then
                     Dim inttblowscount As Integer = intTotalBCONT
-                    Dim intttdepth As Integer = intTotalDEPTH
+                    Dim intttdepth As Decimal = intTotalDEPTH
                     For Each node As XmlNode In nodelist1
                         Dim strBLow As String = ""
                         Dim strData As String = node.InnerText

@@ -253,7 +253,7 @@ Partial Public Class frmPileInsRecSearch
 
         Dim dtIPilerAll As DataTable = clsDBiPiler.GetAllIPilersPerPileNo(strPileNumber)
         Dim strBlowXMLData As String = ""
-        Dim intTotalDepth As Integer = 0
+        Dim intTotalDepth As Decimal = 0
         Dim intTotalBlowCount As Integer = 0
 
         For intRowIndex As Integer = 0 To dtIPilerAll.Rows.Count - 1
@@ -288,7 +288,7 @@ Partial Public Class frmPileInsRecSearch
 
                 If Not nodeList Is Nothing Then
                     Dim intNewTotalBlowCount As Integer = intTotalBlowCount
-                    Dim intNewTotalDepth As Integer = intTotalDepth
+                    Dim intNewTotalDepth As Decimal = intTotalDepth
 
                     ' Each later entry gets field 0 and field 2 raised by the totals so far, so
                     ' the drives read as one sequence. For example, with totals 120 and 1500, an

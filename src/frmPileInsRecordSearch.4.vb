@@ -89,7 +89,7 @@ Partial Public Class frmPileInsRecordSearch
         ' each later row is shifted onto the end of the one before.
         dtWork = clsDBiPiler.GetAllIPilersPerPileNo(strPileArea, strPileNumber)
         Dim strAllBlowXMLData = ""
-        Dim iDepth As Integer = 0, iBlow As Integer = 0
+        Dim iDepth As Decimal = 0, iBlow As Integer = 0
         For ii As Integer = 0 To dtWork.Rows.Count - 1
             Dim drTemp As DataRow = dtWork.Rows(ii)
             If ii = 0 Then
@@ -115,7 +115,7 @@ Partial Public Class frmPileInsRecordSearch
                     ' Field 0 is the blow number, field 2 the depth, field 4 the hammer energy and
                     ' field 10 the hammer drop.
                     If arrValue2.Length >= 12 Then
-                        iDepth = CInt(arrValue2(2))
+                        iDepth = CDec(arrValue2(2))
                         iBlow = CInt(arrValue2(0))
                     End If
                 End If
@@ -130,7 +130,7 @@ Partial Public Class frmPileInsRecordSearch
                     ' Seeding the temps with the current offsets leaves the offsets unchanged if
                     ' this record has no valid blow.
                     Dim iBlowtemp As Integer = iBlow
-                    Dim iDepthTemp As Integer = iDepth
+                    Dim iDepthTemp As Decimal = iDepth
                     For Each xmlNodeWork As Xml.XmlNode In xmlNodes
                         Dim strBlowXMLDatsingle As String = ""
                         Dim strValue As String
@@ -145,7 +145,7 @@ Partial Public Class frmPileInsRecordSearch
                             ' reading 5 and 40 becomes 125 and 3040.
                             iBlowtemp = CInt(arrValue2(0))
                             iBlowtemp = iBlowtemp + iBlow
-                            iDepthTemp = CInt(arrValue2(2))
+                            iDepthTemp = CDec(arrValue2(2))
                             iDepthTemp = iDepthTemp + iDepth
                             ' Rebuilds the blow text with fields 0 and 2 replaced and every other
                             ' field kept in place. The last field gets no trailing comma, so the
@@ -302,7 +302,7 @@ Partial Public Class frmPileInsRecordSearch
         dtResult.Columns.Add("DropHeight6", GetType(String))
         dtWork = clsDBiPiler.GetAllIPilersPerPileNo(strPileArea, strPileNumber)
         Dim strAllBlowXMLData = ""
-        Dim iDepth As Integer = 0, iBlow As Integer = 0
+        Dim iDepth As Decimal = 0, iBlow As Integer = 0
         For ii As Integer = 0 To dtWork.Rows.Count - 1
             Dim drTemp As DataRow = dtWork.Rows(ii)
             If ii = 0 Then
@@ -321,7 +321,7 @@ Partial Public Class frmPileInsRecordSearch
                     strValue = xmlNodeWork.InnerText
                     arrValue2 = strValue.Split(",")
                     If arrValue2.Length >= 12 Then
-                        iDepth = CInt(arrValue2(2))
+                        iDepth = CDec(arrValue2(2))
                         iBlow = CInt(arrValue2(0))
                     End If
                 End If
@@ -334,7 +334,7 @@ Partial Public Class frmPileInsRecordSearch
 
                 If Not xmlNodes Is Nothing Then
                     Dim iBlowtemp As Integer = iBlow
-                    Dim iDepthTemp As Integer = iDepth
+                    Dim iDepthTemp As Decimal = iDepth
                     For Each xmlNodeWork As Xml.XmlNode In xmlNodes
                         Dim strBlowXMLDatsingle As String = ""
                         Dim strValue As String
@@ -346,7 +346,7 @@ Partial Public Class frmPileInsRecordSearch
                             Dim strDepthDegree As String
                             iBlowtemp = CInt(arrValue2(0))
                             iBlowtemp = iBlowtemp + iBlow
-                            iDepthTemp = CInt(arrValue2(2))
+                            iDepthTemp = CDec(arrValue2(2))
                             iDepthTemp = iDepthTemp + iDepth
                             For jj As Integer = 0 To arrValue2.Length - 1
                                 strDepthDegree = arrValue2(jj)
