@@ -539,7 +539,7 @@ Partial Public Class frmPileInsRecSearch
         Dim iCounter As Integer = 0
         Dim iTotalSelected As Integer = gridView.Selected.Rows.Count
 
-        For Each row As UltraGridGroupByRow In gridView.Selected.Rows
+        For Each row As UltraGridRow In gridView.Selected.Rows
             ' Cancellation is checked only between piles; a PDF already being written finishes
             ' first.
             If bgWorkerExportBatchPDF.CancellationPending = True Then
@@ -596,7 +596,7 @@ Partial Public Class frmPileInsRecSearch
                     bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(iCounter * (100 / iTotalSelected)))
 
                 Catch ex As Exception
-
+                    MessageBox.Show("Failed to export pile " & m_strExportPileName & ": " & ex.Message)
                 End Try
                 iCounter = iCounter + 1
             End If
@@ -634,7 +634,7 @@ Partial Public Class frmPileInsRecSearch
     End Sub
 
     Private Sub btnMinSelectedPiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        For Each row As UltraGridGroupByRow In gridView.Selected.Rows
+        For Each row As UltraGridRow In gridView.Selected.Rows
             If row.IsGroupByRow = True Then
                 row.Expanded = False
             End If
@@ -642,7 +642,7 @@ Partial Public Class frmPileInsRecSearch
     End Sub
 
     Private Sub btnExpandSelectedPiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        For Each row As UltraGridGroupByRow In gridView.Selected.Rows
+        For Each row As UltraGridRow In gridView.Selected.Rows
             If row.IsGroupByRow = True Then
                 row.Expanded = True
             End If

@@ -348,7 +348,7 @@ Partial Public Class frmPileInsRecordSearch
         Dim numberOfSelectedRows As Integer = gridView.Selected.Rows.Count
         Dim rowEnum As Infragistics.Win.UltraWinGrid.RowEnumerator = gridView.Selected.Rows.GetEnumerator()
         While rowEnum.MoveNext()
-            Dim row As Infragistics.Win.UltraWinGrid.UltraGridGroupByRow = rowEnum.Current
+            Dim currentRow As Infragistics.Win.UltraWinGrid.UltraGridRow = rowEnum.Current
 
             ' Cancellation is checked once per row before any work starts, so a pile that is
             ' already exporting always finishes.
@@ -360,11 +360,12 @@ Partial Public Class frmPileInsRecordSearch
             ' Select The Row
             Try
                 Dim isCurrentRowIsPileRecord As Boolean
-                row.Activated = True
+                currentRow.Activated = True
                 isCurrentRowIsPileRecord = True
 
                 ' DO THE WORK
-                If row.IsGroupByRow Then
+                If currentRow.IsGroupByRow Then
+                    Dim row As UltraGridGroupByRow = currentRow
                     Dim pipeRecordID As Guid = row.ChildBands(0).Rows(0).Cells("PipeRecordID").Value
                     Dim pileNumber As String = row.ChildBands(0).Rows(0).Cells("PileNumber").Value
                     Dim pileArea As String = row.ChildBands(0).Rows(0).Cells("Area").Value
@@ -394,7 +395,7 @@ Partial Public Class frmPileInsRecordSearch
                 bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(progressVal * (100 / numberOfSelectedRows)))
 
             Catch ex As Exception
-
+                MessageBox.Show("Failed to export pile " & m_strExportPileName & ": " & ex.Message)
             End Try
 
             progressVal = progressVal + 1
@@ -438,8 +439,8 @@ Partial Public Class frmPileInsRecordSearch
         Dim groupByRow As UltraGridGroupByRow
         Dim rowEnum As Infragistics.Win.UltraWinGrid.RowEnumerator = gridView.Selected.Rows.GetEnumerator()
         While rowEnum.MoveNext()
-            groupByRow = rowEnum.Current
-            If groupByRow.IsGroupByRow Then
+            groupByRow = TryCast(rowEnum.Current, UltraGridGroupByRow)
+            If groupByRow IsNot Nothing Then
                 groupByRow.Expanded = False
             End If
         End While
@@ -449,8 +450,8 @@ Partial Public Class frmPileInsRecordSearch
         Dim groupByRow As UltraGridGroupByRow
         Dim rowEnum As Infragistics.Win.UltraWinGrid.RowEnumerator = gridView.Selected.Rows.GetEnumerator()
         While rowEnum.MoveNext()
-            groupByRow = rowEnum.Current
-            If groupByRow.IsGroupByRow Then
+            groupByRow = TryCast(rowEnum.Current, UltraGridGroupByRow)
+            If groupByRow IsNot Nothing Then
                 groupByRow.Expanded = True
             End If
         End While
