@@ -65,7 +65,7 @@ Partial Public Class frmPileInsRecSearch
                     'Insert items above index 3, skipping duplicates
 
                     Dim dateText As String = DirectCast(origItems(i).DataValue, Date).ToString("dd/MM/yyyy")
-                    Dim newItem As New Infragistics.Win.ValueListItem(Date.Parse(dateText), dateText)
+                    Dim newItem As New Infragistics.Win.ValueListItem(DirectCast(origItems(i).DataValue, Date).Date, dateText)
 
                     If e.ValueList.ValueListItems.All.Where(Function(item) DirectCast(item, Infragistics.Win.ValueListItem).DisplayText.Equals(dateText)).Count = 0 Then
                         e.ValueList.ValueListItems.Add(newItem)

@@ -495,7 +495,7 @@ Partial Public Class frmPileInsRecordSearch
                     Dim shortDateString As String = d.ToString("dd/MM/yyyy")
                     ' The time part is dropped, so readings taken at different times on the same
                     ' day collapse into one dd/MM/yyyy entry.
-                    Dim newItem As ValueListItem = New ValueListItem(DateTime.Parse(shortDateString), shortDateString)
+                    Dim newItem As ValueListItem = New ValueListItem(d.Date, shortDateString)
                     ' Check if already there before you add it to the list
                     If e.ValueList.ValueListItems.All.Where(New Func(Of Object, Boolean)(Function(o) o.ToString = shortDateString)).Count = 0 Then
                         e.ValueList.ValueListItems.Add(newItem)

@@ -780,7 +780,7 @@ Public Class frmProductionReport
                     tempString = DirectCast(dropDownItems(i).DataValue, DateTime).ToString("dd/MM/yyyy")
 
                     ' Create a ValueListItem hosting the formatted date string
-                    Dim newListItem As New Infragistics.Win.ValueListItem(DateTime.Parse(tempString), tempString)
+                    Dim newListItem As New Infragistics.Win.ValueListItem(DirectCast(dropDownItems(i).DataValue, DateTime).Date, tempString)
 
                     ' Add the formatted date to the value list if it does not exist yet
                     If e.ValueList.ValueListItems.All.Where(Function(item) DirectCast(item, _
