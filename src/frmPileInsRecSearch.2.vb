@@ -188,8 +188,6 @@ Partial Public Class frmPileInsRecSearch
                     ' A failure here leaves the re-strike fields after the failing step unset.
                     Try
 
-                        drMain("ReStrikeDate") = Date.Parse(drReStrike("OperationDate")).ToString("dd-MMM-yyyy hh:mm tt")
-
                         For Each dr As DataRow In dtReStrike.Rows
                             decTotalReStrikeSet += clsGeneralMethods.ParseDecimal(dr("Re-Strike Set"))
                         Next
@@ -200,6 +198,7 @@ Partial Public Class frmPileInsRecSearch
                         'Re-Strike Set
                         drMain("ReStrikeSet") = (clsGeneralMethods.ParseDecimal(drReStrike("Re-Strike Set") & "")).ToString("N0")
                         drMain("ReStrikeDropHeight") = drReStrike("HammerDrop") & ""
+                        drMain("ReStrikeDate") = Date.Parse(drReStrike("OperationDate")).ToString("dd-MMM-yyyy hh:mm tt")
                     Catch ex As Exception
                     End Try
                 Else

@@ -271,8 +271,6 @@ Partial Public Class frmPileInsRecSearch
                     existedRow("ReStrike") = "Yes"
 
                     Try
-                        existedRow("ReStrikeDate") = DateTime.Parse(lastReStrikeRow.Item("OperationDate")).ToString("dd-MMM-yyyy hh:mm tt")
-
                         For Each row As DataRow In dtReStrike.Rows
                             totalRestrikeLength += clsGeneralMethods.ParseDecimal(row("Re-Strike Set"))
                         Next
@@ -286,6 +284,7 @@ Partial Public Class frmPileInsRecSearch
                         existedRow("ReStrikeSet") = clsGeneralMethods.ParseDecimal(lastReStrikeRow.Item("Re-Strike Set") & "").ToString("N0")
 
                         existedRow("ReStrikeDropHeight") = lastReStrikeRow.Item("HammerDrop") & ""
+                        existedRow("ReStrikeDate") = DateTime.Parse(lastReStrikeRow.Item("OperationDate")).ToString("dd-MMM-yyyy hh:mm tt")
                     Catch ex As Exception
 
                     End Try

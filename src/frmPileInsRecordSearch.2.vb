@@ -214,7 +214,6 @@ Partial Public Class frmPileInsRecordSearch
                         Dim drReStrike = dtReStrike.Rows(dtReStrike.Rows.Count - 1)
                         drReportItem.Item("ReStrike") = "Yes"
                         Try
-                            drReportItem.Item("ReStrikeDate") = Date.Parse(drReStrike("OperationDate")).ToString("dd-MMM-yyyy")
                             For Each drReStrikeItem As DataRow In dtReStrike.Rows
                                 dblReStrikeLength += ParseDecimal(drReStrikeItem("Re-Strike Set"))
                             Next
@@ -225,6 +224,7 @@ Partial Public Class frmPileInsRecordSearch
                                 ParseDecimal(strDrivenLength)
                             drReportItem.Item("ReStrikeSet") = (ParseDecimal(drReStrike("Re-Strike Set") & "")).ToString("N0")
                             drReportItem.Item("ReStrikeDropHeight") = drReStrike("HammerDrop") & ""
+                            drReportItem.Item("ReStrikeDate") = Date.Parse(drReStrike("OperationDate")).ToString("dd-MMM-yyyy")
                         Catch ex As Exception
 
                         End Try
@@ -296,9 +296,13 @@ Partial Public Class frmPileInsRecordSearch
                             ' This overwrites the pitched length set earlier from PipeLength. The
                             ' comment text above still uses the PipeLength value.
                             drReportItem.Item("PitchedLength") = .Item("PitchedLength") & ""
-                            ' There is no Try here, so a missing or unparseable cast date ends the
-                            ' whole report, not just this field.
-                            drReportItem.Item("SectionCastDate") = Date.Parse(.Item("SectionCastDate")).ToString("dd-MMM-yyyy")
+                            ' A missing or unparseable cast date leaves this field unset and the
+                            ' row is still added.
+                            Try
+                                drReportItem.Item("SectionCastDate") = Date.Parse(.Item("SectionCastDate")).ToString("dd-MMM-yyyy")
+                            Catch ex As Exception
+
+                            End Try
 
                             sSectionNo2 = .Item("SectionNo2") & ""
                             ' The second and third sections are optional. A blank section number
@@ -351,6 +355,7 @@ Partial Public Class frmPileInsRecordSearch
                             sigInGraubdge.Dispose()
                             Me.m_strTempSignatureFile = System.IO.Path.GetTempPath & "\" & Guid.NewGuid.ToString & ".jpg"
                             testSig.Save(m_strTempSignatureFile, ImageFormat.Jpeg)
+                            testSig.Dispose()
                     End Select
                     drReportItem.Item("PilingEngineerSignature") = Me.m_strTempSignatureFile
 
