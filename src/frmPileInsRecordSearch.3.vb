@@ -240,6 +240,10 @@ Partial Public Class frmPileInsRecordSearch
                     recRow("ReStrike") = "Yes"
                     Try
                         recRow("ReStrikeDate") = DateTime.Parse(reStrikeDR("OperationDate")).ToString("dd-MMM-yyyy")
+                    Catch ex As Exception
+
+                    End Try
+                    Try
                         For Each roww As DataRow In dtReStrike.Rows
                             TotalLengthRestrike += clsGeneralMethods.ParseDecimal(roww("Re-Strike Set"))
                         Next
@@ -331,8 +335,7 @@ Partial Public Class frmPileInsRecordSearch
                     Case 2
 
                         Dim strCommnet As String = dbRow("Comment") & ""
-                        Dim strPileComment As String = ""
-                        recRow("Comments") = "Total pitched length = " & strPileComment & vbNewLine & strCommnet
+                        recRow("Comments") = "Total pitched length = " & PitchedLength & vbNewLine & strCommnet
 
 
                 End Select
@@ -358,6 +361,7 @@ Partial Public Class frmPileInsRecordSearch
                         g.Dispose()
                         m_strTempSignatureFile = System.IO.Path.GetTempPath & "\" & Guid.NewGuid.ToString & ".jpg"
                         bmp.Save(m_strTempSignatureFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        bmp.Dispose()
 
                 End Select
                 recRow("PilingEngineerSignature") = m_strTempSignatureFile
@@ -382,6 +386,7 @@ Partial Public Class frmPileInsRecordSearch
                                 g.Dispose()
                                 m_strTempSignatureFile2 = System.IO.Path.GetTempPath & "\" & Guid.NewGuid.ToString & ".jpg"
                                 bmp.Save(m_strTempSignatureFile2, System.Drawing.Imaging.ImageFormat.Jpeg)
+                                bmp.Dispose()
                         End Select
                         recRow("PilingEngineerSignature2") = m_strTempSignatureFile2
                     End If
