@@ -32,6 +32,7 @@ Public Class frmIPilerImport
         If System.IO.Directory.Exists(strImportPath) Then
             Dim frmImportiPilerStatus As New DigitalPilingSystem.frmIPilerImportStatus(strImportPath)
             frmImportiPilerStatus.ShowDialog()
+            frmImportiPilerStatus.Dispose()
         Else
             MessageBox.Show("Please select a directory path!")
         End If

@@ -48,6 +48,7 @@ Public Class frmPileCleanOutSearch
                         If System.IO.File.Exists(ImportFilePath) AndAlso (FileExtension = ".xls" Or FileExtension = ".xlsx") Then
                             frmImportStatus = New frmPileCleanOutImportStatus(ImportFilePath)
                             frmImportStatus.ShowDialog()
+                            frmImportStatus.Dispose()
                             MessageBox.Show("Done")
                         Else
                             MessageBox.Show("Please select an excel file!")

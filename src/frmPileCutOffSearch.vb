@@ -54,6 +54,7 @@ Public Class frmPileCutOffSearch
 
                             Dim frmImport As New frmPileCutOffImportStatus(fileName)
                             frmImport.ShowDialog()
+                            frmImport.Dispose()
                             MessageBox.Show("Done")
                         Else
                             MessageBox.Show("Please select an excel file!")

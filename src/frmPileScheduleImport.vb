@@ -103,6 +103,7 @@ Public Class frmPileScheduleImport
         ' The status window is modal and runs the import. The path is cleared only after it
         ' closes, whatever the import's outcome.
         frmPileScheduleStatus.ShowDialog()
+        frmPileScheduleStatus.Dispose()
 
         'after response, refresh the import page
         txtPath.Text = ""

@@ -45,6 +45,7 @@ Public Class frmUserImport
             ' ShowDialog blocks until the status window closes, so the path is cleared only after
             ' the import window is dismissed.
             userStatus.ShowDialog()
+            userStatus.Dispose()
             Me.txtPath.Text = ""
         Else
             MessageBox.Show("Please select an excel file!")
