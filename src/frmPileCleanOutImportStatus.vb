@@ -119,6 +119,9 @@ Public Class frmPileCleanOutImportStatus
     ''' Closes on every outcome: finished, cancelled or after an error.
     ''' </summary>
     Private Sub bgWorkerImportData_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerImportData.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+        End If
         Me.Close()
     End Sub
 

@@ -112,6 +112,9 @@ Public Class frmPileCutOffImportStatus
     End Sub
 
     Private Sub bgWorkerImportData_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerImportData.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+        End If
         Me.Close()
     End Sub
 

@@ -144,7 +144,7 @@ Public Class frmPileScheduleImportStatus
                             Dim strPileID As Guid = dtValue.Rows(0).Item("PileID")
                             Dim PileScheduleParams As New List(Of SqlClient.SqlParameter)()
 
-                            PileScheduleParams.Add(New SqlClient.SqlParameter("@PileNumber", m_strPileNo))
+                            PileScheduleParams.Add(New SqlClient.SqlParameter("@PileNumber", strPileNumber))
                             PileScheduleParams.Add(New SqlClient.SqlParameter("@PredrillRequired", strPredrillRequired))
                             PileScheduleParams.Add(New SqlClient.SqlParameter("@PredrillDepth", strPredrillDepth))
                             PileScheduleParams.Add(New SqlClient.SqlParameter("@DrivingBands", strDrivingBands))
@@ -327,7 +327,11 @@ Public Class frmPileScheduleImportStatus
     End Sub
 
     Private Sub bgWorkerImportData_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles bgWorkerImportData.RunWorkerCompleted
-        ' The form closes the same way whether the import finished, was cancelled or failed.
+        ' The form closes the same way whether the import finished, was cancelled or failed; a
+        ' failure is shown to the user first.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+        End If
         Me.Close()
     End Sub
 
