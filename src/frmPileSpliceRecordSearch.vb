@@ -26,6 +26,7 @@ Public Class frmPileSpliceRecordSearch
     Private m_WatingStatus As frmWatingStatus
     Private m_strExportToFolder As String = ""
     Private m_strExportPileName As String = ""
+    Private m_lstFailedExports As New List(Of String)
 #End Region
 
 #Region "Class Constructor"
@@ -105,13 +106,17 @@ Public Class frmPileSpliceRecordSearch
                                     ' RunWorkerCompleted closes the dialog, which lets this method
                                     ' continue.
                                     m_WatingStatus = New frmWatingStatus("Exporting Pile Splice Record", Me.bgWorkerExportBatchPDF)
+                                    m_lstFailedExports.Clear()
                                     Me.bgWorkerExportBatchPDF.RunWorkerAsync()
                                     m_WatingStatus.ShowDialog()
+                                    If m_lstFailedExports.Count > 0 Then
+                                        MessageBox.Show("Export failed for:" & vbCrLf & String.Join(vbCrLf, m_lstFailedExports.ToArray()))
+                                    End If
                                 End If
 
 
-                                ' Errors in this branch are caught by the empty Catch below, so no
-                                ' message reaches the outer handler for them.
+                                ' Errors in this branch are caught by the Catch below, which shows
+                                ' their message.
                                 MessageBox.Show("Done")
                             End If
                         Else
@@ -120,6 +125,7 @@ Public Class frmPileSpliceRecordSearch
                         End If
 
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     Finally
                         Me.Cursor = Cursors.Default
                     End Try
@@ -346,6 +352,7 @@ Public Class frmPileSpliceRecordSearch
                             Case Else
                                 bmpSignature.Save(m_strTempSignatureFile, Imaging.ImageFormat.Jpeg)
                         End Select
+                        bmpSignature.Dispose()
 
                         drRecord("SupervisorSignature") = m_strTempSignatureFile
                     End If
@@ -447,7 +454,7 @@ Public Class frmPileSpliceRecordSearch
                 ' A row that throws skips this report, but i still advances.
                 bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(i * (100 / totalStep)))
             Catch ex As Exception
-
+                m_lstFailedExports.Add(Convert.ToString(row.Cells("Location").Value) & ": " & ex.Message)
             End Try
 
             i += 1
