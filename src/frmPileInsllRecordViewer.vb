@@ -67,15 +67,20 @@ Public Class frmPileInsllRecordViewer
             WindowState = FormWindowState.Maximized
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
 
-        m_rdReport.Dispose()
         Close()
+
+    End Sub
+
+    Private Sub frmPileInsllRecordViewer_FormClosed(ByVal sender As System.Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+
+        If m_rdReport IsNot Nothing Then m_rdReport.Dispose()
 
     End Sub
 
@@ -91,7 +96,7 @@ Public Class frmPileInsllRecordViewer
                 MessageBox.Show("Done")
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub

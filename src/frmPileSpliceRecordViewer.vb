@@ -37,7 +37,8 @@ Public Class frmPileSpliceRecordViewer
             m_strPrinter = Value
 
             'apply printer selected to print options for report document (if report loaded now)
-            If m_rdReport IsNot Nothing Then m_rdReport.PrintOptions.PrinterName = Value
+            If m_rdReport IsNot Nothing AndAlso Value IsNot Nothing AndAlso
+               Value <> "(Default)" Then m_rdReport.PrintOptions.PrinterName = Value
         End Set
     End Property
 
@@ -91,15 +92,20 @@ Public Class frmPileSpliceRecordViewer
             WindowState = FormWindowState.Maximized
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
 
-        m_rdReport.Dispose()
         Close()
+
+    End Sub
+
+    Private Sub frmPileSpliceRecordViewer_FormClosed(ByVal sender As System.Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+
+        If m_rdReport IsNot Nothing Then m_rdReport.Dispose()
 
     End Sub
 
@@ -119,7 +125,7 @@ Public Class frmPileSpliceRecordViewer
                 MessageBox.Show("Done")
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
