@@ -32,10 +32,11 @@ Public Class frmPipeImport
         ' shows the message.
         strExtension = System.IO.Path.GetExtension(strFile).ToLowerInvariant()
         If IO.File.Exists(strFile) = True AndAlso (strExtension = ".xls" Or strExtension = ".xlsx") Then
-            Dim frmPipeImportStatus As New frmPipeImportStatus(strFile)
-            ' ShowDialog blocks until the status window closes, so the path is cleared only
-            ' afterwards.
-            frmPipeImportStatus.ShowDialog()
+            Using frmPipeImportStatus As New frmPipeImportStatus(strFile)
+                ' ShowDialog blocks until the status window closes, so the path is cleared only
+                ' afterwards.
+                frmPipeImportStatus.ShowDialog()
+            End Using
             txtPath.Text = ""
         Else
             MessageBox.Show("Please select an excel file!")
