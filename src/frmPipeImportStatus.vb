@@ -134,6 +134,9 @@ Public Class frmPipeImportStatus
 
     Private Sub bgWorkerImportData_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerImportData.RunWorkerCompleted
         ' The form closes whether the import finished, was cancelled or failed.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("The import did not complete: " + e.Error.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         Me.Close()
     End Sub
 End Class
