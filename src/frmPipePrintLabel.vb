@@ -17,7 +17,9 @@ Public Class frmPipePrintLabel
         Try
             Select Case e.Item.Key
                 Case "Print Selected Label"
-                    For Each itm As String In listRePrintedLabels.SelectedItems
+                    Dim arSelected(listRePrintedLabels.SelectedItems.Count - 1) As String
+                    listRePrintedLabels.SelectedItems.CopyTo(arSelected, 0)
+                    For Each itm As String In arSelected
                         PrintLabel(itm)
                     Next
 
@@ -100,8 +102,7 @@ Public Class frmPipePrintLabel
             ' A port setting of "Disabled" keeps the scanner closed and every scanner call
             ' skipped.
             If g_strScannerPort <> "Disabled" Then
-                m_blnIsScannerDisabled = False
-                OpenScanner()
+                m_blnIsScannerDisabled = Not OpenScanner()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error")
