@@ -103,6 +103,7 @@ Public Class frmPipePrintLabelHistory
         Catch ioex As IOException
             If ioex.Message.Contains("it is being used by another process.") Then
             End If
+            MessageBox.Show(ioex.Message)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try

@@ -46,6 +46,7 @@ Public Class frmPipeTrackingView
             If ioEXcep.Message.Contains("it is being used by another process.") Then
 
             End If
+            MessageBox.Show(ioEXcep.Message)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
