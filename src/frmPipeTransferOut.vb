@@ -141,6 +141,7 @@ Public Class frmPipeTransferOut
             UltraGridExcelExporter1.Export(gridView, oFileName)
 
         Catch err As IO.IOException
+            MessageBox.Show(err.Message)
             If err.Message.Contains("it is being used by another process.") Then
             End If
         Catch ex As Exception
