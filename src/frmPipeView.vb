@@ -28,6 +28,7 @@ Public Class frmPipeView
                     Dim ID As Guid
                     frm = New frmPipeAddEdit(ID)
                     frm.ShowDialog()
+                    frm.Dispose()
                     ' The grid is searched again after the dialog closes, whatever the dialog
                     ' result.
                     btnSearch_Click(Nothing, Nothing)
@@ -38,6 +39,7 @@ Public Class frmPipeView
                         Dim ID As Guid = CType(gridView.ActiveRow.Cells("PipeID").Value, Guid)
                         frm = New frmPipeAddEdit(ID)
                         frm.ShowDialog()
+                        frm.Dispose()
                         btnSearch_Click(Nothing, Nothing)
                     Else
                         MessageBox.Show("Please choose a Pipe!")
@@ -210,7 +212,7 @@ Public Class frmPipeView
         Try
             UltraGridExcelExporter1.Export(gridView, strFileName)
         Catch ex As IO.IOException
-
+            MessageBox.Show(ex.Message)
         Catch ex As Exception
             MsgBox(ex.ToString)
 
@@ -224,7 +226,7 @@ Public Class frmPipeView
                 MessageBox.Show("Done. Recommend: Please sync data.")
                 btnSearch_Click(Nothing, Nothing)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
