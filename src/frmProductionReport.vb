@@ -165,7 +165,7 @@ Public Class frmProductionReport
         Dim sfd As New SaveFileDialog()
         sfd.Filter = "Excel files|*.xlsx"
         sfd.DefaultExt = "xlsx"
-        Dim excelFileStream As System.IO.Stream
+        Dim excelFileStream As System.IO.Stream = Nothing
 
         ' The Excel 2007 format matches the .xlsx filter in the save dialog.
         dataWorkbook.SetCurrentFormat(WorkbookFormat.Excel2007)
@@ -184,6 +184,7 @@ Public Class frmProductionReport
                 excelFileStream.Close()
                 MessageBox.Show("Done")
             Catch ex As Exception
+                If excelFileStream IsNot Nothing Then excelFileStream.Close()
                 MessageBox.Show(ex.Message)
                 Exit Sub
             End Try
@@ -229,34 +230,34 @@ Public Class frmProductionReport
         region.Value = "PREDRILL"
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
-        region = sheetOne.MergedCellsRegions.Add(6, 53, 6, 61)
+        region = sheetOne.MergedCellsRegions.Add(6, 53, 6, 65)
         region.Value = "PILES TRIMMED"
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
-        region = sheetOne.MergedCellsRegions.Add(6, 62, 6, 65)
+        region = sheetOne.MergedCellsRegions.Add(6, 66, 6, 69)
         region.Value = "1ST PILE EXTENSION"
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
-        region = sheetOne.MergedCellsRegions.Add(6, 66, 6, 85)
+        region = sheetOne.MergedCellsRegions.Add(6, 70, 6, 72)
         region.Value = "1ST PILE WELDING"
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
-        region = sheetOne.MergedCellsRegions.Add(6, 86, 6, 89)
+        region = sheetOne.MergedCellsRegions.Add(6, 73, 6, 76)
         region.Value = "2ND PILE EXTENSION"
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
 
-        region = sheetOne.MergedCellsRegions.Add(6, 90, 6, 109)
+        region = sheetOne.MergedCellsRegions.Add(6, 77, 6, 79)
         region.Value = "2ND PILE WELDING"
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
-        region = sheetOne.MergedCellsRegions.Add(6, 110, 6, 113)
+        region = sheetOne.MergedCellsRegions.Add(6, 80, 6, 83)
         region.Value = "Pile Drilled out"
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
-        region = sheetOne.MergedCellsRegions.Add(6, 114, 6, 129)
+        region = sheetOne.MergedCellsRegions.Add(6, 84, 6, 99)
         region.Value = "PILE DETAILS"
         SetCellRegionFormatting(region, CellBorderLineStyle.Thin)
 
