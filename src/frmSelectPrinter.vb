@@ -28,6 +28,7 @@ Public Class frmSelectPrinter
         g_AppSettings.PDFPrinterName = cboPrinter.Text
 
         g_AppSettings.SaveSettings()
+        Me.Close()
 
     End Sub
 
