@@ -47,6 +47,7 @@ Public Class frmSyncDataMobileDevice
                             bgWorker.RunWorkerAsync()
                         End If
                     Else
+                        tmrSync.Enabled = True
                         MessageBox.Show("You have no device connected")
                     End If
                 Catch ex As Exception
@@ -99,15 +100,19 @@ Public Class frmSyncDataMobileDevice
 
         'Sync Pipe Transaction (From Mobile)
         SetLabelText(lblStatus, "Retrieving Pipe Transaction from device...    Please wait...")
-        SynchFromMobilePipeTransaction()
+        e.Result = SynchFromMobilePipeTransaction()
 
     End Sub
 
     Private Sub bgWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorker.RunWorkerCompleted
         Cursor = Cursors.Default
-        ' The bar is set to full whether or not the row transfer reported an error.
-        progressBar.Value = progressBar.Maximum
-        lblStatus.Text = "Synchronization Completed!"
+        ' The bar is set to full only when every step completed without an error.
+        If e.Error IsNot Nothing OrElse Not CBool(e.Result) Then
+            lblStatus.Text = "Synchronization failed!"
+        Else
+            progressBar.Value = progressBar.Maximum
+            lblStatus.Text = "Synchronization Completed!"
+        End If
         ' This blocks the UI thread for three seconds before polling resumes.
         System.Threading.Thread.Sleep(3000)
         Me.tmrSync.Enabled = True
