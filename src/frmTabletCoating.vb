@@ -53,6 +53,7 @@ Public Class frmTabletCoating
                         ' If user cancel the form add the menu bar back to this form
                         pMenu.Controls.Add(m_formMenuBar)
                     End If
+                    m_form.Dispose()
 
                 Catch ex As Exception
                     clsGeneralMethods.ShowMsg(ex.Message)
