@@ -25,6 +25,7 @@ Public Class frmTabletCoatingAdjCond
                     g_arrListTransferInRemovedList = New ArrayList
                     m_frm = New frmTabletTransferInHistory(Nothing) 'transfer list
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                     Dim dt As DataTable = CType(dgTransaction.DataSource, DataTable)
                     For Each i As Guid In g_arrListTransferInRemovedList
                         ' The ID column holds strings, so the Guid is matched by its text form.
@@ -40,12 +41,12 @@ Public Class frmTabletCoatingAdjCond
                     If dgTransaction.SelectedRows.Count > 0 Then
                         If clsGeneralMethods.ShowMsg("Are you sure you want to delete this record?", "Confirm...", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                             ' Cell 0 is the hidden column bound to the transaction ID.
-                            Dim PipeTransactionID As Guid = New Guid(dgTransaction.CurrentRow.Cells(0).Value.ToString())
+                            Dim PipeTransactionID As Guid = New Guid(dgTransaction.SelectedRows(0).Cells(0).Value.ToString())
                             clsDBPipeTransaction.Delete(PipeTransactionID)
                             clsGeneralMethods.SetDataMofified(True)
                             ' Rows added on this screen were never accepted, so Delete removes
                             ' them from the table outright.
-                            CType(dgTransaction.CurrentRow.DataBoundItem, DataRowView).Row.Delete()
+                            CType(dgTransaction.SelectedRows(0).DataBoundItem, DataRowView).Row.Delete()
                             dgTransaction.Refresh()
                         End If
                     Else
@@ -97,6 +98,7 @@ Public Class frmTabletCoatingAdjCond
             'Script tro chuyen ve 1 form tablet
             m_frm = New frmTabletTransferDecision
             m_frm.ShowDialog()
+            m_frm.Dispose()
 
             If g_strTransferCondition = "" Then
                 Exit Sub
