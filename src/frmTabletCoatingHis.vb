@@ -56,6 +56,7 @@ Public Class frmTabletCoatingHis
                             ' returns.
                             m_form = New frmTabletCoating(m_guidCoating, m_strPileNo)
                             m_form.ShowDialog()
+                            m_form.Dispose()
                             Me.Close()
                         End If
                     Else

@@ -64,6 +64,7 @@ Public Class frmTabletCoatingSearch
                     Else
                         m_form = New frmTabletCoating(m_guidCoating, m_strPileNumber)
                         m_form.ShowDialog()
+                        m_form.Dispose()
                         Me.Close()
                     End If
                 Case "View History" ' View history details
