@@ -95,6 +95,7 @@ Public Class frmTabletCoating
 
         For Each ucPile As ucTabletCoatingBody In pBody.Controls
             If ucPile.Name = strPileNumber Then
+                m_hashtbPileList.Remove(strPileNumber)
                 pBody.Controls.Remove(ucPile)
                 ucPile.Dispose()
                 ' Bodies are named by pile number, so at most one matches.

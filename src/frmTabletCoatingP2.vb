@@ -33,12 +33,14 @@ Public Class frmTabletCoatingP2
                     m_form = New frmTabletCoatingP3(m_guidID, m_strPileNo, m_formMenuBar, m_hashtbPileList)
                     ' OK from the next page closes this page with OK as well.
                     If m_form.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+                        pMenu.Controls.Add(m_formMenuBar)
                         Me.DialogResult = Windows.Forms.DialogResult.OK
                     Else
                         ' If the next page took the shared menu bar into its own panel, this moves
                         ' it back, since a control has only one parent.
                         pMenu.Controls.Add(m_formMenuBar)
                     End If
+                    m_form.Dispose()
                 Catch ex As Exception
                     clsGeneralMethods.ShowMsg(ex.Message)
                 End Try
@@ -47,6 +49,7 @@ Public Class frmTabletCoatingP2
                 ' The menu bar outlives this form, so detach this handler first or pile selections
                 ' would still reach a closed page.
                 RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
 
                 For Each oucForm As ucTabletCoatingBodyP2 In pBody.Controls
                     oucForm.SaveData()

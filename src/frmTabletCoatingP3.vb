@@ -39,12 +39,15 @@ Public Class frmTabletCoatingP3
 
                     m_form = New frmTabletCoatingP4(m_guidID, m_strPileNo, m_formMenuBar, m_hashtbPileList)
                     If m_form.ShowDialog() = DialogResult.OK Then
+                        ' The shared menu bar is taken back before the next page is disposed.
+                        pMenu.Controls.Add(m_formMenuBar)
                         Me.DialogResult = Windows.Forms.DialogResult.OK
                     Else
                         ' The menu bar is shared between pages and the next page took it into its
                         ' own panel, so it is added back here when that page returns without OK.
                         pMenu.Controls.Add(m_formMenuBar)
                     End If
+                    m_form.Dispose()
 
                 Catch ex As Exception
                     clsGeneralMethods.ShowMsg(ex.Message)
@@ -54,6 +57,7 @@ Public Class frmTabletCoatingP3
                 ' The shared menu bar outlives this form, so its pile-selection handler is
                 ' detached before closing.
                 RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 For Each ctrl As ucTabletCoatingBodyP3 In pBody.Controls
                     ctrl.SaveData()
                 Next
@@ -119,6 +123,7 @@ Public Class frmTabletCoatingP3
 
         For Each tmpCtrl As ucTabletCoatingBodyP3 In pBody.Controls
             If tmpCtrl.Name = removePileNumber Then
+                m_hashtbPileList.Remove(removePileNumber)
                 pBody.Controls.Remove(tmpCtrl)
                 tmpCtrl.Dispose()
                 ' Leaving the loop at once avoids enumerating the control collection after it

@@ -34,6 +34,7 @@ Public Class frmTabletCoatingP4
                     ' The next page adds the shared menu bar to its own panel, which takes it off
                     ' this one. Unless that page ends with OK, it is added back below.
                     If m_form.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        pMenu.Controls.Add(m_formMenuBar)
                         ' Setting DialogResult closes this modal page, so OK is passed back down
                         ' the chain of pages.
                         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -41,6 +42,7 @@ Public Class frmTabletCoatingP4
                         'Return to current form
                         pMenu.Controls.Add(m_formMenuBar)
                     End If
+                    m_form.Dispose()
 
                 Catch ex As Exception
                     clsGeneralMethods.ShowMsg(ex.Message)
@@ -48,6 +50,7 @@ Public Class frmTabletCoatingP4
             Case "Previous Page"
                 ' The menu bar outlives this page, so its handler is detached before closing.
                 RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 For Each monitor As ucTabletCoatingBodyP4 In pBody.Controls
                     monitor.SaveData()
                 Next

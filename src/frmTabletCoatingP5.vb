@@ -42,6 +42,7 @@ Public Class frmTabletCoatingP5
 
                     m_form = New frmTabletCoatingP6(m_guidID, m_strPileNo, m_formMenuBar, m_hashtbPileList)
                     If m_form.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        pMenu.Controls.Add(m_formMenuBar)
                         ' Setting DialogResult closes this modal form and passes OK on to the page
                         ' that opened it.
                         DialogResult = Windows.Forms.DialogResult.OK
@@ -50,6 +51,7 @@ Public Class frmTabletCoatingP5
                         ' here in case the next page moved it into its own panel.
                         pMenu.Controls.Add(m_formMenuBar)
                     End If
+                    m_form.Dispose()
                 Catch ex As Exception
                     clsGeneralMethods.ShowMsg(ex.Message)
                 End Try
@@ -58,6 +60,7 @@ Public Class frmTabletCoatingP5
                 ' The menu bar is shared with the previous page, so this form must stop reacting
                 ' to pile selection once closed.
                 RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 For Each ucBody As ucTabletCoatingBodyP5 In pBody.Controls
                     ucBody.SaveData()
                 Next
