@@ -46,15 +46,14 @@ Public Class frmTabletCoatingP2
                 End Try
 
             Case "Previous Page"
-                ' The menu bar outlives this form, so detach this handler first or pile selections
-                ' would still reach a closed page.
-                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
-                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
-
                 For Each oucForm As ucTabletCoatingBodyP2 In pBody.Controls
                     oucForm.SaveData()
                 Next
 
+                ' The menu bar outlives this form, so detach its handlers once saved or pile
+                ' clicks would still reach a closed page.
+                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 Me.Close()
 
         End Select

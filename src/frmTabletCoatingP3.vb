@@ -56,11 +56,11 @@ Public Class frmTabletCoatingP3
             Case "Previous Page"
                 ' The shared menu bar outlives this form, so its pile-selection handler is
                 ' detached before closing.
-                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
-                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 For Each ctrl As ucTabletCoatingBodyP3 In pBody.Controls
                     ctrl.SaveData()
                 Next
+                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 Me.Close()
         End Select
     End Sub

@@ -48,12 +48,12 @@ Public Class frmTabletCoatingP4
                     clsGeneralMethods.ShowMsg(ex.Message)
                 End Try
             Case "Previous Page"
-                ' The menu bar outlives this page, so its handler is detached before closing.
-                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
-                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 For Each monitor As ucTabletCoatingBodyP4 In pBody.Controls
                     monitor.SaveData()
                 Next
+                ' The menu bar outlives this page, so its handlers are detached before closing.
+                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 Me.Close()
         End Select
     End Sub

@@ -57,13 +57,13 @@ Public Class frmTabletCoatingP5
                 End Try
 
             Case "Previous Page"
-                ' The menu bar is shared with the previous page, so this form must stop reacting
-                ' to pile selection once closed.
-                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
-                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 For Each ucBody As ucTabletCoatingBodyP5 In pBody.Controls
                     ucBody.SaveData()
                 Next
+                ' The menu bar is shared with the previous page, so this form must stop reacting
+                ' to its pile clicks once closed.
+                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 Me.Close()
         End Select
     End Sub

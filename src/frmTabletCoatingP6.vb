@@ -32,13 +32,14 @@ Public Class frmTabletCoatingP6
                     ShowMsg(ex.Message)
                 End Try
             Case "Previous Page"
-                ' The menu bar is passed in and outlives this form, so unhooking it stops its pile
-                ' clicks from reaching this form after it closes.
-                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
                 'When we click on Previous Page -> must save all data on the form!
                 For Each ctl As ucTabletCoatingBodyP6 In Me.pBody.Controls
                     ctl.SaveData()
                 Next
+                ' The menu bar is passed in and outlives this form, so unhooking it stops its pile
+                ' clicks from reaching this form after it closes.
+                RemoveHandler m_formMenuBar.ButtonSelectPile_Click, AddressOf m_formMenuBar_ButtonSelectPile_Click
+                RemoveHandler m_formMenuBar.ButtonRemovePile_Click, AddressOf m_formMenuBar_ButtonRemovePile_Click
                 Me.Close()
         End Select
     End Sub
