@@ -68,6 +68,7 @@ Public Class frmTabletCoatingSearch_bk
                             ' editor returns.
                             m_form = New frmTabletCoating(guidBrakeReleaseTestGUID, strPileNumber)
                             m_form.ShowDialog()
+                            m_form.Dispose()
                             Me.Close()
                         End If
                     End If
@@ -93,9 +94,9 @@ Public Class frmTabletCoatingSearch_bk
                             End If
 
 
+                            clsGeneralMethods.SetDataMofified(True)
                         End If
 
-                        clsGeneralMethods.SetDataMofified(True)
                     Else
                         clsGeneralMethods.ShowMsg("Please choose a record!")
                     End If
@@ -176,6 +177,7 @@ Public Class frmTabletCoatingSearch_bk
         Else
             m_form = New frmTabletCoating(m_guidCoating, m_strPileNumber)
             m_form.ShowDialog()
+            m_form.Dispose()
             Me.Close()
         End If
     End Sub
