@@ -146,6 +146,7 @@ Public Class frmTabletFinalDrive
         ' PopulateForm may replace it with the stored text.
         Me.cboHammerDrop.SelectedIndex = 0
         Me.cboVerticalityX.SelectedIndex = 0
+        Me.cboVerticalityY.SelectedIndex = 0
         ' A re-drive locks the input groups and relabels Save. Saving still runs the same checks
         ' on the values already shown.
         If m_blnReDrive Then
