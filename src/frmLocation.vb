@@ -65,7 +65,8 @@ Public Class frmLocation
             Dim cbo As ComboBox = sender
             ' Enlarged only while the list is open; DropDownClosed restores size 12, matching the
             ' tablet font set in Load.
-            cbo.Font = New Font("Microsoft Sans Serif", 30)
+            Static fntLarge As New Font("Microsoft Sans Serif", 30)
+            cbo.Font = fntLarge
 
         End If
     End Sub
@@ -73,7 +74,8 @@ Public Class frmLocation
     Private Sub cboLocation_DropDownClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboLocation.DropDownClosed
         If mdlDeclaration.g_ApplicationMode = ApplicationMode.Tablet Then
             Dim cbo As ComboBox = sender
-            cbo.Font = New Font("Microsoft Sans Serif", 12)
+            Static fntNormal As New Font("Microsoft Sans Serif", 12)
+            cbo.Font = fntNormal
 
         End If
     End Sub

@@ -193,10 +193,12 @@ Public Class frmTabletDrivingCheckList
     End Sub
 
     Private Sub cboRigNo_DropDown(ByVal sender As Object, ByVal e As EventArgs) Handles cboRigNo.DropDown
-        Me.cboRigNo.Font = New Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New Font("Microsoft Sans Serif", 30)
+        Me.cboRigNo.Font = fntLarge
     End Sub
 
     Private Sub cboRigNo_DropDownClosed(ByVal sender As Object, ByVal e As EventArgs) Handles cboRigNo.DropDownClosed
-        Me.cboRigNo.Font = New Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New Font("Microsoft Sans Serif", 14)
+        Me.cboRigNo.Font = fntNormal
     End Sub
 End Class

@@ -527,13 +527,15 @@ Public Class frmTabletFinalDrive
         combo = sender
         ' The font is enlarged only while the list is open, to make touch selection easier. The
         ' handler below sets it back to 14.
-        combo.Font = New System.Drawing.Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New System.Drawing.Font("Microsoft Sans Serif", 30)
+        combo.Font = fntLarge
     End Sub
 
     Private Sub cboDropDownClosed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboHammerDrop.DropDownClosed, cboVerticalityX.DropDownClosed, cboVerticalityY.DropDownClosed
         Dim combo As ComboBox
         combo = sender
-        combo.Font = New System.Drawing.Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New System.Drawing.Font("Microsoft Sans Serif", 14)
+        combo.Font = fntNormal
     End Sub
 
     'Raise numeric keypad to enter "Driven Length"

@@ -69,6 +69,7 @@ Public Class frmTabletFinalReDrive
         ' choice. Setting the index also raises SelectedIndexChanged, which runs CheckHasData.
         cboHammerDrop.SelectedIndex = 0
         cboVerticalityX.SelectedIndex = 0
+        cboVerticalityY.SelectedIndex = 0
         PopulateForm()
     End Sub
 
@@ -378,16 +379,24 @@ Public Class frmTabletFinalReDrive
         CheckHasData()
     End Sub
 
+    Private ReadOnly m_fntDropDownOpen As New Font("Microsoft Sans Serif", 30)
+    Private ReadOnly m_fntDropDownClosed As New Font("Microsoft Sans Serif", 12)
+
+    Private Sub frmTabletFinalReDrive_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        m_fntDropDownOpen.Dispose()
+        m_fntDropDownClosed.Dispose()
+    End Sub
+
     Private Sub cboDropDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboHammerDrop.DropDown, cboVerticalityX.DropDown, cboVerticalityY.DropDown
         Dim cbo As ComboBox = CType(sender, ComboBox)
         ' Enlarges the list while it is open so items are easier to pick by touch. The closed
         ' handler restores the designer's 12 pt font.
-        cbo.Font = New Font("Microsoft Sans Serif", 30)
+        cbo.Font = m_fntDropDownOpen
     End Sub
 
     Private Sub cboDropDownClosed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboHammerDrop.DropDownClosed, cboVerticalityX.DropDownClosed, cboVerticalityY.DropDownClosed
         Dim cbo As ComboBox = CType(sender, ComboBox)
-        cbo.Font = New Font("Microsoft Sans Serif", 12)
+        cbo.Font = m_fntDropDownClosed
     End Sub
 
     Private Sub txtDrivenLength_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDrivenLength.Click, txtLastDrivenLength.Click, txtLastPipeLength.Click, _
@@ -404,11 +413,14 @@ ShowKeypadDecimal:
                             GoTo ShowKeypadDecimal
                         End If
 
+                        txtDrivenLength.Text = frm.Value.ToString("N3")
+                        CheckHasData()
+                        txtDepthToTopOfSoil.Focus()
                     Else
-                        ' Decimal.Parse throws when the last driven length is blank or not a
-                        ' number. The catch below then shows the message and the new value is not
-                        ' written.
-                        If frm.Value <= Decimal.Parse(txtLastDrivenLength.Text) Then
+                        ' When the last driven length is blank or not a number, this check is
+                        ' skipped and the new value is written.
+                        Dim decLastDrivenLength As Decimal
+                        If Decimal.TryParse(txtLastDrivenLength.Text, decLastDrivenLength) AndAlso frm.Value <= decLastDrivenLength Then
                             If clsGeneralMethods.ShowMsg("Warning!" + ControlChars.NewLine + ControlChars.NewLine + "- Driven length must be greater than the last drive." + ControlChars.NewLine + ControlChars.NewLine + "Do you want to continue?", "Warning", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
                                 GoTo ShowKeypadDecimal
                             End If
@@ -440,8 +452,11 @@ ShowKeypadDecimalDD:
                         If clsGeneralMethods.ShowMsg("Warning!" + ControlChars.NewLine + ControlChars.NewLine + "- Depth to top of soil plug cannot be greater than Pipe length." + ControlChars.NewLine + ControlChars.NewLine + "Do you want to continue?", "Warning", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
                             GoTo ShowKeypadDecimalDD
                         End If
+                        txtDepthToTopOfSoil.Text = frm.Value.ToString("N3")
+                        CheckHasData()
+                        txtTerminationComment.Focus()
                     Else
-                        ' The depth is kept only when it is within the installed pipe length.
+                        ' A depth within the installed pipe length is kept without asking.
                         txtDepthToTopOfSoil.Text = frm.Value.ToString("N3")
                         CheckHasData()
                         txtTerminationComment.Focus()

@@ -255,12 +255,14 @@ Public Class frmTabletMenuMain
         Dim tsmi As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
         ' Enlarges the open top-level item for touch use. The size 12 used on close matches the
         ' menu strip's designer font.
-        tsmi.Font = New Drawing.Font("Microsoft Sans Serif", 20)
+        Static fntLarge As New Drawing.Font("Microsoft Sans Serif", 20)
+        tsmi.Font = fntLarge
     End Sub
 
     Private Sub ToolStripMenuItem_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileToolStripMenuItem1.DropDownClosed, ConfigurationToolStripMenuItem.DropDownClosed, MyProfileToolStripMenuItem.DropDownClosed, HelpToolStripMenuItem1.DropDownClosed
         Dim tsmi As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        tsmi.Font = New Drawing.Font("Microsoft Sans Serif", 12)
+        Static fntNormal As New Drawing.Font("Microsoft Sans Serif", 12)
+        tsmi.Font = fntNormal
     End Sub
 
 

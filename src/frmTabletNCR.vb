@@ -112,12 +112,14 @@ Public Class frmTabletNCR
     Private Sub cboNCRCategory_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboNCRCategory.DropDown
         Dim comboBox As ComboBox = DirectCast(sender, ComboBox)
         ' The font is enlarged only while the list is open and reset when it closes.
-        comboBox.Font = New System.Drawing.Font("Microsoft Sans Serif", 30.0!)
+        Static fntLarge As New System.Drawing.Font("Microsoft Sans Serif", 30.0!)
+        comboBox.Font = fntLarge
     End Sub
 
     Private Sub cboNCRCategory_DropDownClosed(ByVal sender As Object, ByVal e As EventArgs) Handles cboNCRCategory.DropDownClosed
         Dim combo As ComboBox = DirectCast(sender, ComboBox)
-        combo.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!)
+        Static fntNormal As New System.Drawing.Font("Microsoft Sans Serif", 12.0!)
+        combo.Font = fntNormal
     End Sub
 
     Private Sub frmTabletNonConformance_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

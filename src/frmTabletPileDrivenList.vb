@@ -54,10 +54,12 @@ Public Class frmTabletPileDrivenList
     Private Sub cboPileType_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPileArea.DropDown
         ' The font is enlarged only while the list is open, for touch picking. DropDownClosed
         ' shrinks it back.
-        cboPileArea.Font = New Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New Font("Microsoft Sans Serif", 30)
+        cboPileArea.Font = fntLarge
     End Sub
 
     Private Sub cboPileType_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPileArea.DropDownClosed
-        cboPileArea.Font = New Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New Font("Microsoft Sans Serif", 14)
+        cboPileArea.Font = fntNormal
     End Sub
 End Class

@@ -166,11 +166,13 @@ Public Class frmTabletPileExtSearch
 
     Private Sub cboPileExtNo_DropDown(sender As Object, e As System.EventArgs) Handles cboPileExtNo.DropDown
         ' The larger font lasts only while the list is open; on close it is set to 12 pt.
-        Me.cboPileExtNo.Font = New System.Drawing.Font("Microsoft Sans Serif", 30.0!)
+        Static fntLarge As New System.Drawing.Font("Microsoft Sans Serif", 30.0!)
+        Me.cboPileExtNo.Font = fntLarge
     End Sub
 
     Private Sub cboPileExtNo_DropDownClosed(sender As Object, e As System.EventArgs) Handles cboPileExtNo.DropDownClosed
-        Me.cboPileExtNo.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!)
+        Static fntNormal As New System.Drawing.Font("Microsoft Sans Serif", 12.0!)
+        Me.cboPileExtNo.Font = fntNormal
     End Sub
 
 

@@ -231,11 +231,13 @@ Public Class frmTabletPreDrilling
     ''' </summary>
     Private Sub DropDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRigNo.DropDown
         Dim cbo As ComboBox = sender
-        cbo.Font = New System.Drawing.Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New System.Drawing.Font("Microsoft Sans Serif", 30)
+        cbo.Font = fntLarge
     End Sub
     Private Sub DropDownClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRigNo.DropDownClosed
         Dim cbo As ComboBox = sender
-        cbo.Font = New System.Drawing.Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New System.Drawing.Font("Microsoft Sans Serif", 14)
+        cbo.Font = fntNormal
     End Sub
     Private Sub btnWet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWet.Click
         btnWet.BackColor = Color.Green

@@ -207,12 +207,14 @@ Public Class frmTabletReStrike
     ''' </summary>
     Private Sub cbo_DropDown(sender As Object, e As EventArgs) Handles cboRigNo.DropDown, cboHammerDrop.DropDown
         Dim cbo As ComboBox = CType(sender, ComboBox)
-        cbo.Font = New Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New Font("Microsoft Sans Serif", 30)
+        cbo.Font = fntLarge
     End Sub
 
     Private Sub cbo_DropDownClosed(sender As Object, e As EventArgs) Handles cboRigNo.DropDownClosed, cboHammerDrop.DropDownClosed
         Dim cbo As ComboBox = CType(sender, ComboBox)
-        cbo.Font = New Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New Font("Microsoft Sans Serif", 14)
+        cbo.Font = fntNormal
     End Sub
 
     Private Sub txtRestrikeSet_Click(sender As Object, e As EventArgs) Handles txtRestrikeSet.Click

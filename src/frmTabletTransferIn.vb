@@ -211,12 +211,14 @@ CheckPipeNumberFormat:
 
     Private Sub cboConnoteNo_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboConnoteNo.DropDown
         ' The font is enlarged only while the list is open, to make touch selection easier.
-        cboConnoteNo.Font = New System.Drawing.Font("Microsoft Sans Serif", 30.0!)
+        Static fntLarge As New System.Drawing.Font("Microsoft Sans Serif", 30.0!)
+        cboConnoteNo.Font = fntLarge
     End Sub
 
     Private Sub cboConnoteNo_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboConnoteNo.DropDownClosed
         ' This restores the designer size of 14.
-        cboConnoteNo.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!)
+        Static fntNormal As New System.Drawing.Font("Microsoft Sans Serif", 14.0!)
+        cboConnoteNo.Font = fntNormal
     End Sub
 
     Private Sub txtPipeNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPipeNo.KeyDown

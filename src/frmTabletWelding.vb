@@ -481,12 +481,14 @@ Public Class frmTabletWelding
 
     Private Sub cboDropDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cmb As ComboBox = CType(sender, ComboBox)
-        cmb.Font = New Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New Font("Microsoft Sans Serif", 30)
+        cmb.Font = fntLarge
     End Sub
 
     Private Sub cboDropDownClosed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cmb As ComboBox = CType(sender, ComboBox)
-        cmb.Font = New Font("Microsoft Sans Serif", 12)
+        Static fntNormal As New Font("Microsoft Sans Serif", 12)
+        cmb.Font = fntNormal
     End Sub
 
     Private Sub txtOther_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOther.Click

@@ -158,13 +158,15 @@ Public Class ucTabletCoatingBody
     Private Sub cbo_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboStartHour.DropDownClosed, cboStartMin.DropDownClosed, cboFinishHour.DropDownClosed, cboFinishMin.DropDownClosed
         Dim cbo As ComboBox = CType(sender, ComboBox)
         ' This restores the designer's 14-point font after the enlarged dropdown closes.
-        cbo.Font = New Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New Font("Microsoft Sans Serif", 14)
+        cbo.Font = fntNormal
     End Sub
 
     Private Sub cbo_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboStartHour.DropDown, cboStartMin.DropDown, cboFinishHour.DropDown, cboFinishMin.DropDown
         Dim cbo As ComboBox = CType(sender, ComboBox)
         ' The list is shown at 30 points while open so items are easier to tap on the tablet.
-        cbo.Font = New Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New Font("Microsoft Sans Serif", 30)
+        cbo.Font = fntLarge
     End Sub
 
     Private Sub btnSelectFinishTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFinishTime.Click

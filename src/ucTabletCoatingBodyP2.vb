@@ -215,13 +215,15 @@ Public Class ucTabletCoatingBodyP2
 	Private Sub cbo_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboStartHour.DropDown, cboStartMin.DropDown, cboFinishHour.DropDown, cboFinishMin.DropDown
 		Dim cbo As ComboBox = CType(sender, ComboBox)
 		' The list is enlarged while it is open, for touch use.
-		cbo.Font = New Font("Microsoft Sans Serif", 30)
+		Static fntLarge As New Font("Microsoft Sans Serif", 30)
+		cbo.Font = fntLarge
 	End Sub
 
 	Private Sub cbo_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboStartHour.DropDownClosed, cboStartMin.DropDownClosed, cboFinishHour.DropDownClosed, cboFinishMin.DropDownClosed
 		Dim cbo As ComboBox = CType(sender, ComboBox)
 		' This restores the 14 point size set in the designer.
-		cbo.Font = New Font("Microsoft Sans Serif", 14)
+		Static fntNormal As New Font("Microsoft Sans Serif", 14)
+		cbo.Font = fntNormal
 	End Sub
 
 	Private Sub txtMethodOther_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMethodOther.Click

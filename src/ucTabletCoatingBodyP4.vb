@@ -157,7 +157,8 @@ Public Class ucTabletCoatingBodyP4
     ''' </summary>
     Private Sub cbo_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFinishMin.DropDown, cboWeatherRecHour.DropDown, cboStartMin.DropDown, cboStartHour.DropDown, cboWeatherRecMin.DropDown, cboFinishHour.DropDown
         Dim cbo As ComboBox = DirectCast(sender, ComboBox)
-        cbo.Font = New System.Drawing.Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New System.Drawing.Font("Microsoft Sans Serif", 30)
+        cbo.Font = fntLarge
     End Sub
 
     ''' <summary>
@@ -166,7 +167,8 @@ Public Class ucTabletCoatingBodyP4
     ''' </summary>
     Private Sub cbo_DropDownClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFinishMin.DropDownClosed, cboWeatherRecHour.DropDownClosed, cboStartMin.DropDownClosed, cboStartHour.DropDownClosed, cboWeatherRecMin.DropDownClosed, cboFinishHour.DropDownClosed
         Dim cbo As ComboBox = DirectCast(sender, ComboBox)
-        cbo.Font = New System.Drawing.Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New System.Drawing.Font("Microsoft Sans Serif", 14)
+        cbo.Font = fntNormal
     End Sub
 #End Region
 

@@ -88,12 +88,14 @@ Public Class ucTabletCoatingBodyP5
 #Region "Combo Box"
     Private Sub cbo_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFinishMin.DropDown, cboStartMin.DropDown, cboStartHour.DropDown, cboFinishHour.DropDown
         Dim cbo As ComboBox = DirectCast(sender, ComboBox)
-        cbo.Font = New System.Drawing.Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New System.Drawing.Font("Microsoft Sans Serif", 30)
+        cbo.Font = fntLarge
     End Sub
 
     Private Sub cbo_DropDownClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFinishMin.DropDownClosed, cboStartMin.DropDownClosed, cboStartHour.DropDownClosed, cboFinishHour.DropDownClosed
         Dim cbo As ComboBox = DirectCast(sender, ComboBox)
-        cbo.Font = New System.Drawing.Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New System.Drawing.Font("Microsoft Sans Serif", 14)
+        cbo.Font = fntNormal
     End Sub
 #End Region
 

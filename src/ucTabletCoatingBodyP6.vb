@@ -148,12 +148,14 @@ Public Class ucTabletCoatingBodyP6
 
     Private Sub cbo_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cbo As ComboBox = sender
-        cbo.Font = New Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New Font("Microsoft Sans Serif", 30)
+        cbo.Font = fntLarge
     End Sub
 
     Private Sub cbo_DropDownClosed(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cbo As ComboBox = sender
-        cbo.Font = New Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New Font("Microsoft Sans Serif", 14)
+        cbo.Font = fntNormal
     End Sub
 
     Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
