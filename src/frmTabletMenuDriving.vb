@@ -31,16 +31,19 @@ Public Class frmTabletMenuDriving
     Private Sub LocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmLocation
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub DatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmDatabaseConnection
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmAboutBox
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub LogoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -60,6 +63,7 @@ Public Class frmTabletMenuDriving
     Private Sub btnBackfill_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmTabletPileCleanOutSearch
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub btnMainMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMainMenu.Click
@@ -77,16 +81,19 @@ Public Class frmTabletMenuDriving
         End Select
 
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub btnReDrive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReDrive.Click
         m_form = New frmTabletReDriveSearch(Nothing)
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub btnReStrike_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReStrike.Click
         m_form = New frmTabletReStrikeSearch(Nothing)
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub frmTabletMenuDriving_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -102,6 +109,7 @@ Public Class frmTabletMenuDriving
     Private Sub btnInstallationIssues_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInstallationIssues.Click
         m_form = New frmTabletDrivingDailyReview("")
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick

@@ -73,6 +73,7 @@ Public Class frmTabletMenuMain
         If g_strCurrentLocationID = String.Empty Or g_strCurrentLocationName = String.Empty Then
             m_frm = New frmLocation
             m_frm.ShowDialog()
+            m_frm.Dispose()
         End If
 
         Dim prmUserID As New SqlClient.SqlParameter("@UserID", g_guidUserLogonID)
@@ -138,16 +139,19 @@ Public Class frmTabletMenuMain
     Private Sub LocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LocationToolStripMenuItem.Click, LocationToolStripMenuItem1.Click
         m_frm = New frmLocation
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub DatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DatabaseToolStripMenuItem.Click, DatabaseToolStripMenuItem1.Click
         m_frm = New frmDatabaseConnection
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click, AboutToolStripMenuItem1.Click
         m_frm = New frmAboutBox
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub LogoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogoutToolStripMenuItem.Click, LogoutToolStripMenuItem1.Click
@@ -174,6 +178,7 @@ Public Class frmTabletMenuMain
         g_AppSettings.SaveSettings()
         m_frm = New frmTabletPreDrillingSearch(Nothing)
         m_frm.ShowDialog()
+        m_frm.Dispose()
 
     End Sub
 
@@ -184,17 +189,20 @@ Public Class frmTabletMenuMain
         g_AppSettings.SaveSettings()
         m_frm = New frmTabletMenuSteelSupply
         m_frm.ShowDialog()
+        m_frm.Dispose()
 
     End Sub
 
     Private Sub btnPileDriving_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPileDriving.Click
         m_frm = New frmTabletMenuDriving
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnPileExt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPileExtension.Click
         m_frm = New frmTabletMenuPileExtension
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnCleanOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -205,18 +213,21 @@ Public Class frmTabletMenuMain
     Private Sub btnCutOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCutOff.Click
         m_frm = New frmTabletPileCutOffSearch(Nothing)
         m_frm.ShowDialog()
+        m_frm.Dispose()
 
     End Sub
 
     Private Sub btnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPileTesting.Click
         m_frm = New frmTabletMenuPileTesting
         m_frm.ShowDialog()
+        m_frm.Dispose()
 
     End Sub
 
     Private Sub btnCoatingRepair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCoatingRepair.Click
         m_frm = New frmTabletMenuCoating
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick
@@ -269,11 +280,13 @@ Public Class frmTabletMenuMain
     Private Sub SyncToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SyncToolStripMenuItem.Click
         m_frm = New frmTabletSyncDataSettings
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnManualSync_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnManualSync.Click
         m_frm = New frmTabletSyncData
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -293,5 +306,6 @@ Public Class frmTabletMenuMain
     Private Sub ChangePasswordToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangePasswordToolStripMenuItem.Click
         m_frm = New frmTabletUserChangePass
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 End Class
