@@ -10,16 +10,19 @@ Public Class frmTabletMenuPileExtension
     Private Sub LocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmLocation
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub DatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmDatabaseConnection
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmAboutBox
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub LogoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -55,17 +58,20 @@ Public Class frmTabletMenuPileExtension
     Private Sub btnCoating_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCoatingTouchUp.Click
         m_form = New frmTabletCoatingSearch(Nothing)
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub btnPileExtension_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectExtensionPiece.Click
         ' Extension and welding open the same search form; only the string argument differs.
         m_form = New frmTabletPileExtSearch("Pile Extension")
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub btnWelding_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWelding.Click
         m_form = New frmTabletPileExtSearch("Pile Welding")
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     ''' <summary>
