@@ -125,36 +125,43 @@ Public Class frmTabletMenuPileTesting
     Private Sub btnIndicatorPiles_Click(sender As System.Object, e As System.EventArgs) Handles btnIndicatorPiles.Click
         m_frm = New frmTabletPileTesting(frmTabletPileTesting.PileTestingType.IndicatorPiles)
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnPDA_Click(sender As System.Object, e As System.EventArgs) Handles btnPDA.Click
         m_frm = New frmTabletPileTesting(frmTabletPileTesting.PileTestingType.PDA)
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnPDAReStrike_Click(sender As System.Object, e As System.EventArgs) Handles btnPDAReStrike.Click
         m_frm = New frmTabletPileTesting(frmTabletPileTesting.PileTestingType.PDAReStrike)
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnPDAEndOfDrive_Click(sender As System.Object, e As System.EventArgs) Handles btnPDAEndOfDrive.Click
         m_frm = New frmTabletPileTesting(frmTabletPileTesting.PileTestingType.PDAEndOfDrive)
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnCompression_Click(sender As System.Object, e As System.EventArgs) Handles btnCompression.Click
         m_frm = New frmTabletPileTesting(frmTabletPileTesting.PileTestingType.Compression)
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnTensile_Click(sender As System.Object, e As System.EventArgs) Handles btnTensile.Click
         m_frm = New frmTabletPileTesting(frmTabletPileTesting.PileTestingType.Tensile)
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnLateral_Click(sender As System.Object, e As System.EventArgs) Handles btnLateral.Click
         m_frm = New frmTabletPileTesting(frmTabletPileTesting.PileTestingType.Lateral)
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub btnMainMenu_Click(sender As Object, e As EventArgs) Handles btnMainMenu.Click
