@@ -16,16 +16,19 @@ Public Class frmTabletMenuReports
     Private Sub LocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmLocation
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub DatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmDatabaseConnection
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_form = New frmAboutBox
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub LogoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
