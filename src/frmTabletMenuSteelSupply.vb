@@ -29,11 +29,13 @@ Public Class frmTabletMenuSteelSupply
     Private Sub btnTransferIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTransferInto.Click
         m_frm = New frmTabletTransferIn("Transfer In")
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
     Private Sub LocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_frm = New frmLocation
         m_frm.ShowDialog()
+        m_frm.Dispose()
         ' The full text is rebuilt here rather than appended, so changing location repeatedly does
         ' not stack yard names.
         btnTransferInto.Text = "TRANSFER INTO " & g_strCurrentLocationName.ToUpper & " YARD"
@@ -43,12 +45,14 @@ Public Class frmTabletMenuSteelSupply
     Private Sub DatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_frm = New frmDatabaseConnection
         m_frm.ShowDialog()
+        m_frm.Dispose()
 
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_frm = New frmAboutBox
         m_frm.ShowDialog()
+        m_frm.Dispose()
     End Sub
 
    
