@@ -52,17 +52,20 @@ Public Class frmTabletMenuCoating
     Private Sub btnCoating_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCoating.Click
         m_form = New frmTabletCoatingSearch(Nothing)
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub btnPileExtension_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPileExtension.Click
         m_form = New frmTabletPileExtSearch("Pile Extension")
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub btnWelding_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWelding.Click
         ' Opens the same search form as the extension button; only the string passed differs.
         m_form = New frmTabletPileExtSearch("Pile Welding")
         m_form.ShowDialog()
+        m_form.Dispose()
     End Sub
 
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick
