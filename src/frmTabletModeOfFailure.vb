@@ -21,6 +21,7 @@ Public Class frmTabletModeOfFailure
         ' Any result other than Cancel or Yes leaves this screen open, so another failure mode can
         ' be picked.
         Dim dlgResult As DialogResult = m_form.ShowDialog()
+        m_form.Dispose()
 
         If (dlgResult = Windows.Forms.DialogResult.Cancel) Then
             g_strTransferCondition = ""
