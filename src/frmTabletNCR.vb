@@ -70,7 +70,7 @@ Public Class frmTabletNCR
             ' Index 0 is the "Select..." placeholder.
             If Me.cboNCRCategory.SelectedIndex = 0 Then
                 clsGeneralMethods.ShowMsg("Please choose NCR Category")
-                Me.txtPileNo.Focus()
+                Me.cboNCRCategory.Focus()
                 Exit Sub
             End If
 
@@ -78,9 +78,8 @@ Public Class frmTabletNCR
             ' second Next Page updates instead of inserting again.
             If m_guidID = Nothing Then
                 m_guidID = System.Guid.NewGuid()
-                ' On insert the photo path is stored as empty; only the update branch writes
-                ' m_strPhotoPath.
-                clsDBNonConformance.Insert(m_guidID, New Guid(g_strCurrentLocationID), m_strPileNo, strNCRRefPre, strNCRRefSuf, strNCRCategory, strNCRDescription, "", Date.Now)
+                ' On insert the photo path is stored from m_strPhotoPath, as in the update branch.
+                clsDBNonConformance.Insert(m_guidID, New Guid(g_strCurrentLocationID), m_strPileNo, strNCRRefPre, strNCRRefSuf, strNCRCategory, strNCRDescription, m_strPhotoPath, Date.Now)
             Else
                 Dim params(5) As SqlClient.SqlParameter
 
@@ -103,6 +102,7 @@ Public Class frmTabletNCR
             If m_form.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Me.DialogResult = Windows.Forms.DialogResult.OK
             End If
+            m_form.Dispose()
 
         Catch ex As Exception
             clsGeneralMethods.ShowMsg(ex.Message)
@@ -237,10 +237,10 @@ Public Class frmTabletNCR
                 clsWinAPI.DestroyWindow(Me.m_hHwnd)
 
                 'Save To File
-                Me.m_strPhotoPath = "C:\jdoe\" & System.Guid.NewGuid().ToString() & ".bmp"
-                ' m_strPhotoPath is set before the save, so it keeps the new name even if Save
-                ' throws.
-                img.Save(Me.m_strPhotoPath, System.Drawing.Imaging.ImageFormat.Bmp)
+                Dim strPhotoPath As String = "C:\jdoe\" & System.Guid.NewGuid().ToString() & ".bmp"
+                ' m_strPhotoPath is set only after the save succeeds.
+                img.Save(strPhotoPath, System.Drawing.Imaging.ImageFormat.Bmp)
+                Me.m_strPhotoPath = strPhotoPath
 
                 Me.btnCapture.Visible = False
                 Me.btnCancelCapture.Visible = False
