@@ -84,6 +84,7 @@ Public Class frmTabletNCRP2
             If m_form.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Me.DialogResult = Windows.Forms.DialogResult.OK
             End If
+            m_form.Dispose()
 
         Catch ex As Exception
             clsGeneralMethods.ShowMsg(ex.Message)
@@ -137,12 +138,14 @@ Public Class frmTabletNCRP2
     Private Sub cboRemedialActType_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRemedialActType.DropDown
         Dim cboBox As ComboBox = CType(sender, ComboBox)
         ' The font is enlarged only while the list is open, for touch use.
-        cboBox.Font = New Font("Microsoft Sans Serif", 30)
+        Static fntLarge As New Font("Microsoft Sans Serif", 30)
+        cboBox.Font = fntLarge
     End Sub
 
     Private Sub cboRemedialActType_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRemedialActType.DropDownClosed
         Dim cboBox As ComboBox = CType(sender, ComboBox)
-        cboBox.Font = New Font("Microsoft Sans Serif", 14)
+        Static fntNormal As New Font("Microsoft Sans Serif", 14)
+        cboBox.Font = fntNormal
     End Sub
 
 
