@@ -31,6 +31,9 @@ Public Class frmTabletNCRSearch
                 Case "Add"
                     m_form = New frmTabletNCR(lngNCRID, txtPileNumber.Text.Trim, False)
                     m_form.ShowDialog()
+                    m_form.Dispose()
+
+                    LoadData()
 
                 Case "Edit"
                     ' Edit opens only with an active row and at most one selected row, since the
@@ -43,6 +46,7 @@ Public Class frmTabletNCRSearch
 
                         m_form = New frmTabletNCR(lngNCRID, strPileNumber, False)
                         m_form.ShowDialog()
+                        m_form.Dispose()
 
                         ' The grid is reloaded after the dialog closes so it shows any changes
                         ' made there.
