@@ -126,6 +126,8 @@ Public Class frmTabletPileCleanOutHis
 
                     m_frm = New frmTabletPileCleanout(guidID, m_strPileNo, m_decSpecifiedLength, m_decDepthToSoilPlug)
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
+                    m_frm = Nothing
 
                     drPileSchedule = Nothing
                 Else
