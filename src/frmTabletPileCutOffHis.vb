@@ -57,6 +57,7 @@ Public Class frmTabletPileCutOffHis
 
                             m_frm = New frmTabletPileCutOff(objPileCutID, m_strPileNo, m_strCutOffLevelAboveSite, m_strCutOffLevelAbovePlatform, m_strExpectedLengthOffCut)
                             m_frm.ShowDialog()
+                            m_frm.Dispose()
                             ' Reloads whatever result the dialog returns.
                             LoadData()
                         End If
@@ -88,9 +89,9 @@ Public Class frmTabletPileCutOffHis
         Dim arrParams(0) As SqlClient.SqlParameter
         arrParams(0) = New SqlClient.SqlParameter("@PileNumber", m_strPileNo)
         Dim dtData As DataTable = clsDBPileCutOff.GetDataTable(arrParams)
-        ' An empty result leaves the grid's current binding untouched.
+        ' The grid is always rebound, so an empty result clears the rows shown.
+        dgPileRecord.DataSource = dtData
         If dtData.Rows.Count > 0 Then
-            dgPileRecord.DataSource = dtData
             dgPileRecord.DisplayLayout.Bands(0).Columns("PileCutOffID").Hidden = True
             dgPileRecord.DisplayLayout.Bands(0).Columns("LocationID").Hidden = True
         End If
