@@ -55,7 +55,7 @@ Public Class frmTabletPileCutOffSearch
                             ' 10.2 gives "2.3".
                             m_strExpectedLengthOffCut = (decPipeLength - decDrivenLength).ToString
                         Catch ex As Exception
-
+                            m_strExpectedLengthOffCut = ""
                         End Try
 
                         Dim Items(0) As SqlParameter
@@ -73,6 +73,7 @@ Public Class frmTabletPileCutOffSearch
                         m_frm = New frmTabletPileCutOff(strPileCutOffID, m_strPileNo, m_strCutOffLevelAboveSite, m_strCutOffLevelAbovePlatform, m_strExpectedLengthOffCut)
 
                         m_frm.ShowDialog()
+                        m_frm.Dispose()
 
                     Else
                         clsGeneralMethods.ShowMsg("This pile has not been finished driving.")
@@ -90,6 +91,7 @@ Public Class frmTabletPileCutOffSearch
                 End If
                 m_frm = New frmTabletPileCutOffHis(strPileNumber)
                 m_frm.ShowDialog()
+                m_frm.Dispose()
 
             ElseIf strItem = "Close" Then
                 ' Setting DialogResult closes the form when it is shown as a dialog.
