@@ -39,6 +39,7 @@ Public Class frmPileTestingSearch
                             ' writes it.
                             gridView.UpdateData()
                             m_daAdapter.Update(m_dtSource)
+                            lblTotalRecord.Text = (CInt(lblTotalRecord.Text) - 1).ToString
                         End If
                     Else
                         clsGeneralMethods.ShowMsg("Please choose a record!")

@@ -48,7 +48,7 @@ Public Class frmTabletPileTestingHis
                             ' may not see the new values.
                             dgPileRecord.UpdateData()
                             m_daAdapter.Update(m_dtSource)
-                            lblTotalRecord.Text = m_dtSource.Rows.Count.ToString
+                            lblTotalRecord.Text = (CInt(lblTotalRecord.Text) - 1).ToString
                             clsGeneralMethods.SetDataMofified(True)
                         End If
                     Else
