@@ -33,7 +33,7 @@ Public Class frmTabletPipeInfo
             Dim dtbPipeLoading As DataTable = clsDBPipeTransaction.GetTransferInPipeStatus(guiCurrentLocationID, Me.m_strPipeNo)
             If dtbPipeLoading.Rows.Count > 0 Then
                 Dim dtrPipeLoading As DataRow = dtbPipeLoading.Rows(0)
-                Me.lblPipeCondition.Text = CStr(dtrPipeLoading("PipeCondition"))
+                Me.lblPipeCondition.Text = dtrPipeLoading("PipeCondition") & ""
                 Me.txtComment.Text = dtrPipeLoading("ModeOfFailure") & ". " & dtrPipeLoading("TransactionDescription")
                 dtrPipeLoading = Nothing
                 ' Case and surrounding spaces are ignored. Any condition other than GOOD,
