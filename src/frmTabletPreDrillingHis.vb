@@ -69,6 +69,7 @@ Public Class frmTabletPreDrillingHis
                         Dim pileNumber As String = Me.dgPileRecord.ActiveRow.Cells("PileNumber").Value
                         m_frm = New frmTabletPreDrilling(preDrillingID, "", pileNumber)
                         m_frm.ShowDialog()
+                        m_frm.Dispose()
                         ' Reloads so changes made in the dialog show in the grid.
                         LoadData()
                     Else
