@@ -83,6 +83,7 @@ Public Class frmTabletCoatingSearch
                         ' Calling Close on a modal form returns Cancel to the caller.
                         Me.Close()
                     End If
+                    m_form.Dispose()
                 Case "Close" ' Cancel
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
             End Select

@@ -121,6 +121,7 @@ Public Class frmTabletDrivingCheckList
             Case Windows.Forms.DialogResult.No
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
         End Select
+        m_form.Dispose()
     End Sub
 
     Private Sub SaveData()

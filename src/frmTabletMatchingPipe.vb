@@ -23,6 +23,7 @@ Public Class frmTabletMatchingPipe
                     If clsDBPileInstallationRecord.GetPileInstallationRecord(New Guid(g_strCurrentLocationID), strPileNo).Rows.Count > 0 Then
                         m_form = New frmTabletReOpenPileHis(strPileNo)
                         m_form.ShowDialog()
+                        m_form.Dispose()
                         Exit Select
                     End If
 
@@ -45,6 +46,7 @@ Public Class frmTabletMatchingPipe
                     If m_form.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Me.Close()
                     End If
+                    m_form.Dispose()
 
                 Case "Pipe Info"
                     If strPipeNo.Length = 0 Then
@@ -54,6 +56,7 @@ Public Class frmTabletMatchingPipe
                     End If
                     m_form = New frmTabletPipeInfo(strPipeNo)
                     m_form.ShowDialog()
+                    m_form.Dispose()
 
                 Case "Close"
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel

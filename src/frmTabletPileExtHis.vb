@@ -26,6 +26,7 @@ Public Class frmTabletPileExtHis
                 Case "Add"
                     m_frm = New frmTabletPileExt(m_pipeNo, m_pileNo, m_installRecordID)
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                     ' Reload after the modal dialog closes so the grid and totals show any saved
                     ' piece.
                     LoadPipeExtension()
@@ -35,6 +36,7 @@ Public Class frmTabletPileExtHis
                         Dim id As Guid = CType(dgPileExt.ActiveRow.Cells("PipeExtensionID").Value, Guid)
                         m_frm = New frmTabletPileExt(id, m_pipeNo, m_pileNo, m_installRecordID)
                         m_frm.ShowDialog()
+                        m_frm.Dispose()
                         LoadPipeExtension()
                     Else
                         clsGeneralMethods.ShowMsg("Please choose a record!")

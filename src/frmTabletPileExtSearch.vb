@@ -59,6 +59,7 @@ Public Class frmTabletPileExtSearch
             If m_strTitle = "Pile Extension" Then
                 m_frm = New frmTabletPileExtHis(myFirstPipeNumber, myPileNumber, myPileRecordID)
                 m_frm.ShowDialog()
+                m_frm.Dispose()
                 Exit Sub
             End If
 
@@ -94,6 +95,7 @@ Public Class frmTabletPileExtSearch
                                              dt.Rows(0)("Length") & "", dt.Rows(0)("LengthTrimmedForWeldPrep") & "", dt.Rows(0)("CreatedDate"))
 
                 m_frm.ShowDialog()
+                m_frm.Dispose()
             Else
                 clsGeneralMethods.ShowMsg("This Pipe is not recored as an extension piece for this Pile number. Please go to Select Extension Piece to record it")
             End If

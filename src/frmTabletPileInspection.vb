@@ -25,6 +25,7 @@ Public Class frmTabletPileInspection
                     If clsDBPileInstallationRecord.GetPileInstallationRecord(New Guid(g_strCurrentLocationID), strPileNo).Rows.Count > 0 Then
                         m_form = New frmTabletReOpenPileHis(strPileNo)
                         m_form.ShowDialog()
+                        m_form.Dispose()
                         Exit Select
                     End If
 
@@ -56,6 +57,7 @@ Public Class frmTabletPileInspection
                     If m_form.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Me.Close()
                     End If
+                    m_form.Dispose()
 
                 Case "Close"
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel

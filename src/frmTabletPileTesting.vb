@@ -60,6 +60,7 @@ Public Class frmTabletPileTesting
                 Case "View History"
                     m_frm = New frmTabletPileTestingHis(m_pileTestingType)
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                 Case "Close"
                     Me.Close()
             End Select

@@ -40,6 +40,7 @@ Public Class frmTabletPreDrillingSearch
 
                     m_frm = New frmTabletPreDrilling(Nothing, strPileArea, CType(strPileNumber, String))
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                     Exit Select
                 Case "View History"
                     Dim strPileNumber As String = ""
@@ -52,6 +53,7 @@ Public Class frmTabletPreDrillingSearch
 
                     m_frm = New frmTabletPreDrillingHis(CType(strPileNumber, String))
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                     Exit Select
                 Case "Close"
                     Me.Close()

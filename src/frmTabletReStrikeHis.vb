@@ -21,6 +21,7 @@ Public Class frmTabletReStrikeHis
 
                         m_frm = New frmTabletReStrike(guidReStrike, String.Empty, strPileNo)
                         m_frm.ShowDialog()
+                        m_frm.Dispose()
                         ' Reload once the dialog closes so edits made there show in the grid.
                         Me.LoadData()
 

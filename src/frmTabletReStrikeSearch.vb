@@ -39,6 +39,7 @@ Public Class frmTabletReStrikeSearch
                     m_frm = New frmTabletReStrike(strPileRestrikeGUID, strArea, strPile)
                     ' Modal, so this screen waits until the entry form closes.
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                 Case "View History"
                     strPile = m_frmPileDrivenList.PileNumber
                     If strPile.Length = 0 Then
@@ -47,6 +48,7 @@ Public Class frmTabletReStrikeSearch
                     End If
                     m_frm = New frmTabletReStrikeHis(strPile)
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                 Case "Close"
                     Me.Close()
             End Select

@@ -125,7 +125,9 @@ Public Class frmTabletSectionView
             m_Form = New frmTabletFinalDrive("", m_strPileNo, m_currInstallRecordID, m_strRigNo, m_strPlatformRL, False)
             ' Cancelling the end-of-drive form keeps this form open; any other result closes it
             ' with OK.
-            If m_Form.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Dim dlgResult As DialogResult = m_Form.ShowDialog
+            m_Form.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then
                 Return
             End If
             Me.DialogResult = Windows.Forms.DialogResult.OK

@@ -10,6 +10,7 @@ Public Class frmTabletTransferDecision
         m_form = New frmTabletModeOfFailure
 
         Dim enuResults As DialogResult = m_form.ShowDialog
+        m_form.Dispose()
 
         If enuResults = Windows.Forms.DialogResult.Cancel Then
 

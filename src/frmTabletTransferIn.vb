@@ -24,6 +24,7 @@ Public Class frmTabletTransferIn
                     g_arrListTransferInRemovedList = New ArrayList
                     m_frm = New frmTabletTransferInHistory(Nothing)
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                     Dim dt As DataTable = CType(Me.dgTransaction.DataSource, DataTable)
                     For Each id As Guid In g_arrListTransferInRemovedList
                         ' IDs are stored as strings in the default Guid format, which is the same
@@ -117,6 +118,7 @@ Public Class frmTabletTransferIn
 
             m_frm = New frmTabletTransferDecision
             m_frm.ShowDialog()
+            m_frm.Dispose()
 
             ' An empty condition means the decision dialog set nothing, so nothing is saved.
             If g_strTransferCondition = "" Then

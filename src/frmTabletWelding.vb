@@ -86,6 +86,7 @@ Public Class frmTabletWelding
                     If m_form.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Me.Close()
                     End If
+                    m_form.Dispose()
                 End If
             Case "Save & Close"
                 If SaveData() = True Then
