@@ -51,7 +51,7 @@ Public Class frmTabletReDriveSearch
                                                                                               False, Now(), "")
                         clsGeneralMethods.SetDataMofified(True)
 
-                        Dim frm As New frmTabletDrivingCheckList(strPipeNo, m_strPileNo, PileInstallID, _
+                        Using frm As New frmTabletDrivingCheckList(strPipeNo, m_strPileNo, PileInstallID, _
                                                                 PILEntity_ID, strSelTime, strPipeLevel)
                         ' Cancelling the checklist leaves this screen open to pick another pile;
                         ' any other result closes it.
@@ -60,6 +60,7 @@ Public Class frmTabletReDriveSearch
                         Else
                             Me.Close()
                         End If
+                        End Using
                     Else
                         clsGeneralMethods.ShowMsg("There is no record. Posible reason: This Pile has not been driven.")
                     End If
@@ -71,6 +72,7 @@ Public Class frmTabletReDriveSearch
                 If m_strPileNo.Length > 0 Then
                     m_frm = New frmTabletReOpenPileHis(m_strPileNo)
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                 Else
                     clsGeneralMethods.ShowMsg("Please choose a record!")
                 End If
