@@ -54,7 +54,11 @@ Public Class frmTabletReOpenPileHis
                         m_frm = New frmTabletDrivingCheckList(strPipeNumber, strPileNumber, strPileInstallationID, strPredrillRequired, strRigPlantNumber, strPlatformRL, True)
                         ' ShowDialog blocks until the checklist closes, so the reload below picks
                         ' up its edits.
-                        m_frm.ShowDialog()
+                        Try
+                            m_frm.ShowDialog()
+                        Finally
+                            m_frm.Dispose()
+                        End Try
                         LoadData()
                     End If
                 Case "Remove"
