@@ -19,6 +19,7 @@ Public Class frmTabletReOpenPileSearch
                     m_strPileNo = m_frmPileDrivenList.PileNumber
                     m_frm = New frmTabletReOpenPileHis(m_strPileNo)
                     m_frm.ShowDialog()
+                    m_frm.Dispose()
                 Case "Close"
                     ' Setting DialogResult closes this form when it was shown with ShowDialog,
                     ' returning Cancel to the caller.
