@@ -146,6 +146,39 @@ Public Class PcJobTests
     End Sub
 
     <Fact>
+    Public Sub PileSchedule_ReimportedByItsShortNumber_KeepsTheFullNumber()
+        ' A sheet's number of three parts is looked up by its first and last part: "AREA-N-7" is the pile "AREA-N-3-7".
+        Dim strArea As String = ExportTests.NewArea("JS")
+        Dim strPile As String = strArea & "-N-3-7"
+        ImportSchedule(strPile, "610")
+        ImportSchedule(strArea & "-N-7", "762")
+        Dim dt As DataTable = clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strPile)})
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("762", dt.Rows(0)("PileDiameter"))
+        Assert.Equal(0, clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strArea & "-N-7")}).Rows.Count)
+    End Sub
+
+    ''' <summary>Imports one pile of configuration 1's layout on the schedule import screen.</summary>
+    Private Shared Sub ImportSchedule(ByVal strPile As String, ByVal strDiameter As String)
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim book As New Workbook()
+        book.SetCurrentFormat(WorkbookFormat.Excel2007)
+        Dim sheet As Worksheet = book.Worksheets.Add("Schedule")
+        Dim astrPile As String() = {strPile, "Yes", "2.5", "Yes", "Fixed", strDiameter, "12.7", "1000", "2000", "3", "2", "0", "2", "1", "0", "1", "-10", "0", "-2", "-20", "24"}
+        For c As Integer = 0 To 20
+            sheet.Rows(0).Cells(c).Value = "Column " & c
+            sheet.Rows(4).Cells(c).Value = astrPile(c)
+        Next
+        book.Save(strFile)
+        Using frm As New frmPileScheduleImport(Guid.Empty), dlg As New ImportTests.Answerer(frm, strFile)
+            frm.txtPath.Text = strFile
+            frm.btnImport.PerformClick()
+            Assert.Equal(0, dlg.Boxes)
+        End Using
+        File.Delete(strFile)
+    End Sub
+
+    <Fact>
     Public Sub InstallationRecord_ReportShown_AndBatchExportedToPdf()
         Dim strArea As String = ExportTests.NewArea("JR")
         Dim strPile As String = strArea & "-5"
