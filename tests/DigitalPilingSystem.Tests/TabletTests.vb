@@ -96,14 +96,14 @@ Public Class TabletTests
     End Function
 
     ' A driven pile, through START NEW of the pipe-register version.
-    Private Shared Function DriveNewPile(ByVal strPile As String, Optional ByVal strPredrill As String = "No", Optional ByVal stepCheckList As Action(Of frmTabletDrivingCheckList) = Nothing) As Chain
+    Private Shared Function DriveNewPile(ByVal strPile As String, Optional ByVal strPredrill As String = "No", Optional ByVal stepCheckList As Action(Of frmTabletDrivingCheckList) = Nothing, Optional ByVal stepFinalDrive As Action(Of frmTabletFinalDrive) = Nothing) As Chain
         Dim strPipe As String = "TP" & strPile
         Schedule(strPile, strPredrill)
         clsDBPipe.Insert(strPipe, "CN", Nothing, Nothing, "610", "12.7", "12", Nothing, Nothing, True, Nothing, Nothing, Now, Nothing)
         Using frm As New frmTabletMatchingPipe()
             frm.Show()
             frm.txtPileNo.Text = strPile : frm.txtPipeNo.Text = strPipe
-            Return New Chain().On(Of frmTabletDrivingCheckList)(If(stepCheckList, AddressOf AnswerCheckList)).On(Of frmTabletFinalDrive)(AddressOf FillFinalDrive).Run(Bar(frm, "Next Page"))
+            Return New Chain().On(Of frmTabletDrivingCheckList)(If(stepCheckList, AddressOf AnswerCheckList)).On(Of frmTabletFinalDrive)(If(stepFinalDrive, AddressOf FillFinalDrive)).Run(Bar(frm, "Next Page"))
         End Using
     End Function
 
@@ -187,6 +187,22 @@ Public Class TabletTests
     End Sub
 
     <Fact>
+    Public Sub NewPile_SaveWaitsForVerticalityY()
+        Dim strPile As String = NewPile(), blnEnabled As Boolean = True
+        Dim chn As Chain = DriveNewPile(strPile, stepFinalDrive:=Sub(f)
+                                                                    ' Everything is filled but Verticality Y, left on "Select...".
+                                                                    For Each txt As TextBox In {f.txtFinalSetPer10Blows, f.txtFinalSet, f.txtOffsetX, f.txtOffsetY, f.txtDrivenLength, f.txtDepthToTopOfSoil, f.txtTempCompression}
+                                                                        If txt.Visible AndAlso txt.Text = "" Then txt.Text = "1.5"
+                                                                    Next
+                                                                    f.cboHammerDrop.SelectedIndex = 1 : f.cboVerticalityX.SelectedIndex = 1
+                                                                    blnEnabled = f.btnSave.Enabled
+                                                                    FillFinalDrive(f)
+                                                                End Sub)
+        Assert.False(blnEnabled)
+        Assert.True(CBool(Driven(strPile).Rows(0)("IsCompleted")), String.Join(" | ", chn.Messages))
+    End Sub
+
+    <Fact>
     Public Sub NewPile_SectionVersionDrivenThroughSectionView()
         Dim strPile As String = NewPile(), chn As Chain, strShown As String = "", intVersion As Integer = g_DPSConfiguration.DPSVersionID
         Schedule(strPile)
@@ -235,6 +251,32 @@ Public Class TabletTests
         End Using
         Dim strSig As Object = StandInDb.Scalar("SELECT Signature FROM PileInstallationRecord WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile & "-RD"))
         Assert.True(Signature().Equals(strSig), String.Join(" | ", chn.Messages))
+    End Sub
+
+    <Fact>
+    Public Sub ReDrive_DrivenLengthBeyondThePipeKeptWhenConfirmed()
+        Dim strPile As String = NewPile(), chn As Chain
+        DriveNewPile(strPile)
+        Using frm As New frmTabletReDriveSearch(Nothing)
+            frm.Show()
+            PickDriven(frm.pBody, strPile)
+            ' The pipe is 12 m; 13 m is entered on the keypad and the warning answered Yes.
+            chn = New Chain().On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList) _
+                             .On(Of frmTabletReDriveSignOff)(Sub(f) Sign(f.InkSecureSignature1)) _
+                             .On(Of frmKeypadNumeric)(Sub(k)
+                                                          k.Value = 13D
+                                                          k.butOK.PerformClick()
+                                                      End Sub) _
+                             .On(Of frmTabletFinalReDrive)(Sub(f)
+                                                               For Each txt As TextBox In {f.txtFinalSetPer10Blows, f.txtFinalSet, f.txtOffsetX, f.txtOffsetY, f.txtDepthToTopOfSoil}
+                                                                   txt.Text = "2.5"
+                                                               Next
+                                                               f.cboHammerDrop.SelectedIndex = 1 : f.cboVerticalityX.SelectedIndex = 1 : f.cboVerticalityY.SelectedIndex = 1
+                                                               GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtDrivenLength, {EventArgs.Empty})
+                                                               f.btnSave.PerformClick()
+                                                           End Sub).Run(Bar(frm, "New Record"))
+        End Using
+        Assert.True(13D = Saved("SELECT DrivenLength FROM PileInstallationRecord WHERE PileNumber = @p", strPile & "-RD"), String.Join(" | ", chn.Messages))
     End Sub
 
     <Theory>
