@@ -121,6 +121,24 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub CutOffImport_ReimportedRow_UpdatesTheRemarks()
+        Dim strArea As String = ScheduleArea(1)
+        For Each strRemarks As String In {"level", "re-cut"}
+            Dim strFile As String = MakeWorkbook(".xlsx", {"Barge", "Pile", "TOP", "", "Type of Cut", "Actual Cut", "Plug Depth", "Remarks"}, Nothing, Nothing, Nothing, Nothing, Nothing,
+                                                 {strArea, "1", "2024-03-05", "", "F1", "0.85", "1.2", strRemarks})
+            Using frm As New frmPileCutOffSearch(Nothing), dlg As New Answerer(frm, strFile)
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Import Excel").PerformClick()
+                ' "Done" only.
+                Assert.Equal(1, dlg.Boxes)
+            End Using
+            File.Delete(strFile)
+        Next
+        Dim dt As DataTable = clsDBPileCutOff.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strArea & "-1")})
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("re-cut", dt.Rows(0)("Comment"))
+    End Sub
+
+    <Fact>
     Public Sub CleanOutImport_InsertsTheRowsOfScheduledPiles()
         Dim strArea As String = ScheduleArea(2)
         Dim strFile As String = MakeWorkbook(".xls", {"Prefix", "Infra File No", "Excel File No", "Pile Number", "Date Completed", "Plug Before", "Plug After", "", "Comment"}, Nothing, Nothing, Nothing, Nothing, Nothing,
