@@ -271,6 +271,27 @@ Public Class PcJobTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceReport_WeekOverTwoMonths_CountsEachDiameterOnItsRow()
+        ' The week ending Saturday 2 November 2019 starts in October.
+        Dim strArea As String = ExportTests.NewArea("JM")
+        For Each pile In {Tuple.Create("-1", "457", New Date(2019, 10, 31, 11, 0, 0)), Tuple.Create("-2", "457", New Date(2019, 11, 1, 11, 0, 0)), Tuple.Create("-3", "610", New Date(2019, 11, 1, 11, 0, 0))}
+            InsertPile(strArea & pile.Item1, pile.Item2)
+            InsertDrive(strArea & pile.Item1, pile.Item3)
+        Next
+        Using frm As New frmInvoiceReport(Nothing)
+            frm.Show()
+            Application.DoEvents()
+            frm.dtpStartDate.Value = New Date(2019, 11, 2)
+            frm.dtpEndDate.Value = New Date(2019, 11, 2)
+            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearchWeeklyReport))
+            ' Piles installed: both 457mm piles on the 457mm row, the 610mm pile on its own.
+            Dim view = UserActions.ViewOf(frm.dgWeekly)
+            Assert.Equal({"457.0mm", "2"}, {view.Rows(2).Cells(2).FormattedValue, view.Rows(2).Cells(6).FormattedValue})
+            Assert.Equal({"610.0mm", "1"}, {view.Rows(3).Cells(2).FormattedValue, view.Rows(3).Cells(6).FormattedValue})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InvoiceReport_CountsThePipesTransferredInAtWheatstone()
         ' Two 610 pipes received at the Wheatstone site, one without driving bands.
         ReceiveAtWheatstone(ExportTests.NewArea("WS"), New Date(2022, 5, 12, 9, 0, 0), {"610", "610"}, {0, 1})
