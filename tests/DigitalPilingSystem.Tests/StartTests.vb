@@ -1,5 +1,5 @@
-' The start of the program: the location asked on a first start, the connection screen's test, login, settings
-' between loads.
+' The start of the program: the location asked on a first start, the connection screen's test and saved values,
+' login, settings between loads.
 ' StandInDb starts the SQL Server stand-in once and creates the database the way a first start does.
 Public Class StandInDb
     Implements IDisposable
@@ -183,6 +183,25 @@ Public Class StartTests
             Next
         End Using
         Assert.Equal({"Connection Failure", "Connection Successful"}, lstShown)
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseConnection_SavedAgainKeepsAPasswordWithAnEqualsSign()
+        Dim strKeep As String = g_strConnectionString
+        Dim strSaved As String = "Data Source=127.0.0.1,14330;Initial Catalog=DigitalPilingSystem;Persist Security Info=True;User ID=dps;Password=Drive=2024"
+        g_AppSettings.ConnectionString = strSaved
+        Try
+            Using frm As New frmDatabaseConnection()
+                frm.Show()
+                Assert.Equal("Drive=2024", frm.txtPassword.Text)
+                Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSave))
+            End Using
+            Assert.Equal(strSaved, g_AppSettings.ConnectionString)
+        Finally
+            g_strConnectionString = strKeep
+            g_AppSettings.ConnectionString = strKeep
+            g_AppSettings.SaveSettings()
+        End Try
     End Sub
 
     <Fact>
