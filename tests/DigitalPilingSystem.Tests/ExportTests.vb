@@ -91,26 +91,6 @@ Public Class ExportTests
         ' Tip Elevation is Platform RL less Driven Length; Coating Elevation - Bottom is 6 m above it.
         Assert.Equal(-18.3, CDbl(row.Cells(13).Value), 6)
         Assert.Equal(-12.3, CDbl(row.Cells(14).Value), 6)
-    End Sub
-
-    <Fact>
-    Public Sub ProductionReport_ExportPutsTheGroupCaptionsOverTheirColumns()
-        Dim strArea As String = NewArea("XG")
-        Dim strPile As String = strArea & "-P-6"
-        InsertDrivenPile(strPile, New Date(2018, 4, 10, 9, 0, 0))
-        Dim strFile As String = Path.Combine(Path.GetTempPath(), strArea & ".xlsx")
-
-        Dim sheet As Worksheet
-        Using frm As New frmProductionReport(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            frm.chkDate.Checked = True
-            frm.dtpStartDate.Value = New Date(2018, 4, 10)
-            frm.dtpEndDate.Value = New Date(2018, 4, 10)
-            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearch))
-            sheet = Export(frm, frm.UltraExplorerBar1, strFile)
-        End Using
-
         ' The group caption over a column is the nearest one at or left of it in row 6: a merged caption sits in its first cell.
         Dim Caption = Function(strColumn As String) As Object
                           Dim c As Integer = Enumerable.Range(0, 200).First(Function(i) Equals(sheet.Rows(7).Cells(i).Value, strColumn))

@@ -115,16 +115,7 @@ Public Class PcJobTests
         ' Configuration 1 reads its own layout: a caption row, three rows it skips, then a pile a row in 21 columns.
         Assert.Equal(DPSVersionSystem.Valbedex, CType(g_DPSConfiguration.DPSVersionID, DPSVersionSystem))
         Dim strPile As String = ExportTests.NewArea("JI") & "-7"
-        Dim strFile As String = Path.Combine(Path.GetTempPath(), strPile & ".xlsx")
-        Dim book As New Workbook()
-        book.SetCurrentFormat(WorkbookFormat.Excel2007)
-        Dim sheet As Worksheet = book.Worksheets.Add("Schedule")
-        Dim astrPile As String() = {strPile, "Yes", "2.5", "Yes", "Fixed", "610", "12.7", "1000", "2000", "3", "2", "0", "2", "1", "0", "1", "-10", "0", "-2", "-20", "24"}
-        For c As Integer = 0 To 20
-            sheet.Rows(0).Cells(c).Value = "Column " & c
-            sheet.Rows(4).Cells(c).Value = astrPile(c)
-        Next
-        book.Save(strFile)
+        Dim strFile As String = ScheduleWorkbook(strPile, "610")
 
         Using frm As New frmPileScheduleView(Nothing)
             frm.Show()
@@ -158,8 +149,8 @@ Public Class PcJobTests
         Assert.Equal(0, clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strArea & "-N-7")}).Rows.Count)
     End Sub
 
-    ''' <summary>Imports one pile of configuration 1's layout on the schedule import screen.</summary>
-    Private Shared Sub ImportSchedule(ByVal strPile As String, ByVal strDiameter As String)
+    ''' <summary>A workbook of configuration 1's layout holding one pile; returns its path.</summary>
+    Private Shared Function ScheduleWorkbook(ByVal strPile As String, ByVal strDiameter As String) As String
         Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".xlsx")
         Dim book As New Workbook()
         book.SetCurrentFormat(WorkbookFormat.Excel2007)
@@ -170,6 +161,12 @@ Public Class PcJobTests
             sheet.Rows(4).Cells(c).Value = astrPile(c)
         Next
         book.Save(strFile)
+        Return strFile
+    End Function
+
+    ''' <summary>Imports one pile of configuration 1's layout on the schedule import screen.</summary>
+    Private Shared Sub ImportSchedule(ByVal strPile As String, ByVal strDiameter As String)
+        Dim strFile As String = ScheduleWorkbook(strPile, strDiameter)
         Using frm As New frmPileScheduleImport(Guid.Empty), dlg As New ImportTests.Answerer(frm, strFile)
             frm.txtPath.Text = strFile
             frm.btnImport.PerformClick()
@@ -255,12 +252,7 @@ Public Class PcJobTests
             InsertPile(strArea & "-" & i, "610")
             InsertDrive(strArea & "-" & i, New Date(2022, 5, 10 + i, 11, 0, 0))
         Next
-        Using frm As New frmInvoiceReport(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            frm.dtpStartDate.Value = New Date(2022, 5, 14)
-            frm.dtpEndDate.Value = New Date(2022, 5, 14)
-            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearchWeeklyReport))
+        Using frm As frmInvoiceReport = SearchWeek(New Date(2022, 5, 14))
             ' Sheet rows from 8 become grid rows; the week's 610mm row is sheet row 11, column 6 the piles installed.
             Dim view = UserActions.ViewOf(frm.dgWeekly)
             Assert.Equal("610.0mm", view.Rows(3).Cells(2).FormattedValue)
@@ -278,12 +270,7 @@ Public Class PcJobTests
             InsertPile(strArea & pile.Item1, pile.Item2)
             InsertDrive(strArea & pile.Item1, pile.Item3)
         Next
-        Using frm As New frmInvoiceReport(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            frm.dtpStartDate.Value = New Date(2019, 11, 2)
-            frm.dtpEndDate.Value = New Date(2019, 11, 2)
-            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearchWeeklyReport))
+        Using frm As frmInvoiceReport = SearchWeek(New Date(2019, 11, 2))
             ' Piles installed: both 457mm piles on the 457mm row, the 610mm pile on its own.
             Dim view = UserActions.ViewOf(frm.dgWeekly)
             Assert.Equal({"457.0mm", "2"}, {view.Rows(2).Cells(2).FormattedValue, view.Rows(2).Cells(6).FormattedValue})
@@ -291,16 +278,22 @@ Public Class PcJobTests
         End Using
     End Sub
 
+    ''' <summary>The invoice report, shown and searched for the week ending dteWeekEnd.</summary>
+    Private Shared Function SearchWeek(ByVal dteWeekEnd As Date) As frmInvoiceReport
+        Dim frm As New frmInvoiceReport(Nothing)
+        frm.Show()
+        Application.DoEvents()
+        frm.dtpStartDate.Value = dteWeekEnd
+        frm.dtpEndDate.Value = dteWeekEnd
+        Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearchWeeklyReport))
+        Return frm
+    End Function
+
     <Fact>
     Public Sub InvoiceReport_CountsThePipesTransferredInAtWheatstone()
         ' Two 610 pipes received at the Wheatstone site, one without driving bands.
         ReceiveAtWheatstone(ExportTests.NewArea("WS"), New Date(2022, 5, 12, 9, 0, 0), {"610", "610"}, {0, 1})
-        Using frm As New frmInvoiceReport(Nothing)
-            frm.Show()
-            Application.DoEvents()
-            frm.dtpStartDate.Value = New Date(2022, 5, 14)
-            frm.dtpEndDate.Value = New Date(2022, 5, 14)
-            Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSearchWeeklyReport))
+        Using frm As frmInvoiceReport = SearchWeek(New Date(2022, 5, 14))
             ' The week's 610mm row: delivered with bands, without, in all.
             Assert.Equal({"1", "1", "2"}, Enumerable.Range(3, 3).Select(Function(c) UserActions.ViewOf(frm.dgWeekly).Rows(3).Cells(c).FormattedValue))
         End Using

@@ -234,50 +234,44 @@ Public Class TabletTests
 
     <Fact>
     Public Sub ReDrive_SignedOffAndSaved()
-        Dim strPile As String = NewPile(), chn As Chain
+        Dim strPile As String = NewPile()
         DriveNewPile(strPile)
-        Using frm As New frmTabletReDriveSearch(Nothing)
-            frm.Show()
-            PickDriven(frm.pBody, strPile)
-            chn = New Chain().On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList) _
-                             .On(Of frmTabletReDriveSignOff)(Sub(f) Sign(f.InkSecureSignature1)) _
-                             .On(Of frmTabletFinalReDrive)(Sub(f)
-                                                               For Each txt As TextBox In {f.txtFinalSetPer10Blows, f.txtFinalSet, f.txtOffsetX, f.txtOffsetY, f.txtDrivenLength, f.txtDepthToTopOfSoil}
-                                                                   txt.Text = "2.5"
-                                                               Next
-                                                               f.cboHammerDrop.SelectedIndex = 1 : f.cboVerticalityX.SelectedIndex = 1 : f.cboVerticalityY.SelectedIndex = 1
-                                                               f.btnSave.PerformClick()
-                                                           End Sub).Run(Bar(frm, "New Record"))
-        End Using
+        Dim chn As Chain = ReDrive(strPile, Sub(f) f.txtDrivenLength.Text = "2.5", New Chain())
         Dim strSig As Object = StandInDb.Scalar("SELECT Signature FROM PileInstallationRecord WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile & "-RD"))
         Assert.True(Signature().Equals(strSig), String.Join(" | ", chn.Messages))
     End Sub
 
     <Fact>
     Public Sub ReDrive_DrivenLengthBeyondThePipeKeptWhenConfirmed()
-        Dim strPile As String = NewPile(), chn As Chain
+        Dim strPile As String = NewPile()
         DriveNewPile(strPile)
+        ' The pipe is 12 m; 13 m is entered on the keypad and the warning answered Yes.
+        Dim chn As Chain = ReDrive(strPile, Sub(f) GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtDrivenLength, {EventArgs.Empty}),
+                                   New Chain().On(Of frmKeypadNumeric)(Sub(k)
+                                                                           k.Value = 13D
+                                                                           k.butOK.PerformClick()
+                                                                       End Sub))
+        Assert.True(13D = Saved("SELECT DrivenLength FROM PileInstallationRecord WHERE PileNumber = @p", strPile & "-RD"), String.Join(" | ", chn.Messages))
+    End Sub
+
+    ''' <summary>Re-drives a driven pile from the re-drive search: check list, sign-off, then the final re-drive page
+    ''' filled and saved, its driven length entered by enterDrivenLength; chn holds any other answers.</summary>
+    Private Shared Function ReDrive(ByVal strPile As String, ByVal enterDrivenLength As Action(Of frmTabletFinalReDrive), ByVal chn As Chain) As Chain
         Using frm As New frmTabletReDriveSearch(Nothing)
             frm.Show()
             PickDriven(frm.pBody, strPile)
-            ' The pipe is 12 m; 13 m is entered on the keypad and the warning answered Yes.
-            chn = New Chain().On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList) _
-                             .On(Of frmTabletReDriveSignOff)(Sub(f) Sign(f.InkSecureSignature1)) _
-                             .On(Of frmKeypadNumeric)(Sub(k)
-                                                          k.Value = 13D
-                                                          k.butOK.PerformClick()
-                                                      End Sub) _
-                             .On(Of frmTabletFinalReDrive)(Sub(f)
-                                                               For Each txt As TextBox In {f.txtFinalSetPer10Blows, f.txtFinalSet, f.txtOffsetX, f.txtOffsetY, f.txtDepthToTopOfSoil}
-                                                                   txt.Text = "2.5"
-                                                               Next
-                                                               f.cboHammerDrop.SelectedIndex = 1 : f.cboVerticalityX.SelectedIndex = 1 : f.cboVerticalityY.SelectedIndex = 1
-                                                               GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtDrivenLength, {EventArgs.Empty})
-                                                               f.btnSave.PerformClick()
-                                                           End Sub).Run(Bar(frm, "New Record"))
+            Return chn.On(Of frmTabletDrivingCheckList)(AddressOf AnswerCheckList) _
+                      .On(Of frmTabletReDriveSignOff)(Sub(f) Sign(f.InkSecureSignature1)) _
+                      .On(Of frmTabletFinalReDrive)(Sub(f)
+                                                        For Each txt As TextBox In {f.txtFinalSetPer10Blows, f.txtFinalSet, f.txtOffsetX, f.txtOffsetY, f.txtDepthToTopOfSoil}
+                                                            txt.Text = "2.5"
+                                                        Next
+                                                        enterDrivenLength(f)
+                                                        f.cboHammerDrop.SelectedIndex = 1 : f.cboVerticalityX.SelectedIndex = 1 : f.cboVerticalityY.SelectedIndex = 1
+                                                        f.btnSave.PerformClick()
+                                                    End Sub).Run(Bar(frm, "New Record"))
         End Using
-        Assert.True(13D = Saved("SELECT DrivenLength FROM PileInstallationRecord WHERE PileNumber = @p", strPile & "-RD"), String.Join(" | ", chn.Messages))
-    End Sub
+    End Function
 
     <Theory>
     <InlineData(frmTabletPileTesting.PileTestingType.IndicatorPiles)>
