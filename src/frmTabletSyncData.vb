@@ -29,7 +29,7 @@ Public Class frmTabletSyncData
                 Try
                     ' Clicking Sync before a connection check has succeeded does nothing.
                     If m_blnConnected Then
-                        If g_AppSettings.SyncStatus = "Syncing Data" Then
+                        If g_AppSettings.SyncStatus = "Syncing Data" OrElse bgWorker.IsBusy Then
                             clsGeneralMethods.ShowMsg("There is an automated sync is running, please wait")
                         Else
                             ' This shared status is saved before the worker starts so an automated
@@ -86,7 +86,8 @@ Public Class frmTabletSyncData
 
     Private Sub bgWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgWorker.DoWork
         Try
-            Me.tmrCheckWebService.Enabled = False
+            SetTimerEnabled(False)
+            m_Stats = Nothing
             m_synchHelper = New clsSyncHelper(g_strServerConnectionString)
             m_Stats = m_synchHelper.SyncData()
             g_AppSettings.LastSynced = DateTime.Now
@@ -99,14 +100,27 @@ Public Class frmTabletSyncData
             g_AppSettings.SyncStatus = ""
             g_AppSettings.SaveSettings()
             MsgBox(ex.Message)
+            Throw
         Finally
-            Me.tmrCheckWebService.Enabled = True
+            SetTimerEnabled(True)
         End Try
+    End Sub
+
+    Private Sub SetTimerEnabled(ByVal blnEnabled As Boolean)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of Boolean)(AddressOf SetTimerEnabled), blnEnabled)
+        Else
+            Me.tmrCheckWebService.Enabled = blnEnabled
+        End If
     End Sub
 
     Private Sub bgWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorker.RunWorkerCompleted
         objProgress.Value = 100
-        lblStatus.Text = "Synchronization Completed!"
+        If e.Error Is Nothing Then
+            lblStatus.Text = "Synchronization Completed!"
+        Else
+            lblStatus.Text = "Synchronization Failed!"
+        End If
 
         ' m_Stats stays Nothing until a SyncData call has returned.
         If Not m_Stats Is Nothing Then
