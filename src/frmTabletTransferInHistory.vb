@@ -24,15 +24,19 @@ Public Class frmTabletTransferInHistory
                                 g_arrListTransferInRemovedList.Add(pipeTransID)
                                 btnSearch_Click(Nothing, Nothing)
                             Else
-                                For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In dgPipeTransaction.Selected.Rows
-                                    pipeTransID = row.Cells(0).Value
-                                    clsDBPipeTransaction.Delete(pipeTransID)
-                                    g_arrListTransferInRemovedList.Add(pipeTransID)
-                                Next
-                                btnSearch_Click(Nothing, Nothing)
+                                Try
+                                    For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In dgPipeTransaction.Selected.Rows
+                                        pipeTransID = row.Cells(0).Value
+                                        clsDBPipeTransaction.Delete(pipeTransID)
+                                        g_arrListTransferInRemovedList.Add(pipeTransID)
+                                        clsGeneralMethods.SetDataMofified(True)
+                                    Next
+                                Finally
+                                    btnSearch_Click(Nothing, Nothing)
+                                End Try
                             End If
-                            ' Reached only when every delete succeeded; an exception skips the
-                            ' changed flag.
+                            ' Reached only when every delete succeeded; the multi-row loop also
+                            ' sets the changed flag after each row it deletes.
                             clsGeneralMethods.SetDataMofified(True)
                         End If
                     Else
