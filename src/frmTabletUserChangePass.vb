@@ -41,6 +41,7 @@ Public Class frmTabletUserChangePass
 
 
         clsDBUsers.Update(g_guidUserLogonID, New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@Password", NewPass)})
+        g_strUserPassword = NewPass
 
         clsGeneralMethods.ShowMsg("Changed Successfully!")
 
