@@ -22,6 +22,7 @@ Public Class frmUserView
                 Case "Add"
                     frm = New frmUserAddEdit(Nothing)
                     frm.ShowDialog()
+                    frm.Dispose()
                     Return
 
                 Case "Edit"
@@ -30,6 +31,7 @@ Public Class frmUserView
                         Dim userID As Guid = CType(Me.gridView.ActiveRow.Cells("UserID").Value, Guid)
                         frm = New frmUserAddEdit(userID)
                         frm.ShowDialog()
+                        frm.Dispose()
                         ' Re-runs the search so the grid shows the saved changes; the handler
                         ' ignores its sender and event arguments.
                         Me.btnSearch_Click(Nothing, Nothing)
@@ -58,6 +60,7 @@ Public Class frmUserView
                 Case "Import From Excel"
                     frm = New frmUserImport(Nothing)
                     frm.ShowDialog()
+                    frm.Dispose()
                     Return
 
             End Select
