@@ -49,19 +49,24 @@ Public Class frmWeldProcedureListSearch
     End Sub
 
     Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridView.AfterCellUpdate
-        ' Commits the edited row and pushes grid values into the bound DataTable, so Update below
-        ' sees the change as a modified or added row.
-        gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
+        Try
+            ' Commits the edited row and pushes grid values into the bound DataTable, so Update below
+            ' sees the change as a modified or added row.
+            gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
 
-        Me.gridView.UpdateData()
+            Me.gridView.UpdateData()
 
-        ' The builder derives INSERT, UPDATE and DELETE from the adapter's SELECT, which needs
-        ' WeldProcedureID in that SELECT as the key.
-        Dim objSqlCommandBuilder As New System.Data.SqlClient.SqlCommandBuilder(m_daAdapter)
-        objSqlCommandBuilder.GetUpdateCommand()
-        m_daAdapter.AcceptChangesDuringFill = True
-        m_daAdapter.AcceptChangesDuringUpdate = True
-        m_daAdapter.Update(gridView.DataSource)
+            ' The builder derives INSERT, UPDATE and DELETE from the adapter's SELECT, which needs
+            ' WeldProcedureID in that SELECT as the key.
+            Dim objSqlCommandBuilder As New System.Data.SqlClient.SqlCommandBuilder(m_daAdapter)
+            objSqlCommandBuilder.GetUpdateCommand()
+            m_daAdapter.AcceptChangesDuringFill = True
+            m_daAdapter.AcceptChangesDuringUpdate = True
+            m_daAdapter.Update(gridView.DataSource)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            CType(gridView.DataSource, DataTable).RejectChanges()
+        End Try
     End Sub
 
     Private m_daAdapter As System.Data.SqlClient.SqlDataAdapter
