@@ -64,22 +64,27 @@ Public Class frmManufactoryRecordBook
     End Sub
 
     Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridView.AfterCellUpdate
-        ' Commit the cell's edit into the bound DataTable first, or Update would not see the new
-        ' value.
-        gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
+        Try
+            ' Commit the cell's edit into the bound DataTable first, or Update would not see the new
+            ' value.
+            gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
 
-        gridView.UpdateData()
+            gridView.UpdateData()
 
-        Dim cb As SqlClient.SqlCommandBuilder
-        ' The builder creates the INSERT, UPDATE and DELETE commands from the adapter's SELECT;
-        ' UPDATE and DELETE need a key column such as ManufactureRecordID in it.
-        cb = New SqlClient.SqlCommandBuilder(m_daAdapter)
-        cb.GetUpdateCommand()
+            Dim cb As SqlClient.SqlCommandBuilder
+            ' The builder creates the INSERT, UPDATE and DELETE commands from the adapter's SELECT;
+            ' UPDATE and DELETE need a key column such as ManufactureRecordID in it.
+            cb = New SqlClient.SqlCommandBuilder(m_daAdapter)
+            cb.GetUpdateCommand()
 
-        m_daAdapter.AcceptChangesDuringFill = True
-        m_daAdapter.AcceptChangesDuringUpdate = True
-        ' Sends every added, changed or deleted row in the table, not only the edited cell.
-        m_daAdapter.Update(gridView.DataSource)
+            m_daAdapter.AcceptChangesDuringFill = True
+            m_daAdapter.AcceptChangesDuringUpdate = True
+            ' Sends every added, changed or deleted row in the table, not only the edited cell.
+            m_daAdapter.Update(gridView.DataSource)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            CType(gridView.DataSource, DataTable).RejectChanges()
+        End Try
     End Sub
 
 #Region "Function Query"

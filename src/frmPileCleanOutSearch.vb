@@ -248,17 +248,22 @@ Public Class frmPileCleanOutSearch
             Exit Sub
         End If
 
-        ' Committing the row and pushing grid edits into the DataTable first gives the adapter
-        ' changed rows to write back.
-        gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
-        gridView.UpdateData()
-        ' SqlCommandBuilder derives the UPDATE from the adapter's select text, so a search must
-        ' have run before any edit is saved.
-        Dim cmdbuilder As New SqlCommandBuilder(m_daAdapter)
-        cmdbuilder.GetUpdateCommand()
-        m_daAdapter.AcceptChangesDuringFill = True
-        m_daAdapter.AcceptChangesDuringUpdate = True
-        m_daAdapter.Update(gridView.DataSource)
+        Try
+            ' Committing the row and pushing grid edits into the DataTable first gives the adapter
+            ' changed rows to write back.
+            gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
+            gridView.UpdateData()
+            ' SqlCommandBuilder derives the UPDATE from the adapter's select text, so a search must
+            ' have run before any edit is saved.
+            Dim cmdbuilder As New SqlCommandBuilder(m_daAdapter)
+            cmdbuilder.GetUpdateCommand()
+            m_daAdapter.AcceptChangesDuringFill = True
+            m_daAdapter.AcceptChangesDuringUpdate = True
+            m_daAdapter.Update(gridView.DataSource)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            CType(gridView.DataSource, DataTable).RejectChanges()
+        End Try
 
     End Sub
 

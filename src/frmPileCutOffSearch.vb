@@ -274,18 +274,23 @@ Public Class frmPileCutOffSearch
     ''' </summary>
     Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridView.AfterCellUpdate
 
-        gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
-        gridView.UpdateData()
-        If Not m_blnCompletedShown Then Exit Sub
+        Try
+            gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
+            gridView.UpdateData()
+            If Not m_blnCompletedShown Then Exit Sub
 
-        Dim cmdBuilder As New SqlCommandBuilder(m_daAdapter)
-        ' Forces the builder to generate the update command from m_daAdapter's select query before
-        ' Update runs.
-        cmdBuilder.GetUpdateCommand()
-        m_daAdapter.AcceptChangesDuringFill = True
-        m_daAdapter.AcceptChangesDuringUpdate = True
+            Dim cmdBuilder As New SqlCommandBuilder(m_daAdapter)
+            ' Forces the builder to generate the update command from m_daAdapter's select query before
+            ' Update runs.
+            cmdBuilder.GetUpdateCommand()
+            m_daAdapter.AcceptChangesDuringFill = True
+            m_daAdapter.AcceptChangesDuringUpdate = True
 
-        m_daAdapter.Update(gridView.DataSource)
+            m_daAdapter.Update(gridView.DataSource)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            CType(gridView.DataSource, DataTable).RejectChanges()
+        End Try
     End Sub
 
     Private Sub btnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click

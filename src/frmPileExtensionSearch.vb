@@ -232,16 +232,21 @@ Public Class frmPileExtensionSearch
 
 
     Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridView.AfterCellUpdate
-        ' Leaving edit mode and calling UpdateData pushes the edited value into the DataTable
-        ' before it is written back.
-        gridView.PerformAction(UltraGridAction.ExitEditMode)
-        gridView.UpdateData()
-        ' Update the datasource
-        Dim objCommandBuilder As System.Data.SqlClient.SqlCommandBuilder = New System.Data.SqlClient.SqlCommandBuilder(m_daAdapter)
-        objCommandBuilder.GetUpdateCommand()
-        m_daAdapter.AcceptChangesDuringFill = True
-        m_daAdapter.AcceptChangesDuringUpdate = True
-        m_daAdapter.Update(gridView.DataSource)
+        Try
+            ' Leaving edit mode and calling UpdateData pushes the edited value into the DataTable
+            ' before it is written back.
+            gridView.PerformAction(UltraGridAction.ExitEditMode)
+            gridView.UpdateData()
+            ' Update the datasource
+            Dim objCommandBuilder As System.Data.SqlClient.SqlCommandBuilder = New System.Data.SqlClient.SqlCommandBuilder(m_daAdapter)
+            objCommandBuilder.GetUpdateCommand()
+            m_daAdapter.AcceptChangesDuringFill = True
+            m_daAdapter.AcceptChangesDuringUpdate = True
+            m_daAdapter.Update(gridView.DataSource)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            CType(gridView.DataSource, DataTable).RejectChanges()
+        End Try
     End Sub
 
     Private Sub gridView_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridView.InitializeLayout

@@ -387,20 +387,25 @@ Public Class frmPileSpliceRecordSearch
     ''' adapter.
     ''' </summary>
     Private Sub gridView_AfterCellUpdate(sender As Object, e As CellEventArgs) Handles gridView.AfterCellUpdate
-        ' Leaving edit mode and calling UpdateData commit the edited value into the DataTable
-        ' before Update runs.
-        gridView.PerformAction(UltraGridAction.ExitEditMode)
-        gridView.UpdateData()
+        Try
+            ' Leaving edit mode and calling UpdateData commit the edited value into the DataTable
+            ' before Update runs.
+            gridView.PerformAction(UltraGridAction.ExitEditMode)
+            gridView.UpdateData()
 
-        ' SqlCommandBuilder derives the UPDATE from the adapter's select, which needs a key column
-        ' in the result. That is why WeldingID stays selected though hidden.
-        Dim cb As New SqlCommandBuilder(Me.m_daAdapter)
-        Dim uc As SqlCommand = cb.GetUpdateCommand()
+            ' SqlCommandBuilder derives the UPDATE from the adapter's select, which needs a key column
+            ' in the result. That is why WeldingID stays selected though hidden.
+            Dim cb As New SqlCommandBuilder(Me.m_daAdapter)
+            Dim uc As SqlCommand = cb.GetUpdateCommand()
 
-        Me.m_daAdapter.AcceptChangesDuringFill = True 'AcceptChanges during Fill
-        Me.m_daAdapter.AcceptChangesDuringUpdate = True 'AcceptChanges during Update (default)
+            Me.m_daAdapter.AcceptChangesDuringFill = True 'AcceptChanges during Fill
+            Me.m_daAdapter.AcceptChangesDuringUpdate = True 'AcceptChanges during Update (default)
 
-        m_daAdapter.Update(gridView.DataSource)
+            m_daAdapter.Update(gridView.DataSource)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            CType(gridView.DataSource, DataTable).RejectChanges()
+        End Try
     End Sub
 
     Private Sub gridView_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs) Handles gridView.InitializeLayout

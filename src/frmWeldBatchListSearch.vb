@@ -59,18 +59,23 @@ Public Class frmWeldBatchListSearch
     End Sub
 
     Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridView.AfterCellUpdate
-        ' Leaves edit mode and pushes grid values into the DataTable first, otherwise Update would
-        ' not see the edited cell.
-        gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
-        gridView.UpdateData()
+        Try
+            ' Leaves edit mode and pushes grid values into the DataTable first, otherwise Update would
+            ' not see the edited cell.
+            gridView.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
+            gridView.UpdateData()
 
-        Dim builder As SqlCommandBuilder = New SqlCommandBuilder(m_daAdapter)
-        builder.GetUpdateCommand()
-        m_daAdapter.AcceptChangesDuringFill = True
-        m_daAdapter.AcceptChangesDuringUpdate = True
-        ' The command builder derives the insert, update and delete commands from the SELECT in
-        ' GetWeldBatchList, so WeldBatchID must stay in that query as the key.
-        m_daAdapter.Update(gridView.DataSource)
+            Dim builder As SqlCommandBuilder = New SqlCommandBuilder(m_daAdapter)
+            builder.GetUpdateCommand()
+            m_daAdapter.AcceptChangesDuringFill = True
+            m_daAdapter.AcceptChangesDuringUpdate = True
+            ' The command builder derives the insert, update and delete commands from the SELECT in
+            ' GetWeldBatchList, so WeldBatchID must stay in that query as the key.
+            m_daAdapter.Update(gridView.DataSource)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            CType(gridView.DataSource, DataTable).RejectChanges()
+        End Try
     End Sub
 
     Private Function GetWeldBatchList() As DataTable

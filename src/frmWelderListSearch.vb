@@ -57,17 +57,22 @@ Public Class frmWelderListSearch
     End Sub
 
     Private Sub gridView_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridView.AfterCellUpdate
-        ' Commit the row and push grid edits into the DataTable first, so Update sees the change.
-        gridView.PerformAction(UltraGridAction.CommitRow)
-        gridView.UpdateData()
-        ' The builder makes insert, update and delete commands from the adapter's SELECT, which
-        ' needs WelderID in it as the key.
-        Dim objCommandBuilder As New SqlClient.SqlCommandBuilder(m_daAdapter)
-        objCommandBuilder.GetUpdateCommand()
-        m_daAdapter.AcceptChangesDuringFill = True
-        m_daAdapter.AcceptChangesDuringUpdate = True
-        ' Update saves every pending change in the table, new rows included.
-        m_daAdapter.Update(gridView.DataSource)
+        Try
+            ' Commit the row and push grid edits into the DataTable first, so Update sees the change.
+            gridView.PerformAction(UltraGridAction.CommitRow)
+            gridView.UpdateData()
+            ' The builder makes insert, update and delete commands from the adapter's SELECT, which
+            ' needs WelderID in it as the key.
+            Dim objCommandBuilder As New SqlClient.SqlCommandBuilder(m_daAdapter)
+            objCommandBuilder.GetUpdateCommand()
+            m_daAdapter.AcceptChangesDuringFill = True
+            m_daAdapter.AcceptChangesDuringUpdate = True
+            ' Update saves every pending change in the table, new rows included.
+            m_daAdapter.Update(gridView.DataSource)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            CType(gridView.DataSource, DataTable).RejectChanges()
+        End Try
     End Sub
 
     Private Function GetWelderList() As DataTable
