@@ -54,6 +54,10 @@ Public Class frmIPilerImportStatus
             ' so files from different archives never mix.
             Dim arrFiles() As String = IO.Directory.GetFiles(m_strRootDir, "*.tar", IO.SearchOption.AllDirectories)
             For Each strFilePath As String In arrFiles
+                If bgWorkerImportData.CancellationPending Then
+                    e.Cancel = True
+                    Exit For
+                End If
                 'Internal unzipping
 
                 Dim strFolder As String = UnZipFiles(strFilePath)
@@ -139,7 +143,9 @@ Public Class frmIPilerImportStatus
         If IO.Directory.Exists(strFolderPath) = True Then
             Dim arrFiles() As String = IO.Directory.GetFiles(strFolderPath, "*.xml", IO.SearchOption.AllDirectories)
             For i As Integer = 0 To arrFiles.Count - 1
+                If bgWorkerImportData.CancellationPending Then Exit For
                 Dim strFilePath As String = arrFiles(i)
+                m_strPileNo = IO.Path.GetFileName(strFilePath)
                 Try
                     If IO.File.Exists(strFilePath) = True Then
                         Dim strJob_Nro As String = ""
@@ -204,126 +210,131 @@ Public Class frmIPilerImportStatus
                             ' every Pile under it.
                             Dim identityNodeList As XmlNodeList = xmlDoc.DocumentElement.SelectNodes("./Job/Machine/Pile")
                             For Each identityNodex As XmlNode In identityNodeList
+                                If bgWorkerImportData.CancellationPending Then Exit For
+                                Try
 
-                                identityNode3 = identityNodex.SelectSingleNode("./Code")
-                                If Not identityNode3 Is Nothing Then
-                                    strPile_Code = identityNode3.InnerText
-                                End If
+                                    identityNode3 = identityNodex.SelectSingleNode("./Code")
+                                    If Not identityNode3 Is Nothing Then
+                                        strPile_Code = identityNode3.InnerText
+                                    End If
 
-                                identityNode3 = identityNodex.SelectSingleNode("./StartTime")
-                                If Not identityNode3 Is Nothing Then
-                                    ' The text is converted to Long implicitly. A non-numeric
-                                    ' value throws, and the outer Catch then skips this pile and
-                                    ' every later pile in the same file.
-                                    lStartTime = identityNode3.InnerText
-                                End If
+                                    identityNode3 = identityNodex.SelectSingleNode("./StartTime")
+                                    If Not identityNode3 Is Nothing Then
+                                        ' The text is converted to Long implicitly. A non-numeric
+                                        ' value throws, and this pile is skipped and the error is
+                                        ' shown.
+                                        lStartTime = identityNode3.InnerText
+                                    End If
 
-                                identityNode3 = identityNodex.SelectSingleNode("./PilingTime")
-                                If Not identityNode3 Is Nothing Then
-                                    lPilingTime = identityNode3.InnerText
-                                End If
+                                    identityNode3 = identityNodex.SelectSingleNode("./PilingTime")
+                                    If Not identityNode3 Is Nothing Then
+                                        lPilingTime = identityNode3.InnerText
+                                    End If
 
-                                identityNode3 = identityNodex.SelectSingleNode("./Len")
-                                If Not identityNode3 Is Nothing Then
-                                    Try
-                                        ' Len is divided by 100, so "1250" becomes "12.5". If it
-                                        ' does not parse, the value from the previous pile in this
-                                        ' file is kept.
-                                        strPile_Len = Decimal.Parse(identityNode3.InnerText) / New Decimal(100)
-                                    Catch ex As Exception
+                                    identityNode3 = identityNodex.SelectSingleNode("./Len")
+                                    If Not identityNode3 Is Nothing Then
+                                        Try
+                                            ' Len is divided by 100, so "1250" becomes "12.5". If it
+                                            ' does not parse, the length is left empty.
+                                            strPile_Len = Decimal.Parse(identityNode3.InnerText) / New Decimal(100)
+                                        Catch ex As Exception
+                                            strPile_Len = ""
+                                        End Try
+                                    End If
 
-                                    End Try
-                                End If
+                                    identityNode3 = identityNodex.SelectSingleNode("./Size")
+                                    If Not identityNode3 Is Nothing Then
+                                        Try
+                                            ' Size is divided by 10, so "3000" becomes "300". If it
+                                            ' does not parse, the size is left empty.
+                                            strPile_Size = Decimal.Parse(identityNode3.InnerText) / New Decimal(10)
+                                        Catch ex As Exception
+                                            strPile_Size = ""
+                                        End Try
+                                    End If
 
-                                identityNode3 = identityNodex.SelectSingleNode("./Size")
-                                If Not identityNode3 Is Nothing Then
-                                    Try
-                                        ' Size is divided by 10, so "3000" becomes "300". If it
-                                        ' does not parse, the previous value is kept in the same
-                                        ' way.
-                                        strPile_Size = Decimal.Parse(identityNode3.InnerText) / New Decimal(10)
-                                    Catch ex As Exception
+                                    identityNode3 = identityNodex.SelectSingleNode("./Manufacturer")
+                                    If Not identityNode3 Is Nothing Then
+                                        strPile_Manufacturer = identityNode3.InnerText
+                                    End If
 
-                                    End Try
-                                End If
+                                    strB = ""
+                                    Dim identityNodeBList As XmlNodeList = identityNodex.SelectNodes("./B")
+                                    If Not identityNodeBList Is Nothing Then
+                                        For Each identityNodeB As XmlNode In identityNodeBList
+                                            ' All B values of the pile are joined, each wrapped in its
+                                            ' own B tags.
+                                            strB &= "<B>" & identityNodeB.InnerText & "</B>"
+                                        Next
+                                    End If
 
-                                identityNode3 = identityNodex.SelectSingleNode("./Manufacturer")
-                                If Not identityNode3 Is Nothing Then
-                                    strPile_Manufacturer = identityNode3.InnerText
-                                End If
+                                    identityNode3 = identityNodex.SelectSingleNode("./Comment/Text")
+                                    If Not identityNode3 Is Nothing Then
+                                        strComment = identityNode3.InnerText
+                                    End If
 
-                                Dim identityNodeBList As XmlNodeList = identityNodex.SelectNodes("./B")
-                                If Not identityNodeBList Is Nothing Then
-                                    For Each identityNodeB As XmlNode In identityNodeBList
-                                        ' All B values of the pile are joined, each wrapped in its
-                                        ' own B tags.
-                                        strB &= "<B>" & identityNodeB.InnerText & "</B>"
-                                    Next
-                                End If
+                                    identityNode3 = identityNodex.SelectSingleNode("./Comment/BlowNro")
+                                    If Not identityNode3 Is Nothing Then
+                                        strBlowNum = identityNode3.InnerText
+                                    End If
 
-                                identityNode3 = identityNodex.SelectSingleNode("./Comment/Text")
-                                If Not identityNode3 Is Nothing Then
-                                    strComment = identityNode3.InnerText
-                                End If
+                                    identityNode3 = identityNodex.SelectSingleNode("./PileLevel")
+                                    If Not identityNode3 Is Nothing Then
+                                        strPileLevel = identityNode3.InnerText
+                                    End If
 
-                                identityNode3 = identityNodex.SelectSingleNode("./Comment/BlowNro")
-                                If Not identityNode3 Is Nothing Then
-                                    strBlowNum = identityNode3.InnerText
-                                End If
+                                    identityNode3 = identityNodex.SelectSingleNode("./LocCoords_X")
+                                    If Not identityNode3 Is Nothing Then
+                                        strLocCoords_X = identityNode3.InnerText
+                                    End If
 
-                                identityNode3 = identityNodex.SelectSingleNode("./PileLevel")
-                                If Not identityNode3 Is Nothing Then
-                                    strPileLevel = identityNode3.InnerText
-                                End If
-
-                                identityNode3 = identityNodex.SelectSingleNode("./LocCoords_X")
-                                If Not identityNode3 Is Nothing Then
-                                    strLocCoords_X = identityNode3.InnerText
-                                End If
-
-                                identityNode3 = identityNodex.SelectSingleNode("./LocCoords_Y")
-                                If Not identityNode3 Is Nothing Then
-                                    strLocCoords_Y = identityNode3.InnerText
-                                End If
-
-
-                                'Convert long to date
-                                Dim dtStartTime As Date = DateAdd("s", lStartTime, "01/01/1970")
-                                ' Both times are seconds added to the 1970 base, so 86400 gives
-                                ' one day after it.
-                                Dim dtPilingTime As Date = DateAdd("s", lPilingTime, "01/01/1970")
+                                    identityNode3 = identityNodex.SelectSingleNode("./LocCoords_Y")
+                                    If Not identityNode3 Is Nothing Then
+                                        strLocCoords_Y = identityNode3.InnerText
+                                    End If
 
 
-                                'Insert into database
-                                Dim arrSQLParam(2) As SqlClient.SqlParameter
-                                ' A pile counts as already imported when an active row has the
-                                ' same job position and pile code.
-                                arrSQLParam(0) = New SqlClient.SqlParameter("@IsActive", True)
-                                arrSQLParam(1) = New SqlClient.SqlParameter("@JobPosition", strJob_Postion)
-                                arrSQLParam(2) = New SqlClient.SqlParameter("@PileNumber", strPile_Code)
+                                    'Convert long to date
+                                    Dim dtStartTime As Date = DateAdd("s", lStartTime, "01/01/1970")
+                                    ' Both times are seconds added to the 1970 base, so 86400 gives
+                                    ' one day after it.
+                                    Dim dtPilingTime As Date = DateAdd("s", lPilingTime, "01/01/1970")
 
-                                Dim dt As DataTable = clsDBiPiler.GetDataTable(arrSQLParam)
 
-                                ' An existing pile only has its two times rewritten. Every other
-                                ' field stays as it was first inserted.
-                                If dt.Rows.Count > 0 Then
-                                    Dim lstParam As New List(Of SqlClient.SqlParameter)
-                                    lstParam.Add(New SqlClient.SqlParameter("@StartTme", dtStartTime))
-                                    lstParam.Add(New SqlClient.SqlParameter("@PilingTime", dtPilingTime))
-                                    ' Only the first matching row is updated, even when several
-                                    ' rows match.
-                                    Dim ID As Guid = dt.Rows(0)("iPilerID")
+                                    'Insert into database
+                                    Dim arrSQLParam(2) As SqlClient.SqlParameter
+                                    ' A pile counts as already imported when an active row has the
+                                    ' same job position and pile code.
+                                    arrSQLParam(0) = New SqlClient.SqlParameter("@IsActive", True)
+                                    arrSQLParam(1) = New SqlClient.SqlParameter("@JobPosition", strJob_Postion)
+                                    arrSQLParam(2) = New SqlClient.SqlParameter("@PileNumber", strPile_Code)
 
-                                    clsDBiPiler.Update(ID, lstParam.ToArray)
+                                    Dim dt As DataTable = clsDBiPiler.GetDataTable(arrSQLParam)
 
-                                Else
-                                    clsDBiPiler.Insert(strJob_Nro, strJob_Name, strJob_Postion, strHammer_Type, strHammer_Weight, strPile_Code, dtStartTime, dtPilingTime, strPile_Len, strPile_Size, strPile_Manufacturer, strB, strComment, strBlowNum, strPileLevel, strLocCoords_X, strLocCoords_Y, Date.Now, Date.Now, True)
+                                    ' An existing pile only has its two times rewritten. Every other
+                                    ' field stays as it was first inserted.
+                                    If dt.Rows.Count > 0 Then
+                                        Dim lstParam As New List(Of SqlClient.SqlParameter)
+                                        lstParam.Add(New SqlClient.SqlParameter("@StartTme", dtStartTime))
+                                        lstParam.Add(New SqlClient.SqlParameter("@PilingTime", dtPilingTime))
+                                        ' Only the first matching row is updated, even when several
+                                        ' rows match.
+                                        Dim ID As Guid = dt.Rows(0)("iPilerID")
 
-                                End If
+                                        clsDBiPiler.Update(ID, lstParam.ToArray)
 
-                                'End Insert database
+                                    Else
+                                        clsDBiPiler.Insert(strJob_Nro, strJob_Name, strJob_Postion, strHammer_Type, strHammer_Weight, strPile_Code, dtStartTime, dtPilingTime, strPile_Len, strPile_Size, strPile_Manufacturer, strB, strComment, strBlowNum, strPileLevel, strLocCoords_X, strLocCoords_Y, Date.Now, Date.Now, True)
 
-                                bgWorkerImportData.ReportProgress(Convert.ToInt32(((i) * (100 / arrFiles.Count))))
+                                    End If
+
+                                    'End Insert database
+
+                                    bgWorkerImportData.ReportProgress(Convert.ToInt32(((i) * (100 / arrFiles.Count))))
+
+                                Catch ex As Exception
+                                    System.Windows.Forms.MessageBox.Show(ex.Message)
+                                End Try
 
                             Next
                         End If
