@@ -76,7 +76,7 @@ Module mdlEncryption
             'convert to string
             strDecrypted = Encoding.UTF8.GetString(outputStream.ToArray())
         Catch ex As Exception
-            'do nothing
+            Throw
         End Try
 
         Return strDecrypted
