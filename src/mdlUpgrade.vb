@@ -157,7 +157,8 @@ Public Module mdlUpgrade
                 "isc.[COLUMN_DEFAULT] AS [default] " & _
                 "FROM sys.columns c " & _
                 "INNER JOIN INFORMATION_SCHEMA.COLUMNS isc ON isc.[TABLE_NAME] = @TableName AND isc.[COLUMN_NAME] = c.[name] " & _
-                "LEFT JOIN sys.indexes i ON i.[object_id] = c.[object_id] AND i.[index_id] = c.[column_id] " & _
+                "LEFT JOIN (sys.index_columns ic INNER JOIN sys.indexes i ON i.[object_id] = ic.[object_id] AND i.[index_id] = ic.[index_id] AND i.[is_primary_key] = 1) " & _
+                "ON ic.[object_id] = c.[object_id] AND ic.[column_id] = c.[column_id] " & _
                 "WHERE c.[object_id] = OBJECT_ID(@TableName)"
 
         Using scCommand As New SqlCommand(strScript, scConnection)
