@@ -72,7 +72,7 @@ Module modCsv
                 strCsvData = strCsvData.Replace("""", """""")
             End If
 
-            If strData.Contains(",") Then
+            If strData.Contains(",") OrElse strData.Contains(vbCr) OrElse strData.Contains(vbLf) Then
                 blnQuoteRequired = True
             End If
 
