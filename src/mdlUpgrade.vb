@@ -65,6 +65,7 @@ Public Module mdlUpgrade
             If intReturnedValue = 0 Then
                 Using cmdInsert As New SqlCommand(udDatabase.InsertVersionSql, scConnection, trTransaction)
                     cmdInsert.Parameters.AddWithValue("@DatabaseVersion", vVersion.ToString)
+                    cmdInsert.Parameters.AddWithValue("@DPSVersionID", g_AppSettings.DPSVersionID)
                     intReturnedValue = cmdInsert.ExecuteNonQuery
                 End Using
             End If

@@ -22,9 +22,9 @@ Module modDbUpgrade
 
         Dim cmdGetVersion As String = "SELECT [DatabaseVersion] FROM [zDPSVersion] WHERE [DPSVersionID] = " & g_AppSettings.DPSVersionID
         Dim cmdUpdateVersion As String = "UPDATE [zDPSVersion] SET [DatabaseVersion] = @DatabaseVersion"
-        ' Only DatabaseVersion is supplied. Every other zDPSVersion column takes its default or
+        ' Only DPSVersionID and DatabaseVersion are supplied. Every other zDPSVersion column takes its default or
         ' stays null on a row created this way.
-        Dim cmdInsertVersion As String = "INSERT INTO [zDPSVersion] ([DatabaseVersion]) VALUES (@DatabaseVersion) "
+        Dim cmdInsertVersion As String = "INSERT INTO [zDPSVersion] ([DPSVersionID], [DatabaseVersion]) VALUES (@DPSVersionID, @DatabaseVersion) "
 
         g_udDPSUpgrades = New UpgradeDatabase(cmdGetVersion, cmdUpdateVersion, cmdInsertVersion, New UpgradeVersion() {New UpgradeVersion("1.0.5.30", New UpgradeEntryVersion() {New UpgradeTable("zConfiguration", New UpgradeEntryTable() {New UpgradeField("ConfigID", SqlDbType.UniqueIdentifier, , , True, , Guid.NewGuid), _
                                                                                                                                                                          New UpgradeField("DPSVersionID", SqlDbType.Int, , , , True), _
@@ -185,8 +185,8 @@ Module modDbUpgrade
     End Sub
 
     ''' <summary>
-    ''' DPSVersionID is supplied explicitly, unlike the insert used by the constructor, which sets
-    ''' only DatabaseVersion. The seeded IDs 0, 1 and 2 are the values later matched by the
+    ''' DPSVersionID is supplied explicitly, as in the insert used by the constructor, which sets
+    ''' only DPSVersionID and DatabaseVersion. The seeded IDs 0, 1 and 2 are the values later matched by the
     ''' constructor's lookup on g_AppSettings.DPSVersionID.
     ''' </summary>
     Private Sub InsertDataForzDPSVersion(ByVal intDPSVersionID As Integer, ByVal strDPSVersionName As String, ByVal strDatabaseVersion As String, ByVal blnIsActive As Boolean, ByVal scConnection As SqlConnection)
