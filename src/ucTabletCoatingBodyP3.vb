@@ -3,6 +3,7 @@ Public Class ucTabletCoatingBodyP3
     Private m_form As Form
     Private m_guidID As Guid = System.Guid.Empty
     Private m_strPileNo As String = ""
+    Private m_dtmFinishDate As DateTime = Date.Today
 
     Sub New(ByVal guidID As Guid, ByVal strPileNo As String)
 
@@ -55,9 +56,8 @@ Public Class ucTabletCoatingBodyP3
                     dtmExpDate = drRow.Item("ProductExpDate")
                 End If
                 dtpExpDate.Value = dtmExpDate
-                ' A null ThinnerUsed fails this conversion. The catch below then shows the
-                ' message, and the fields after this point keep their defaults.
-                Dim isThinnerUsed As Boolean = drRow.Item("ThinnerUsed")
+                ' A null ThinnerUsed is read as No.
+                Dim isThinnerUsed As Boolean = drRow.Item("ThinnerUsed") IsNot DBNull.Value AndAlso CBool(drRow.Item("ThinnerUsed"))
                 If isThinnerUsed = True Then
                     cboThinnerUsed.SelectedIndex = 1
                 Else
@@ -87,6 +87,7 @@ Public Class ucTabletCoatingBodyP3
                 Else
                     dtmFinishTIme = drRow.Item("MixingFinishTime")
                 End If
+                m_dtmFinishDate = dtmFinishTIme.Date
                 ' "HH" and "mm" give two-digit 24-hour text that matches the list items. For
                 ' example, 14:05 gives "14" and "05".
                 cboFinishHour.Text = dtmFinishTIme.ToString("HH")
@@ -129,7 +130,9 @@ Public Class ucTabletCoatingBodyP3
         gParam.Add(New SqlClient.SqlParameter("@PaintTemp", txtPaintTemp.Text))
         gParam.Add(New SqlClient.SqlParameter("@PaintPotLife", txtPaintPotLife.Text))
         gParam.Add(New SqlClient.SqlParameter("@TouchUpType", cboTypeOfTouchUp.Text))
-        gParam.Add(New SqlClient.SqlParameter("@MixingFinishTime", DateTime.Parse(DateTime.Now.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text)))
+        If cboFinishHour.Text <> "" AndAlso cboFinishMin.Text <> "" Then
+            gParam.Add(New SqlClient.SqlParameter("@MixingFinishTime", m_dtmFinishDate.AddHours(Val(cboFinishHour.Text)).AddMinutes(Val(cboFinishMin.Text))))
+        End If
 
         clsDBCoating.Update(m_guidID, gParam.ToArray)
         ' Flags unsaved changes to the rest of the program after the update.
@@ -255,6 +258,7 @@ Public Class ucTabletCoatingBodyP3
     Private Sub btnSelectFinishTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFinishTime.Click
         ' Takes the time once so the hour and minute come from the same moment.
         Dim CurrentTime As DateTime = Date.Now
+        m_dtmFinishDate = CurrentTime.Date
         cboFinishHour.Text = CurrentTime.ToString("HH")
         cboFinishMin.Text = CurrentTime.ToString("mm")
     End Sub
