@@ -101,7 +101,7 @@ Public Class ucTabletCoatingMenuBar
             Using frmTabletCoatingSearchPileNo As New frmTabletCoatingSearch(Nothing, True)
                 If frmTabletCoatingSearchPileNo.ShowDialog() = DialogResult.OK Then
                     Dim blnContain As Boolean
-                    blnContain = m_ListPile.Contains(frmTabletCoatingSearchPileNo.PileNumber.Trim.ToUpper)
+                    blnContain = m_ListPile.Exists(Function(strPile) strPile IsNot Nothing AndAlso strPile.Trim.ToUpper = frmTabletCoatingSearchPileNo.PileNumber.Trim.ToUpper)
                     If blnContain Then
                         clsGeneralMethods.ShowMsg("You already selected this Pile Number. Please select another one.")
                     Else
