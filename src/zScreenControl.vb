@@ -345,6 +345,7 @@ Public Class clsSQLHelper
         Try
             SqlConn = New SqlClient.SqlConnection(connString)
             SqlCmd = New SqlClient.SqlCommand(cmdText, SqlConn)
+            SqlCmd.CommandType = cmdType
             ' A timeout of 0 means the command waits indefinitely.
             SqlCmd.CommandTimeout = 0
 
