@@ -1,6 +1,7 @@
 ' Jobs of PC menu screens that failed until mended: two users added in one dialog from the user list, the seeded
 ' administrator and location edited, a row deleted from the manufactory record book, pile tests removed from the
-' pile-testing list. Needs a display (xvfb-run) and the test database.
+' pile-testing list, a welder renamed on a second welder list after the first renamed it. Needs a display (xvfb-run)
+' and the test database.
 Imports System.Data.SqlClient
 
 <Collection("StandInDb")>
@@ -121,6 +122,39 @@ Public Class PcScreenJobTests
             Assert.Equal(0, view.Rows.Cast(Of DataGridViewRow)().Count(Function(r) r.Visible))
         End Using
         Assert.Equal(0, CInt(StandInDb.Scalar("SELECT COUNT(*) FROM [PileTesting] WHERE [PileNumber] LIKE @Area AND [IsActive] = 1", New SqlParameter("@Area", strArea & "-%"))))
+    End Sub
+
+    <Fact>
+    Public Sub WelderList_RenameRefusedOnASecondList_ShowsTheErrorAndLaterEditsSave()
+        Dim strName As String = "W" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim chain As TabletTests.Chain
+        Using frmFirst As New frmWelderListSearch(Nothing), frmSecond As New frmWelderListSearch(Nothing)
+            frmFirst.Show()
+            Application.DoEvents()
+            For Each strNew As String In {strName & "a", strName & "b"}
+                StandInDb.BarButton(frmFirst.UltraExplorerBar1, "New Row").PerformClick()
+                UserActions.ClickCell(frmFirst.gridView, "WelderName", "")
+                UserActions.TypeIntoActiveCell(frmFirst.gridView, strNew)
+            Next
+            ' The list is open on a second PC too; the first renames a welder the second still shows.
+            frmSecond.Show()
+            Application.DoEvents()
+            UserActions.ClickCell(frmFirst.gridView, "WelderName", strName & "a")
+            UserActions.TypeIntoActiveCell(frmFirst.gridView, strName & "a1")
+            chain = New TabletTests.Chain().Run(Sub()
+                                                    UserActions.ClickCell(frmSecond.gridView, "WelderName", strName & "a")
+                                                    UserActions.TypeIntoActiveCell(frmSecond.gridView, strName & "a2")
+                                                    UserActions.ClickCell(frmSecond.gridView, "WelderName", strName & "b")
+                                                    UserActions.TypeIntoActiveCell(frmSecond.gridView, strName & "b2")
+                                                End Sub)
+        End Using
+        ' The refused rename is told once; the next rename on that list is saved.
+        Assert.Equal(1, chain.Messages.Count)
+        Dim lstStored As New List(Of String)
+        For Each strNew As String In {"a1", "a2", "b", "b2"}
+            If CInt(StandInDb.Scalar("SELECT COUNT(*) FROM [mWelder] WHERE [WelderName] = @Name", New SqlParameter("@Name", strName & strNew))) > 0 Then lstStored.Add(strNew)
+        Next
+        Assert.Equal({"a1", "b2"}, lstStored)
     End Sub
 
 End Class
