@@ -7,6 +7,9 @@ Public Class ucTabletCoatingBody
     Private m_guidID As New Guid
     Private m_strPileNo As String = ""
     Private m_btnSolventCleaning As Boolean = False
+    ' The day of each time, so a record saved again keeps the day its times were taken on.
+    Private m_datStartDay As Date = Date.Today
+    Private m_datFinishDay As Date = Date.Today
 #End Region
 
 #Region "Constructors"
@@ -56,9 +59,11 @@ Public Class ucTabletCoatingBody
                 ' Start and finish are read with "HH" and "mm" so they match the two-digit 24-hour
                 ' items in the hour and minute lists.
                 datOldStartDateTime = dr("SolventStartTime")
+                m_datStartDay = datOldStartDateTime.Date
                 cboStartHour.Text = datOldStartDateTime.ToString("HH")
                 cboStartMin.Text = datOldStartDateTime.ToString("mm")
                 datOldFinishDateTime = dr("SolventFinishTime")
+                m_datFinishDay = datOldFinishDateTime.Date
                 cboFinishHour.Text = datOldFinishDateTime.ToString("HH")
                 cboFinishMin.Text = datOldFinishDateTime.ToString("mm")
 
@@ -79,11 +84,12 @@ Public Class ucTabletCoatingBody
     Public Sub SaveData()
 
         Dim sqlParam(10) As SqlParameter
-        ' The times are stamped with today's date, not dtpDate. For example, hour "07" and minute
-        ' "30" become "<today> 07:30". ToShortDateString and Parse both use the current culture,
-        ' so the date part parses back. If an hour or minute is still unselected, Parse throws.
-        Dim strStartDateTime As String = DateTime.Now.ToShortDateString & " " & cboStartHour.Text & ":" & cboStartMin.Text
-        Dim strFinishDateTime As String = DateTime.Now.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text
+        ' The times keep the day they were loaded with (today for a new record or a time set with
+        ' its button), not dtpDate. For example, hour "07" and minute "30" become "<day> 07:30".
+        ' ToShortDateString and Parse both use the current culture, so the date part parses back.
+        ' If an hour or minute is still unselected, Parse throws.
+        Dim strStartDateTime As String = m_datStartDay.ToShortDateString & " " & cboStartHour.Text & ":" & cboStartMin.Text
+        Dim strFinishDateTime As String = m_datFinishDay.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text
 
         Dim datStartDateTime As DateTime = DateTime.Parse(strStartDateTime)
         Dim datFinishDateTime As DateTime = DateTime.Parse(strFinishDateTime)
@@ -172,6 +178,7 @@ Public Class ucTabletCoatingBody
     Private Sub btnSelectFinishTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFinishTime.Click
 
         Dim dtm As DateTime = DateTime.Now
+        m_datFinishDay = dtm.Date
 
         ' "HH" gives a 24-hour value that matches an item in the list. A 12-hour "hh" value would
         ' never select an afternoon hour.
@@ -183,6 +190,7 @@ Public Class ucTabletCoatingBody
     Private Sub btnSelectStartTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectStartTime.Click
 
         Dim dtm As DateTime = DateTime.Now
+        m_datStartDay = dtm.Date
 
         cboStartHour.Text = dtm.ToString("HH")
         cboStartMin.Text = dtm.ToString("mm")

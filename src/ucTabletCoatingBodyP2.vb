@@ -10,6 +10,9 @@ Public Class ucTabletCoatingBodyP2
 	Private m_form As Form
 	Private m_guidID As Guid = Nothing
 	Private m_strPileNo As String = ""
+	' The day of each time, so a record saved again keeps the day its times were taken on.
+	Private m_datStartDay As Date = Date.Today
+	Private m_datFinishDay As Date = Date.Today
 
 	Public Sub New(ByVal guidID As Guid, ByVal strPileNo As String)
 		'This call is required by the Windows Form Designer.
@@ -108,6 +111,7 @@ Public Class ucTabletCoatingBodyP2
 					Else
 						dtStartTime = CDate(drCoating("SurPreStartTime"))
 					End If
+					m_datStartDay = dtStartTime.Date
 					' "HH" gives the two-digit 24-hour form that matches the "00" to "23"
 					' items. For example, 9:05 becomes "09" and "05".
 					cboStartHour.Text = dtStartTime.ToString("HH")
@@ -119,6 +123,7 @@ Public Class ucTabletCoatingBodyP2
 					Else
 						dtFinishTime = CDate(drCoating("SurPreFinishTime"))
 					End If
+					m_datFinishDay = dtFinishTime.Date
 					cboFinishHour.Text = dtFinishTime.ToString("HH")
 					cboFinishMin.Text = dtFinishTime.ToString("mm")
 
@@ -146,14 +151,14 @@ Public Class ucTabletCoatingBodyP2
 
 	Public Sub SaveData()
 		Dim dtStartTime, dtFinishTime As Date
-		' The date part is always the day of saving, whatever day the record was loaded from;
-		' only hour and minute come from the combos. For example, "14" and "05" saved on any
-		' day give that day at 14:05. The string is built and parsed in the current culture's
+		' The date part is the day the record was loaded with (today for a time not stored yet or
+		' set with its button); only hour and minute come from the combos. For example, "14" and
+		' "05" give that day at 14:05. The string is built and parsed in the current culture's
 		' short date format. If a combo is still empty, the text has nothing around the colon
 		' and Parse throws. SaveData has no handler of its own, so that exception reaches the
 		' caller.
-		dtStartTime = DateTime.Parse(DateTime.Now.ToShortDateString & " " & cboStartHour.Text & ":" & cboStartMin.Text)
-		dtFinishTime = DateTime.Parse(DateTime.Now.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text)
+		dtStartTime = DateTime.Parse(m_datStartDay.ToShortDateString & " " & cboStartHour.Text & ":" & cboStartMin.Text)
+		dtFinishTime = DateTime.Parse(m_datFinishDay.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text)
 
 		Dim lstParams As New List(Of SqlParameter)
 		lstParams.Add(New SqlParameter("@SurPreStartTime", dtStartTime))
@@ -333,12 +338,14 @@ Public Class ucTabletCoatingBodyP2
 
 	Private Sub btnSelectFinishTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFinishTime.Click
 		Dim dtCurTime As Date = DateTime.Now
+		m_datFinishDay = dtCurTime.Date
 		cboFinishHour.Text = dtCurTime.ToString("HH")
 		cboFinishMin.Text = dtCurTime.ToString("mm")
 	End Sub
 
 	Private Sub btnSelectStartTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectStartTime.Click
 		Dim dtCurTime As Date = DateTime.Now
+		m_datStartDay = dtCurTime.Date
 		cboStartHour.Text = dtCurTime.ToString("HH")
 		cboStartMin.Text = dtCurTime.ToString("mm")
 	End Sub

@@ -5,6 +5,10 @@ Public Class ucTabletCoatingBodyP4
     Private m_form As Form
     Private m_guidID As New Guid()
     Private m_strPileNo As String = ""
+    ' The day of each time, so a record saved again keeps the day its times were taken on.
+    Private m_datWeatherRec As Date = Date.Today
+    Private m_datStart1 As Date = Date.Today
+    Private m_datStop1 As Date = Date.Today
 #End Region
 
 #Region "Constructor"
@@ -50,6 +54,7 @@ Public Class ucTabletCoatingBodyP4
                     Else
                         dtWeatherRec = CDate(row("PaintingWeatherRecTime"))
                     End If
+                    m_datWeatherRec = dtWeatherRec.Date
                     ' "HH" and "mm" give two-digit, zero-padded text, which matches the "00"–"23"
                     ' and "00"–"59" items in the lists. For example, 9:05 gives "09" and "05".
                     cboWeatherRecHour.Text = dtWeatherRec.ToString("HH")
@@ -70,6 +75,7 @@ Public Class ucTabletCoatingBodyP4
                     Else
                         dtStart1 = CDate(row("PaintingStartTime1"))
                     End If
+                    m_datStart1 = dtStart1.Date
                     cboStartHour.Text = dtStart1.ToString("HH")
                     cboStartMin.Text = dtStart1.ToString("mm")
 
@@ -80,6 +86,7 @@ Public Class ucTabletCoatingBodyP4
                     Else
                         dtStop1 = CDate(row("PaintingFinishTime1") & "")
                     End If
+                    m_datStop1 = dtStop1.Date
 
                     cboFinishHour.Text = dtStop1.ToString("HH")
                     cboFinishMin.Text = dtStop1.ToString("mm")
@@ -123,11 +130,11 @@ Public Class ucTabletCoatingBodyP4
     Public Sub SaveData()
 
         'W
-        Dim dtNowW As Date = Date.Parse(Date.Now.ToShortDateString & " " & cboWeatherRecHour.Text & ":" & cboWeatherRecMin.Text)
+        Dim dtNowW As Date = Date.Parse(m_datWeatherRec.ToShortDateString & " " & cboWeatherRecHour.Text & ":" & cboWeatherRecMin.Text)
 
-        Dim dtNowS As Date = Date.Parse(Date.Now.ToShortDateString & " " & cboStartHour.Text & ":" & cboStartMin.Text)
+        Dim dtNowS As Date = Date.Parse(m_datStart1.ToShortDateString & " " & cboStartHour.Text & ":" & cboStartMin.Text)
 
-        Dim dtNowF As Date = Date.Parse(Date.Now.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text)
+        Dim dtNowF As Date = Date.Parse(m_datStop1.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text)
 
         Dim params As New List(Of SqlParameter)
         params.Add(New SqlParameter("@PaintingWeatherRecTime", dtNowW))
@@ -230,18 +237,21 @@ Public Class ucTabletCoatingBodyP4
 
     Private Sub btnWeatherRecTime_Click(sender As System.Object, e As System.EventArgs) Handles btnWeatherRecTime.Click
         Dim dt As Date = Date.Now
+        m_datWeatherRec = dt.Date
         cboWeatherRecHour.Text = dt.ToString("HH")
         cboWeatherRecMin.Text = dt.ToString("mm")
     End Sub
 
     Private Sub btnSelectFinishTime_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectFinishTime.Click
         Dim dt As Date = Date.Now
+        m_datStop1 = dt.Date
         cboFinishHour.Text = dt.ToString("HH")
         cboFinishMin.Text = dt.ToString("mm")
     End Sub
 
     Private Sub btnSelectStartTime_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectStartTime.Click
         Dim dt As Date = Date.Now
+        m_datStart1 = dt.Date
         cboStartHour.Text = dt.ToString("HH")
         cboStartMin.Text = dt.ToString("mm")
     End Sub

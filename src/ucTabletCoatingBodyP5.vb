@@ -7,6 +7,9 @@ Public Class ucTabletCoatingBodyP5
 #Region "Class Variables"
     Private m_guidID As New Guid()
     Private m_strPileNo As String = ""
+    ' The day of each time, so a record saved again keeps the day its times were taken on.
+    Private m_datStart2 As Date = Date.Today
+    Private m_datFinish2 As Date = Date.Today
 #End Region
 
 #Region "Constructor"
@@ -41,11 +44,13 @@ Public Class ucTabletCoatingBodyP5
 
                     Dim dtStart2 As Date = Date.Now
                     If Not row("PaintingStartTime2") Is DBNull.Value Then dtStart2 = CDate(row("PaintingStartTime2"))
+                    m_datStart2 = dtStart2.Date
                     cboStartHour.Text = dtStart2.ToString("HH")
                     cboStartMin.Text = dtStart2.ToString("mm")
 
                     Dim dtFinish2 As Date = Date.Now
                     If Not row("PaintingFinishTime2") Is DBNull.Value Then dtFinish2 = CDate(row("PaintingFinishTime2"))
+                    m_datFinish2 = dtFinish2.Date
                     cboFinishHour.Text = dtFinish2.ToString("HH")
                     cboFinishMin.Text = dtFinish2.ToString("mm")
                 End If
@@ -71,8 +76,8 @@ Public Class ucTabletCoatingBodyP5
 
     Public Sub SaveData()
 
-        Dim dtNowS As Date = Date.Parse(Date.Now.ToShortDateString & " " & cboStartHour.Text & ":" & cboStartMin.Text)
-        Dim dtNowF As Date = Date.Parse(Date.Now.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text)
+        Dim dtNowS As Date = Date.Parse(m_datStart2.ToShortDateString & " " & cboStartHour.Text & ":" & cboStartMin.Text)
+        Dim dtNowF As Date = Date.Parse(m_datFinish2.ToShortDateString & " " & cboFinishHour.Text & ":" & cboFinishMin.Text)
 
         Dim params As New List(Of SqlParameter)
         params.Add(New SqlParameter("@PaintingStartTime2", dtNowS))
@@ -103,12 +108,14 @@ Public Class ucTabletCoatingBodyP5
 
     Private Sub btnSelectStartTime_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectStartTime.Click
         Dim dt As Date = Date.Now
+        m_datStart2 = dt.Date
         cboStartHour.Text = dt.ToString("HH")
         cboStartMin.Text = dt.ToString("mm")
     End Sub
 
     Private Sub btnSelectFinishTime_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectFinishTime.Click
         Dim dt As Date = Date.Now
+        m_datFinish2 = dt.Date
         cboFinishHour.Text = dt.ToString("HH")
         cboFinishMin.Text = dt.ToString("mm")
     End Sub
