@@ -448,6 +448,32 @@ Public Class TabletTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CoatingRepair_SamePileRefusedOnPileBar()
+        ' A pile number with small letters, as a schedule may hold it.
+        Dim strPile As String = NewPile() & "a", strShown As String = "", chn As New Chain()
+        Schedule(strPile)
+        Using frm As New frmTabletMenuCoating()
+            frm.Show()
+            chn.On(Of frmTabletCoatingSearch)(Sub(f)
+                                                  PickDriven(f.pBody, strPile)
+                                                  Bar(f, "New Record").PerformClick()
+                                              End Sub) _
+               .On(Of frmTabletCoating)(Sub(f)
+                                            ' The same pile picked again through the pile bar.
+                                            chn.On(Of frmTabletCoatingSearch)(Sub(s)
+                                                                                  PickDriven(s.pBody, strPile)
+                                                                                  Bar(s, "New Record").PerformClick()
+                                                                              End Sub)
+                                            PileBar(f).btnPileNo2.PerformClick()
+                                            strShown = PileBar(f).btnPileNo2.Text
+                                            Bar(f, "Close").PerformClick()
+                                        End Sub).Run(frm.btnCoating)
+        End Using
+        Assert.True(chn.Messages.Contains("You already selected this Pile Number. Please select another one."), String.Join(" | ", chn.Messages))
+        Assert.Equal("Select Pile...", strShown)
+    End Sub
+
     ' Editing from the history screens: the record is picked in the grid, opened with Edit, changed and saved.
     Private Shared Function Saved(ByVal strSql As String, ByVal strKey As String) As Decimal
         Return CDec(StandInDb.Scalar(strSql, New SqlClient.SqlParameter("@p", strKey)))
