@@ -42,10 +42,9 @@ Public Class frmTabletTransferIn
                             ' runs first, so if it fails the grid is left as it was.
                             Dim pipeId As New Guid(Me.dgTransaction.CurrentRow.Cells(0).Value.ToString)
                             clsDBPipeTransaction.Delete(pipeId)
-                            Dim dt As DataTable = CType(Me.dgTransaction.DataSource, DataTable)
-                            ' The grid row index is used as the table row index. This relies on
-                            ' the grid showing the table rows in the same order.
-                            dt.Rows(Me.dgTransaction.CurrentRow.Index).Delete()
+                            ' The table row bound to the current grid row is deleted, whatever
+                            ' order the grid shows the rows in.
+                            CType(Me.dgTransaction.CurrentRow.DataBoundItem, DataRowView).Row.Delete()
                             Me.dgTransaction.Refresh()
                             clsGeneralMethods.SetDataMofified(True)
                         End If
