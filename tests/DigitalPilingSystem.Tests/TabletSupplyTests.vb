@@ -24,4 +24,26 @@ Public Class TabletSupplyTests
         Assert.True("2A|5.500".Equals(strSaved), strSaved & " " & String.Join(" | ", chn.Messages))
     End Sub
 
+    <Fact>
+    Public Sub TransferIn_RemoveInSortedGridTakesOffTheChosenPipe()
+        Dim strNo As String = New Random().Next(1000, 10000).ToString, chn As New TabletTests.Chain()
+        Using frm As New frmTabletTransferIn("Transfer In")
+            frm.Show()
+            frm.cboConnoteNo.SelectedIndex = 1
+            ' Two pipes taken in as good; the newest is listed first.
+            For Each strPipe As String In {"AAA" & strNo, "ZZZ" & strNo}
+                frm.txtPipeNo.Text = strPipe
+                chn.On(Of frmTabletTransferDecision)(Sub(f) f.btnGood.PerformClick()).Run(frm.btnSave)
+            Next
+            ' The grid is sorted by pipe, then the first pipe is picked and removed.
+            Dim colItem As DataGridViewColumn = frm.dgTransaction.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "Item")
+            frm.dgTransaction.Sort(colItem, System.ComponentModel.ListSortDirection.Ascending)
+            frm.dgTransaction.CurrentCell = frm.dgTransaction.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(colItem.Index).Value) = "AAA" & strNo).Cells(colItem.Index)
+            Application.DoEvents()
+            chn.Run(StandInDb.BarButton(frm, "Remove"))
+            Dim lstShown As List(Of String) = frm.dgTransaction.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(colItem.Index).Value)).ToList()
+            Assert.True(lstShown.SequenceEqual({"ZZZ" & strNo}), String.Join(", ", lstShown) & " " & String.Join(" | ", chn.Messages))
+        End Using
+    End Sub
+
 End Class
