@@ -162,6 +162,33 @@ Public Class TabletTests
     End Sub
 
     <Fact>
+    Public Sub ChangePassword_TwiceInOneLogon()
+        Dim strUser As String = "U" & Guid.NewGuid.ToString("N").Substring(0, 8), chn As New Chain()
+        Using frm As New frmUserAddEdit(Guid.Empty)
+            frm.Show()
+            frm.txtUserName.Text = strUser : frm.txtPassword.Text = "first"
+            frm.txtFirstName.Text = "F" & strUser : frm.txtLastName.Text = "Tester"
+            frm.cboPosition.SelectedIndex = 1 : frm.chkIsActive.Checked = True
+            StandInDb.ClickClosingBoxes(frm, Bar(frm, "Save"))
+        End Using
+        Using frm As New frmLogin()
+            frm.Show()
+            frm.txtUserName.Text = strUser : frm.txtPassword.Text = "first"
+            chn.Run(frm.btnLogin)
+        End Using
+        ' The second change gives the password the first one set as the current password.
+        For Each astrPass As String() In {New String() {"first", "second"}, New String() {"second", "third"}}
+            Using frm As New frmTabletUserChangePass()
+                frm.Show()
+                frm.txtCurrentPass.Text = astrPass(0) : frm.txtNewPass.Text = astrPass(1) : frm.txtReTypeNewPass.Text = astrPass(1)
+                chn.Run(frm.btnChangePass)
+            End Using
+        Next
+        Dim strSaved As Object = StandInDb.Scalar("SELECT Password FROM Users WHERE UserName = @u", New SqlClient.SqlParameter("@u", strUser))
+        Assert.True("third".Equals(strSaved), strSaved & " " & String.Join(" | ", chn.Messages))
+    End Sub
+
+    <Fact>
     Public Sub NewPile_PreDrillOfferedWhereTheScheduleAsksForIt()
         Dim blnOffered As Boolean
         DriveNewPile(NewPile(), "Yes", Sub(f)
