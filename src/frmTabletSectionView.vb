@@ -53,11 +53,11 @@ Public Class frmTabletSectionView
         Dim params(0) As SqlClient.SqlParameter
         params(0) = New SqlClient.SqlParameter("@PipeRecordID", m_currInstallRecordID)
         Dim dt As DataTable = clsDBPileInstallationRecord.GetDataTable(params)
+        ' The table is rebuilt on every refresh, so reloading after an add or edit replaces
+        ' the rows instead of appending to them.
+        CreateDataTable()
         If dt.Rows.Count > 0 Then
             Dim dr As DataRow = dt.Rows(0)
-            ' The table is rebuilt on every refresh, so reloading after an add or edit replaces
-            ' the rows instead of appending to them.
-            CreateDataTable()
 
             Dim strSection1Length As String = ""
             Dim datSection1CastDate As DateTime
@@ -77,8 +77,8 @@ Public Class frmTabletSectionView
             Dim strSection2No As String = dr("SectionNo2") & ""
             strSection2Length = dr("PitchedLength2") & ""
 
-            ' If section 2's cast date cannot be assigned to a DateTime, the error is swallowed
-            ' and the date keeps its default value.
+            ' A null cast date for section 2 or 3 cannot be assigned to a DateTime; it is shown
+            ' blank.
             Try
                 datSection2CastDate = dr("SectionCastDate2")
 
@@ -100,11 +100,11 @@ Public Class frmTabletSectionView
             ' Sections 2 and 3 are listed only when their number is non-blank, so the row count
             ' equals the number of recorded sections.
             If strSection2No.Trim.Length > 0 Then
-                m_dtSource.Rows.Add("2nd Section", strSection2No, datSection2CastDate.ToString("dd-MMM-yyyy"), strSection2Length)
+                m_dtSource.Rows.Add("2nd Section", strSection2No, If(IsDBNull(dr("SectionCastDate2")), "", datSection2CastDate.ToString("dd-MMM-yyyy")), strSection2Length)
             End If
 
             If strSection3No.Trim.Length > 0 Then
-                m_dtSource.Rows.Add("3rd Section", strSection3No, datSection3CastDate.ToString("dd-MMM-yyyy"), strSection3Length)
+                m_dtSource.Rows.Add("3rd Section", strSection3No, If(IsDBNull(dr("SectionCastDate3")), "", datSection3CastDate.ToString("dd-MMM-yyyy")), strSection3Length)
             End If
 
             dr = Nothing
@@ -165,8 +165,11 @@ Public Class frmTabletSectionView
             Using frm As New frmTabletSectionAdd(m_currInstallRecordID, True)
                 frm.SectionPosition = intPosition
                 frm.SectionNo = dgSection.ActiveRow.Cells("Section No").Value
-                ' The cast date is passed back as the "dd-MMM-yyyy" text shown in the grid.
-                frm.SectionCastDate = dgSection.ActiveRow.Cells("Section Cast Date").Value
+                ' The cast date is passed back as the "dd-MMM-yyyy" text shown in the grid; a blank
+                ' one is not passed, so the edit form's picker keeps today.
+                If dgSection.ActiveRow.Cells("Section Cast Date").Value & "" <> "" Then
+                    frm.SectionCastDate = dgSection.ActiveRow.Cells("Section Cast Date").Value
+                End If
                 frm.SectionLength = dgSection.ActiveRow.Cells("Section Length").Value
                 If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Call PopulateData()
