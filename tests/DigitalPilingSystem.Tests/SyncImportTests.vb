@@ -42,6 +42,34 @@ Public Class SyncImportTests
     End Sub
 
     <Fact>
+    Public Sub TabletSync_WhenHeadOfficeGoesDownAfterASync_ShowsFailedWithoutTheEarlierCounts()
+        Dim strTablet As String = ReportSyncTests.NewDatabase("Tablet" & Guid.NewGuid.ToString("N")), strHQ As String = ReportSyncTests.NewDatabase("HQ" & Guid.NewGuid.ToString("N"))
+        StandInDb.Exec(strTablet, "UPDATE [zConfiguration] SET [HQSQLConnection] = @HQ", New SqlParameter("@HQ", strHQ))
+        Dim strFixture As String = g_strConnectionString
+        Try
+            g_strConnectionString = strTablet
+            LoadConfiguration()
+            Using frm As New frmTabletSyncData(), dlg As New ImportTests.Answerer(frm, "")
+                WaitFor(Function() frm.lblStatus.Text = "Connected!")
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Sync").PerformClick()
+                WaitFor(Function() frm.lblStatus.Text = "Synchronization Completed!")
+                WaitFor(Function() frm.lblStatus.Text = "Connected!")
+                ' Head office's database goes down, and the connections to it with it.
+                StandInDb.Exec(strTablet, "DROP DATABASE [" & New SqlConnectionStringBuilder(strHQ).InitialCatalog & "]")
+                SqlConnection.ClearPool(New SqlConnection(strHQ))
+                StandInDb.BarButton(frm.UltraExplorerBar1, "Sync").PerformClick()
+                WaitFor(Function() frm.lblStatus.Text.StartsWith("Synchronization "))
+                Assert.Equal("Synchronization Failed!", frm.lblStatus.Text)
+                Assert.Equal("", frm.RichTextBox1.Text)
+                Assert.Equal(1, dlg.Boxes)
+            End Using
+        Finally
+            g_strConnectionString = strFixture
+            LoadConfiguration()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub IPilerImport_StopsAtTheChilkatLicenceRefusal_ImportingNothing()
         Dim strPile As String = "IPL" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "ipl" & Guid.NewGuid.ToString("N"))
