@@ -23,6 +23,7 @@ Public Class frmiPilerView
 
                     frm = New DigitalPilingSystem.frmPileScheduleImport(id)
                     frm.ShowDialog()
+                    frm.Dispose()
 
                 Case "Export Excel"
                     ' Export runs only when the grid has rows, so an empty grid gets a message
