@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' ProcessDate" gives "[PileNumber] DESC, [ProcessDate]". A sort is required: an empty string,
     ''' a trailing comma or ",," leaves an empty item and throws. A Nothing argument fails on Split.
     ''' </summary>
-    Private Shared Function OrderByClause_P5(ByVal strOrderBy As String) As String
+    Private Shared Function KnownColumnOrderByClause(ByVal strOrderBy As String) As String
         Dim lstItems As New Generic.List(Of String)
         For Each strItem As String In strOrderBy.Split(","c)
             ' An empty separator array splits on any whitespace, so tabs or repeated spaces
@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
     ''' <summary>
     ''' Filtered, sorted query. String parameter values are compared with LIKE, so the caller
     ''' supplies any % or _ wildcards; other values use "=". All conditions are ANDed, and with no
-    ''' parameters every row is returned. The sort expression is mandatory (see OrderByClause_P5).
+    ''' parameters every row is returned. The sort expression is mandatory (see KnownColumnOrderByClause).
     ''' </summary>
     Public Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                               ByVal scConnection As SqlClient.SqlConnection, _
@@ -139,9 +139,9 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
                 strSQL &= " WHERE " & Join(strWhere.ToArray, " AND ")
             End If
 
-            ' OrderByClause_P5 runs inside the Try, so a bad sort expression reaches the caller as
+            ' KnownColumnOrderByClause runs inside the Try, so a bad sort expression reaches the caller as
             ' the wrapped ApplicationException below.
-            strSQL &= " ORDER BY " & OrderByClause_P5(strOrderBy)
+            strSQL &= " ORDER BY " & KnownColumnOrderByClause(strOrderBy)
 
             ' This command has no transaction. SqlClient refuses it on a connection with a pending
             ' local transaction, so inside a transaction use the GetDataRow or GetDataTable
@@ -240,7 +240,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
                         "[Comment] " & _
                    "FROM [CleanOutBackfill]" & _
                    " WHERE [CleanOutBackfillID] = @CleanOutBackfillID" & _
-                   " ORDER BY " & OrderByClause_P5(strOrderBy)
+                   " ORDER BY " & KnownColumnOrderByClause(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddWithValue("@CleanOutBackfillID", guidCleanOutBackfillID)
@@ -732,7 +732,7 @@ Partial Friend NotInheritable Class clsDBCleanOutBackfill
                         "[PlugDepthAfter], " & _
                         "[Comment] " & _
                    "FROM [CleanOutBackfill]" & _
-                   " ORDER BY " & OrderByClause_P5(strOrderBy)
+                   " ORDER BY " & KnownColumnOrderByClause(strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 Using sdaDataAdapter As New SqlClient.SqlDataAdapter(scCommand)
