@@ -93,9 +93,9 @@ Partial Friend NotInheritable Class clsDBCoating
                 strSql &= " WHERE " & String.Join(" AND ", aclsConditions.ToArray())
             End If
             ' ORDER BY has to follow WHERE in SQL, so the sort is appended last and is added even
-            ' when there is no WHERE clause. ValidateOrderBy_P15 runs inside the Try, so a rejected
+            ' when there is no WHERE clause. ValidateOptionalOrderBy runs inside the Try, so a rejected
             ' sort reaches the caller wrapped like any other error.
-            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSql &= " ORDER BY " & ValidateOrderBy_P15(strOrderBy)        'Create the sort string to sort the DataTable
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSql &= " ORDER BY " & ValidateOptionalOrderBy(strOrderBy)        'Create the sort string to sort the DataTable
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
                 ' A SqlParameter can belong to only one SqlParameterCollection at a time, so
                 ' callers must pass new parameter objects on each call rather than reusing ones
@@ -237,7 +237,7 @@ Partial Friend NotInheritable Class clsDBCoating
                     "[OperatorName], [CreatedDate], [ModifiedDate] " & _
                     "FROM [Coating] " & _
                     "WHERE [CoatingID] = @CoatingID"
-            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSql &= " ORDER BY " & ValidateOrderBy_P15(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSql &= " ORDER BY " & ValidateOptionalOrderBy(strOrderBy)
             Using scCommand As New SqlClient.SqlCommand(strSql, scConnection)
                 ' This command is created fresh on each call, so the parameter added here cannot
                 ' collide with another collection.
@@ -259,11 +259,11 @@ Partial Friend NotInheritable Class clsDBCoating
     End Function
 
     ' *********************************************************************************
-    '  ValidateOrderBy_P15
+    '  ValidateOptionalOrderBy
     ' ---------------------------------------------------------------------------------
     '''	<summary>Returns the supplied ORDER BY clause after checking that it holds only
     '''	column names, brackets, commas, dots and sort directions.</summary>
-    Private Shared Function ValidateOrderBy_P15(ByVal strOrderBy As String) As String
+    Private Shared Function ValidateOptionalOrderBy(ByVal strOrderBy As String) As String
         ' Each comma-separated item must be a column name (plain or in square brackets, with
         ' optional dotted parts) followed by nothing or by ASC or DESC. "[PileNumber] DESC, [CoatingDate]"
         ' passes, while "LEN(PileNumber)" fails on the parentheses. Quotes, semicolons and hyphens
