@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports DigitalPilingSystem.clsDBGeneralFunctions
 
 Partial Friend NotInheritable Class clsDBPileCutOff
 
