@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
                 oConnection.Open()
                 Using oCommand As New SqlClient.SqlCommand(strSql, oConnection)
                     ' The Guid is sent as a parameter, so the id never enters the SQL text.
-                    oCommand.Parameters.AddWithValue("@PileCutOffID", CType(guidPileCutOffID, Guid))
+                    oCommand.Parameters.AddWithValue("@PileCutOffID", guidPileCutOffID)
                     Using oDataAdapter As New SqlClient.SqlDataAdapter(oCommand)
                         Dim odtPileCutOff As New clsDtPileCutOff
                         oDataAdapter.Fill(odtPileCutOff)
@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
             Using oConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 oConnection.Open()
                 Using oCommand As New SqlClient.SqlCommand(strSql, oConnection)
-                    oCommand.Parameters.AddWithValue("@PileCutOffID", CType(guidPileCutOffID, Guid))
+                    oCommand.Parameters.AddWithValue("@PileCutOffID", guidPileCutOffID)
                     Using oDataAdapter As New SqlClient.SqlDataAdapter(oCommand)
                         Dim odtPileCutOff As New clsDtPileCutOff
                         oDataAdapter.Fill(odtPileCutOff)
@@ -400,7 +400,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
                 oConnection.Open()
                 Using oCommand As New SqlClient.SqlCommand(strSql, oConnection)
                     ' The id is bound as a parameter rather than written into the text.
-                    oCommand.Parameters.AddWithValue("@PileCutOffID", CType(guidPileCutOffID, Guid))
+                    oCommand.Parameters.AddWithValue("@PileCutOffID", guidPileCutOffID)
                     Using oDataAdapter As New SqlClient.SqlDataAdapter(oCommand)
                         Dim ods As New clsDsPileCutOff
                         oDataAdapter.Fill(ods, "PileCutOff")
@@ -433,7 +433,7 @@ Partial Friend NotInheritable Class clsDBPileCutOff
             Using oConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 oConnection.Open()
                 Using oCommand As New SqlClient.SqlCommand(strSql, oConnection)
-                    oCommand.Parameters.AddWithValue("@PileCutOffID", CType(guidPileCutOffID, Guid))
+                    oCommand.Parameters.AddWithValue("@PileCutOffID", guidPileCutOffID)
                     Using oDataAdapter As New SqlClient.SqlDataAdapter(oCommand)
                         Dim ods As New clsDsPileCutOff
                         oDataAdapter.Fill(ods, "PileCutOff")
