@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class clsDBCoating
                         Using dt As New clsDtCoating()
 
                             ' Retrieve the data from the database
-                            daCoating.Fill(DirectCast(dt, DataTable))
+                            daCoating.Fill(dt)
 
                             ' Verify that we retrieved rows from the database
                             If dt.Rows.Count > 0 Then
@@ -166,7 +166,7 @@ Partial Friend NotInheritable Class clsDBCoating
                         Using dt As New clsDtCoating()
 
                             ' Retrieve the data from the database
-                            daCoating.Fill(DirectCast(dt, DataTable))
+                            daCoating.Fill(dt)
 
                             ' Verify that we retrieved rows from the database
                             If dt.Rows.Count > 0 Then
@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class clsDBCoating
                         Using dt As New clsDtCoating()
 
                             ' Retrieve the data from the database
-                            daCoating.Fill(DirectCast(dt, DataTable))
+                            daCoating.Fill(dt)
 
                             ' Verify that we retrieved rows from the database
                             If dt.Rows.Count > 0 Then
@@ -310,7 +310,7 @@ Partial Friend NotInheritable Class clsDBCoating
                         dt = New clsDtCoating()
 
                         ' Retrieve the data from the database
-                        daCoating.Fill(DirectCast(dt, DataTable))
+                        daCoating.Fill(dt)
 
                     End Using  ' Dispose of the SqlDataAdapter
 
@@ -375,7 +375,7 @@ Partial Friend NotInheritable Class clsDBCoating
                         dt = New clsDtCoating()
 
                         ' Retrieve the data from the database
-                        daCoating.Fill(DirectCast(dt, DataTable))
+                        daCoating.Fill(dt)
 
                     End Using  ' Dispose of the SqlDataAdapter
 
@@ -457,7 +457,7 @@ Partial Friend NotInheritable Class clsDBCoating
                         dt = New clsDtCoating()
 
                         ' Retrieve the data from the database
-                        daCoating.Fill(DirectCast(dt, DataTable))
+                        daCoating.Fill(dt)
 
                     End Using  ' Dispose of the SqlDataAdapter
 
@@ -545,7 +545,7 @@ Partial Friend NotInheritable Class clsDBCoating
                         dt = New clsDtCoating()
 
                         ' Retrieve the data from the database
-                        daCoating.Fill(DirectCast(dt, DataTable))
+                        daCoating.Fill(dt)
 
                     End Using  ' Dispose of the SqlDataAdapter
 
