@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 					' typed table.
 					Dim dtReturn As New clsDBPileInstallationRecord.clsDtPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dtReturn, DataTable))
+					daToExecute.Fill(dtReturn)
 					Return dtReturn
 				End Using
 			End Using
@@ -156,7 +156,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 				Using daToExecute As SqlDataAdapter = New SqlDataAdapter(cmdToExecute)
 					Dim dtReturn As New clsDBPileInstallationRecord.clsDtPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dtReturn, DataTable))
+					daToExecute.Fill(dtReturn)
 					Return dtReturn
 				End Using
 			End Using
@@ -191,7 +191,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 				Using daToExecute As SqlDataAdapter = New SqlDataAdapter(cmdToExecute)
 					Dim dtReturn As New clsDBPileInstallationRecord.clsDtPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dtReturn, DataTable))
+					daToExecute.Fill(dtReturn)
 					Return dtReturn
 				End Using
 			End Using
@@ -227,7 +227,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 				Using daToExecute As SqlDataAdapter = New SqlDataAdapter(cmdToExecute)
 					Dim dtReturn As New clsDBPileInstallationRecord.clsDtPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dtReturn, DataTable))
+					daToExecute.Fill(dtReturn)
 					Return dtReturn
 				End Using
 			End Using
@@ -262,7 +262,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 					' untyped table instead.
 					Dim dsReturn As New clsDsPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dsReturn, DataSet), "PileInstallationRecord")
+					daToExecute.Fill(dsReturn, "PileInstallationRecord")
 					Return dsReturn
 				End Using
 			End Using
@@ -298,7 +298,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 				Using daToExecute As SqlDataAdapter = New SqlDataAdapter(cmdToExecute)
 					Dim dsReturn As New clsDsPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dsReturn, DataSet), "PileInstallationRecord")
+					daToExecute.Fill(dsReturn, "PileInstallationRecord")
 					Return dsReturn
 				End Using
 			End Using
@@ -356,7 +356,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 					' that table rather than in a new one.
 					Dim dsReturn As New clsDsPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dsReturn, DataSet), "PileInstallationRecord")
+					daToExecute.Fill(dsReturn, "PileInstallationRecord")
 					Return dsReturn
 				End Using
 			End Using
@@ -417,7 +417,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 				Using daToExecute As SqlDataAdapter = New SqlDataAdapter(cmdToExecute)
 					Dim dsReturn As New clsDsPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dsReturn, DataSet), "PileInstallationRecord")
+					daToExecute.Fill(dsReturn, "PileInstallationRecord")
 					Return dsReturn
 				End Using
 			End Using
@@ -480,7 +480,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 				Using daToExecute As SqlDataAdapter = New SqlDataAdapter(cmdToExecute)
 					Dim dsReturn As New clsDsPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dsReturn, DataSet), "PileInstallationRecord")
+					daToExecute.Fill(dsReturn, "PileInstallationRecord")
 					Return dsReturn
 				End Using
 			End Using
@@ -549,7 +549,7 @@ Partial Friend NotInheritable Class clsDBPileInstallationRecord
 				Using daToExecute As SqlDataAdapter = New SqlDataAdapter(cmdToExecute)
 					Dim dsReturn As New clsDsPileInstallationRecord()
 					' Fill the DataSet.
-					daToExecute.Fill(CType(dsReturn, DataSet), "PileInstallationRecord")
+					daToExecute.Fill(dsReturn, "PileInstallationRecord")
 					Return dsReturn
 				End Using
 			End Using
