@@ -441,17 +441,17 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <remarks>Using this method to retrieve records allows the rows to be bound to objects and ensures compile-time compatibility.</remarks>
     Public Shared Overloads Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDBPileSchedule.clsDtPileSchedule
 
-        ' An invalid sort expression raises ArgumentException in BuildOrderBy_P12. That exception
+        ' An invalid sort expression raises ArgumentException in BuildOrderByFromSortColumns. That exception
         ' reaches the caller wrapped in an ApplicationException.
         Try
 
-            ' BuildOrderBy_P12 runs while the statement is built, so a bad sort expression fails
+            ' BuildOrderByFromSortColumns runs while the statement is built, so a bad sort expression fails
             ' before the connection is used.
             Dim strSQL As String    ' Store SQL statement
 
 
             ' Define SQL statement to retrieve records from the "PileSchedule" table
-            strSQL = "SELECT [PileID], [PileNumber], [PredrillRequired], [PredrillDepth], [DrivingBands], [FixedFreeHead], [PileDiameter], [WallThickness], [Easting], [Northing], [PilingPlatformLevel], [PileCutOffLevel], [PileEmbedment], [LevelAtUnderside], [CutOffLevelAbovePlatform], [Volume], [MinCoatingEmbedment], [MinBaseOfCoatingLevel], [TensionPlugLength], [RequiredTopOfSoilPlug], [TipElevation], [Length], [CoatingLength], [CreatedDate], [Zone], [PileCapRef], [NoOfPiles], [PileReInfType], [AssumedTopOfPileRL], [ProposedPitchedLength], [PileToeRL], [MaxTopPileRL], [NewPileLength], [PileLoad], [TargetDepth], [PileLayoutDrawing], [ModifiedDate], [IsActive] FROM [PileSchedule] ORDER BY " & BuildOrderBy_P12(strOrderBy)
+            strSQL = "SELECT [PileID], [PileNumber], [PredrillRequired], [PredrillDepth], [DrivingBands], [FixedFreeHead], [PileDiameter], [WallThickness], [Easting], [Northing], [PilingPlatformLevel], [PileCutOffLevel], [PileEmbedment], [LevelAtUnderside], [CutOffLevelAbovePlatform], [Volume], [MinCoatingEmbedment], [MinBaseOfCoatingLevel], [TensionPlugLength], [RequiredTopOfSoilPlug], [TipElevation], [Length], [CoatingLength], [CreatedDate], [Zone], [PileCapRef], [NoOfPiles], [PileReInfType], [AssumedTopOfPileRL], [ProposedPitchedLength], [PileToeRL], [MaxTopPileRL], [NewPileLength], [PileLoad], [TargetDepth], [PileLayoutDrawing], [ModifiedDate], [IsActive] FROM [PileSchedule] ORDER BY " & BuildOrderByFromSortColumns(strOrderBy)
 
             ' Create a new SqlCommand object with SQL statement and connection to database
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -585,7 +585,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
             If lstrWhere.Count > 0 Then strSQL &= " WHERE " & Join(lstrWhere.ToArray, " AND ")
 
             ' Add the ORDER BY clause to the SQL statement
-            strSQL &= " ORDER BY " & BuildOrderBy_P12(strOrderBy)
+            strSQL &= " ORDER BY " & BuildOrderByFromSortColumns(strOrderBy)
 
             ' Create a new SqlCommand object with SQL statement and connection to database
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -626,7 +626,7 @@ Partial Friend NotInheritable Class clsDBPileSchedule
     ''' <summary>
     ''' Build the ORDER BY expression from a list of column names, each optionally followed by ASC or DESC
     ''' </summary>
-    Private Shared Function BuildOrderBy_P12(ByVal strOrderBy As String) As String
+    Private Shared Function BuildOrderByFromSortColumns(ByVal strOrderBy As String) As String
         Dim lstrTerms As New List(Of String)
 
         ' A null or empty strOrderBy still yields one empty term, which fails the length check
