@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class clsDBPileTesting
         Dim strSQL As String
 
         Try
-            ' BuildOrderBy_P4 runs inside the Try, so a rejected sort string reaches the caller as an
+            ' BuildOrderByWithoutTablePrefix runs inside the Try, so a rejected sort string reaches the caller as an
             ' ApplicationException with the reason appended.
             strSQL = "SELECT " _
              & "[PileTestingID], " _
@@ -83,7 +83,7 @@ Partial Friend NotInheritable Class clsDBPileTesting
              & "[IsActive]" _
              & " FROM [PileTesting]" _
              & " WHERE [PileTestingID] = @PileTestingID" _
-             & " ORDER BY " & BuildOrderBy_P4(strOrderBy)
+             & " ORDER BY " & BuildOrderByWithoutTablePrefix(strOrderBy)
             Using scConnection As New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -565,7 +565,7 @@ Partial Friend NotInheritable Class clsDBPileTesting
              & "[Zone], " _
              & "[IsActive]" _
              & " FROM [PileTesting]" _
-             & " ORDER BY " & BuildOrderBy_P4(strOrderBy)
+             & " ORDER BY " & BuildOrderByWithoutTablePrefix(strOrderBy)
             ' Same caller-owned connection as GetDataTable. Only the sort clause differs.
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -671,7 +671,7 @@ Partial Friend NotInheritable Class clsDBPileTesting
             End If
             ' ORDER BY must follow the WHERE clause, so it is appended only after the filters are
             ' added.
-            strSQL &= " ORDER BY " & BuildOrderBy_P4(strOrderBy)
+            strSQL &= " ORDER BY " & BuildOrderByWithoutTablePrefix(strOrderBy)
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scCommand)
@@ -693,7 +693,7 @@ Partial Friend NotInheritable Class clsDBPileTesting
     End Function
 
     ''' <summary>
-    ''' Must list the same columns as the SELECT statements in this class. BuildOrderBy_P4 accepts only
+    ''' Must list the same columns as the SELECT statements in this class. BuildOrderByWithoutTablePrefix accepts only
     ''' these names and writes them with this spelling.
     ''' </summary>
     Private Shared ReadOnly m_astrOrderColumns() As String = { _
@@ -705,7 +705,7 @@ Partial Friend NotInheritable Class clsDBPileTesting
     ''' text is never placed in the statement. Example: "zone desc, [PileNumber]" becomes "[Zone]
     ''' DESC, [PileNumber]".
     ''' </summary>
-    Private Shared Function BuildOrderBy_P4(ByVal strOrderBy As String) As String
+    Private Shared Function BuildOrderByWithoutTablePrefix(ByVal strOrderBy As String) As String
 
         Dim slstItems As New List(Of String)
 
