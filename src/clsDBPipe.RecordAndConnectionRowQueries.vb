@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class clsDBPipe
             & "[ManufacturedBy], [CreatedDate], [ModifiedDate] FROM [Pipe] " _
             & "WHERE [PipeID] = @PipeID " _
             & "ORDER BY " _
-            & CheckOrderBy_P3(strOrderBy)
+            & CheckOrderByPattern(strOrderBy)
 
             'Create the database connection
             Using sqcConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -610,7 +610,7 @@ Partial Friend NotInheritable Class clsDBPipe
             & "[CoatingLength], [DrivingBands], [ProductionDate], " _
             & "[ManufacturedBy], [CreatedDate], [ModifiedDate] FROM [Pipe] " _
             & "ORDER BY " _
-            & CheckOrderBy_P3(strOrderBy)
+            & CheckOrderByPattern(strOrderBy)
 
             'Create the command
             Using sqcSelect As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -739,7 +739,7 @@ Partial Friend NotInheritable Class clsDBPipe
             End If
 
             'Add the order by
-            strSQL &= " ORDER BY " & CheckOrderBy_P3(strOrderBy)
+            strSQL &= " ORDER BY " & CheckOrderByPattern(strOrderBy)
 
             'Create the command
             Using sqcSelect As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -781,7 +781,7 @@ Partial Friend NotInheritable Class clsDBPipe
     ''' any case, and items are separated by commas. For example, "[PipeNumber] DESC, HeatNo asc"
     ''' passes. An empty string, a semicolon, a quote, a function call or a trailing comma fails.
     ''' </summary>
-    Private Shared Function CheckOrderBy_P3(ByVal strOrderBy As String) As String
+    Private Shared Function CheckOrderByPattern(ByVal strOrderBy As String) As String
         'Allow only column names, each with an optional sort direction
         If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, _
             "^\s*(\[[^\[\]]+\]|\w+)(\s+(ASC|DESC))?(\s*,\s*(\[[^\[\]]+\]|\w+)(\s+(ASC|DESC))?)*\s*$", _
