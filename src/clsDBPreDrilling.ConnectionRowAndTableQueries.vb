@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Dim dtReturn As clsDtPreDrilling
         
 		Try
-			Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & BuildOrderBy_P5(strOrderBy)
+			Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & BuildOrderByFromSortColumns(strOrderBy)
         
 			Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
 				Using sdaTemp As New SqlClient.SqlDataAdapter(scmdTemp)
@@ -236,7 +236,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 				strSelect += " WHERE " & Join(saWhere.ToArray, " AND ")
 			End If        
 			' ORDER BY must come after the WHERE clause, so it is appended last.
-			strSelect += " ORDER BY " & BuildOrderBy_P5(strOrderBy)
+			strSelect += " ORDER BY " & BuildOrderByFromSortColumns(strOrderBy)
         
         
 			Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
@@ -335,7 +335,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 			If saWhere.Count > 0 Then
 				strSelect += " WHERE " & Join(saWhere.ToArray, " AND ")
 			End If        
-			strSelect += " ORDER BY " & BuildOrderBy_P5(strOrderBy)
+			strSelect += " ORDER BY " & BuildOrderByFromSortColumns(strOrderBy)
         
 			Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
 				scmdTemp.Parameters.AddRange(aspParams)
@@ -388,7 +388,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Dim dtReturn As clsDtPreDrilling
         
         Try
-            Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID ORDER BY " & BuildOrderBy_P5(strOrderBy)
+            Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] WHERE [PreDrillingID] = @PreDrillingID ORDER BY " & BuildOrderByFromSortColumns(strOrderBy)
         
 			Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
 				scmdTemp.Parameters.AddWithValue("@PreDrillingID", guidPreDrillingID)
@@ -444,7 +444,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
         Dim dsReturn As clsDsPreDrilling
         
         Try
-            Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & BuildOrderBy_P5(strOrderBy)
+            Dim strSelect As String = "SELECT [PreDrillingID], [LocationID], [PileNumber], [RigNo], [TargetDepth], [ActualDepth], [AugerDiameter], [Spoil], [CreatedDate], [ModifiedDate], [Zone], [IsActive] FROM [PreDrilling] ORDER BY " & BuildOrderByFromSortColumns(strOrderBy)
         
             Using scmdTemp As New SqlClient.SqlCommand(strSelect, scConnection)
                 Using sdaTemp As New SqlClient.SqlDataAdapter(scmdTemp)
@@ -510,7 +510,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 #End Region
 
 	''' <summary>
-	''' These are the only names BuildOrderBy_P5 accepts. A column added to the SELECT lists can only
+	''' These are the only names BuildOrderByFromSortColumns accepts. A column added to the SELECT lists can only
 	''' be sorted on after it is added here too.
 	''' </summary>
 	Private Shared ReadOnly astrSortColumns As String() = {"PreDrillingID", "LocationID", "PileNumber", "RigNo", "TargetDepth", "ActualDepth", "AugerDiameter", "Spoil", "CreatedDate", "ModifiedDate", "Zone", "IsActive"}
@@ -522,7 +522,7 @@ Partial Friend NotInheritable Class clsDBPreDrilling
 	''' run this inside their Try, so its ArgumentException reaches them wrapped in an
 	''' ApplicationException.
 	''' </summary>
-	Private Shared Function BuildOrderBy_P5(ByVal strOrderBy As String) As String
+	Private Shared Function BuildOrderByFromSortColumns(ByVal strOrderBy As String) As String
 		Dim saItems As New List(Of String)
 		For Each strItem As String In strOrderBy.Split(","c)
 			Dim astrParts As String() = strItem.Trim().Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
