@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports System.Data.SqlTypes
-Imports DigitalPilingSystem.clsDBO
 
 Partial Friend NotInheritable Class clsDBiPiler
 
