@@ -1,4 +1,0 @@
-Partial Class frmKeypadAlpha
-    Inherits System.Windows.Forms.Form
-
-End Class
