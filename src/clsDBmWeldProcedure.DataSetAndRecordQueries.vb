@@ -114,7 +114,7 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
             End If
 
             ' Add sort.
-            strSQL = strSQL & " ORDER BY " & BuildOrderBy_P3(strOrderBy)
+            strSQL = strSQL & " ORDER BY " & BuildOrderByAllowingTablePrefix(strOrderBy)
 
             ' Create a connection and a data adapter.
             Using scConnection As New SqlConnection(g_strConnectionString)
@@ -257,7 +257,7 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
             End If
 
             ' Add sort.
-            strSQL = strSQL & " ORDER BY " & BuildOrderBy_P3(strOrderBy)
+            strSQL = strSQL & " ORDER BY " & BuildOrderByAllowingTablePrefix(strOrderBy)
 
             ' Create a connection and a data adapter.
             Using scConnection As New SqlConnection(g_strConnectionString)
@@ -357,7 +357,7 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
             Dim strSQL As String
 
             ' Setup the SQL Select statement.
-            strSQL = "SELECT [WeldProcedureID], [WeldProcedure] FROM [mWeldProcedure] WHERE [WeldProcedureID] = @WeldProcedureID" & " ORDER BY " & BuildOrderBy_P3(strOrderBy)
+            strSQL = "SELECT [WeldProcedureID], [WeldProcedure] FROM [mWeldProcedure] WHERE [WeldProcedureID] = @WeldProcedureID" & " ORDER BY " & BuildOrderByAllowingTablePrefix(strOrderBy)
 
             ' Create a connection and a data adapter.
             Using scConnection As New SqlConnection(g_strConnectionString)
@@ -698,7 +698,7 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
     ''' <summary>
     ''' Builds an ORDER BY list from a sort string made of table columns, each optionally followed by ASC or DESC.
     ''' </summary>
-    Private Shared Function BuildOrderBy_P3(ByVal strOrderBy As String) As String
+    Private Shared Function BuildOrderByAllowingTablePrefix(ByVal strOrderBy As String) As String
         ' Only these two column names can appear in ORDER BY, so the sort string is never pasted
         ' into the SQL as given; each term is rebuilt from this list. For example "weldprocedure
         ' desc, [mWeldProcedure].[WeldProcedureID]" becomes "[WeldProcedure] DESC,
