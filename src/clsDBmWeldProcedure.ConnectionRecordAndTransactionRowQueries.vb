@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
     ''' separated by commas. For example "WeldProcedure DESC, [WeldProcedureID]" passes, while
     ''' Nothing, an empty or blank string, or any text with other symbols throws.
     ''' </summary>
-    Private Shared Sub CheckOrderBy_P5(ByVal strOrderBy As String)
+    Private Shared Sub CheckUnqualifiedOrderBy(ByVal strOrderBy As String)
         'Allow only column names with an optional sort direction, separated by commas
         If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^\s*\[?\w+\]?(\s+(ASC|DESC))?(\s*,\s*\[?\w+\]?(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
             ' Every caller runs this inside its Try, so this error reaches the caller wrapped in a
@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
 
             ' The sort text goes into the SQL as it is, so it is checked before being appended. A
             ' sort order is required here because Nothing or a blank string throws.
-            CheckOrderBy_P5(strOrderBy)
+            CheckUnqualifiedOrderBy(strOrderBy)
             strSqlStatement &= (" ORDER BY " & strOrderBy)
 
             Using scmdCommand As New SqlCommand(strSqlStatement, scConnection)
@@ -162,7 +162,7 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
 
             ' The sort text is checked only after the WHERE clause is built, but before it is
             ' appended.
-            CheckOrderBy_P5(strOrderBy)
+            CheckUnqualifiedOrderBy(strOrderBy)
             strSqlStatement &= (" ORDER BY " & strOrderBy)
 
             Using scmdCommand As New SqlCommand(strSqlStatement, scConnection)
@@ -225,7 +225,7 @@ Partial Friend NotInheritable Class clsDBmWeldProcedure
 
         Try
             ' The sort text is checked before it is added to the SQL text.
-            CheckOrderBy_P5(strOrderBy)
+            CheckUnqualifiedOrderBy(strOrderBy)
             Dim strSqlStatement As String = _
    "SELECT [WeldProcedureID], [WeldProcedure] FROM [mWeldProcedure] WHERE [WeldProcedureID] = @WeldProcedureID" & " ORDER BY " & strOrderBy
 
