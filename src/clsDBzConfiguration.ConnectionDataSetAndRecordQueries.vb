@@ -68,12 +68,12 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     Public Shared Overloads Function GetDataSetSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection) As clsDszConfiguration
 
-        ' The sort text cannot be sent as a parameter, so CheckOrderBy_P6 validates it before it is
+        ' The sort text cannot be sent as a parameter, so CheckOrderByKnownColumns validates it before it is
         ' joined into the SQL. An invalid expression throws before any command is created and
         ' reaches the caller wrapped by the general catch below.
         Try
             'Initialise SQL string
-            Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
 
             'Create SQL command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -224,7 +224,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
             If asWhereClauses.Count > 0 Then strSQL &= " WHERE " & Join(asWhereClauses.ToArray, " AND ")
 
             'Add order by clause
-            strSQL &= " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            strSQL &= " ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
 
             'Create SQL command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -400,7 +400,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
             If asWhereClauses.Count > 0 Then strSQL &= " WHERE " & Join(asWhereClauses.ToArray, " AND ")
 
             'Add order by clause
-            strSQL &= " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            strSQL &= " ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
 
             'Create SQL command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -504,7 +504,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
         ' result when more than one row has that key.
         Try
             'Initialise SQL string
-            Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] WHERE [ConfigID] = @ConfigID ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            Dim strSQL As String = "SELECT [ConfigID], [DPSVersionID], [MenuConfigID], [LocalSQLConnection], [HQSQLConnection], [WebServiceURI], [WebServiceUser], [WebServicePass], [SyncScopeName], [SyncScopeTableNames], [SyncReScopeTableNames], [LogoPath] FROM [zConfiguration] WHERE [ConfigID] = @ConfigID ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
 
             'Create SQL command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -828,7 +828,7 @@ Partial Friend NotInheritable Class clsDBzConfiguration
     ''' </summary>
     ''' <param name="strOrderBy">SQL ORDER BY expression</param>
     ''' <returns>The unchanged ORDER BY expression</returns>
-    Private Shared Function CheckOrderBy_P6(ByVal strOrderBy As String) As String
+    Private Shared Function CheckOrderByKnownColumns(ByVal strOrderBy As String) As String
 
         ' If(strOrderBy, "") turns Nothing into an empty string, but splitting that still gives
         ' one empty item. An empty item has no words and fails the check below, so Nothing, "" and
