@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
     ''' Returns the caller's string unchanged, not a rebuilt one, so the exact text passed is what
     ''' reaches the SQL. Null or empty is returned as is without any check.
     ''' </summary>
-    Private Shared Function CheckOrderBy_P6(ByVal strOrderBy As String) As String
+    Private Shared Function CheckOrderByKnownColumns(ByVal strOrderBy As String) As String
         If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
         ' Each comma-separated term must be one column name with an optional ASC or DESC. For
         ' example "[DatabaseVersion] desc, DPSVersionID" passes. "IsActive DESC NULLS" (three
@@ -62,9 +62,9 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             If lststrAnd.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lststrAnd.ToArray, " AND ")
             End If
-            ' CheckOrderBy_P6 runs inside the Try, so a rejected sort expression comes back wrapped
+            ' CheckOrderByKnownColumns runs inside the Try, so a rejected sort expression comes back wrapped
             ' in the ApplicationException below.
-            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 ' The caller's SqlParameter objects are attached to this command. A parameter
                 ' already held by another command's collection makes AddRange throw, so callers
@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             If lststrAnd.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lststrAnd.ToArray, " AND ")
             End If
-            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdToExecute.Parameters.AddRange(aspParams)
                 Using daTemp As New SqlDataAdapter(cmdToExecute)
@@ -194,7 +194,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
     Public Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intDPSVersionID As Integer) As clsDBzDPSVersion.clsDtzDPSVersion
         Try
             Dim strSQL As String = "SELECT [DPSVersionID], [DPSVersionName], [DatabaseVersion], [IsActive] FROM [zDPSVersion] WHERE [DPSVersionID] = @DPSVersionID"
-            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdToExecute.Parameters.AddWithValue("@DPSVersionID", intDPSVersionID)
                 Using daTemp As New SqlDataAdapter(cmdToExecute)
@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
     Public Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDszDPSVersion
         Try
             Dim strSQL As String = "SELECT [DPSVersionID], [DPSVersionName], [DatabaseVersion], [IsActive] FROM [zDPSVersion]"
-            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL &= " ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 Using daTemp As New SqlDataAdapter(cmdToExecute)
                     Dim dsReturn As New clsDszDPSVersion
@@ -307,7 +307,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             If lststrAnd.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lststrAnd.ToArray, " AND ")
             End If
-            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
 
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdToExecute.Parameters.AddRange(aspParams)
@@ -382,7 +382,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
             If lststrAnd.Count > 0 Then
                 strSQL = strSQL & " WHERE " & Join(lststrAnd.ToArray, " AND ")
             End If
-            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderBy_P6(strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then strSQL = strSQL & " ORDER BY " & CheckOrderByKnownColumns(strOrderBy)
 
             Using cmdToExecute As SqlCommand = New SqlCommand(strSQL, scConnection, stTransaction)
                 cmdToExecute.Parameters.AddRange(aspParams)
