@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   ''' The sort text is concatenated into the SQL because ORDER BY cannot take a parameter, so every
   ''' sort method must call this before building its query.
   ''' </summary>
-  Private Shared Sub CheckOrderBy_P4(ByVal strOrderBy As String)
+  Private Shared Sub CheckOrderByKnownColumns(ByVal strOrderBy As String)
     ' Nothing becomes "", which yields one empty term that the pattern rejects, so a missing or
     ' empty sort expression throws instead of producing a bare ORDER BY.
     For Each strPart As String In If(strOrderBy, "").Split(","c)
@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
   End Function
 
   ''' <summary>
-  ''' Returns all rows in the order given by strOrderBy, which must pass CheckOrderBy_P4.
+  ''' Returns all rows in the order given by strOrderBy, which must pass CheckOrderByKnownColumns.
   ''' </summary>
   Public Shared Function GetDataTableSort( _
     ByVal strOrderBy As String, _
@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 
     Try
       ' The check runs before the text is built, so a rejected sort never reaches the server.
-      CheckOrderBy_P4(strOrderBy)
+      CheckOrderByKnownColumns(strOrderBy)
       Dim sqlText As String = _
         "SELECT " & _
           "[MenuID], " & _
@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
         sqlText &= " WHERE " & Join(sbCriteria.ToArray, " AND ")
 
       ' ORDER BY is appended after any WHERE clause, because SQL requires that order.
-      CheckOrderBy_P4(strOrderBy)
+      CheckOrderByKnownColumns(strOrderBy)
       sqlText &= " ORDER BY " & strOrderBy
 
       Using sqlcCommand As New SqlClient.SqlCommand( _
@@ -421,7 +421,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 
       ' The sort is checked only after the filter text is built, so a parameter name without '@'
       ' is reported before an invalid sort.
-      CheckOrderBy_P4(strOrderBy)
+      CheckOrderByKnownColumns(strOrderBy)
       sqlText &= " ORDER BY " & strOrderBy
 
       Using sqlcCommand As New SqlClient.SqlCommand( _
@@ -489,7 +489,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 
     Try
       ' The sort is checked before the query text is built.
-      CheckOrderBy_P4(strOrderBy)
+      CheckOrderByKnownColumns(strOrderBy)
       Dim sqlText As String = _
         "SELECT " & _
           "[MenuID], " & _
@@ -558,7 +558,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
       As clsDszMenuPCConfig
 
     Try
-      CheckOrderBy_P4(strOrderBy)
+      CheckOrderByKnownColumns(strOrderBy)
       Dim sqlText As String = _
         "SELECT " & _
           "[MenuID], " & _
