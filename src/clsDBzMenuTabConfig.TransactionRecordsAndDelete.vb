@@ -52,7 +52,7 @@ Partial NotInheritable Class clsDBzMenuTabConfig
                 strSQL &= " WHERE " & Join(strFields.ToArray, " AND ")
             End If
 
-            strSQL &= " ORDER BY " & BuildOrderBy_P7(strOrderBy)
+            strSQL &= " ORDER BY " & BuildOrderByTrimmingBrackets(strOrderBy)
             ' When the connection has a pending transaction, stTransaction must be that
             ' transaction or the command fails. Pass Nothing when no transaction is open.
             com = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -89,7 +89,7 @@ Partial NotInheritable Class clsDBzMenuTabConfig
     ''' anything else throws. An empty string or a trailing comma makes an empty term, which also
     ''' throws.
     ''' </summary>
-    Private Shared Function BuildOrderBy_P7(ByVal strOrderBy As String) As String
+    Private Shared Function BuildOrderByTrimmingBrackets(ByVal strOrderBy As String) As String
         Dim astrColumns() As String = {"MenuID", "MenuConfigID", "MenuName", "IsActive"}
         Dim strTerms As New List(Of String)
         For Each strTerm As String In strOrderBy.Split(","c)
