@@ -2,10 +2,6 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
-Imports Infragistics.UltraPrintPreview
-Imports Infragistics.Win.UltraPrintPreview
-Imports Infragistics.UltraPrintPreview.Preview
-Imports Infragistics.Win.UltraWinGrid.DocumentExport
 Imports Infragistics.Win.Printing
 Imports CrystalDecisions.CrystalReports
 Imports CrystalDecisions.Shared
