@@ -122,7 +122,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 			Using db As New SqlConnection(g_strConnectionString)
 				db.Open()
 				Using cmd As New SqlCommand(strSQL, db)
-					cmd.Parameters.AddWithValue("@MenuID", CType(guidMenuID, Guid))
+					cmd.Parameters.AddWithValue("@MenuID", guidMenuID)
 					Using adp As New SqlDataAdapter(cmd)
 						Using dt As New clsDtzMenuPCConfig
 							adp.Fill(dt)
@@ -388,7 +388,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 			Using db As New SqlConnection(g_strConnectionString)
 				db.Open()
 				Using cmd As New SqlCommand(strSQL, db)
-					cmd.Parameters.AddWithValue("@MenuID", CType(guidMenuID, Guid))
+					cmd.Parameters.AddWithValue("@MenuID", guidMenuID)
 					Using adp As New SqlDataAdapter(cmd)
 						dt = New clsDtzMenuPCConfig
 						adp.Fill(dt)
@@ -419,7 +419,7 @@ Partial Friend NotInheritable Class clsDBzMenuPCConfig
 			Using db As New SqlConnection(g_strConnectionString)
 				db.Open()
 				Using cmd As New SqlCommand(strSQL, db)
-					cmd.Parameters.AddWithValue("@MenuID", CType(guidMenuID, Guid))
+					cmd.Parameters.AddWithValue("@MenuID", guidMenuID)
 					Using adp As New SqlDataAdapter(cmd)
 						dt = New clsDtzMenuPCConfig
 						adp.Fill(dt)
