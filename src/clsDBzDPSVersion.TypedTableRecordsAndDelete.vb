@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class clsDBzDPSVersion
         Public Event zDPSVersionRowDeleted As zDPSVersionRowChangeEventHandler
 
         Public Overloads Sub AddzDPSVersionRow(ByVal row As clsDrzDPSVersion)
-            Me.Rows.Add(CType(row, DataRow))
+            Me.Rows.Add(row)
         End Sub
 
         ''' <summary>
