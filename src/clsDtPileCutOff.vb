@@ -1,5 +1,3 @@
-Imports DigitalPilingSystem.clsDBGeneralFunctions
-
 Imports System.Data.SqlClient
 
 Partial Friend Class clsDBPileCutOff
