@@ -28,7 +28,7 @@ Public Class clsWifi
 		' ... Wait for exit. 
 		interPrc.WaitForExit()
 		interPrc.Dispose()
-		Dim sr As StringReader = New StringReader(output.ToString)
+		Dim sr As StringReader = New StringReader(output)
 		Dim line As String = Nothing 'defining a variable to hold the line information 
 		While (InlineAssignHelper(line, sr.ReadLine) IsNot Nothing)
 			line = line.Trim
