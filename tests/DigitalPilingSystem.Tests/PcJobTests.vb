@@ -1,6 +1,6 @@
 ' The office (PC) jobs through their screens against the SQL Server stand-in: a pile added to the schedule
 ' and the schedule imported, the installation-record report shown and a batch exported to PDF, the
-' the invoice report built for a date range (the production report: ExportTests) and counting the pipes delivered
+' invoice report built for a date range (the production report: ExportTests) and counting the pipes delivered
 ' to the Wheatstone site, a transfer-in entered and listed, the daily production summary of the pipes transferred
 ' in and the pre-drills of its dates, searched and exported, and a pipe's label printed to an A4 queue.
 ' Needs a display (xvfb-run) and the test database.

@@ -1,4 +1,4 @@
-' Jobs of the PC record screens that failed until mended: a pile added to the schedule and edited from its list
+' Jobs of the PC record screens: a pile added to the schedule and edited from its list
 ' keeps what the edit leaves alone, an installation record removed from the installation-record list, a rake
 ' correction that is no number refused there. Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient

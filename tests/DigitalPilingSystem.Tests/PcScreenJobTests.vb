@@ -1,4 +1,4 @@
-' Jobs of PC menu screens that failed until mended: two users added in one dialog from the user list, the seeded
+' Jobs of PC menu screens: two users added in one dialog from the user list, the seeded
 ' administrator and location edited, a row deleted from the manufactory record book, pile tests removed from the
 ' pile-testing list, a welder renamed on a second welder list after the first renamed it. Needs a display (xvfb-run)
 ' and the test database.
