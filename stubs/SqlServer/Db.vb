@@ -28,7 +28,7 @@ Public Class Db
 
     Public ReadOnly Name As String
     Private ReadOnly m_Conn As SqliteConnection
-    Private ReadOnly H As sqlite3
+    Private ReadOnly m_Handle As sqlite3
     Private m_TextCols As HashSet(Of String)
 
     Private Const Views As String =
@@ -48,8 +48,8 @@ Public Class Db
         Me.Name = name
         m_Conn = New SqliteConnection(New SqliteConnectionStringBuilder With {.DataSource = path, .Pooling = False}.ToString())
         m_Conn.Open()
-        H = m_Conn.Handle
-        raw.sqlite3_busy_timeout(H, 30000)
+        m_Handle = m_Conn.Handle
+        raw.sqlite3_busy_timeout(m_Handle, 30000)
         Fn("getdate", Function(a) DateText(DateTime.Now, "datetime"))
         Fn("sysdatetime", Function(a) DateText(DateTime.Now, "datetime"))
         Fn("getutcdate", Function(a) DateText(DateTime.UtcNow, "datetime"))
@@ -224,7 +224,7 @@ Public Class Db
     ' ---------------- execution ----------------
 
     Private Sub Check(rc As Integer)
-        If rc <> raw.SQLITE_OK AndAlso rc <> raw.SQLITE_DONE AndAlso rc <> raw.SQLITE_ROW Then Throw MapError(raw.sqlite3_errmsg(H).utf8_to_string())
+        If rc <> raw.SQLITE_OK AndAlso rc <> raw.SQLITE_DONE AndAlso rc <> raw.SQLITE_ROW Then Throw MapError(raw.sqlite3_errmsg(m_Handle).utf8_to_string())
     End Sub
 
     ''' <summary>Turns SQLite's message into the SQL Server error that says the same.</summary>
@@ -249,7 +249,7 @@ Public Class Db
 
     Public Sub Exec(sql As String)
         Dim err As String = Nothing
-        If raw.sqlite3_exec(H, sql, Nothing, Nothing, err) <> raw.SQLITE_OK Then Throw MapError(err)
+        If raw.sqlite3_exec(m_Handle, sql, Nothing, Nothing, err) <> raw.SQLITE_OK Then Throw MapError(err)
     End Sub
 
     ''' <summary>Runs SQL without parameters and returns its rows (internal catalog queries).</summary>
@@ -261,7 +261,7 @@ Public Class Db
     Public Function Run(sql As String, params As Dictionary(Of String, Param), fmtOnly As Boolean, isDml As Boolean) As QueryResult
         Dim stmt As sqlite3_stmt = Nothing
         Dim tail As String = Nothing
-        Check(raw.sqlite3_prepare_v2(H, sql, stmt, tail))
+        Check(raw.sqlite3_prepare_v2(m_Handle, sql, stmt, tail))
         Dim res As New QueryResult
         If stmt Is Nothing Then Return res
         Try
@@ -313,7 +313,7 @@ Public Class Db
                 Next
                 res.Rows.Add(row)
             Loop
-            If isDml Then res.RowsAffected = raw.sqlite3_changes(H)
+            If isDml Then res.RowsAffected = raw.sqlite3_changes(m_Handle)
         Finally
             raw.sqlite3_finalize(stmt)
         End Try
