@@ -193,8 +193,8 @@ Namespace Infragistics.Documents.Excel
             If m_styles.TryGetValue(key, st) Then Return st
             st = m_book.CreateCellStyle()
             st.CloneStyleFrom(base)
-            Dim unset = New WorkbookFont().ToString()
-            If formats.Any(Function(f) f.Font.ToString() <> unset) Then
+            Dim unsetFont = New WorkbookFont().ToString()
+            If formats.Any(Function(f) f.Font.ToString() <> unsetFont) Then
                 Dim fontKey = base.FontIndex & "|" & String.Join("|", formats.Select(Function(f) f.Font))
                 Dim font As IFont = Nothing
                 If Not m_fonts.TryGetValue(fontKey, font) Then
