@@ -208,12 +208,12 @@ Namespace Infragistics.Documents.Excel
                 st.SetFont(font)
             End If
             For Each f In formats
-                If f.Alignment <> 0 Then st.Alignment = HAlign(f.Alignment)
-                If f.VerticalAlignment <> 0 Then st.VerticalAlignment = VAlign(f.VerticalAlignment)
-                If f.TopBorderStyle <> 0 Then st.BorderTop = Border(f.TopBorderStyle)
-                If f.BottomBorderStyle <> 0 Then st.BorderBottom = Border(f.BottomBorderStyle)
-                If f.LeftBorderStyle <> 0 Then st.BorderLeft = Border(f.LeftBorderStyle)
-                If f.RightBorderStyle <> 0 Then st.BorderRight = Border(f.RightBorderStyle)
+                If f.Alignment <> HorizontalCellAlignment.Default Then st.Alignment = HAlign(f.Alignment)
+                If f.VerticalAlignment <> VerticalCellAlignment.Default Then st.VerticalAlignment = VAlign(f.VerticalAlignment)
+                If f.TopBorderStyle <> CellBorderLineStyle.Default Then st.BorderTop = Border(f.TopBorderStyle)
+                If f.BottomBorderStyle <> CellBorderLineStyle.Default Then st.BorderBottom = Border(f.BottomBorderStyle)
+                If f.LeftBorderStyle <> CellBorderLineStyle.Default Then st.BorderLeft = Border(f.LeftBorderStyle)
+                If f.RightBorderStyle <> CellBorderLineStyle.Default Then st.BorderRight = Border(f.RightBorderStyle)
                 If f.TopBorderColorInfo IsNot Nothing Then Paint(st, "TopBorderColor", f.TopBorderColorInfo.Color)
                 If f.BottomBorderColorInfo IsNot Nothing Then Paint(st, "BottomBorderColor", f.BottomBorderColorInfo.Color)
                 If f.LeftBorderColorInfo IsNot Nothing Then Paint(st, "LeftBorderColor", f.LeftBorderColorInfo.Color)
@@ -222,8 +222,8 @@ Namespace Infragistics.Documents.Excel
                     st.FillPattern = FillPattern.SolidForeground
                     Paint(st, "FillForegroundColor", f.Fill.Color)
                 End If
-                If f.ShrinkToFit <> 0 Then st.ShrinkToFit = f.ShrinkToFit = ExcelDefaultableBoolean.True
-                If f.WrapText <> 0 Then st.WrapText = f.WrapText = ExcelDefaultableBoolean.True
+                If f.ShrinkToFit <> ExcelDefaultableBoolean.Default Then st.ShrinkToFit = f.ShrinkToFit = ExcelDefaultableBoolean.True
+                If f.WrapText <> ExcelDefaultableBoolean.Default Then st.WrapText = f.WrapText = ExcelDefaultableBoolean.True
                 If f.FormatString IsNot Nothing Then st.DataFormat = m_book.CreateDataFormat().GetFormat(f.FormatString)
             Next
             m_styles(key) = st
@@ -233,7 +233,7 @@ Namespace Infragistics.Documents.Excel
         Private Sub ApplyFont(font As IFont, f As IWorkbookFont)
             If f.Name IsNot Nothing Then font.FontName = f.Name
             If f.Height > 0 Then font.FontHeight = f.Height
-            If f.Bold <> 0 Then font.IsBold = f.Bold = ExcelDefaultableBoolean.True
+            If f.Bold <> ExcelDefaultableBoolean.Default Then font.IsBold = f.Bold = ExcelDefaultableBoolean.True
             If f.ColorInfo IsNot Nothing Then Paint(font, "Color", f.ColorInfo.Color)
         End Sub
 
