@@ -348,11 +348,9 @@ Public Class Db
         If browse AndAlso fmtOnly Then
             ' key columns of the base tables that the select list leaves out go as hidden columns
             For Each tbl In res.Columns.Where(Function(x) x.BaseTable IsNot Nothing).Select(Function(x) x.BaseTable).Distinct(StringComparer.OrdinalIgnoreCase).ToList()
-                Dim t = tbl
-                For Each key In TableInfo(t).Where(Function(x) CLng(x(5)) > 0)
-                    Dim k = key
-                    If Not res.Columns.Any(Function(x) String.Equals(x.BaseTable, t, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(x.BaseColumn, CStr(k(1)), StringComparison.OrdinalIgnoreCase)) Then
-                        res.Columns.Add(New ResultColumn With {.Name = CStr(k(1)), .Type = SqlType.Parse(CStr(k(2))), .BaseTable = t, .BaseColumn = CStr(k(1)), .IsKey = True, .Hidden = True, .Nullable = False})
+                For Each key In TableInfo(tbl).Where(Function(x) CLng(x(5)) > 0)
+                    If Not res.Columns.Any(Function(x) String.Equals(x.BaseTable, tbl, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(x.BaseColumn, CStr(key(1)), StringComparison.OrdinalIgnoreCase)) Then
+                        res.Columns.Add(New ResultColumn With {.Name = CStr(key(1)), .Type = SqlType.Parse(CStr(key(2))), .BaseTable = tbl, .BaseColumn = CStr(key(1)), .IsKey = True, .Hidden = True, .Nullable = False})
                     End If
                 Next
             Next
