@@ -26,7 +26,7 @@ Public Class ImportTests
 
     ''' <summary>Schedules active piles AREA-1 .. AREA-n for an area; returns the area.</summary>
     Private Shared Function ScheduleArea(ByVal intPiles As Integer) As String
-        Dim strArea As String = "IM" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+        Dim strArea As String = ExportTests.NewArea("IM")
         For i = 1 To intPiles
             StandInDb.Exec(g_strConnectionString, "INSERT INTO [PileSchedule] ([PileID], [PileNumber], [IsActive]) VALUES (NEWID(), @Pile, 1)", New SqlParameter("@Pile", strArea & "-" & i))
         Next

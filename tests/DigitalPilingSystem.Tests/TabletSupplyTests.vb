@@ -7,7 +7,7 @@ Public Class TabletSupplyTests
 
     <Fact>
     Public Sub Section_EditedFromSectionViewKeepsItsLength()
-        Dim strPile As String = "T-" & Guid.NewGuid.ToString("N").Substring(0, 6), chn As TabletTests.Chain
+        Dim strPile As String = TabletTests.NewPile(), chn As TabletTests.Chain
         Dim guidID As Guid = clsDBPileInstallationRecord.InsertPreData(New Guid(g_strCurrentLocationID), "", strPile, True, Now, "")
         clsDBPileInstallationRecord.Update(guidID, New SqlClient.SqlParameter("@SectionNo", "1"), New SqlClient.SqlParameter("@PitchedLength", "6.000"), New SqlClient.SqlParameter("@SectionCastDate", Today.AddDays(-3)),
                                            New SqlClient.SqlParameter("@SectionNo2", "2"), New SqlClient.SqlParameter("@PitchedLength2", "5.500"), New SqlClient.SqlParameter("@SectionCastDate2", Today.AddDays(-2)))

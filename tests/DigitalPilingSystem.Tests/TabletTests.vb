@@ -64,7 +64,7 @@ Public Class TabletTests
         Return StandInDb.BarButton(frm, strText)
     End Function
 
-    Private Shared Function NewPile() As String
+    Friend Shared Function NewPile() As String
         Return "T-" & Guid.NewGuid.ToString("N").Substring(0, 6)
     End Function
 
