@@ -2,7 +2,7 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Drawing
 
-Public Class frm1111111111
+Public Class frmTabletNCRCapturePhoto
 
 #Region " Private Variables "
 
