@@ -2,11 +2,8 @@ Imports Infragistics.Documents.Excel
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinGrid.ExcelExport
 Imports Infragistics.Win
-Imports DigitalPilingSystem.GridUtils
 Imports Infragistics.Win.Misc
 Imports Infragistics.Shared
-Imports DigitalPilingSystem.IpiDataContext
-Imports DigitalPilingSystem.ExcelReport
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmInvoiceReportNew
