@@ -66,7 +66,7 @@ Public Class frmDiscrepancyReportViewer
         ' With no DataSet, the report is shown without data and its parameters are left unset.
         If m_dsSource IsNot Nothing Then
 
-            m_rdReport.SetDataSource(DirectCast(m_dsSource.Tables(0), DataTable))
+            m_rdReport.SetDataSource(m_dsSource.Tables(0))
 
             discreteValue = New ParameterDiscreteValue
             parameterValues = New ParameterValues

@@ -163,7 +163,7 @@ Public Class frmIncorrectTransfer
 
     Private Sub UltraPrintPreviewDialog1_Load(sender As Object, e As EventArgs) Handles UltraPrintPreviewDialog1.Load
         ' 100 * 0.01 gives a zoom of 1.0, which is 100%.
-        UltraPrintPreviewDialog1.PreviewSettings.Zoom = Integer.Parse(100) * 0.01
+        UltraPrintPreviewDialog1.PreviewSettings.Zoom = 100 * 0.01
 
         UltraPrintPreviewDialog1.Document.DocumentName = "Preview"
         UltraPrintPreviewDialog1.Text = "Preview"

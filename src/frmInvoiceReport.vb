@@ -624,7 +624,7 @@ Public Class frmInvoiceReport
             Dim pileDelivered = From row In dtPileDelivery _
                                 Let yearDate = row.Field(Of DateTime)("TransactionDate").Year _
                                 Let monthDate = row.Field(Of DateTime)("TransactionDate").Month _
-                                Where CStr(row.Field(Of String)("PipeDiameter")) = diam _
+                                Where row.Field(Of String)("PipeDiameter") = diam _
                                 Group row By YearMonth = New With {Key .year = yearDate, Key .month = monthDate} _
                                     Into DateGroup = Group _
                                 Order By YearMonth.year, YearMonth.month _
@@ -666,7 +666,7 @@ Public Class frmInvoiceReport
             Dim pileTesting = From row In dt _
                                 Let yearDate = row.Field(Of DateTime)("CreatedDate").Year _
                                 Let monthDate = row.Field(Of DateTime)("CreatedDate").Month _
-                                Where CStr(row.Field(Of String)("PileDiameter")) = diam _
+                                Where row.Field(Of String)("PileDiameter") = diam _
                                 Group row By YearMonth = New With {Key .year = yearDate, Key .month = monthDate} _
                                     Into DateGroup = Group _
                                 Order By YearMonth.year, YearMonth.month _
@@ -715,7 +715,7 @@ Public Class frmInvoiceReport
             Dim pilesInstalled = From row In dt _
                                 Let yearDate = row.Field(Of DateTime)("CreatedDate").Year _
                                 Let monthDate = row.Field(Of DateTime)("CreatedDate").Month _
-                                Where CStr(row.Field(Of String)("PileDiameter")) = diam _
+                                Where row.Field(Of String)("PileDiameter") = diam _
                                 Group row By YearMonth = New With {Key .year = yearDate, Key .month = monthDate} _
                                     Into DateGroup = Group _
                                 Order By YearMonth.year, YearMonth.month _
@@ -746,7 +746,7 @@ Public Class frmInvoiceReport
             Dim pilesPredrilled = From row In dt _
                                 Let yearDate = row.Field(Of DateTime)("CreatedDate").Year _
                                 Let monthDate = row.Field(Of DateTime)("CreatedDate").Month _
-                                Where CStr(row.Field(Of String)("PileDiameter")) = diam _
+                                Where row.Field(Of String)("PileDiameter") = diam _
                                 Group row By YearMonth = New With {Key .year = yearDate, Key .month = monthDate} _
                                     Into DateGroup = Group _
                                 Order By YearMonth.year, YearMonth.month _
@@ -776,7 +776,7 @@ Public Class frmInvoiceReport
             Dim pilesCutoff = From row In dt _
                                 Let yearDate = row.Field(Of DateTime)("CutOffDate").Year _
                                 Let monthDate = row.Field(Of DateTime)("CutOffDate").Month _
-                                Where CStr(row.Field(Of String)("PileDiameter")) = diam _
+                                Where row.Field(Of String)("PileDiameter") = diam _
                                 Group row By YearMonth = New With {Key .year = yearDate, Key .month = monthDate} _
                                     Into DateGroup = Group _
                                 Order By YearMonth.year, YearMonth.month _
@@ -817,7 +817,7 @@ Public Class frmInvoiceReport
             Dim pilesCleanOut = From row In dt _
                                 Let yearDate = row.Field(Of DateTime)("ProcessDate").Year _
                                 Let monthDate = row.Field(Of DateTime)("ProcessDate").Month _
-                                Where CStr(row.Field(Of String)("PileDiameter")) = diam _
+                                Where row.Field(Of String)("PileDiameter") = diam _
                                 Group row By YearMonth = New With {Key .year = yearDate, Key .month = monthDate} _
                                     Into DateGroup = Group _
                                 Order By YearMonth.year, YearMonth.month _

@@ -181,8 +181,8 @@ Public Class frmPileCleanOutSearch
 
             ' Parameters are added only when their clause is in the command text.
             If startDate <> Nothing Then
-                m_daAdapter.SelectCommand.Parameters.AddWithValue("@StartDate", CDate(startDate))
-                m_daAdapter.SelectCommand.Parameters.AddWithValue("@EndDate", CDate(endDate))
+                m_daAdapter.SelectCommand.Parameters.AddWithValue("@StartDate", startDate)
+                m_daAdapter.SelectCommand.Parameters.AddWithValue("@EndDate", endDate)
             End If
             If strPileDiameter <> "" Then
                 m_daAdapter.SelectCommand.Parameters.AddWithValue("@PileDiameter", strPileDiameter)

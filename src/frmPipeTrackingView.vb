@@ -77,7 +77,7 @@ Public Class frmPipeTrackingView
 
     Private Sub UltraPrintPreviewDialog1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UltraPrintPreviewDialog1.Load
         ' 100 * 0.01 gives a zoom of 1.0, which is full size.
-        UltraPrintPreviewDialog1.PreviewSettings.Zoom = Int32.Parse(100) * 0.01
+        UltraPrintPreviewDialog1.PreviewSettings.Zoom = 100 * 0.01
         UltraPrintPreviewDialog1.Document.DocumentName = "Preview"
         UltraPrintPreviewDialog1.Text = "Preview"
     End Sub

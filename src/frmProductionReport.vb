@@ -765,7 +765,7 @@ Public Class frmProductionReport
         If e.Column.DataType Is GetType(System.DateTime) Then
             ' The items are copied out before the list is cleared, because the list is rebuilt
             ' from that copy.
-            Dim dropDownItems() As Infragistics.Win.ValueListItem = DirectCast(New Infragistics.Win.ValueListItem(e.ValueList.ValueListItems.Count - 1) {}, Infragistics.Win.ValueListItem())
+            Dim dropDownItems() As Infragistics.Win.ValueListItem = New Infragistics.Win.ValueListItem(e.ValueList.ValueListItems.Count - 1) {}
             e.ValueList.ValueListItems.CopyTo(dropDownItems, 0)
             e.ValueList.ValueListItems.Clear()
 
