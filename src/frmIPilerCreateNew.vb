@@ -196,9 +196,8 @@ Public Class frmIPilerCreateNew
     End Sub
 
     Private Sub ExportToExcel(ByVal strFileName As String)
-        Dim strFN As String = strFileName
         Try
-            UltraGridExcelExporter1.Export(gridView, strFN)
+            UltraGridExcelExporter1.Export(gridView, strFileName)
 
             MessageBox.Show("Done")
 

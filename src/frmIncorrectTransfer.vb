@@ -68,9 +68,8 @@ Public Class frmIncorrectTransfer
         Return dsIncorrectTransfer
     End Function
     Private Sub ExportToExcel(ByVal strFileName As String)
-        Dim FileName As String = strFileName
         Try
-            UltraGridExcelExporter1.Export(gridView, FileName)
+            UltraGridExcelExporter1.Export(gridView, strFileName)
         Catch ex As IOException
             If ex.Message.Contains("it is being used by another process.") Then
             End If

@@ -79,10 +79,8 @@ Public Class frmPileCleanOutSearch
     End Sub
 
     Private Sub ExportToExcel(strFileName As String)
-        Dim strPath As String
         Try
-            strPath = strFileName
-            UltraGridExcelExporter1.Export(Me.gridView, strPath)
+            UltraGridExcelExporter1.Export(Me.gridView, strFileName)
             MessageBox.Show("Done")
         Catch ioEx As System.IO.IOException
             If ioEx.Message.Contains("it is being used by another process.") Then

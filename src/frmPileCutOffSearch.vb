@@ -208,10 +208,8 @@ Public Class frmPileCutOffSearch
     End Function
 
     Private Sub ExportToExcel(ByVal strFileName As String)
-        Dim path As String = strFileName
-
         Try
-            UltraGridExcelExporter1.Export(gridView, path)
+            UltraGridExcelExporter1.Export(gridView, strFileName)
             MessageBox.Show("Done")
         Catch ioEx As IO.IOException
             If ioEx.Message.Contains("it is being used by another process.") Then

@@ -174,9 +174,8 @@ Public Class frmPileExtensionSearch
     End Function
 
     Private Sub ExportToExcel(ByVal strFileName As String)
-        Dim strFilePath As String = strFileName
         Try
-            UltraGridExcelExporter1.Export(gridView, strFilePath)
+            UltraGridExcelExporter1.Export(gridView, strFileName)
             MessageBox.Show("Done")
         Catch ex1 As IOException
             If ex1.Message.Contains("it is being used by another process.") Then

@@ -95,11 +95,8 @@ Public Class frmPipePrintLabelHistory
     End Sub
 
     Private Sub ExportToExcel(ByVal strFileName As String)
-        Dim fname As String
-
-        fname = strFileName
         Try
-            UltraGridExcelExporter1.Export(gridView, fname)
+            UltraGridExcelExporter1.Export(gridView, strFileName)
         Catch ioex As IOException
             If ioex.Message.Contains("it is being used by another process.") Then
             End If

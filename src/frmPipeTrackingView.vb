@@ -38,10 +38,9 @@ Public Class frmPipeTrackingView
     End Sub
 
     Private Sub ExportToExcel(ByVal strFileName As String)
-        Dim strFileExcel As String = strFileName
         Try
             ' Exports the rows currently bound to the grid, with their shown labels.
-            UltraGridExcelExporter1.Export(gridView, strFileExcel)
+            UltraGridExcelExporter1.Export(gridView, strFileName)
         Catch ioEXcep As IO.IOException
             If ioEXcep.Message.Contains("it is being used by another process.") Then
 

@@ -133,12 +133,8 @@ Public Class frmPipeTransferOut
     End Sub
 
     Private Sub ExportToExcel(ByVal strFileName As String)
-        Dim oFileName As String
-
-        oFileName = strFileName
-
         Try
-            UltraGridExcelExporter1.Export(gridView, oFileName)
+            UltraGridExcelExporter1.Export(gridView, strFileName)
 
         Catch err As IO.IOException
             MessageBox.Show(err.Message)
