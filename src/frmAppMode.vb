@@ -23,9 +23,9 @@ Partial Class frmAppMode
         End If
 
         If rdbLocalMode.Checked = True Then
-            g_AppSettings.AppMode = 0
+            g_AppSettings.AppMode = ApplicationMode.LocalStores
         Else
-            g_AppSettings.AppMode = 2
+            g_AppSettings.AppMode = ApplicationMode.Tablet
         End If
 
         MyAppSettingsModule.g_AppSettings.DPSVersionID = cboAppVersion.SelectedValue

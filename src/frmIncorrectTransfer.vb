@@ -132,9 +132,9 @@ Public Class frmIncorrectTransfer
         cboLocation.DataSource = dt
         cboLocation.DisplayMember = "StoreName"
         cboLocation.ValueMember = "LocationID"
-        ' In mode "0" the location is fixed to the current one. Otherwise the first location is
+        ' In LocalStores mode the location is fixed to the current one. Otherwise the first location is
         ' preselected.
-        If g_ApplicationMode = "0" Then
+        If g_ApplicationMode = ApplicationMode.LocalStores Then
             cboLocation.Enabled = False
             cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
         Else

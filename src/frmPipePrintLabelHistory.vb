@@ -85,8 +85,8 @@ Public Class frmPipePrintLabelHistory
         Me.cboLocation.ValueMember = "LocationID"
         ' Defaults the search mode to "All".
         Me.cboSearchMode.SelectedIndex = 0
-        ' In mode "0" the location is locked to the current store.
-        If g_ApplicationMode = "0" Then
+        ' In LocalStores mode the location is locked to the current store.
+        If g_ApplicationMode = ApplicationMode.LocalStores Then
             Me.cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
             Me.cboLocation.Enabled = False
         Else

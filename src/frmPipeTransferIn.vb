@@ -68,8 +68,8 @@ Public Class frmPipeTransferIn
         cboLocation.DisplayMember = "StoreName"
         cboLocation.ValueMember = "LocationID"
 
-        ' In mode "0" the user is held to the current location.
-        If g_ApplicationMode = "0" Then
+        ' In LocalStores mode the user is held to the current location.
+        If g_ApplicationMode = ApplicationMode.LocalStores Then
             cboLocation.Enabled = False
             cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
         Else

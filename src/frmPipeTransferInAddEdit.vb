@@ -100,7 +100,7 @@ Public Class frmPipeTransferInAddEdit
         cboPipeCondition.SelectedIndex = 0
         cboModeOfFailure.SelectedIndex = 0
 
-        If g_ApplicationMode = "0" Then
+        If g_ApplicationMode = ApplicationMode.LocalStores Then
             cboToLocation.Enabled = False
         End If
 

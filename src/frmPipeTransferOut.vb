@@ -122,9 +122,9 @@ Public Class frmPipeTransferOut
         cboLocation.DisplayMember = "StoreName"
         cboLocation.ValueMember = "LocationID"
 
-        If g_ApplicationMode = "0" Then
+        If g_ApplicationMode = ApplicationMode.LocalStores Then
             cboLocation.Enabled = False
-            ' SelectedValue only resolves once ValueMember is set above. In mode "0" the user is
+            ' SelectedValue only resolves once ValueMember is set above. In LocalStores mode the user is
             ' held to the current location.
             cboLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
         Else

@@ -134,7 +134,7 @@ Public Class frmPipeTransferOutAddEdit
         cboPipeCondition.SelectedIndex = 0
         cboModeOfFailure.SelectedIndex = 0
 
-        If g_ApplicationMode = "0" Then
+        If g_ApplicationMode = ApplicationMode.LocalStores Then
             cboFromLocation.SelectedValue = If(g_strCurrentLocationID = "", Nothing, New Guid(g_strCurrentLocationID))
             cboFromLocation.Enabled = False
         End If
