@@ -96,7 +96,7 @@ Public Class frmIncorrectTransfer
         dtDiscrepancy.Columns.Add("Pipe #", GetType(String))
         dtDiscrepancy.Columns.Add("Transaction Date", GetType(Date))
         ' Transactions of type "300" at this location within the range are the candidates.
-        Dim dtStockIn As DataTable = clsDBPipeTransaction.GetPipeTrans(locID, "300", startDate, enddate)
+        Dim dtStockIn As DataTable = clsDBPipeTransaction.GetPipeTrans(locID, g_constTRANSFERIN, startDate, enddate)
         For Each dr In dtStockIn.Rows
             Dim pipeTransID As Guid = dr("PipeTransactionID")
             Dim connoteNo As String = dr("ConnoteNo")
@@ -104,7 +104,7 @@ Public Class frmIncorrectTransfer
             Dim transDate As String = dr("TransactionDate")
             ' In VB the bound 3 is the upper index, so the array holds the four parameters below.
             Dim sqlParam(3) As SqlClient.SqlParameter
-            sqlParam(0) = New SqlClient.SqlParameter("@TransactionType", "350")
+            sqlParam(0) = New SqlClient.SqlParameter("@TransactionType", g_constTRANSFEROUT)
             sqlParam(1) = New SqlClient.SqlParameter("@ConnoteNo", connoteNo)
             sqlParam(2) = New SqlClient.SqlParameter("@PipeNumber", pipenumber)
             sqlParam(3) = New SqlClient.SqlParameter("@DestinationLocationID", locID)

@@ -60,7 +60,7 @@ Public Class frmPipeTrackingView
         For Each RowHeader As DataRow In dtTable.Rows
             ' Codes are replaced in place before binding, so the grid and the Excel export show
             ' labels. Only "300" counts as moved in; every other code is shown as moved out.
-            If RowHeader("Trans Type") = "300" Then
+            If RowHeader("Trans Type") = g_constTRANSFERIN Then
                 RowHeader("Trans Type") = "Transfered In"
             Else
                 RowHeader("Trans Type") = "Transfered Out"

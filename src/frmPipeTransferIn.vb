@@ -57,7 +57,7 @@ Public Class frmPipeTransferIn
         Dim dateStart As Date = dtpStartDate.Value.Date
         Dim dateEnd As Date = dtpEndDate.Value.Date.AddHours(23).AddMinutes(59).AddSeconds(59)
 
-        Dim dt As DataTable = clsDBPipeTransaction.GetPipeTransDetail(locationID, "300", dateStart, dateEnd, txtConnoteNo.Text.Trim, txtPipeNumber.Text.Trim)
+        Dim dt As DataTable = clsDBPipeTransaction.GetPipeTransDetail(locationID, g_constTRANSFERIN, dateStart, dateEnd, txtConnoteNo.Text.Trim, txtPipeNumber.Text.Trim)
         gridView.DataSource = dt
         gridView.DisplayLayout.Bands(0).Columns("PipeTransactionID").Hidden = True
         lblTotalRecord.Text = dt.Rows.Count.ToString

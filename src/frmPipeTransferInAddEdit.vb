@@ -62,7 +62,7 @@ Public Class frmPipeTransferInAddEdit
                 ' Both the picked local date and its UTC conversion are stored. The form stays
                 ' open and only the pipe number and comment are cleared, so more pipes can be
                 ' entered under the same con-note, location and condition.
-                Call clsDBPipeTransaction.Insert(strConnote, strPipeNumber, "300", Nothing, guidDestinationLocationID, strPipeCondition, strComment, strModeOfFailure, g_guidUserLogonID, dtePipeTransactionDate, dtePipeTransactionDate.ToUniversalTime, Nothing, New Guid(g_strCurrentLocationID))
+                Call clsDBPipeTransaction.Insert(strConnote, strPipeNumber, g_constTRANSFERIN, Nothing, guidDestinationLocationID, strPipeCondition, strComment, strModeOfFailure, g_guidUserLogonID, dtePipeTransactionDate, dtePipeTransactionDate.ToUniversalTime, Nothing, New Guid(g_strCurrentLocationID))
                 txtPipeCode.Text = ""
                 txtComment.Text = ""
                 MessageBox.Show("Inserted successfully!")
@@ -70,7 +70,7 @@ Public Class frmPipeTransferInAddEdit
                 Dim ptParameters(9) As SqlParameter
                 ptParameters(0) = New SqlParameter("@ConnoteNo", strConnote)
                 ptParameters(1) = New SqlParameter("@PipeNumber", strPipeNumber)
-                ptParameters(2) = New SqlParameter("@TransactionType", "300")
+                ptParameters(2) = New SqlParameter("@TransactionType", g_constTRANSFERIN)
                 ptParameters(3) = New SqlParameter("@DestinationLocationID", guidDestinationLocationID)
                 ptParameters(4) = New SqlParameter("@PipeCondition", strPipeCondition)
                 ptParameters(5) = New SqlParameter("@TransactionDescription", strComment)

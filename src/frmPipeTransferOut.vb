@@ -103,7 +103,7 @@ Public Class frmPipeTransferOut
         strCondition = ""
 
 
-        dt = clsDBPipeTransaction.GetPipeTransDetail(strLocationID, "350", dateStart, dateEnd, strConnoteNumber, strPipeNumber)
+        dt = clsDBPipeTransaction.GetPipeTransDetail(strLocationID, g_constTRANSFEROUT, dateStart, dateEnd, strConnoteNumber, strPipeNumber)
         gridView.DataSource = dt
         ' The ID column stays in the bound table because Edit and Remove read it from the active
         ' row. It must exist in the returned table or this line throws.

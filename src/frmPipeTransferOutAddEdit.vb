@@ -64,7 +64,7 @@ Public Class frmPipeTransferOutAddEdit
                 strModeOfFailure = ""
             End If
             If guidID = Nothing Then
-                clsDBPipeTransaction.Insert(strDeliveryNo, strPipeCode, "350", guidSourceLocationID, guidDestinationLocationID, strPipeCondition, strComment, strModeOfFailure, g_guidUserLogonID, dtTransferDate, dtTransferDate.ToUniversalTime, Nothing, New Guid(g_strCurrentLocationID))
+                clsDBPipeTransaction.Insert(strDeliveryNo, strPipeCode, g_constTRANSFEROUT, guidSourceLocationID, guidDestinationLocationID, strPipeCondition, strComment, strModeOfFailure, g_guidUserLogonID, dtTransferDate, dtTransferDate.ToUniversalTime, Nothing, New Guid(g_strCurrentLocationID))
 
                 ' After an insert the form stays open with locations, con-note and date kept, so
                 ' the next pipe on the same con-note needs only a new pipe number.
@@ -77,7 +77,7 @@ Public Class frmPipeTransferOutAddEdit
                 Dim dclLoad(10) As SqlClient.SqlParameter
                 dclLoad(0) = New SqlClient.SqlParameter("@ConnoteNo", strDeliveryNo)
                 dclLoad(1) = New SqlClient.SqlParameter("@PipeNumber", strPipeCode)
-                dclLoad(2) = New SqlClient.SqlParameter("@TransactionType", "350")
+                dclLoad(2) = New SqlClient.SqlParameter("@TransactionType", g_constTRANSFEROUT)
                 dclLoad(3) = New SqlClient.SqlParameter("@DestinationLocationID", guidDestinationLocationID)
                 dclLoad(4) = New SqlClient.SqlParameter("@PipeCondition", strPipeCondition)
                 dclLoad(5) = New SqlClient.SqlParameter("@TransactionDescription", strComment)
