@@ -671,11 +671,11 @@ Public Class frmInvoiceReport
                                     Into DateGroup = Group _
                                 Order By YearMonth.year, YearMonth.month _
                                 Select YearMonth, _
-                                        Indicator = DateGroup.Count(Function(r) r.Field(Of Int16)("PileTestingType") = 1), _
-                                       PDA = DateGroup.Count(Function(r) (r.Field(Of Int16)("PileTestingType") = 2)), _
-                                       Compressive = DateGroup.Count(Function(r) r.Field(Of Short)("PileTestingType") = 3), _
-                                       Tensile = DateGroup.Count(Function(r) (r.Field(Of Int16)("PileTestingType") = 4)), _
-                                       Lateral = DateGroup.Count(Function(r) r.Field(Of Int16)("PileTestingType") = 5)
+                                        Indicator = DateGroup.Count(Function(r) r.Field(Of Int16)("PileTestingType") = frmTabletPileTesting.PileTestingType.IndicatorPiles), _
+                                       PDA = DateGroup.Count(Function(r) (r.Field(Of Int16)("PileTestingType") = frmTabletPileTesting.PileTestingType.PDA)), _
+                                       Compressive = DateGroup.Count(Function(r) r.Field(Of Short)("PileTestingType") = frmTabletPileTesting.PileTestingType.Compression), _
+                                       Tensile = DateGroup.Count(Function(r) (r.Field(Of Int16)("PileTestingType") = frmTabletPileTesting.PileTestingType.Tensile)), _
+                                       Lateral = DateGroup.Count(Function(r) r.Field(Of Int16)("PileTestingType") = frmTabletPileTesting.PileTestingType.Lateral)
 
             Select Case diam
                 Case "457"
