@@ -193,39 +193,39 @@ Public Class frmIncorrectTransferReportViewer
     ''' so the result is Chr(181) &amp; "A" &amp; "A" &amp; Chr(184).
     ''' </summary>
     Public Function AzaleaCode128A(ByVal C128A As String)
-        Dim C128Az As String
-        Dim C128Bz As Integer = 103
-        Dim CH128Ez As String
-        Dim CH128Dz As Integer
-        Dim CH128Cz As Integer
-        Dim CH128Bz As Integer
+        Dim strBarcode As String
+        Dim intTotal As Integer = 103
+        Dim strChar As String
+        Dim intCharValue As Integer
+        Dim intPosition As Integer
+        Dim intIndex As Integer
         ' An empty input skips both loops, leaving the sum at 103. That is 0 mod 103, so the
         ' result is start, Chr(194), stop.
-        For CH128Bz = 1 To Len(C128A)
-            CH128Ez = Mid(C128A, CH128Bz, 1)
-            Select Case Asc(CH128Ez)
+        For intIndex = 1 To Len(C128A)
+            strChar = Mid(C128A, intIndex, 1)
+            Select Case Asc(strChar)
                 Case Is > 95
-                    C128Az = C128Az & Chr(Asc(CH128Ez) - 66)
+                    strBarcode = strBarcode & Chr(Asc(strChar) - 66)
                 Case 32
-                    C128Az = C128Az & Chr(194)
+                    strBarcode = strBarcode & Chr(194)
                 Case Else
-                    C128Az = C128Az & CH128Ez
+                    strBarcode = strBarcode & strChar
             End Select
-        Next CH128Bz
-        For CH128Cz = 1 To Len(C128A)
+        Next intIndex
+        For intPosition = 1 To Len(C128A)
             ' Each character's value is its code minus 32, weighted by its 1-based position.
-            CH128Dz = Asc(Mid(C128A, CH128Cz, 1)) - 32
-            If CH128Dz <> 142 Then C128Bz = C128Bz + (CH128Dz * CH128Cz)
-        Next CH128Cz
+            intCharValue = Asc(Mid(C128A, intPosition, 1)) - 32
+            If intCharValue <> 142 Then intTotal = intTotal + (intCharValue * intPosition)
+        Next intPosition
         ' The check value is mapped back to a font character the same way data characters are: 0
         ' uses the space glyph, 1-93 add 32, and higher values add 71.
-        Select Case (C128Bz Mod 103)
+        Select Case (intTotal Mod 103)
             Case 0
-                AzaleaCode128A = Chr(181) & C128Az & Chr(194) & Chr(184)
+                AzaleaCode128A = Chr(181) & strBarcode & Chr(194) & Chr(184)
             Case 1 To 93
-                AzaleaCode128A = Chr(181) & C128Az & Chr((C128Bz Mod 103) + 32) & Chr(184)
+                AzaleaCode128A = Chr(181) & strBarcode & Chr((intTotal Mod 103) + 32) & Chr(184)
             Case Else
-                AzaleaCode128A = Chr(181) & C128Az & Chr((C128Bz Mod 103) + 71) & Chr(184)
+                AzaleaCode128A = Chr(181) & strBarcode & Chr((intTotal Mod 103) + 71) & Chr(184)
         End Select
     End Function
 End Class
