@@ -369,96 +369,96 @@ Public Class frmDailyPilingIssue
             Dim strPlanMeasuremnt As String = vRow.Cells("Plan Measurement").Value & ""
             Dim strLengthCutOffPile As String = vRow.Cells("Length Cut Off Pile").Value & ""
 
-            Dim rjColor As Color = Color.Red
-            Dim gkColor As Color = Color.Green
-            Dim ykColor As Color = Color.Yellow
+            Dim redColor As Color = Color.Red
+            Dim greenColor As Color = Color.Green
+            Dim yellowColor As Color = Color.Yellow
             Try
                 If Decimal.Parse(StrToeAboveDesign) > 0D Then
-                    vRow.Cells("Toe Above Design").Appearance.BackColor = rjColor
+                    vRow.Cells("Toe Above Design").Appearance.BackColor = redColor
                 Else
-                    vRow.Cells("Toe Above Design").Appearance.BackColor = gkColor
+                    vRow.Cells("Toe Above Design").Appearance.BackColor = greenColor
                 End If
             Catch ex As Exception
-                vRow.Cells("Toe Above Design").Appearance.BackColor = rjColor
+                vRow.Cells("Toe Above Design").Appearance.BackColor = redColor
             End Try
 
             Try
                 ' The comparison is trimmed and case-insensitive, so " yes" also counts as an
                 ' issue.
                 If StrCoatingLowIssue.Trim.ToUpper() = "YES" Then
-                    vRow.Cells("Coating Low Issue").Appearance.BackColor = rjColor
+                    vRow.Cells("Coating Low Issue").Appearance.BackColor = redColor
                 Else
-                    vRow.Cells("Coating Low Issue").Appearance.BackColor = gkColor
+                    vRow.Cells("Coating Low Issue").Appearance.BackColor = greenColor
                 End If
             Catch ex As Exception
-                vRow.Cells("Coating Low Issue").Appearance.BackColor = rjColor
+                vRow.Cells("Coating Low Issue").Appearance.BackColor = redColor
             End Try
 
             Try
                 If StrCoatingUpperIssue.Trim.ToUpper() = "YES" Then
-                    vRow.Cells("Coating Upper Issue").Appearance.BackColor = rjColor
+                    vRow.Cells("Coating Upper Issue").Appearance.BackColor = redColor
                 Else
-                    vRow.Cells("Coating Upper Issue").Appearance.BackColor = gkColor
+                    vRow.Cells("Coating Upper Issue").Appearance.BackColor = greenColor
                 End If
             Catch ex As Exception
-                vRow.Cells("Coating Upper Issue").Appearance.BackColor = rjColor
+                vRow.Cells("Coating Upper Issue").Appearance.BackColor = redColor
             End Try
             Try
                 Dim dFinalSet As Decimal = Decimal.Parse(strFinalSet)
 
                 ' Above 85 is red, over 30 up to 85 is yellow, and 30 or less is green.
                 If dFinalSet > 85 Then
-                    vRow.Cells("Final Set").Appearance.BackColor = rjColor
+                    vRow.Cells("Final Set").Appearance.BackColor = redColor
                 ElseIf 30 < dFinalSet And dFinalSet <= 85 Then
-                    vRow.Cells("Final Set").Appearance.BackColor = ykColor
+                    vRow.Cells("Final Set").Appearance.BackColor = yellowColor
                 Else
-                    vRow.Cells("Final Set").Appearance.BackColor = gkColor
+                    vRow.Cells("Final Set").Appearance.BackColor = greenColor
                 End If
 
             Catch ex As Exception
-                vRow.Cells("Final Set").Appearance.BackColor = rjColor
+                vRow.Cells("Final Set").Appearance.BackColor = redColor
             End Try
 
             Try
                 If Decimal.Parse(strReqDrillOut) > 0D Then
-                    vRow.Cells("Required Drill Out (m)").Appearance.BackColor = rjColor
+                    vRow.Cells("Required Drill Out (m)").Appearance.BackColor = redColor
                 Else
-                    vRow.Cells("Required Drill Out (m)").Appearance.BackColor = gkColor
+                    vRow.Cells("Required Drill Out (m)").Appearance.BackColor = greenColor
                 End If
             Catch ex As Exception
-                vRow.Cells("Required Drill Out (m)").Appearance.BackColor = rjColor
+                vRow.Cells("Required Drill Out (m)").Appearance.BackColor = redColor
             End Try
 
             Try
                 ' Applies to the combined X/Y value from LoadData, not to either axis alone.
                 If Decimal.Parse(strVerticality) > 20 Then
-                    vRow.Cells("Verticality").Appearance.BackColor = rjColor
+                    vRow.Cells("Verticality").Appearance.BackColor = redColor
                 Else
-                    vRow.Cells("Verticality").Appearance.BackColor = gkColor
+                    vRow.Cells("Verticality").Appearance.BackColor = greenColor
                 End If
             Catch ex As Exception
-                vRow.Cells("Verticality").Appearance.BackColor = rjColor
+                vRow.Cells("Verticality").Appearance.BackColor = redColor
             End Try
             'Issue in Colour coding. Sup Plan Pos Spec = 75.00
             Try
                 If Decimal.Parse(strPlanMeasuremnt) > 75 Then
-                    vRow.Cells("Plan Measurement").Appearance.BackColor = rjColor
+                    vRow.Cells("Plan Measurement").Appearance.BackColor = redColor
                 Else
-                    vRow.Cells("Plan Measurement").Appearance.BackColor = gkColor
+                    vRow.Cells("Plan Measurement").Appearance.BackColor = greenColor
                 End If
             Catch ex As Exception
-                vRow.Cells("Plan Measurement").Appearance.BackColor = rjColor
+                vRow.Cells("Plan Measurement").Appearance.BackColor = redColor
             End Try
 
             Try
                 ' Zero is accepted. Only a shortfall below cut-off is red.
                 If Decimal.Parse(strLengthCutOffPile) < 0D Then
-                    vRow.Cells("Length Cut Off Pile").Appearance.BackColor = rjColor
+                    vRow.Cells("Length Cut Off Pile").Appearance.BackColor = redColor
                 Else
-                    vRow.Cells("Length Cut Off Pile").Appearance.BackColor = gkColor
+                    vRow.Cells("Length Cut Off Pile").Appearance.BackColor = greenColor
                 End If
             Catch ex As Exception
-                vRow.Cells("Length Cut Off Pile").Appearance.BackColor = rjColor
+                vRow.Cells("Length Cut Off Pile").Appearance.BackColor = redColor
             End Try
 
             vRow = Nothing
