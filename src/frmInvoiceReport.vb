@@ -646,9 +646,9 @@ Public Class frmInvoiceReport
             For j As Integer = 0 To pileDelivered.Count - 1
                 ' pileDelivered is a deferred query, so Count and each index rerun it over the
                 ' whole table. Any cast error is raised here, inside the caller's Try.
-                Dim F4 = pileDelivered(j)
-                intWBand = intWBand + F4.WBand
-                intWOBand = intWOBand + F4.WOBand
+                Dim monthDelivered = pileDelivered(j)
+                intWBand = intWBand + monthDelivered.WBand
+                intWOBand = intWOBand + monthDelivered.WOBand
                 SetCellValue(sheetOne.Rows(currRow).Cells(3), intWBand, CellBorderLineStyle.Thin)
                 SetCellValue(sheetOne.Rows(currRow).Cells(4), intWOBand, CellBorderLineStyle.Thin)
                 ' Total is the two band counts added. Example: 7 with bands + 3 without = 10.
@@ -690,12 +690,12 @@ Public Class frmInvoiceReport
             Dim intTensile As Integer = 0
             Dim intLateral As Integer = 0
             For j As Integer = 0 To pileTesting.Count - 1
-                Dim F2 = pileTesting(j)
-                intIndicator = intIndicator + F2.Indicator
-                intPDA = intPDA + F2.PDA
-                intCompressive = intCompressive + F2.Compressive
-                intTensile = intTensile + F2.Tensile
-                intLateral = intLateral + F2.Lateral
+                Dim monthTested = pileTesting(j)
+                intIndicator = intIndicator + monthTested.Indicator
+                intPDA = intPDA + monthTested.PDA
+                intCompressive = intCompressive + monthTested.Compressive
+                intTensile = intTensile + monthTested.Tensile
+                intLateral = intLateral + monthTested.Lateral
                 ' Testing counts go to columns 8-12, under the Indicator to Lateral captions in
                 ' both layouts.
                 SetCellValue(sheetOne.Rows(currRow).Cells(8), intIndicator, CellBorderLineStyle.Thin)
@@ -731,8 +731,8 @@ Public Class frmInvoiceReport
             'Fill data here
             Dim intPilesInstalled As Integer = 0
             For j As Integer = 0 To pilesInstalled.Count - 1
-                Dim F1 = pilesInstalled(j)
-                intPilesInstalled = intPilesInstalled + F1.PileNumber
+                Dim monthInstalled = pilesInstalled(j)
+                intPilesInstalled = intPilesInstalled + monthInstalled.PileNumber
                 SetCellValue(sheetOne.Rows(currRow).Cells(6), intPilesInstalled, CellBorderLineStyle.Thin)
             Next
         Next
@@ -762,8 +762,8 @@ Public Class frmInvoiceReport
             'Fill data here
             Dim decPreDrillLength As Decimal = 0
             For j As Integer = 0 To pilesPredrilled.Count - 1
-                Dim F3 = pilesPredrilled(j)
-                decPreDrillLength = decPreDrillLength + F3.SumPreDrillPiles
+                Dim monthPredrilled = pilesPredrilled(j)
+                decPreDrillLength = decPreDrillLength + monthPredrilled.SumPreDrillPiles
                 SetCellValue(sheetOne.Rows(currRow).Cells(7), decPreDrillLength, CellBorderLineStyle.Thin)
             Next
         Next
@@ -802,8 +802,8 @@ Public Class frmInvoiceReport
             Dim decCutOffLength As Decimal = 0
             If pilesCutoff.Count > 0 Then
                 For j As Integer = 0 To pilesCutoff.Count - 1
-                    Dim F4 = pilesCutoff(j)
-                    decCutOffLength = decCutOffLength + F4.SumCutOffLength
+                    Dim monthCutOff = pilesCutoff(j)
+                    decCutOffLength = decCutOffLength + monthCutOff.SumCutOffLength
                     SetCellValue(cellPlace, decCutOffLength, CellBorderLineStyle.Thin)
                 Next
             End If
@@ -841,8 +841,8 @@ Public Class frmInvoiceReport
             'Fill data here
             Dim decCleanedOutLength As Decimal = 0
             For j As Integer = 0 To pilesCleanOut.Count - 1
-                Dim F4 = pilesCleanOut(j)
-                decCleanedOutLength = decCleanedOutLength + F4.SumCleanedOutLength
+                Dim monthCleanedOut = pilesCleanOut(j)
+                decCleanedOutLength = decCleanedOutLength + monthCleanedOut.SumCleanedOutLength
                 SetCellValue(cellPlace, decCleanedOutLength, CellBorderLineStyle.Thin)
             Next
         Next
