@@ -21,7 +21,7 @@ Public Class frmDailyProductionReport
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         Try
 
-            Dim m_UserGroupId As Guid
+            Dim guidPileTestingID As Guid
             Select Case e.Item.Key
                 Case "Export Excel"
                     ' Export is offered only once a search has bound the row.
@@ -41,9 +41,9 @@ Public Class frmDailyProductionReport
 
                             ' The cell value is converted to a Guid; a value that cannot convert
                             ' raises an error that the Catch below shows to the user.
-                            m_UserGroupId = gridView.ActiveRow.Cells("PileTestingID").Value
+                            guidPileTestingID = gridView.ActiveRow.Cells("PileTestingID").Value
 
-                            clsDBPileTesting.Delete(m_UserGroupId)
+                            clsDBPileTesting.Delete(guidPileTestingID)
 
                         End If
                     Else

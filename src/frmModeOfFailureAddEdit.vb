@@ -6,9 +6,9 @@ Public Class frmModeOfFailureAddEdit
     ''' </summary>
     Private guidID As Guid = Nothing
 
-    Sub New(ByVal guidLocation As Guid)
+    Sub New(ByVal guidModeOfFailureID As Guid)
         InitializeComponent()
-        guidID = guidLocation
+        guidID = guidModeOfFailureID
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick

@@ -4,11 +4,11 @@ Public Class frmPileAddEdit
     ''' is the pile being edited.
     ''' </summary>
     Private guidID As Guid = Nothing
-    Public Sub New(ByVal guidUserID As Guid)
+    Public Sub New(ByVal guidPileID As Guid)
         ' This call is required by the designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        guidID = guidUserID
+        guidID = guidPileID
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick

@@ -34,9 +34,9 @@ Public Class frmPileCutOffSearch
                                            "Confirmation", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
 
-                            Dim pileID As Guid = CType(gridView.ActiveRow.Cells("PileCutOffID").Value, Guid)
+                            Dim pileCutOffID As Guid = CType(gridView.ActiveRow.Cells("PileCutOffID").Value, Guid)
 
-                            clsDBPileCutOff.Delete(pileID)
+                            clsDBPileCutOff.Delete(pileCutOffID)
 
                             ' Re-runs the search with the current filters so that the grid and the
                             ' record count reflect the deletion.

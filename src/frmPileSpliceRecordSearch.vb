@@ -270,7 +270,7 @@ Public Class frmPileSpliceRecordSearch
         Dim dsReportSource As dsPileSpliceRecord = New dsPileSpliceRecord()
         Dim drRecord As dsPileSpliceRecord.PileSpliceRecordRow
         Dim strSignatureFile As String
-        Dim strBalanceCheckName As String
+        Dim strWeldedBy As String
         Dim strLine As String
         Dim strPileNumber As String
 
@@ -320,8 +320,8 @@ Public Class frmPileSpliceRecordSearch
                     drRecord("IsSpliceVerVTolerance") = .Item("SpliceWithInToleranceV") & ""
 
                     drRecord("IsInspected") = .Item("WeldMeetInspection") & ""
-                    strBalanceCheckName = "Welded By " & .Item("WelderName") & "" & vbCrLf
-                    strLine = strBalanceCheckName & .Item("InspectionComment") & ""
+                    strWeldedBy = "Welded By " & .Item("WelderName") & "" & vbCrLf
+                    strLine = strWeldedBy & .Item("InspectionComment") & ""
                     drRecord("Comments") = strLine
 
                     m_strTempSignatureFile = System.IO.Path.GetTempPath() & "\" & Guid.NewGuid.ToString() & ".jpg"

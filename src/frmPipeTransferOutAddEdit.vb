@@ -6,13 +6,13 @@ Public Class frmPipeTransferOutAddEdit
     ''' </summary>
     Dim guidID As Guid = Nothing
     Dim strDeliverNo As String = ""
-    Public Sub New(ByVal guidUserID As Guid, ByVal strDeliverNumber As String)
+    Public Sub New(ByVal guidPipeTransID As Guid, ByVal strDeliverNumber As String)
 
         ' This call is required by the designer.
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        guidID = guidUserID
+        guidID = guidPipeTransID
         strDeliverNo = strDeliverNumber
 
     End Sub

@@ -33,13 +33,13 @@ Public Class frmSelectPrinter
     End Sub
 
     Private Sub btnRefresh_Click(sender As System.Object, e As System.EventArgs) Handles btnRefresh.Click
-        Dim port As Object
+        Dim printer As Object
 
         cboPrinter.Items.Clear()
         cboPrinter.Items.Add("(Default)")
         ' InstalledPrinters yields printer names as strings.
-        For Each port In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-            cboPrinter.Items.Add(port)
+        For Each printer In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+            cboPrinter.Items.Add(printer)
         Next
     End Sub
 

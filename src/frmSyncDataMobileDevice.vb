@@ -187,7 +187,7 @@ Public Class frmSyncDataMobileDevice
         Dim conSQL As Primeworks.DesktopSqlCe.SqlCeConnection = Nothing
         Dim DsPipeTransaction As DataSet = Nothing
         Dim strSQL As String
-        Dim isError As Boolean = True
+        Dim isSuccessful As Boolean = True
 
         Dim PipeTransactionID As Guid = System.Guid.Empty
 
@@ -288,7 +288,7 @@ Public Class frmSyncDataMobileDevice
 
         Catch ex As Exception
             MessageBox.Show("Error SynchFromMobilePipeTransaction " & ex.Message)
-            isError = False
+            isSuccessful = False
 
         Finally
 
@@ -300,7 +300,7 @@ Public Class frmSyncDataMobileDevice
 
         End Try
 
-        Return isError
+        Return isSuccessful
 
     End Function
 

@@ -61,13 +61,13 @@ Public Class frmTabletCoatingP4
     Private Sub frmTabletCoatingP4_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.lblUserName.Text = g_strLogonShortName
 
-        For Each strCoatingGUID In m_hashtbPileList.Keys
-            Dim monitor As New ucTabletCoatingBodyP4(CType(m_hashtbPileList(strCoatingGUID), Guid), CStr(strCoatingGUID))
+        For Each objPileNo In m_hashtbPileList.Keys
+            Dim monitor As New ucTabletCoatingBodyP4(CType(m_hashtbPileList(objPileNo), Guid), CStr(objPileNo))
 
             ' Each panel is named after its pile number so it can be found by name later.
-            monitor.Name = strCoatingGUID
+            monitor.Name = objPileNo
             Me.pBody.Controls.Add(monitor)
-            If strCoatingGUID <> m_strPileNo Then
+            If objPileNo <> m_strPileNo Then
                 monitor.Hide()
             Else
                 monitor.Show()
