@@ -400,7 +400,7 @@ Public Class frmInvoiceReport
     ''' 19-column version without the 9.0M pair: extensions span 13-16, Trimmed is 17 and Drill Out
     ''' is 18. The weekly search uses it.
     ''' </summary>
-    Private Sub CreateReportHeader4Monthly(ByRef sheetOne As Worksheet, ByVal currRow As Integer)
+    Private Sub CreateReportHeader4Weekly(ByRef sheetOne As Worksheet, ByVal currRow As Integer)
         Dim bottomFirstRow = currRow + 1
         Dim bottomSecondRow = currRow + 2
         Dim mergedCellRegion As WorksheetMergedCellsRegion
@@ -891,7 +891,7 @@ Public Class frmInvoiceReport
         CreateReportBanner(sheetOne, 18, m_strTitle)
         ' Builds the 19-column header without the 9.0M pair in rows 6-8. The weekly grid
         ' formatting, the export loop (3 To 18) and the signature blocks expect this layout.
-        CreateReportHeader4Monthly(sheetOne, 6)
+        CreateReportHeader4Weekly(sheetOne, 6)
         ' Must follow the header call. It replaces the "Month" label in row 8, column 1, and keeps
         ' that cell's fill and bold from the header.
         SetHeaderCellValue(sheetOne.Rows(8).Cells(1), "Week Ending", CellBorderLineStyle.Thin)
@@ -900,15 +900,15 @@ Public Class frmInvoiceReport
         Dim total As Integer = CInt(DateDiff(DateInterval.WeekOfYear, dteFromDate, dteToDate))
         Dim currRow As Integer = 9
         For i As Integer = 0 To total
-            'dteFromWeek is the last day of each week
-            Dim dteFromWeek As Date = clsGeneralMethods.GetLastDayOfWeek(dteFromDate).AddDays(i * 7)
-            'dteToWeek is the first day of biginning week
-            Dim dteToWeek As Date = clsGeneralMethods.GetFirstDayOfWeek(dteFromWeek)
+            'dteWeekEnding is the last day of each week
+            Dim dteWeekEnding As Date = clsGeneralMethods.GetLastDayOfWeek(dteFromDate).AddDays(i * 7)
+            'dteWeekStart is the first day of biginning week
+            Dim dteWeekStart As Date = clsGeneralMethods.GetFirstDayOfWeek(dteWeekEnding)
             ' Extends the week's last day to 23:59:59. The three additions give the same result in
             ' any order.
-            dteFromWeek = dteFromWeek.AddMinutes(59)
-            dteFromWeek = dteFromWeek.AddSeconds(59)
-            dteFromWeek = dteFromWeek.AddHours(23)
+            dteWeekEnding = dteWeekEnding.AddMinutes(59)
+            dteWeekEnding = dteWeekEnding.AddSeconds(59)
+            dteWeekEnding = dteWeekEnding.AddHours(23)
             ' Together with the step at the end of the loop, this puts block i at row 9 + 3*i: i=0
             ' starts at 9, i=1 at 12, i=2 at 15. Each block fills the three diameter rows from its
             ' start row.
@@ -920,7 +920,7 @@ Public Class frmInvoiceReport
             SetCellRegionFormatting(mergedCellRegion, CellBorderLineStyle.Thin)
 
             mergedCellRegion = sheetOne.MergedCellsRegions.Add(currRow, 1, totalRow, 1)
-            mergedCellRegion.Value = dteFromWeek.ToString("dd-MMM-yyyy")
+            mergedCellRegion.Value = dteWeekEnding.ToString("dd-MMM-yyyy")
             SetCellRegionFormatting(mergedCellRegion, CellBorderLineStyle.Thin)
             mergedCellRegion.CellFormat.Font.Bold = ExcelDefaultableBoolean.True
             mergedCellRegion.CellFormat.Alignment = HorizontalCellAlignment.Left
@@ -935,15 +935,14 @@ Public Class frmInvoiceReport
             ' Both clean-up calls run again for every week block, before that week's six tables
             ' are read.
             clsDBCleanOutBackfill.RemoveDuplicatePileNumberRecords()
-            ' Arguments go in as (first day of the week, last day at 23:59:59). dteToWeek is the
-            ' earlier date despite its name, the same start-then-end order the monthly search
-            ' uses.
-            Dim dtPipeDeliveryToSite As DataTable = clsDBPipeTransaction.GetPipeDeliveryToSite(mdlDeclaration.g_guidWheatStoneLocation, dteToWeek, dteFromWeek)
-            Dim dtPileTestingReport As DataTable = clsDBPileTesting.GetPipeTestingReport(dteToWeek, dteFromWeek)
-            Dim dtPileInstallationRecord As DataTable = clsDBPileInstallationRecord.GetPileInsalledInvoiceReport(dteToWeek, dteFromWeek)
-            Dim dtPilePreDrilling As DataTable = clsDBPreDrilling.GetPilePredrilledInvoiceReport(dteToWeek, dteFromWeek)
-            Dim dtPileCutOff As DataTable = clsDBPileCutOff.GetPileCutOffInvoiceReport(dteToWeek, dteFromWeek)
-            Dim dtPileCleanOut As DataTable = clsDBCleanOutBackfill.GetPileCleanOutInvoiceReport(dteToWeek, dteFromWeek)
+            ' Arguments go in as (first day of the week, last day at 23:59:59), the same
+            ' start-then-end order the monthly search uses.
+            Dim dtPipeDeliveryToSite As DataTable = clsDBPipeTransaction.GetPipeDeliveryToSite(mdlDeclaration.g_guidWheatStoneLocation, dteWeekStart, dteWeekEnding)
+            Dim dtPileTestingReport As DataTable = clsDBPileTesting.GetPipeTestingReport(dteWeekStart, dteWeekEnding)
+            Dim dtPileInstallationRecord As DataTable = clsDBPileInstallationRecord.GetPileInsalledInvoiceReport(dteWeekStart, dteWeekEnding)
+            Dim dtPilePreDrilling As DataTable = clsDBPreDrilling.GetPilePredrilledInvoiceReport(dteWeekStart, dteWeekEnding)
+            Dim dtPileCutOff As DataTable = clsDBPileCutOff.GetPileCutOffInvoiceReport(dteWeekStart, dteWeekEnding)
+            Dim dtPileCleanOut As DataTable = clsDBCleanOutBackfill.GetPileCleanOutInvoiceReport(dteWeekStart, dteWeekEnding)
 
             ' Each section has its own Try. A bad value in one table shows that section's message,
             ' and the other sections of the same week are still filled. A table with no rows
@@ -1183,7 +1182,7 @@ Public Class frmInvoiceReport
 
         Dim lastCol As Integer = dtReport.Columns.Count - 1
         ' Positions follow the 19-column weekly sheet: extensions 13-16, Trimmed 17, Drill Out 18.
-        ' Keep them in step with CreateReportHeader4Monthly.
+        ' Keep them in step with CreateReportHeader4Weekly.
         clsGeneralMethods.MergeHeader4Grid(l_Band, "  ", 0, 3, 0, 1)
         clsGeneralMethods.MergeHeader4Grid(l_Band, "PILES DELIVERED TO JOB SITE", 3, 3, 0, 1)
         clsGeneralMethods.MergeHeader4Grid(l_Band, "   ", 6, 2, 0, 1)
