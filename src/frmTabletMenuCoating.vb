@@ -69,7 +69,7 @@ Public Class frmTabletMenuCoating
     End Sub
 
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick
-        If g_AppSettings.DataMofified = 1 Then
+        If g_AppSettings.DataMofified = eDataModified.Modified Then
             ' With the 1000 ms timer this flashes the warning, shown one second and hidden the
             ' next, while data still needs syncing.
             lblDataModified.Visible = Not lblDataModified.Visible

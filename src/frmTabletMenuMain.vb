@@ -174,7 +174,7 @@ Public Class frmTabletMenuMain
 
     Private Sub btnPreDrill_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreDrill.Click
         ' Stores 0 so the timer hides the data-modified warning.
-        g_AppSettings.DataMofified = 0
+        g_AppSettings.DataMofified = eDataModified.NotModified
         g_AppSettings.SaveSettings()
         m_frm = New frmTabletPreDrillingSearch(Nothing)
         m_frm.ShowDialog()
@@ -185,7 +185,7 @@ Public Class frmTabletMenuMain
 
     Private Sub btnSteelSupply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSteelPipeSupply.Click
         ' Stores 1 so the timer starts blinking the data-modified warning.
-        g_AppSettings.DataMofified = 1
+        g_AppSettings.DataMofified = eDataModified.Modified
         g_AppSettings.SaveSettings()
         m_frm = New frmTabletMenuSteelSupply
         m_frm.ShowDialog()
@@ -231,7 +231,7 @@ Public Class frmTabletMenuMain
     End Sub
 
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick
-        If g_AppSettings.DataMofified = 1 Then
+        If g_AppSettings.DataMofified = eDataModified.Modified Then
             ' Toggling on each 1000 ms tick makes the warning blink: one second on, one second
             ' off.
             lblDataModified.Visible = Not (lblDataModified.Visible)

@@ -62,7 +62,7 @@ Public Class frmTabletMenuNCR
     ''' including the Wi-Fi check, runs every second the form is open.
     ''' </summary>
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick
-        If g_AppSettings.DataMofified = 1 Then
+        If g_AppSettings.DataMofified = eDataModified.Modified Then
             ' The label flips on each one-second tick, so unsynced changes show as a blinking
             ' warning, and it is hidden outright once the flag is not 1.
             lblDataModified.Visible = Not lblDataModified.Visible

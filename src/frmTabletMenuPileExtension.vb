@@ -79,7 +79,7 @@ Public Class frmTabletMenuPileExtension
     ''' DataMofified is 1; any other value hides it at once.
     ''' </summary>
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick
-        If g_AppSettings.DataMofified = 1 Then
+        If g_AppSettings.DataMofified = eDataModified.Modified Then
             lblDataModified.Visible = Not (lblDataModified.Visible)
         Else
             lblDataModified.Visible = False

@@ -92,7 +92,7 @@ Public Class frmTabletMenuPileTesting
     ''' the form is open.
     ''' </summary>
     Private Sub tmrShowWarning_Tick(sender As Object, e As System.EventArgs) Handles tmrShowWarning.Tick
-        If g_AppSettings.DataMofified = 1 Then
+        If g_AppSettings.DataMofified = eDataModified.Modified Then
             ' Toggling each tick makes the warning blink, one second shown and one second hidden,
             ' until DataMofified is no longer 1.
             lblDataModified.Visible = Not lblDataModified.Visible

@@ -80,7 +80,7 @@ Public Class frmTabletMenuReports
     ''' while DataMofified is 1; any other value hides it.
     ''' </summary>
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick
-        If g_AppSettings.DataMofified = 1 Then
+        If g_AppSettings.DataMofified = eDataModified.Modified Then
             lblDataModified.Visible = Not lblDataModified.Visible
         Else
             lblDataModified.Visible = False

@@ -84,7 +84,7 @@ Public Class frmTabletMenuSteelSupply
     End Sub
 
     Private Sub tmrShowWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrShowWarning.Tick
-        If g_AppSettings.DataMofified = 1 Then
+        If g_AppSettings.DataMofified = eDataModified.Modified Then
             ' While data is modified, each one-second tick flips the warning, so it shows for a
             ' second and hides for a second.
             lblDataModified.Visible = Not lblDataModified.Visible

@@ -94,7 +94,7 @@ Public Class frmTabletSyncData
             g_AppSettings.SyncStatus = ""
             ' The modified-data counter and the last-synced time are reset only when SyncData
             ' returns without throwing.
-            g_AppSettings.DataMofified = 0
+            g_AppSettings.DataMofified = eDataModified.NotModified
             g_AppSettings.SaveSettings()
         Catch ex As Exception
             g_AppSettings.SyncStatus = ""
