@@ -154,7 +154,7 @@ Public Class frmTabletTransferIn
             Else
                 ' Insert transaction record
                 pipeID = Guid.NewGuid()
-                clsDBPipeTransaction.Insert(pipeID, strConnoteNo, strPipeNo, "300", guidUser, New Guid(g_strCurrentLocationID), g_strTransferCondition, g_strTransferComment, g_strModeOfFailure, g_guidUserLogonID, DateTime.Now(), DateTime.UtcNow, dtUTCDate, guidUser)
+                clsDBPipeTransaction.Insert(pipeID, strConnoteNo, strPipeNo, g_constTRANSFERIN, guidUser, New Guid(g_strCurrentLocationID), g_strTransferCondition, g_strTransferComment, g_strModeOfFailure, g_guidUserLogonID, DateTime.Now(), DateTime.UtcNow, dtUTCDate, guidUser)
                 ' The grid is capped at 100 rows. New rows go in at index 0, so the last row is
                 ' the oldest one. Only inserts grow the list, because an update replaces its own
                 ' row.

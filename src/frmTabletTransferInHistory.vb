@@ -68,7 +68,7 @@ Public Class frmTabletTransferInHistory
             dFromDate = Me.dtpFromDate.Value.AddDays(-1)
             dFromDate = DateTime.Parse(dFromDate.ToShortDateString() + " 11:59:59 PM")
 
-            dt = clsDBPipeTransaction.GetPipeTransHistory(New Guid(g_strCurrentLocationID), CInt("300"), dFromDate)
+            dt = clsDBPipeTransaction.GetPipeTransHistory(New Guid(g_strCurrentLocationID), CInt(g_constTRANSFERIN), dFromDate)
             Me.dgPipeTransaction.DataSource = dt
             ' Column 0 holds the transaction ID that Remove reads through Cells(0), so it must
             ' stay first even while hidden.
