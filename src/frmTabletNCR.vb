@@ -169,7 +169,7 @@ Public Class frmTabletNCR
             i = 0
             ' Polls until the message returns nonzero: 11 failed checks with 10 sleeps of 500 ms
             ' give up after about 5 seconds.
-            Do While clsWinAPI.SendMessage(Me.m_hHwnd, &H40A, 0, 0) = 0
+            Do While clsWinAPI.SendMessage(Me.m_hHwnd, clsWinAPI.WM_CAP_DRIVER_CONNECT, 0, 0) = 0
                 i += 1
                 If i > 10 Then
                     clsWinAPI.DestroyWindow(Me.m_hHwnd)
@@ -181,9 +181,9 @@ Public Class frmTabletNCR
             Loop
 
             If bRet Then
-                clsWinAPI.SendMessage(Me.m_hHwnd, &H435, 0, 0)
-                clsWinAPI.SendMessage(Me.m_hHwnd, &H434, 66, 0)
-                clsWinAPI.SendMessage(Me.m_hHwnd, &H432, -1, 0)
+                clsWinAPI.SendMessage(Me.m_hHwnd, clsWinAPI.WM_CAP_SET_SCALE, 0, 0)
+                clsWinAPI.SendMessage(Me.m_hHwnd, clsWinAPI.WM_CAP_SET_PREVIEWRATE, 66, 0)
+                clsWinAPI.SendMessage(Me.m_hHwnd, clsWinAPI.WM_CAP_SET_PREVIEW, -1, 0)
 
                 clsWinAPI.SetWindowPos(Me.m_hHwnd, 1, 0, 0, iWidth, iHeight, 6)
 
@@ -209,7 +209,7 @@ Public Class frmTabletNCR
     Private Sub btnCancelCapture_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelCapture.Click
 
         ' Sends the same message used after a successful capture before the window is destroyed.
-        clsWinAPI.SendMessage(Me.m_hHwnd, &H40B, 0, 0)
+        clsWinAPI.SendMessage(Me.m_hHwnd, clsWinAPI.WM_CAP_DRIVER_DISCONNECT, 0, 0)
         clsWinAPI.DestroyWindow(Me.m_hHwnd)
         Me.btnCapture.Visible = False
         Me.btnCancelCapture.Visible = False
@@ -227,13 +227,13 @@ Public Class frmTabletNCR
 
             ' The frame is read from the clipboard straight after this message. If no bitmap is
             ' there, the preview and buttons stay as they are.
-            clsWinAPI.SendMessage(Me.m_hHwnd, &H41E, iWidth, iHeight)
+            clsWinAPI.SendMessage(Me.m_hHwnd, clsWinAPI.WM_CAP_EDIT_COPY, iWidth, iHeight)
             Dim iData1 As IDataObject = Clipboard.GetDataObject
             If iData1.GetDataPresent(GetType(System.Drawing.Bitmap)) Then
 
                 Dim img As Image = DirectCast(iData1.GetData(GetType(System.Drawing.Bitmap)), Bitmap)
                 Me.pbCaptureImg.Image = img
-                clsWinAPI.SendMessage(Me.m_hHwnd, &H40B, 0, 0)
+                clsWinAPI.SendMessage(Me.m_hHwnd, clsWinAPI.WM_CAP_DRIVER_DISCONNECT, 0, 0)
                 clsWinAPI.DestroyWindow(Me.m_hHwnd)
 
                 'Save To File
@@ -264,15 +264,15 @@ Public Class frmTabletNCR
             hWndParent = clsWinAPI.FindWindow(Nothing, "Video Source")
             hWndChild = clsWinAPI.FindWindowEx(hWndParent, IntPtr.Zero, Nothing, "Capture Source")
             'Set focus to the combobox list
-            clsWinAPI.SendMessage(hWndChild, &H203, IntPtr.Zero, IntPtr.Zero)
-            clsWinAPI.SendMessage(hWndChild, &H202, IntPtr.Zero, IntPtr.Zero)
+            clsWinAPI.SendMessage(hWndChild, clsWinAPI.WM_LBUTTONDBLCLK, IntPtr.Zero, IntPtr.Zero)
+            clsWinAPI.SendMessage(hWndChild, clsWinAPI.WM_LBUTTONUP, IntPtr.Zero, IntPtr.Zero)
             'Select the Video
             hWndComboBox = clsWinAPI.FindWindowEx(hWndChild, IntPtr.Zero, "ComboBox", "")
             ' Picks the entry at index 1 in that dialog's combo box, then clicks OK. Handles are
             ' zero when the dialog is absent, and errors are ignored so the next tick can retry.
-            clsWinAPI.SendMessage(hWndComboBox, &H14E, 1, 1)
+            clsWinAPI.SendMessage(hWndComboBox, clsWinAPI.CB_SETCURSEL, 1, 1)
             hWndOkBtn = clsWinAPI.FindWindowEx(hWndParent, IntPtr.Zero, Nothing, "OK")
-            clsWinAPI.SendMessage(hWndOkBtn, &HF5, IntPtr.Zero, IntPtr.Zero)
+            clsWinAPI.SendMessage(hWndOkBtn, clsWinAPI.BM_CLICK, IntPtr.Zero, IntPtr.Zero)
         Catch ex As Exception
 
         End Try
