@@ -81,7 +81,7 @@ Public Class frmTabletMenuCoating
 
         ' These labels are refreshed on every tick, so values changed elsewhere show within about
         ' a second.
-        lblLastSycned.Text = CStr(g_AppSettings.LastSynced)
+        lblLastSycned.Text = g_AppSettings.LastSynced
         lblSyncingStatus.Text = g_AppSettings.SyncStatus
 
         If clsWifi.DetectWifi() Then

@@ -124,7 +124,7 @@ Public Class frmTabletMenuDriving
         End If
 
         ' Refreshed every tick so the status bar follows sync activity while this menu stays open.
-        lblLastSycned.Text = CStr(g_AppSettings.LastSynced)
+        lblLastSycned.Text = g_AppSettings.LastSynced
         lblSyncingStatus.Text = g_AppSettings.SyncStatus
 
         If clsWifi.DetectWifi Then

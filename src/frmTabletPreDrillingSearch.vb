@@ -38,7 +38,7 @@ Public Class frmTabletPreDrillingSearch
                         Return
                     End If
 
-                    m_frm = New frmTabletPreDrilling(Nothing, strPileArea, CType(strPileNumber, String))
+                    m_frm = New frmTabletPreDrilling(Nothing, strPileArea, strPileNumber)
                     m_frm.ShowDialog()
                     m_frm.Dispose()
                     Exit Select
@@ -51,7 +51,7 @@ Public Class frmTabletPreDrillingSearch
                         Return
                     End If
 
-                    m_frm = New frmTabletPreDrillingHis(CType(strPileNumber, String))
+                    m_frm = New frmTabletPreDrillingHis(strPileNumber)
                     m_frm.ShowDialog()
                     m_frm.Dispose()
                     Exit Select

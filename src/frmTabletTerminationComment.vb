@@ -32,7 +32,7 @@ Public Class frmTabletTerminationComment
 
         For i As Integer = 0 To chkListComment.Items.Count - 1
             Dim str As String = CStr(chkListComment.Items(i))
-            If reason.Contains(str.ToString()) Then
+            If reason.Contains(str) Then
                 chkListComment.SetItemChecked(i, True)
             End If
         Next

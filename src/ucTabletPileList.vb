@@ -7,7 +7,7 @@ Public Class ucTabletPileList
             ' This returns the combo text, not m_strPileArea, and gives "" while the grid is
             ' empty.
             If myGrid.RowCount > 0 Then
-                Return CStr(cboPileArea.Text)
+                Return cboPileArea.Text
             Else
                 Return ""
             End If
@@ -95,7 +95,7 @@ Public Class ucTabletPileList
         strPileDiameter = ""
 
         If cboPileArea.SelectedIndex > 0 Then
-            strPileNumber += CStr(cboPileArea.Text)
+            strPileNumber += cboPileArea.Text
         Else
             ShowMsg("Please select at least one area!")
             Exit Sub
@@ -106,7 +106,7 @@ Public Class ucTabletPileList
 
         If cboPileDiameter.SelectedIndex > 0 Then
             ' The diameter stays "" when "Select..." is chosen.
-            strPileDiameter = CStr(cboPileDiameter.Text)
+            strPileDiameter = cboPileDiameter.Text
         End If
         ' The pattern is the area, then the typed number, then "%". For example, area "B" and "00"
         ' give "B00%".
@@ -211,7 +211,7 @@ Public Class ucTabletPileList
 
     Private Sub txtPileNumber_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPileNumber.Click
         ' The text changes only when the keypad returns OK.
-        Using frm As New frmKeypadAlpha("Enter Pile Number (001, 002, 003...):", CStr(txtPileNumber.Text))
+        Using frm As New frmKeypadAlpha("Enter Pile Number (001, 002, 003...):", txtPileNumber.Text)
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 txtPileNumber.Text = frm.Value
             End If
