@@ -44,11 +44,11 @@ Public Class frmTabletPileExtSearch
 
         ' New Guid throws if the current location ID is not in GUID form, and nothing in this
         ' handler catches it.
-        Dim PileRecordID As Guid = New Guid(g_strCurrentLocationID)
+        Dim LocationID As Guid = New Guid(g_strCurrentLocationID)
         Dim PileNumber As String = Me.txtPileNumber.Text.Trim
 
         ' No rows means the pile has no installation record, which is reported as not driven.
-        dtPileInstallationRecords = clsDBPileInstallationRecord.GetPileInstallationRecord(PileRecordID, PileNumber)
+        dtPileInstallationRecords = clsDBPileInstallationRecord.GetPileInstallationRecord(LocationID, PileNumber)
 
         If dtPileInstallationRecords.Rows.Count > 0 Then
             ' Only the first matching record is used.
