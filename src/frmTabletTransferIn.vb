@@ -133,11 +133,11 @@ Public Class frmTabletTransferIn
 
             ' g_strCurrentLocationID must be a Guid string, or this throws and the message is
             ' shown.
-            Dim treeNodeID As New Guid(g_strCurrentLocationID)
+            Dim guidLocationID As New Guid(g_strCurrentLocationID)
 
             ' If this location already has a transfer-in record for the pipe, it is updated;
             ' otherwise a new one is inserted.
-            Dim dtb As DataTable = clsDBPipeTransaction.GetPipeTransferIn4Tablet(treeNodeID, strPipeNo)
+            Dim dtb As DataTable = clsDBPipeTransaction.GetPipeTransferIn4Tablet(guidLocationID, strPipeNo)
             Dim pipeID As Guid
             If dtb.Rows.Count > 0 Then
                 pipeID = New Guid(dtb.Rows(0)("PipeTransactionID").ToString)
