@@ -20,8 +20,8 @@ Public Class frmWeldProcedureListSearch
                     ' Deletes only when there is an active row and at most one selected row.
                     If Not gridView.ActiveRow Is Nothing AndAlso gridView.Selected.Rows.Count <= 1 Then
                         If MessageBox.Show("Are you sure you want to delete this record?", "Confirmation", MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
-                            Dim strWelderID As System.Guid = gridView.ActiveRow.Cells("WeldProcedureID").Value
-                            clsDBmWeldProcedure.Delete(strWelderID)
+                            Dim WeldProcedureID As System.Guid = gridView.ActiveRow.Cells("WeldProcedureID").Value
+                            clsDBmWeldProcedure.Delete(WeldProcedureID)
                             ' The delete goes straight to the database, so the grid is reloaded
                             ' with a new adapter and table to match.
                             frmWeldProcedureListSearch_Load(Nothing, Nothing)
@@ -39,7 +39,7 @@ Public Class frmWeldProcedureListSearch
 
     Private Sub frmWeldProcedureListSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim dt As DataTable = GetWelderList()
+            Dim dt As DataTable = GetWeldProcedureList()
             gridView.DataSource = dt
             ' Columns exist only after binding, so the key is hidden here.
             gridView.DisplayLayout.Bands(0).Columns("WeldProcedureID").Hidden = True
@@ -70,7 +70,7 @@ Public Class frmWeldProcedureListSearch
     End Sub
 
     Private m_daAdapter As System.Data.SqlClient.SqlDataAdapter
-    Private Function GetWelderList() As DataTable
+    Private Function GetWeldProcedureList() As DataTable
         Dim dt As New DataTable("mWeldProcedure")
         Try
             Dim strSQL As String = "SELECT [WeldProcedureID], [WeldProcedure] FROM [mWeldProcedure] ORDER BY [WeldProcedure]"
