@@ -15,14 +15,14 @@ Public Class frmUserAddEdit
     Private Sub UltraExplorerBar1_ItemClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         Select Case e.Item.Key
             Case "Save"
-                Me.AddEditLocation()
+                Me.AddEditUser()
             Case "Close"
                 Me.Close()
         End Select
 
     End Sub
 
-    Private Sub AddEditLocation()
+    Private Sub AddEditUser()
         Try
             Dim strUserName As String = Me.txtUserName.Text.Trim
             Dim guidStoreLocationID As Guid = CType(Me.cboStoreLocation.SelectedValue, Guid)
