@@ -188,69 +188,69 @@ Public Class ucTabletCoatingBodyP3
     End Sub
 
     Private Sub txtProductOther_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtProductOther.Click
-        Dim Thickness As TextBox = sender
+        Dim txt As TextBox = sender
         Using NumKeypad As New frmKeypadAlpha("Enter Product:")
-            NumKeypad.Value = Thickness.Text
+            NumKeypad.Value = txt.Text
             ' Only OK writes the value back; cancelling leaves the field unchanged.
             If NumKeypad.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Thickness.Text = NumKeypad.Value
+                txt.Text = NumKeypad.Value
             End If
         End Using
     End Sub
 
     Private Sub txtBatchNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBatchNo.Click
-        Dim Thickness As TextBox = sender
+        Dim txt As TextBox = sender
         Using NumKeypad As New frmKeypadAlpha("Enter Batch No:")
-            NumKeypad.Value = Thickness.Text
+            NumKeypad.Value = txt.Text
             If NumKeypad.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Thickness.Text = NumKeypad.Value
+                txt.Text = NumKeypad.Value
             End If
         End Using
     End Sub
 
     Private Sub txtQuantityMixed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtQtyMixed.Click
-        Dim Thickness As TextBox = sender
+        Dim txt As TextBox = sender
         ' The current text is passed in as the keypad's starting value.
-        Using NumKeypad As New frmKeypadNumeric("Enter Quantity Mixed:", Thickness.Text, False)
+        Using NumKeypad As New frmKeypadNumeric("Enter Quantity Mixed:", txt.Text, False)
             If NumKeypad.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Thickness.Text = NumKeypad.Value
+                txt.Text = NumKeypad.Value
             End If
         End Using
     End Sub
 
     Private Sub txtMixingRatioOther_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMixingRatioOther.Click
-        Dim Thickness As TextBox = sender
+        Dim txt As TextBox = sender
         Using NumKeypad As New frmKeypadAlpha("Enter Mixing Ratios:")
-            NumKeypad.Value = Thickness.Text
+            NumKeypad.Value = txt.Text
             If NumKeypad.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Thickness.Text = NumKeypad.Value
+                txt.Text = NumKeypad.Value
             End If
         End Using
     End Sub
 
     Private Sub txtPaintTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPaintTemp.Click
-        Dim Thickness As TextBox = sender
-        Using NumKeypad As New frmKeypadNumeric("Enter Paint Temperature:", Thickness.Text, False)
+        Dim txt As TextBox = sender
+        Using NumKeypad As New frmKeypadNumeric("Enter Paint Temperature:", txt.Text, False)
             If NumKeypad.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Thickness.Text = NumKeypad.Value
+                txt.Text = NumKeypad.Value
             End If
         End Using
     End Sub
 
     Private Sub txtPaintPotLife_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPaintPotLife.Click
-        Dim Thickness As TextBox = sender
-        Using NumKeypad As New frmKeypadNumeric("Enter Paint Pot Life:", Thickness.Text, False)
+        Dim txt As TextBox = sender
+        Using NumKeypad As New frmKeypadNumeric("Enter Paint Pot Life:", txt.Text, False)
             If NumKeypad.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Thickness.Text = NumKeypad.Value
+                txt.Text = NumKeypad.Value
             End If
         End Using
     End Sub
 
     Private Sub txtQtyThinner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtQtyThinner.Click
-        Dim Thickness As TextBox = sender
-        Using NumKeypad As New frmKeypadNumeric("Enter Quantity Of Thinners:", Thickness.Text, False)
+        Dim txt As TextBox = sender
+        Using NumKeypad As New frmKeypadNumeric("Enter Quantity Of Thinners:", txt.Text, False)
             If NumKeypad.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Thickness.Text = NumKeypad.Value
+                txt.Text = NumKeypad.Value
             End If
         End Using
     End Sub
