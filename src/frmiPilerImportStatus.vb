@@ -5,7 +5,7 @@ Imports System.Xml
 ''' </summary>
 Public Class frmIPilerImportStatus
     Private m_strRootDir As String = ""
-    Private m_strPileNo As String = ""
+    Private m_strFileName As String = ""
 
     ''' <summary>
     ''' Constructor
@@ -74,7 +74,7 @@ Public Class frmIPilerImportStatus
     End Sub
 
     Private Sub bgWorkerImportData_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgWorkerImportData.ProgressChanged
-        lblStatus.Text = "Importing file: " & m_strPileNo
+        lblStatus.Text = "Importing file: " & m_strFileName
         progressBar.Value = e.ProgressPercentage
     End Sub
 
@@ -145,7 +145,7 @@ Public Class frmIPilerImportStatus
             For i As Integer = 0 To arrFiles.Count - 1
                 If bgWorkerImportData.CancellationPending Then Exit For
                 Dim strFilePath As String = arrFiles(i)
-                m_strPileNo = IO.Path.GetFileName(strFilePath)
+                m_strFileName = IO.Path.GetFileName(strFilePath)
                 Try
                     If IO.File.Exists(strFilePath) = True Then
                         Dim strJob_Nro As String = ""
