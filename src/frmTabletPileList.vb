@@ -1,7 +1,7 @@
 Public Class frmTabletPileList
     Private m_strPileNo As String
     Private m_strPileArea As String
-    Private m_ucPileDrivenList As ucTabletPileList
+    Private m_ucPileList As ucTabletPileList
 
     Public Property PileArea() As String
         Get
@@ -25,8 +25,8 @@ Public Class frmTabletPileList
         Try
             Select Case e.Item.Key
                 Case "Select"
-                    m_strPileNo = m_ucPileDrivenList.PileNumber
-                    m_strPileArea = m_ucPileDrivenList.PileArea
+                    m_strPileNo = m_ucPileList.PileNumber
+                    m_strPileArea = m_ucPileList.PileArea
                     ' An empty pile number means no row is chosen, so the form stays open.
                     If m_strPileNo.Length > 0 Then
                         ' On a form shown with ShowDialog, setting DialogResult closes it and
@@ -49,9 +49,9 @@ Public Class frmTabletPileList
         pbLogo.ImageLocation = g_DPSConfiguration.LogoPath
         lblUserName.Text = g_strLogonShortName
         ' The list exists only after Load runs.
-        m_ucPileDrivenList = New ucTabletPileList
-        m_ucPileDrivenList.Dock = DockStyle.Fill
-        SplitContainer1.Panel1.Controls.Add(m_ucPileDrivenList)
+        m_ucPileList = New ucTabletPileList
+        m_ucPileList.Dock = DockStyle.Fill
+        SplitContainer1.Panel1.Controls.Add(m_ucPileList)
     End Sub
 
 End Class
