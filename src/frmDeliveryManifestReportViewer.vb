@@ -152,7 +152,7 @@ Public Class frmDeliveryManifestReportViewer
         End If
 
     End Sub
-    Private Sub frmReportViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDeliveryManifestReportViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             crvReport.ToolPanelView = ToolPanelViewType.None

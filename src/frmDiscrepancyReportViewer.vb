@@ -149,7 +149,7 @@ Public Class frmDiscrepancyReportViewer
         End If
 
     End Sub
-    Private Sub frmReportViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDiscrepancyReportViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             crvReport.ToolPanelView = ToolPanelViewType.None
@@ -161,7 +161,7 @@ Public Class frmDiscrepancyReportViewer
         End Try
 
     End Sub
-    Private Sub frmReportViewer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub frmDiscrepancyReportViewer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         If m_rdReport IsNot Nothing Then
             m_rdReport.Close()
             m_rdReport.Dispose()

@@ -69,7 +69,7 @@ Public Class frmDiscrypancyReport
         gridView.DisplayLayout.Bands(0).Columns("ConnoteNo").Hidden = True
     End Sub
 
-    Private Sub frmDiscrepancyReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDiscrypancyReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim dt As DataTable = clsDBStoreLocation.GetStoreLocationList
         Me.cboFromLocation.DataSource = dt
         Me.cboFromLocation.DisplayMember = "StoreName"

@@ -218,7 +218,7 @@ Public Class frmIPilerCreateNew
         End Try
     End Sub
 
-    Private Sub frmIPileCreateNew_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmIPilerCreateNew_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim dtbPileArea As DataTable = clsDBPileSchedule.GetPileAreaList
         ' This placeholder goes in at index 0; the pile-area check in btnSave_Click depends on
         ' that position.

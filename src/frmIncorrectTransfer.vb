@@ -127,7 +127,7 @@ Public Class frmIncorrectTransfer
 
     End Sub
 
-    Private Sub frmDiscrepancyReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmIncorrectTransfer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim dt As DataTable = clsDBStoreLocation.GetStoreLocationList
         cboLocation.DataSource = dt
         cboLocation.DisplayMember = "StoreName"

@@ -167,7 +167,7 @@ Public Class frmIncorrectTransferReportViewer
 
     End Sub
 
-    Private Sub frmReportViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmIncorrectTransferReportViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             crvReport.ToolPanelView = CrystalDecisions.Windows.Forms.ToolPanelViewType.None
 
@@ -179,7 +179,7 @@ Public Class frmIncorrectTransferReportViewer
         End Try
     End Sub
 
-    Private Sub frmReportViewer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub frmIncorrectTransferReportViewer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         If Not m_rdReport Is Nothing Then
             m_rdReport.Close()
             m_rdReport.Dispose()

@@ -849,7 +849,7 @@ Public Class frmInvoiceReport
     End Sub
 #End Region
 
-    Private Sub frmInstallationSummaryReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmInvoiceReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Years run from 2010 to five years ahead, e.g. 2010 to 2029 in 2024.
         Dim startYear As Integer = 2010
         Dim endYear As Integer = DateTime.Now.Year + 5

@@ -75,7 +75,7 @@ Public Class frmModeOfFailureAddEdit
         End If
     End Sub
 
-    Private Sub frmLocationAddEdit_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmModeOfFailureAddEdit_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         If guidID = Nothing Then
             Me.Text = "Mode Of Failure - Add"
         Else

@@ -22,7 +22,7 @@ Public Class frmPileAddEdit
         End Select
     End Sub
 
-    Private Sub frmLocationAddEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPileAddEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Default to "Yes" before PopulateForm, which only moves the selection when the stored
         ' value is false.
         cboDrivingBand.SelectedIndex = 0

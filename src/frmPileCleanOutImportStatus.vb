@@ -17,7 +17,7 @@ Public Class frmPileCleanOutImportStatus
 
     End Sub
 
-    Private Sub frmPipeImportStatus_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPileCleanOutImportStatus_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If bgWorkerImportData.IsBusy <> True Then
             bgWorkerImportData.RunWorkerAsync()
         End If

@@ -89,7 +89,7 @@ Public Class frmPileInsllRecordList
 
     End Sub
 
-    Private Sub frmTabletPileInsllRecordList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPileInsllRecordList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             lblLocation.Text = g_strCurrentLocationName
         Catch ex As Exception

@@ -91,7 +91,7 @@ Public Class frmPipeTransferInAddEdit
         End Try
     End Sub
 
-    Private Sub frmLocationAddEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmPipeTransferInAddEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cboToLocation.DataSource = clsDBStoreLocation.GetDataTable()
         cboToLocation.DisplayMember = "StoreName"
         cboToLocation.ValueMember = "LocationID"

@@ -113,7 +113,7 @@ Public Class frmPipeTransferOut
 
     End Sub
 
-    Private Sub frmDiscrepancyReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPipeTransferOut_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim dt As DataTable
         dt = clsDBStoreLocation.GetStoreLocationList()
 

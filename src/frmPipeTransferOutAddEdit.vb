@@ -120,7 +120,7 @@ Public Class frmPipeTransferOutAddEdit
             dtrRow = Nothing
         End If
     End Sub
-    Private Sub frmLocationAddEdit_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmPipeTransferOutAddEdit_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         cboFromLocation.DataSource = clsDBStoreLocation.GetDataTable
         cboFromLocation.DisplayMember = "StoreName"
         cboFromLocation.ValueMember = "LocationID"

@@ -119,7 +119,7 @@ Public Class frmSyncDataMobileDevice
         progressBar.Visible = False
     End Sub
 
-    Private Sub frmSyncData_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSyncDataMobileDevice_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         x_Activesync = x_rapi.ActiveSync
         lblStatus.Text = "Waiting for device... Try to re-plug in the device..."
@@ -175,7 +175,7 @@ Public Class frmSyncDataMobileDevice
 
     End Sub
 
-    Private Sub frmSyncData_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmSyncDataMobileDevice_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         tmrSync.Enabled = False
         ' Polling is stopped before disconnecting, so no tick can reconnect while the form closes.
         x_rapi.Disconnect()

@@ -64,7 +64,7 @@ Public Class frmTabletCoatingAdjCond
     ''' The column names here must match the DataPropertyName of the grid columns, or those columns
     ''' show nothing.
     ''' </summary>
-    Private Sub frmTabletTransferIn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTabletCoatingAdjCond_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         lblLocation.Text = g_strCurrentLocationName & " Yard"
         lblUserName.Text = g_strLogonShortName
         Dim tbItem As New DataTable("tbItem")

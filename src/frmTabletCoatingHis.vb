@@ -94,7 +94,7 @@ Public Class frmTabletCoatingHis
         dgPileRecord.DisplayLayout.Bands(0).Columns("CoatingID").Hidden = True
         dgPileRecord.DisplayLayout.Bands(0).Columns("LocationID").Hidden = True
     End Sub
-    Private Sub frmTabletPileCleanOutHis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTabletCoatingHis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         lblLocation.Text = g_strCurrentLocationName + " Site"
         lblPileNo.Text = m_strPileNo
         lblUserName.Text = g_strLogonShortName

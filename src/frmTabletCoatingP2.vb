@@ -59,7 +59,7 @@ Public Class frmTabletCoatingP2
         End Select
     End Sub
 
-    Private Sub frmTabletCoatingPg2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletCoatingP2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblUserName.Text = g_strLogonShortName
 
         Dim guidCoatingID As System.Guid

@@ -65,7 +65,7 @@ Public Class frmTabletCoatingP3
         End Select
     End Sub
 
-    Private Sub frmTabletCoatingPg3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTabletCoatingP3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         lblUserName.Text = g_strLogonShortName
 
         Dim objPileNo As Object

@@ -68,7 +68,7 @@ Public Class frmTabletCoatingP5
         End Select
     End Sub
 
-    Private Sub frmTabletCoatingP4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletCoatingP5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblUserName.Text = g_strLogonShortName
         For Each objKey As Object In m_hashtbPileList.Keys
             Dim ucLoad As ucTabletCoatingBodyP5 = New ucTabletCoatingBodyP5(CType(m_hashtbPileList(objKey), Guid), CStr(objKey))

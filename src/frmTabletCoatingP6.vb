@@ -44,7 +44,7 @@ Public Class frmTabletCoatingP6
         End Select
     End Sub
 
-    Private Sub frmTabletCoatingPg5_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletCoatingP6_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim guidCoatingID As Guid = Nothing
         lblUserName.Text = g_strLogonShortName
         Dim objKey As Object

@@ -93,7 +93,7 @@ Public Class frmTabletCoatingSearch
         End Try
     End Sub
 
-    Private Sub frmTabletPileExtSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletCoatingSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             lblUserName.Text = g_strLogonShortName
             ' Load pile list

@@ -62,7 +62,7 @@ Public Class frmTabletFinalReDrive
         End Select
     End Sub
 
-    Private Sub frmTabletFinalDrive_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletFinalReDrive_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         pbLogo.ImageLocation = g_DPSConfiguration.LogoPath
         lblUserName.Text = g_strLogonShortName
         ' Index 0 is the "Select..." placeholder, which validation and CheckHasData treat as no

@@ -37,7 +37,7 @@ Public Class frmTabletMenuCoating
         Application.Restart()
     End Sub
 
-    Private Sub frmTabletMenuWelding_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTabletMenuCoating_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = "Main menu - " & Application.ProductName & "    Version - " & Application.ProductVersion
         lblUserName.Text = "Hi, " & g_strLogonShortName
         ' Set here to break the text over two lines on the button.

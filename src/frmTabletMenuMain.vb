@@ -62,7 +62,7 @@ Public Class frmTabletMenuMain
     Private Sub btnReDrivePile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub frmTabletMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletMenuMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Application.ProductName & "    Version - " & g_AppSettings.DPSVersionName & " " & Application.ProductVersion
         pbLogo.ImageLocation = g_DPSConfiguration.LogoPath
         lblTitle.Text = g_AppSettings.DPSVersionName

@@ -42,7 +42,7 @@ Public Class frmTabletMenuPileExtension
     ''' Replaces the designer placeholders for the title, logo and user name with the current
     ''' settings and signed-in user.
     ''' </summary>
-    Private Sub frmTabletMenuWelding_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletMenuPileExtension_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Application.ProductName & "    Version - " & g_AppSettings.DPSVersionName & " " & Application.ProductVersion
         pbLogo.ImageLocation = g_DPSConfiguration.LogoPath
         lblUserName.Text = "Hi, " & g_strLogonShortName

@@ -72,7 +72,7 @@ Public Class frmTabletMenuPileTesting
     ''' Menu visibility is set once here, so config changes made while this form is open do not show
     ''' until it is loaded again.
     ''' </summary>
-    Private Sub frmTabletMenuDriving_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletMenuPileTesting_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Text = Application.ProductName & "    Version - " & g_AppSettings.DPSVersionName & " " & Application.ProductVersion
 
         pbLogo.ImageLocation = g_DPSConfiguration.LogoPath

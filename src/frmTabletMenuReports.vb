@@ -50,7 +50,7 @@ Public Class frmTabletMenuReports
     ''' Replaces the designer's title and placeholder greeting with the product version and the
     ''' logged-in short name.
     ''' </summary>
-    Private Sub frmTabletMenuWelding_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletMenuReports_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Application.ProductName & "    Version - " & Application.ProductVersion
         lblUserName.Text = "Hi, " & g_strLogonShortName
     End Sub

@@ -122,7 +122,7 @@ Public Class frmTabletNCR
         combo.Font = fntNormal
     End Sub
 
-    Private Sub frmTabletNonConformance_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletNCR_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.lblUserName.Text = g_strLogonShortName
 
         If m_blnReviewMode Then

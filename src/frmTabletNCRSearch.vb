@@ -108,12 +108,12 @@ Public Class frmTabletNCRSearch
     End Sub
 
     '========================================================================
-    ' Name:         frmTabletPileExtSearch_Load
+    ' Name:         frmTabletNCRSearch_Load
     ' Type:         Sub
     '
     ' Description:  form load
     '========================================================================
-    Private Sub frmTabletPileExtSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletNCRSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim objExcept As Exception
 
         Try

@@ -6,7 +6,7 @@ Public Class frmTabletPileCleanOutSearch
     Private m_strPileNo As String
 
 
-    Private Sub frmTabletPileCleanOutList1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletPileCleanOutSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblUserName.Text = g_strLogonShortName
         m_frmPileDrivenList = New ucTabletDrivenList
         m_frmPileDrivenList.Dock = DockStyle.Fill

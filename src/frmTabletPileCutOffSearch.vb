@@ -106,7 +106,7 @@ Public Class frmTabletPileCutOffSearch
     ''' The driven-pile list is created here, and the explorer bar click handler reads the selected
     ''' pile from it.
     ''' </summary>
-    Private Sub frmTabletPileCutOffList1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletPileCutOffSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         m_frmPileDrivenList = New ucTabletDrivenList
         m_frmPileDrivenList.Dock = DockStyle.Fill
         pBody.Controls.Add(m_frmPileDrivenList)

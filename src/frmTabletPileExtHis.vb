@@ -75,7 +75,7 @@ Public Class frmTabletPileExtHis
         End Try
     End Sub
 
-    Private Sub frmTabletPileExtList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletPileExtHis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblUserName.Text = g_strLogonShortName
         lblLocation.Text = g_strCurrentLocationName & " Site"
         lblPileNumber.Text = m_pileNo

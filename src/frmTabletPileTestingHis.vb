@@ -109,7 +109,7 @@ Public Class frmTabletPileTestingHis
     End Sub
 
 
-    Private Sub frmTabletPreDrillingHis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletPileTestingHis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblDiameterTitle.Text = g_strLabelDiameter
         pbLogo.ImageLocation = g_DPSConfiguration.LogoPath
         lblUserName.Text = g_strLogonShortName

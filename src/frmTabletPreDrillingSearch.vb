@@ -65,7 +65,7 @@ Public Class frmTabletPreDrillingSearch
         End Try
     End Sub
 
-    Private Sub frmTabletPreDrillingList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletPreDrillingSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             lblUserName.Text = g_strLogonShortName
 

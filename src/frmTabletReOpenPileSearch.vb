@@ -30,7 +30,7 @@ Public Class frmTabletReOpenPileSearch
         End Try
     End Sub
 
-    Private Sub frmTabletReOpenPile_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTabletReOpenPileSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         lblUserName.Text = g_strLogonShortName
         ' The configured logo path replaces the image set in the designer.
         pbLogo.ImageLocation = g_DPSConfiguration.LogoPath

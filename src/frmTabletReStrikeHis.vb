@@ -68,7 +68,7 @@ Public Class frmTabletReStrikeHis
         End If
     End Sub
 
-    Private Sub frmTabletReOpenPileList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTabletReStrikeHis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Load configuration
         'Load the information with the data from configuration file.

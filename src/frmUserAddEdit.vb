@@ -180,7 +180,7 @@ Public Class frmUserAddEdit
     End Sub
 
 
-    Private Sub frmLocationAddEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmUserAddEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.cboStoreLocation.DataSource = clsDBStoreLocation.GetDataTable()
         Me.cboStoreLocation.DisplayMember = "StoreName"
         Me.cboStoreLocation.ValueMember = "LocationID"

@@ -32,7 +32,7 @@ Public Class frmIPilerImportStatus
     ''' The worker is started only when it is not already running, so the import starts once per
     ''' load.
     ''' </summary>
-    Private Sub frmPipeImportStatus_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmiPilerImportStatus_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Not bgWorkerImportData.IsBusy = True Then
             ' Start the asynchronous operation.
             bgWorkerImportData.RunWorkerAsync()

@@ -155,7 +155,7 @@ Public Class ucTabletCoatingBody
 
     End Sub
 
-    Private Sub frmTabletCoatingBody_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucTabletCoatingBody_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Call PopulateForm()
 

@@ -136,7 +136,7 @@ Public Class ucTabletCoatingBodyP2
 		End Try
 	End Sub
 
-	Private Sub frmTabletCoatingBodyP2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub ucTabletCoatingBodyP2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		PopulateForm()
 	End Sub
 

@@ -102,7 +102,7 @@ Public Class ucTabletCoatingBodyP3
     End Sub
 
 
-    Private Sub frmTabletCoatingBodyP2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ucTabletCoatingBodyP3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Call PopulateForm()
     End Sub
 

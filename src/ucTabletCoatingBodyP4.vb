@@ -112,7 +112,7 @@ Public Class ucTabletCoatingBodyP4
     ''' The weather time is set to now before PopulateForm, so it still shows a time when there is
     ''' no ID or no stored row.
     ''' </summary>
-    Private Sub frmTabletCoatingBodyP4_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucTabletCoatingBodyP4_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         'W
         Dim dtW As Date = Date.Now

@@ -107,7 +107,7 @@ Public Class ucTabletCoatingBodyP6
 
 #Region "Form Event"
 
-    Private Sub frmTabletCoatingBodyP5_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub ucTabletCoatingBodyP6_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         InkSecureSignature1.SignersName = g_strLogonFullName
         ' A Guid compared with Nothing is compared with Guid.Empty, so an empty ID skips loading
         ' and leaves the designer defaults.

@@ -164,7 +164,7 @@ Public Class ucTabletCoatingMenuBar
         RaiseEvent ButtonRemovePile_Click(sender, e)
     End Sub
 
-    Private Sub frmTabletCoatingMenuBar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucTabletCoatingMenuBar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 

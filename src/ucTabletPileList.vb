@@ -45,7 +45,7 @@ Public Class ucTabletPileList
         myGrid.FirstDisplayedScrollingRowIndex = newFirstRowIndex
     End Sub
 
-    Private Sub frmTabletDrivenList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucTabletPileList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             lblPileDiameterTitle.Text = g_strLabelDiameter
 
