@@ -193,15 +193,18 @@ Public Class frmDailyPilingIssue
 
         Next
 
-        dgView.DataSource = m_dtMain
-        dgView.DisplayLayout.Override.HeaderAppearance.BackColor = Color.LightYellow
+        ' This runs in the worker's DoWork, so the grid is bound and laid out on the UI thread.
+        Me.Invoke(New MethodInvoker(Sub()
+                                        dgView.DataSource = m_dtMain
+                                        dgView.DisplayLayout.Override.HeaderAppearance.BackColor = Color.LightYellow
 
-        ' Only the first 15 columns stay visible. This relies on the query returning its display
-        ' columns first.
-        For idx As Integer = 15 To dgView.DisplayLayout.Bands(0).Columns.Count - 1
-            dgView.DisplayLayout.Bands(0).Columns(idx).Hidden = True
-        Next
-        dgView.DisplayLayout.Override.HeaderClickAction = HeaderClickAction.Select
+                                        ' Only the first 15 columns stay visible. This relies on the query
+                                        ' returning its display columns first.
+                                        For idx As Integer = 15 To dgView.DisplayLayout.Bands(0).Columns.Count - 1
+                                            dgView.DisplayLayout.Bands(0).Columns(idx).Hidden = True
+                                        Next
+                                        dgView.DisplayLayout.Override.HeaderClickAction = HeaderClickAction.Select
+                                    End Sub))
 
     End Sub
 
@@ -313,13 +316,15 @@ Public Class frmDailyPilingIssue
 
         Next
 
-        dgView.DataSource = m_dtMain
-        dgView.DisplayLayout.Override.HeaderAppearance.BackColor = Color.LightYellow
+        Me.Invoke(New MethodInvoker(Sub()
+                                        dgView.DataSource = m_dtMain
+                                        dgView.DisplayLayout.Override.HeaderAppearance.BackColor = Color.LightYellow
 
-        For idx As Integer = 8 To dgView.DisplayLayout.Bands(0).Columns.Count - 1
-            dgView.DisplayLayout.Bands(0).Columns(idx).Hidden = True
-        Next
-        dgView.DisplayLayout.Override.HeaderClickAction = HeaderClickAction.Select
+                                        For idx As Integer = 8 To dgView.DisplayLayout.Bands(0).Columns.Count - 1
+                                            dgView.DisplayLayout.Bands(0).Columns(idx).Hidden = True
+                                        Next
+                                        dgView.DisplayLayout.Override.HeaderClickAction = HeaderClickAction.Select
+                                    End Sub))
 
     End Sub
 
