@@ -624,6 +624,10 @@ Public Class frmDailyPilingIssue
             m_WatingStatus.Dispose()
         End If
 
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+        End If
+
         ' Counts the rows of the loaded table, not the grid rows.
         lblTotalRecord.Text = m_dtMain.Rows.Count
 
