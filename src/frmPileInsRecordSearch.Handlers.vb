@@ -345,8 +345,12 @@ Partial Public Class frmPileInsRecordSearch
     Private Sub bgWorkerExportBatchPDF_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgWorkerExportBatchPDF.DoWork
         Dim progressVal As Integer = 0
 
-        Dim numberOfSelectedRows As Integer = gridView.Selected.Rows.Count
-        Dim rowEnum As Infragistics.Win.UltraWinGrid.RowEnumerator = gridView.Selected.Rows.GetEnumerator()
+        ' The grid and the report viewers belong to the UI thread, so the selected rows are read there
+        ' and each one is exported there through Invoke; between rows the dialog shows progress.
+        Dim selectedRows As New List(Of UltraGridRow)
+        Me.Invoke(New MethodInvoker(Sub() selectedRows.AddRange(gridView.Selected.Rows.Cast(Of UltraGridRow)())))
+        Dim numberOfSelectedRows As Integer = selectedRows.Count
+        Dim rowEnum As IEnumerator = selectedRows.GetEnumerator()
         While rowEnum.MoveNext()
             Dim currentRow As Infragistics.Win.UltraWinGrid.UltraGridRow = rowEnum.Current
 
@@ -357,46 +361,48 @@ Partial Public Class frmPileInsRecordSearch
                 Exit Sub
             End If
 
-            ' Select The Row
-            Try
-                Dim isCurrentRowIsPileRecord As Boolean
-                currentRow.Activated = True
-                isCurrentRowIsPileRecord = True
+            Me.Invoke(New MethodInvoker(Sub()
+                ' Select The Row
+                Try
+                    Dim isCurrentRowIsPileRecord As Boolean
+                    currentRow.Activated = True
+                    isCurrentRowIsPileRecord = True
 
-                ' DO THE WORK
-                If currentRow.IsGroupByRow Then
-                    Dim row As UltraGridGroupByRow = currentRow
-                    Dim pipeRecordID As Guid = row.ChildBands(0).Rows(0).Cells("PipeRecordID").Value
-                    Dim pileNumber As String = row.ChildBands(0).Rows(0).Cells("PileNumber").Value
-                    Dim pileArea As String = row.ChildBands(0).Rows(0).Cells("Area").Value
-                    ' The progress handler reads this name to label the status dialog.
-                    m_strExportPileName = pileNumber
-                    Dim pileRecordDataTable As DataTable = clsDBPileInstallationRecord.GetPileInstallationRecord(pipeRecordID)
-                    If row.ChildBands(0).Rows.Count > 1 Then
-                        ' Pile ReDrive
-                        pipeRecordID = row.ChildBands(0).Rows(1).Cells("PipeRecordID").Value
-                        Dim pileReDriveRecordDataTable As DataTable = clsDBPileInstallationRecord.GetPileInstallationRecord(pipeRecordID)
-                        ProcessPileReDrivingRecord(pileRecordDataTable, pileReDriveRecordDataTable, pileArea, pileNumber, True)
+                    ' DO THE WORK
+                    If currentRow.IsGroupByRow Then
+                        Dim row As UltraGridGroupByRow = currentRow
+                        Dim pipeRecordID As Guid = row.ChildBands(0).Rows(0).Cells("PipeRecordID").Value
+                        Dim pileNumber As String = row.ChildBands(0).Rows(0).Cells("PileNumber").Value
+                        Dim pileArea As String = row.ChildBands(0).Rows(0).Cells("Area").Value
+                        ' The progress handler reads this name to label the status dialog.
+                        m_strExportPileName = pileNumber
+                        Dim pileRecordDataTable As DataTable = clsDBPileInstallationRecord.GetPileInstallationRecord(pipeRecordID)
+                        If row.ChildBands(0).Rows.Count > 1 Then
+                            ' Pile ReDrive
+                            pipeRecordID = row.ChildBands(0).Rows(1).Cells("PipeRecordID").Value
+                            Dim pileReDriveRecordDataTable As DataTable = clsDBPileInstallationRecord.GetPileInstallationRecord(pipeRecordID)
+                            ProcessPileReDrivingRecord(pileRecordDataTable, pileReDriveRecordDataTable, pileArea, pileNumber, True)
 
-                    Else
-                        ' Pile Driving
-                        ProcessPileDrivingRecord(pileRecordDataTable, pileArea, pileNumber, True)
+                        Else
+                            ' Pile Driving
+                            ProcessPileDrivingRecord(pileRecordDataTable, pileArea, pileNumber, True)
+                        End If
                     End If
-                End If
 
-                ' The temporary signature files are removed after each selected row, so none carry
-                ' over to the next pile.
-                clsGeneralMethods.DeleteFile(m_strTempSignatureFile)
-                clsGeneralMethods.DeleteFile(m_strTempSignatureFile2)
+                    ' The temporary signature files are removed after each selected row, so none carry
+                    ' over to the next pile.
+                    clsGeneralMethods.DeleteFile(m_strTempSignatureFile)
+                    clsGeneralMethods.DeleteFile(m_strTempSignatureFile2)
 
-                ' The percentage is taken before the counter goes up, so with 4 selected rows the
-                ' reports are 0, 25, 50 and 75. "/" is floating-point division here, so 100/3 does
-                ' not truncate.
-                bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(progressVal * (100 / numberOfSelectedRows)))
+                    ' The percentage is taken before the counter goes up, so with 4 selected rows the
+                    ' reports are 0, 25, 50 and 75. "/" is floating-point division here, so 100/3 does
+                    ' not truncate.
+                    bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(progressVal * (100 / numberOfSelectedRows)))
 
-            Catch ex As Exception
-                MessageBox.Show("Failed to export pile " & m_strExportPileName & ": " & ex.Message)
-            End Try
+                Catch ex As Exception
+                    MessageBox.Show("Failed to export pile " & m_strExportPileName & ": " & ex.Message)
+                End Try
+            End Sub))
 
             progressVal = progressVal + 1
         End While
