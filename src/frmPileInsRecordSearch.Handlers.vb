@@ -257,6 +257,7 @@ Partial Public Class frmPileInsRecordSearch
                             ' then does "Done" appear.
                             bgWorkerExportBatchPDF.RunWorkerAsync()
                             m_WatingStatus.ShowDialog()
+                            If m_WatingStatus.DialogResult = Windows.Forms.DialogResult.Abort Then Exit Try
                             MessageBox.Show("Done")
                         End If
                     Else
@@ -420,6 +421,12 @@ Partial Public Class frmPileInsRecordSearch
     Private Sub bgWorkerExportBatchPDF_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerExportBatchPDF.RunWorkerCompleted
         Me.Cursor = Cursors.Default
 
+        ' An error that stopped the export is shown, and the dialog closes as Abort so that the Batch
+        ' Export handler does not show "Done".
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+            m_WatingStatus.DialogResult = Windows.Forms.DialogResult.Abort
+        End If
         ' Closing the dialog ends its modal loop in the Batch Export handler.
         m_WatingStatus.Close()
         m_WatingStatus.Dispose()
