@@ -420,11 +420,15 @@ Public Class frmPileSpliceRecordSearch
         Dim dt As DataTable
         Dim i As Integer = 0
         Dim param As List(Of SqlParameter)
+        ' The grid and the report viewers belong to the UI thread, so the selected rows are read there
+        ' and each one is exported there through Invoke; between rows the dialog shows progress.
+        Dim selectedRows As New List(Of UltraGridRow)
+        Me.Invoke(New MethodInvoker(Sub() selectedRows.AddRange(Me.gridView.Selected.Rows.Cast(Of UltraGridRow)())))
         ' Example with 4 rows: i runs 0 to 3, giving 0, 25, 50 and 75. Progress is reported before
         ' i is incremented, so the bar never reaches 100.
-        Dim totalStep As Integer = Me.gridView.Selected.Rows.Count
+        Dim totalStep As Integer = selectedRows.Count
 
-        For Each row As UltraGridRow In Me.gridView.Selected.Rows
+        For Each row As UltraGridRow In selectedRows
 
             ' Cancellation is checked only between rows; a row already exporting finishes.
             If bgWorkerExportBatchPDF.CancellationPending = True Then
@@ -432,35 +436,37 @@ Public Class frmPileSpliceRecordSearch
                 Return
             End If
 
-            Try
-                strPileNumber = CStr(row.Cells("Location").Value)
-                strPileSpliceId = CStr((row.Cells("Pile Splice ID")).Value)
-                ' Shared field read by ProgressChanged to label the current pile.
-                m_strExportPileName = strPileNumber
-                param = New List(Of SqlParameter)
+            Me.Invoke(New MethodInvoker(Sub()
+                Try
+                    strPileNumber = CStr(row.Cells("Location").Value)
+                    strPileSpliceId = CStr((row.Cells("Pile Splice ID")).Value)
+                    ' Shared field read by ProgressChanged to label the current pile.
+                    m_strExportPileName = strPileNumber
+                    param = New List(Of SqlParameter)
 
-                param.Add(New SqlParameter("@PileNumber", strPileNumber))
-                param.Add(New SqlParameter("@PipeNumber", strPileSpliceId))
+                    param.Add(New SqlParameter("@PileNumber", strPileNumber))
+                    param.Add(New SqlParameter("@PipeNumber", strPileSpliceId))
 
-                dt = clsDBPipeExtension.GetPileSpliceRecord(strPileNumber, strPileSpliceId)
+                    dt = clsDBPipeExtension.GetPileSpliceRecord(strPileNumber, strPileSpliceId)
 
-                Using Viewer As New frmPileSpliceRecordViewer("PileSpliceRecord.rpt", GetMainReport(dt))
-                    Dim pdfFileName = m_strExportToFolder & "\" & strPileNumber & ".pdf"
-                    ' An existing file gets a Location_ddMMyyyy_HHmmssfff suffix. The milliseconds
-                    ' keep repeated exports of one pile apart.
-                    If File.Exists(pdfFileName) Then
-                        pdfFileName = m_strExportToFolder & "\" & strPileNumber & "_" & DateTime.Now.ToString("ddMMyyyy_HHmmssfff") & ".pdf"
-                    End If
-                    Viewer.ExportToPDF(pdfFileName)
+                    Using Viewer As New frmPileSpliceRecordViewer("PileSpliceRecord.rpt", GetMainReport(dt))
+                        Dim pdfFileName = m_strExportToFolder & "\" & strPileNumber & ".pdf"
+                        ' An existing file gets a Location_ddMMyyyy_HHmmssfff suffix. The milliseconds
+                        ' keep repeated exports of one pile apart.
+                        If File.Exists(pdfFileName) Then
+                            pdfFileName = m_strExportToFolder & "\" & strPileNumber & "_" & DateTime.Now.ToString("ddMMyyyy_HHmmssfff") & ".pdf"
+                        End If
+                        Viewer.ExportToPDF(pdfFileName)
 
-                    clsGeneralMethods.DeleteFile(m_strTempSignatureFile)
-                End Using
+                        clsGeneralMethods.DeleteFile(m_strTempSignatureFile)
+                    End Using
 
-                ' A row that throws skips this report, but i still advances.
-                bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(i * (100 / totalStep)))
-            Catch ex As Exception
-                m_lstFailedExports.Add(Convert.ToString(row.Cells("Location").Value) & ": " & ex.Message)
-            End Try
+                    ' A row that throws skips this report, but i still advances.
+                    bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(i * (100 / totalStep)))
+                Catch ex As Exception
+                    m_lstFailedExports.Add(Convert.ToString(row.Cells("Location").Value) & ": " & ex.Message)
+                End Try
+            End Sub))
 
             i += 1
         Next
