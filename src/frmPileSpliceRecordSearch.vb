@@ -112,6 +112,7 @@ Public Class frmPileSpliceRecordSearch
                                     If m_lstFailedExports.Count > 0 Then
                                         MessageBox.Show("Export failed for:" & vbCrLf & String.Join(vbCrLf, m_lstFailedExports.ToArray()))
                                     End If
+                                    If m_WatingStatus.DialogResult = System.Windows.Forms.DialogResult.Abort Then Exit Try
                                 End If
 
 
@@ -483,6 +484,12 @@ Public Class frmPileSpliceRecordSearch
 
     Private Sub bgWorkerExportBatchPDF_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bgWorkerExportBatchPDF.RunWorkerCompleted
         Me.Cursor = Cursors.Default
+        ' An error that stopped the export is shown, and the dialog closes as Abort so that the Batch
+        ' Export handler does not show "Done".
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+            m_WatingStatus.DialogResult = System.Windows.Forms.DialogResult.Abort
+        End If
         m_WatingStatus.Close()
         m_WatingStatus.Dispose()
     End Sub
