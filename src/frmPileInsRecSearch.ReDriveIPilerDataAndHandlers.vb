@@ -537,9 +537,13 @@ Partial Public Class frmPileInsRecSearch
 
         Dim gidPipeRecId As Guid
         Dim iCounter As Integer = 0
-        Dim iTotalSelected As Integer = gridView.Selected.Rows.Count
+        ' The grid and the report viewers belong to the UI thread, so the selected rows are read there
+        ' and each one is exported there through Invoke; between rows the dialog shows progress.
+        Dim lstSelectedRows As New List(Of UltraGridRow)
+        Me.Invoke(New MethodInvoker(Sub() lstSelectedRows.AddRange(gridView.Selected.Rows.Cast(Of UltraGridRow)())))
+        Dim iTotalSelected As Integer = lstSelectedRows.Count
 
-        For Each row As UltraGridRow In gridView.Selected.Rows
+        For Each row As UltraGridRow In lstSelectedRows
             ' Cancellation is checked only between piles; a PDF already being written finishes
             ' first.
             If bgWorkerExportBatchPDF.CancellationPending = True Then
@@ -547,57 +551,59 @@ Partial Public Class frmPileInsRecSearch
                 Exit For
             Else
                 'Export the record
-                Try
-                    row.Activated = True
+                Me.Invoke(New MethodInvoker(Sub()
+                    Try
+                        row.Activated = True
 
-                    Dim bFound As Boolean = True
-                    If row.IsGroupByRow = True Then
-                        ' Get the Pile Installation Record. 
-                        gidPipeRecId = row.ChildBands(0).Rows(0).Cells("PipeRecordID").Value
+                        Dim bFound As Boolean = True
+                        If row.IsGroupByRow = True Then
+                            ' Get the Pile Installation Record. 
+                            gidPipeRecId = row.ChildBands(0).Rows(0).Cells("PipeRecordID").Value
 
-                        Dim strPileNumber As String = row.ChildBands(0).Rows(0).Cells("PileNumber").Value
-                        ' Set before export so ProgressChanged can label the pile in progress.
-                        m_strExportPileName = strPileNumber
+                            Dim strPileNumber As String = row.ChildBands(0).Rows(0).Cells("PileNumber").Value
+                            ' Set before export so ProgressChanged can label the pile in progress.
+                            m_strExportPileName = strPileNumber
 
-                        Dim dtInsRecord As DataTable = clsDBPileInstallationRecord.GetPileInstallationRecord(gidPipeRecId)
-                        If row.ChildBands(0).Rows.Count > 1 Then
-                            gidPipeRecId = row.ChildBands(0).Rows(1).Cells("PipeRecordID").Value
-                            Dim dtInsRecord2 As DataTable = clsDBPileInstallationRecord.GetPileInstallationRecord(gidPipeRecId)
-                            Dim frmInsLlRecordViewer As New frmPileInsllRecordViewer("ReDrivePileRecord.rpt", "ReDrivePileRecordIPiler.rpt", GetReDriveMainReport(dtInsRecord, dtInsRecord2), GetReDriveIPilerSubReport(ExtractRedriveIpilerData(strPileNumber)))
-                            Try
-                                frmInsLlRecordViewer.ExportToPDF(m_strExportToFolder & "\" & strPileNumber & ".pdf")
-                                clsGeneralMethods.DeleteFile(m_strTempSignatureFile2)
-                            Finally
-                                If Not frmInsLlRecordViewer Is Nothing Then
-                                    frmInsLlRecordViewer.Dispose()
-                                End If
-                            End Try
-                        Else
-                            ' 2013/04/03 Add i-Piler
-                            Dim frmInsLlRecordViewer As New frmPileInsllRecordViewer("PileInstallationRecord.rpt", "PileInstallationRecordIPiler.rpt", GetMainReport(dtInsRecord), GetIPilerSubReport(ExtractIpilerData(strPileNumber)))
-                            Try
-                                frmInsLlRecordViewer.ExportToPDF(m_strExportToFolder & "\" & strPileNumber & ".pdf")
-                                clsGeneralMethods.DeleteFile(m_strTempSignatureFile)
-                            Finally
-                                If Not frmInsLlRecordViewer Is Nothing Then
-                                    frmInsLlRecordViewer.Dispose()
-                                End If
-                            End Try
+                            Dim dtInsRecord As DataTable = clsDBPileInstallationRecord.GetPileInstallationRecord(gidPipeRecId)
+                            If row.ChildBands(0).Rows.Count > 1 Then
+                                gidPipeRecId = row.ChildBands(0).Rows(1).Cells("PipeRecordID").Value
+                                Dim dtInsRecord2 As DataTable = clsDBPileInstallationRecord.GetPileInstallationRecord(gidPipeRecId)
+                                Dim frmInsLlRecordViewer As New frmPileInsllRecordViewer("ReDrivePileRecord.rpt", "ReDrivePileRecordIPiler.rpt", GetReDriveMainReport(dtInsRecord, dtInsRecord2), GetReDriveIPilerSubReport(ExtractRedriveIpilerData(strPileNumber)))
+                                Try
+                                    frmInsLlRecordViewer.ExportToPDF(m_strExportToFolder & "\" & strPileNumber & ".pdf")
+                                    clsGeneralMethods.DeleteFile(m_strTempSignatureFile2)
+                                Finally
+                                    If Not frmInsLlRecordViewer Is Nothing Then
+                                        frmInsLlRecordViewer.Dispose()
+                                    End If
+                                End Try
+                            Else
+                                ' 2013/04/03 Add i-Piler
+                                Dim frmInsLlRecordViewer As New frmPileInsllRecordViewer("PileInstallationRecord.rpt", "PileInstallationRecordIPiler.rpt", GetMainReport(dtInsRecord), GetIPilerSubReport(ExtractIpilerData(strPileNumber)))
+                                Try
+                                    frmInsLlRecordViewer.ExportToPDF(m_strExportToFolder & "\" & strPileNumber & ".pdf")
+                                    clsGeneralMethods.DeleteFile(m_strTempSignatureFile)
+                                Finally
+                                    If Not frmInsLlRecordViewer Is Nothing Then
+                                        frmInsLlRecordViewer.Dispose()
+                                    End If
+                                End Try
+                            End If
                         End If
-                    End If
 
-                    ' Temp signature files are deleted after every pile, whichever report was
-                    ' used.
-                    clsGeneralMethods.DeleteFile(m_strTempSignatureFile)
-                    clsGeneralMethods.DeleteFile(m_strTempSignatureFile2)
+                        ' Temp signature files are deleted after every pile, whichever report was
+                        ' used.
+                        clsGeneralMethods.DeleteFile(m_strTempSignatureFile)
+                        clsGeneralMethods.DeleteFile(m_strTempSignatureFile2)
 
-                    ' Progress is reported before the counter increments. With 4 piles this gives
-                    ' 0, 25, 50 and 75, never 100.
-                    bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(iCounter * (100 / iTotalSelected)))
+                        ' Progress is reported before the counter increments. With 4 piles this gives
+                        ' 0, 25, 50 and 75, never 100.
+                        bgWorkerExportBatchPDF.ReportProgress(Convert.ToInt32(iCounter * (100 / iTotalSelected)))
 
-                Catch ex As Exception
-                    MessageBox.Show("Failed to export pile " & m_strExportPileName & ": " & ex.Message)
-                End Try
+                    Catch ex As Exception
+                        MessageBox.Show("Failed to export pile " & m_strExportPileName & ": " & ex.Message)
+                    End Try
+                End Sub))
                 iCounter = iCounter + 1
             End If
         Next
@@ -616,6 +622,10 @@ Partial Public Class frmPileInsRecSearch
 
         Me.Cursor = Cursors.Default
 
+        ' An error that stopped the export is shown.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+        End If
         ' Assumes the status form was created before the worker started.
         m_WatingStatus.Dispose()
         m_WatingStatus.Close()
