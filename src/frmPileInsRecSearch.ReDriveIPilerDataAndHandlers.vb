@@ -627,8 +627,8 @@ Partial Public Class frmPileInsRecSearch
             MessageBox.Show(e.Error.Message)
         End If
         ' Assumes the status form was created before the worker started.
-        m_WatingStatus.Dispose()
         m_WatingStatus.Close()
+        m_WatingStatus.Dispose()
     End Sub
 
     Private Sub btnSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
