@@ -34,13 +34,13 @@ Partial Public Class frmPileInsRecSearch
                 Dim pitchedLength As String = ""
                 Dim rakeCorrection As String = "0.00"
 
-                ' dtRedrive must hold at least one row: this read and the next sit outside any
-                ' Try, so an empty re-drive table stops the whole report build. Every source row
-                ' takes its re-drive values from dtRedrive row 0 only.
-                Dim topOfPlug As String = dtRedrive.Rows(0).Item("DepthToTopOfSoil") & ""
+                ' An empty dtRedrive gives empty values here, which the later Rows.Count checks
+                ' show as N/A. Every source row takes its re-drive values from dtRedrive row 0
+                ' only.
+                Dim topOfPlug As String = If(dtRedrive.Rows.Count > 0, dtRedrive.Rows(0).Item("DepthToTopOfSoil") & "", "")
 
                 Dim pileNumber As String = tempDataRow("PileNumber") & ""
-                Dim pileNo = dtRedrive.Rows(0).Item("PileNumber") & ""
+                Dim pileNo = If(dtRedrive.Rows.Count > 0, dtRedrive.Rows(0).Item("PileNumber") & "", "")
 
                 Dim reDriveDrivenLength As Decimal = 0I
                 Dim reDriveToeRL As Decimal = 0I

@@ -28,13 +28,13 @@ Partial Public Class frmPileInsRecordSearch
                 Dim PitchedLength As String = ""
                 Dim RakeCorrection As String = "0.00"
                 Dim PileCutOffRL As String = ""
-                ' dtRedrive must hold at least one row. Its first row is read here outside any
-                ' Try, before the later Rows.Count checks run.
-                Dim DepthToTopOfSoil As String = dtRedrive.Rows(0)("DepthToTopOfSoil") & ""
+                ' An empty dtRedrive gives empty values here, which the later Rows.Count checks
+                ' show as N/A.
+                Dim DepthToTopOfSoil As String = If(dtRedrive.Rows.Count > 0, dtRedrive.Rows(0)("DepthToTopOfSoil") & "", "")
                 Dim PileDriven As String = ""
                 Dim strArea As String = dbRow("Area") & ""
                 Dim PileNumber As String = dbRow("PileNumber") & ""
-                Dim ReDrivePileNumber = dtRedrive.Rows(0)("PileNumber") & ""
+                Dim ReDrivePileNumber = If(dtRedrive.Rows.Count > 0, dtRedrive.Rows(0)("PileNumber") & "", "")
                 Dim DrivenLength, LengthCutOff As Decimal
                 DrivenLength = 0
                 LengthCutOff = 0
