@@ -134,9 +134,9 @@ Public Class frmPileAddEdit
             ' Locked so an edit cannot change the pile number.
             txtPileNo.Enabled = False
             txtDiameter.Text = drPile("PileDiameter")
-            txtWallThickness.Text = drPile("WallThickness")
+            txtWallThickness.Text = drPile("WallThickness") & ""
             txtLength.Text = drPile("Length")
-            txtCoatingLength.Text = drPile("CoatingLength")
+            txtCoatingLength.Text = drPile("CoatingLength") & ""
             cboPredrill.Text = drPile("PredrillRequired") & ""
             txtPredrillDepth.Text = drPile("PredrillDepth") & ""
             txtPilePlatformLevel.Text = drPile("PilingPlatformLevel") & ""

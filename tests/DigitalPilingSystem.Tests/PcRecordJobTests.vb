@@ -1,6 +1,7 @@
 ' Jobs of the PC record screens: a pile added to the schedule and edited from its list
-' keeps what the edit leaves alone, an installation record removed from the installation-record list, a rake
-' correction that is no number refused there. Needs a display (xvfb-run) and the test database.
+' keeps what the edit leaves alone, one imported without a wall thickness edited there, an installation record
+' removed from the installation-record list, a rake correction that is no number refused there.
+' Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 
 <Collection("StandInDb")>
@@ -37,6 +38,44 @@ Public Class PcRecordJobTests
         Dim dr As DataRow = clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strPile)}).Rows(0)
         Assert.Equal({"30", "No", "Yes", "2.5", "3.2", "1.5", "-20", "1.2"},
                      {dr("Length"), dr("DrivingBands"), dr("PredrillRequired"), dr("PredrillDepth"), dr("PilingPlatformLevel"), dr("PileCutOffLevel"), dr("PileToeRL"), dr("TensionPlugLength")})
+    End Sub
+
+    <Fact>
+    Public Sub PileSchedule_PileImportedWithoutWallThickness_EditedFromTheView()
+        ' Configuration 2's sheet: a caption row, a row it skips, then a pile in 23 columns; its import stores no
+        ' wall thickness or coating length, which the edit screen asks for.
+        Dim strPile As String = ExportTests.NewArea("RL") & "-1", intVersion As Integer = g_DPSConfiguration.DPSVersionID
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim book As New Infragistics.Documents.Excel.Workbook()
+        book.SetCurrentFormat(Infragistics.Documents.Excel.WorkbookFormat.Excel2007)
+        Dim sheet = book.Worksheets.Add("Schedule")
+        For c As Integer = 0 To 22
+            sheet.Rows(0).Cells(c).Value = "Column " & c
+            sheet.Rows(2).Cells(c).Value = If(c = 0, strPile, If(c = 1, "", If(c = 4, "610", "1")))
+        Next
+        book.Save(strFile)
+        g_DPSConfiguration.DPSVersionID = DPSVersionSystem.LANLADOR
+        Try
+            Using frm As New frmPileScheduleImport(Guid.Empty), dlg As New ImportTests.Answerer(frm, strFile)
+                frm.txtPath.Text = strFile
+                frm.btnImport.PerformClick()
+            End Using
+            Using frm As New frmPileScheduleView(Nothing)
+                frm.Show()
+                frm.btnSearch.PerformClick()
+                UserActions.ClickCell(frm.gridView, "PileNumber", strPile)
+                Dim chn As TabletTests.Chain = New TabletTests.Chain().On(Of frmPileAddEdit)(Sub(dlg)
+                                                                                                  dlg.txtWallThickness.Text = "12.7" : dlg.txtCoatingLength.Text = "18"
+                                                                                                  StandInDb.BarButton(dlg.UltraExplorerBar1, "Save").PerformClick()
+                                                                                              End Sub).Run(StandInDb.BarButton(frm.UltraExplorerBar1, "Edit"))
+                Assert.Equal({"Updated successfully!"}, chn.Messages)
+            End Using
+        Finally
+            g_DPSConfiguration.DPSVersionID = intVersion
+            File.Delete(strFile)
+        End Try
+        Dim dr As DataRow = clsDBPileSchedule.GetDataTable(New SqlParameter() {New SqlParameter("@PileNumber", strPile)}).Rows(0)
+        Assert.Equal({"610", "12.7", "18"}, {dr("PileDiameter"), dr("WallThickness"), dr("CoatingLength")})
     End Sub
 
     <Fact>
