@@ -84,9 +84,10 @@ Public Class frmTabletReStrike
                                                    strOperationName, Me.dtpDate.Value, DateTime.Now, DateTime.Now, _
                                                    Me.m_strPileArea, True)
                         Else
-                            ' The update sends no pile number or pile area, so both keep their
-                            ' stored values.
+                            ' The update sends the pile number shown, which may have been picked
+                            ' again; it sends no pile area, so that keeps its stored value.
                             Dim params As New List(Of SqlParameter)
+                            params.Add(New SqlParameter("@PileNumber", strPileNo))
                             params.Add(New SqlParameter("@LocationID", New Guid(g_strCurrentLocationID)))
                             params.Add(New SqlParameter("@HammerDrop", strHammerDrop))
                             params.Add(New SqlParameter("@TotalDropCount", strTotalDropCount))

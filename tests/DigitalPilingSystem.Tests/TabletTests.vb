@@ -300,6 +300,34 @@ Public Class TabletTests
         End Using
     End Function
 
+    <Fact>
+    Public Sub ReStrike_EditedFromHistoryTakesTheNewlyPickedPile()
+        Dim strPile As String = NewPile(), strPile2 As String = NewPile(), chn As Chain
+        DriveNewPile(strPile) : Schedule(strPile2)
+        Using frm As New frmTabletReStrikeSearch(Nothing)
+            frm.Show()
+            PickDriven(frm.pBody, strPile)
+            Call New Chain().On(Of frmTabletReStrike)(Sub(f)
+                                                       f.cboRigNo.SelectedIndex = 1 : f.cboHammerDrop.SelectedIndex = 1 : f.txtRestrikeSet.Text = "5"
+                                                       Bar(f, "Save & Close").PerformClick()
+                                                   End Sub).Run(Bar(frm, "New Record"))
+        End Using
+        ' The record is opened again from its history and another pile picked before saving.
+        Using frm As New frmTabletReStrikeHis(strPile)
+            frm.Show()
+            UserActions.ClickCell(frm.dgPileRecord, "PileNumber", strPile)
+            chn = New Chain().On(Of frmTabletPileList)(Sub(f)
+                                                          PickDriven(f.SplitContainer1.Panel1, strPile2)
+                                                          Bar(f, "Select").PerformClick()
+                                                      End Sub) _
+                             .On(Of frmTabletReStrike)(Sub(f)
+                                                           GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtPileNo, {EventArgs.Empty})
+                                                           Bar(f, "Save & Close").PerformClick()
+                                                       End Sub).Run(Bar(frm, "Edit"))
+        End Using
+        Assert.True(1 = CInt(StandInDb.Scalar("SELECT COUNT(*) FROM PileReStrike WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile2))), String.Join(" | ", chn.Messages))
+    End Sub
+
     <Theory>
     <InlineData(frmTabletPileTesting.PileTestingType.IndicatorPiles)>
     <InlineData(frmTabletPileTesting.PileTestingType.PDA)>
