@@ -64,6 +64,8 @@ Public Class frmTabletNCRP2
             Dim strType, strRemedialActDetail, strRootCause, strPreventativeActDetail As String
 
             strType = Me.cboRemedialActType.Text.Trim
+            ' Index 0 is the "Select..." placeholder, so no type is saved.
+            If Me.cboRemedialActType.SelectedIndex = 0 Then strType = ""
             strRemedialActDetail = Me.txtRemedialActDetail.Text.Trim
             strRootCause = Me.txtRootCause.Text.Trim
             strPreventativeActDetail = Me.txtPreventativeActDetail.Text.Trim

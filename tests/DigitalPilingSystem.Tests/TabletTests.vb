@@ -529,6 +529,23 @@ Public Class TabletTests
         Assert.Equal("Select Pile...", strShown)
     End Sub
 
+    <Fact>
+    Public Sub NCR_NewReportWithNoRemedialTypePickedSavesNone()
+        Dim strPile As String = NewPile(), chn As Chain
+        Using frm As New frmTabletNCRSearch(Nothing)
+            frm.Show()
+            frm.txtPileNumber.Text = strPile
+            chn = New Chain().On(Of frmTabletNCR)(Sub(f)
+                                                    f.cboNCRCategory.SelectedIndex = 1
+                                                    Bar(f, "Next Page").PerformClick()
+                                                End Sub) _
+                             .On(Of frmTabletNCRP2)(Sub(f) Bar(f, "Next Page").PerformClick()) _
+                             .On(Of frmTabletNCRP3)(Sub(f) Sign(f.InkSecureSignature1)).Run(Bar(frm, "Add"))
+        End Using
+        Dim strType As Object = StandInDb.Scalar("SELECT RemedialType FROM NonConformance WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile))
+        Assert.True("".Equals(strType), strType & " " & String.Join(" | ", chn.Messages))
+    End Sub
+
     ' Editing from the history screens: the record is picked in the grid, opened with Edit, changed and saved.
     Private Shared Function Saved(ByVal strSql As String, ByVal strKey As String) As Decimal
         Return CDec(StandInDb.Scalar(strSql, New SqlClient.SqlParameter("@p", strKey)))
