@@ -28,7 +28,8 @@ Public Class frmTabletWelding
 #Region " Windows Form Designer generated code "
 
     ''' <summary>
-    ''' Takes only the welding ID. Pile number, extension fields and trimmed length stay empty.
+    ''' Takes only the welding ID. Pile number, extension fields and trimmed length are read from
+    ''' the record's extension piece, as the search screen gives them to the other constructor.
     ''' </summary>
     Public Sub New(ByVal guidID As Guid)
         MyBase.New()
@@ -39,6 +40,18 @@ Public Class frmTabletWelding
         'Add any initialization after the InitializeComponent() call
 
         m_guidID = guidID
+        Dim dtWelding As DataTable = clsDBWelding.GetDataTable(guidID)
+        If dtWelding.Rows.Count > 0 Then
+            m_pipeExtensionID = dtWelding.Rows(0)("PipeExtensionID")
+            With clsDBPipeExtension.GetDataTable(m_pipeExtensionID).Rows(0)
+                m_strPileNo = .Item("PileNumber") & ""
+                m_strOriginalPipeNo = .Item("FirstPipeNumber") & ""
+                m_strPipeExtNo = .Item("PipeNumber") & ""
+                m_strPipeExtLength = .Item("Length") & ""
+                m_strLengthTrimmed = .Item("LengthTrimmedForWeldPrep") & ""
+                m_preparedExtensionDate = .Item("CreatedDate")
+            End With
+        End If
     End Sub
 
     ''' <summary>

@@ -435,6 +435,38 @@ Public Class TabletTests
         Assert.Equal(strWelder, strShown)
     End Sub
 
+    <Fact>
+    Public Sub Weld_OpenedByItsIdAloneShowsAndKeepsTheRecord()
+        Dim strPile As String = NewPile(), strWelder As String = "Welder " & strPile, strShown As String = "", chn As Chain
+        DriveNewPile(strPile)
+        Dim guidExt As Guid = clsDBPipeExtension.Insert(CType(Driven(strPile).Rows(0)("PipeRecordID"), Guid), strPile, "EX" & strPile, New Guid(g_strCurrentLocationID), "4.5", "", Now, Now, "0.1", "Tester", "TP" & strPile)
+        clsDBmWelder.Insert(strWelder) : clsDBmWeldBatch.Insert("B" & strPile) : clsDBmWeldProcedure.Insert("WPS" & strPile)
+        ' Recorded as the welding search opens the piece, then opened by the weld's ID alone, changed and saved.
+        Dim drExt As DataRow = clsDBPipeExtension.GetDataTable(guidExt).Rows(0)
+        Using frm As New frmTabletWelding(Guid.Empty, guidExt, strPile, "TP" & strPile, "EX" & strPile, drExt("Length") & "", drExt("LengthTrimmedForWeldPrep") & "", drExt("CreatedDate"))
+            Call New Chain().On(Of frmTabletWelding)(Sub(f)
+                                                      f.cboWelderName.SelectedIndex = f.cboWelderName.FindStringExact(strWelder)
+                                                      f.cboWeldBatchNo.SelectedIndex = f.cboWeldBatchNo.FindStringExact("B" & strPile)
+                                                      f.cboWeldProcedure.SelectedIndex = f.cboWeldProcedure.FindStringExact("WPS" & strPile)
+                                                      f.txtWeldVerticalityH.Text = "1.000" : f.txtWeldVerticalityV.Text = "2.000"
+                                                      f.chkWeldVerticalityHYes.Checked = True : f.chkWeldVerticalityVYes.Checked = True
+                                                      Bar(f, "Save & Close").PerformClick()
+                                                  End Sub).Run(Sub() frm.ShowDialog())
+        End Using
+        Dim Weld = Function(strColumn As String) StandInDb.Scalar("SELECT " & strColumn & " FROM Welding WHERE PileNumber = @p", New SqlClient.SqlParameter("@p", strPile)).ToString
+        Dim astrKept() As String = {Weld("PileLength"), Weld("PileDiameter"), guidExt.ToString}
+        Using frm As New frmTabletWelding(New Guid(Weld("WeldingID")))
+            chn = New Chain().On(Of frmTabletWelding)(Sub(f)
+                                                          strShown = f.cboWelderName.Text
+                                                          f.txtWeldVerticalityH.Text = "3.000"
+                                                          Bar(f, "Save & Close").PerformClick()
+                                                      End Sub).Run(Sub() frm.ShowDialog())
+        End Using
+        Assert.True("3.000" = Weld("WeldVerticalityH"), String.Join(" | ", chn.Messages))
+        Assert.Equal(strWelder, strShown)
+        Assert.Equal(astrKept, {Weld("PileLength"), Weld("PileDiameter"), Weld("PipeExtensionID")})
+    End Sub
+
     ' The panel of the pile picked on the pile bar of a coating page.
     Private Shared Function Shown(Of T As Control)(ByVal frm As Form) As T
         Return frm.Controls.Find("pBody", True)(0).Controls.OfType(Of T).Single(Function(c) c.Visible)
