@@ -29,50 +29,16 @@ Public Class frmDatabaseConnection
 
     Private Sub frmDatabaseConnection_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim strTempString As String
-        Dim i As Integer
-
-        Dim ServerName_Access As String = ""
-        Dim DatabaseName_Access As String = ""
-        Dim LoginName_Access As String = ""
-        Dim Password_Access As String = ""
-
-
         Try
 
-            strTempString = g_AppSettings.ConnectionString
+            ' The saved string is read back by SqlConnectionStringBuilder, which takes off the quotes
+            ' that btnSave's builder puts round a value holding ';', '=', a quote or a space.
+            Dim scbSaved As New SqlConnectionStringBuilder(g_AppSettings.ConnectionString)
 
-            Dim strTempArray() As String
-
-
-            ' The saved string is split on ";" and each part is matched by substring, so the
-            ' branch order decides which field a part goes to when it contains more than one key.
-            strTempArray = Split(strTempString, ";")
-
-            For i = 0 To strTempArray.Length - 1
-                If InStr(strTempArray(i), "Data Source") > 0 Then
-                    ServerName_Access = strTempArray(i)
-                ElseIf InStr(strTempArray(i), "Initial Catalog") > 0 Then
-                    DatabaseName_Access = strTempArray(i)
-                ElseIf InStr(strTempArray(i), "User ID") > 0 Then
-                    LoginName_Access = strTempArray(i)
-                ElseIf InStr(strTempArray(i), "Password") > 0 Then
-                    Password_Access = strTempArray(i)
-                End If
-            Next
-
-            ' A key missing from the saved string leaves its variable empty, Split gives one
-            ' element, and indexing (1) below throws; the catch shows the message, and fields
-            ' already assigned keep their values.
-            Dim ServerName() As String = Split(ServerName_Access, "=", 2)
-            Dim DatabaseName() As String = Split(DatabaseName_Access, "=", 2)
-            Dim LoginName() As String = Split(LoginName_Access, "=", 2)
-            Dim Password() As String = Split(Password_Access, "=", 2)
-
-            cmbServerNames.Text = ServerName(1)
-            cmbDatabaseNames.Text = DatabaseName(1)
-            txtLogin.Text = LoginName(1)
-            txtPassword.Text = Password(1)
+            cmbServerNames.Text = scbSaved.DataSource
+            cmbDatabaseNames.Text = scbSaved.InitialCatalog
+            txtLogin.Text = scbSaved.UserID
+            txtPassword.Text = scbSaved.Password
 
 
         Catch ex As Exception
@@ -113,11 +79,11 @@ Public Class frmDatabaseConnection
             Dim Password As String = txtPassword.Text
             Dim ConnectionString As String
 
-            ' The key names written here must match those searched for in the Load handler, or the
-            ' dialog will not show the saved values next time. For example, server SRV1 and
+            ' The builder quotes a value that holds ';', '=', a quote or a space, so it stays one
+            ' value; the Load handler reads it back the same way. For example, server SRV1 and
             ' database Piles give "Data Source=SRV1;Initial Catalog=Piles;Persist Security
             ' Info=True;User ID=...;Password=...".
-            ConnectionString = "Data Source=" & Servername & ";Initial Catalog=" & DatabaseName & ";Persist Security Info=True;User ID=" & LoginName & ";Password=" & Password
+            ConnectionString = (New SqlConnectionStringBuilder With {.DataSource = Servername, .InitialCatalog = DatabaseName, .PersistSecurityInfo = True, .UserID = LoginName, .Password = Password}).ConnectionString
 
             g_AppSettings.ConnectionString = ConnectionString
             g_AppSettings.SaveSettings()
@@ -226,7 +192,7 @@ Public Class frmDatabaseConnection
         Dim LoginName As String = txtLogin.Text
         Dim Password As String = txtPassword.Text
 
-        Dim ConnectionString As String = "Data Source=" & Servername & ";Initial Catalog=" & DatabaseName & ";Persist Security Info=True;User ID=" & LoginName & ";Password=" & Password
+        Dim ConnectionString As String = (New SqlConnectionStringBuilder With {.DataSource = Servername, .InitialCatalog = DatabaseName, .PersistSecurityInfo = True, .UserID = LoginName, .Password = Password}).ConnectionString
 
         Try
             ' The connection is created inside the Try so that a malformed string is reported as a

@@ -196,7 +196,29 @@ Public Class StartTests
                 Assert.Equal("Drive=2024", frm.txtPassword.Text)
                 Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSave))
             End Using
-            Assert.Equal(strSaved, g_AppSettings.ConnectionString)
+            ' Saved again, the password is quoted, as SqlConnectionStringBuilder writes a value holding '='.
+            Assert.Equal(strSaved.Replace("Password=Drive=2024", "Password=""Drive=2024"""), g_AppSettings.ConnectionString)
+        Finally
+            g_strConnectionString = strKeep
+            g_AppSettings.ConnectionString = strKeep
+            g_AppSettings.SaveSettings()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseConnection_SavedPasswordWithASemicolonShownWholeAgain()
+        Dim strKeep As String = g_strConnectionString
+        g_AppSettings.ConnectionString = strKeep
+        Try
+            Using frm As New frmDatabaseConnection()
+                frm.Show()
+                frm.txtPassword.Text = "Drive;2024"
+                Assert.Equal(0, StandInDb.ClickClosingBoxes(frm, frm.btnSave))
+            End Using
+            Using frm As New frmDatabaseConnection()
+                frm.Show()
+                Assert.Equal({"sa", "Drive;2024"}, {frm.txtLogin.Text, frm.txtPassword.Text})
+            End Using
         Finally
             g_strConnectionString = strKeep
             g_AppSettings.ConnectionString = strKeep
