@@ -63,9 +63,9 @@ Public Class frmGeneralSetting
             strUsername = txtUsername.Text
             strPassword = txtPassword.Text
 
-            ' Values go in unquoted. ExtractServerConnectionString depends on these exact key
-            ' names and on no value containing ';'.
-            strConnectionString = "Data Source=" & strServernName & ";Initial Catalog=" & strDBName & ";Persist Security Info=True;User ID=" & strUsername & ";Password=" & strPassword
+            ' The builder quotes a value holding ';', '=', a quote or a space, and
+            ' ExtractServerConnectionString reads it back through the same builder.
+            strConnectionString = (New SqlConnectionStringBuilder With {.DataSource = strServernName, .InitialCatalog = strDBName, .PersistSecurityInfo = True, .UserID = strUsername, .Password = strPassword}).ConnectionString
             Return strConnectionString
 
         Catch ex As Exception
@@ -247,51 +247,18 @@ Public Class frmGeneralSetting
     End Sub
 
     ''' <summary>
-    ''' Reads back the string that GetServerConnection builds. Each ';' part is matched by key name,
-    ''' and all the text after its first '=' is used, so "Password=a=b" loads as "a=b", while a
-    ''' value holding ';' is cut short. If a key is missing, Split of the empty value gives a
-    ''' single element and index 1 throws, so that box and the boxes filled after it keep their old
-    ''' text.
+    ''' Reads back the string that GetServerConnection builds, through SqlConnectionStringBuilder, so
+    ''' "Password=a=b" loads as "a=b" and a quoted value holding ';' loads whole. A key that is
+    ''' missing leaves its box empty.
     ''' </summary>
     Private Sub ExtractServerConnectionString(ByVal strConn As String)
-        Dim strServer As String
-        Dim strDB As String
-        Dim strUser As String
-        Dim strPass As String
-
-
-        Dim arrServer() As String
-        Dim arrDB() As String
-        Dim arrUser() As String
-        Dim arrPass() As String
-
-        Dim arrVal() As String
-        Dim inx As Integer
-
-
         Try
-            arrVal = Split(strConn, ";")
-            For inx = 0 To arrVal.Length - 1
-                If InStr(arrVal(inx), "Data Source") > 0 Then
-                    strServer = arrVal(inx)
-                ElseIf InStr(arrVal(inx), "Initial Catalog") > 0 Then
-                    strDB = arrVal(inx)
-                ElseIf InStr(arrVal(inx), "User ID") > 0 Then
-                    strUser = arrVal(inx)
-                ElseIf InStr(arrVal(inx), "Password") > 0 Then
-                    strPass = arrVal(inx)
-                End If
-            Next
+            Dim scbServer As New SqlConnectionStringBuilder(strConn)
 
-            arrServer = Split(strServer, "=", 2)
-            arrDB = Split(strDB, "=", 2)
-            arrUser = Split(strUser, "=", 2)
-            arrPass = Split(strPass, "=", 2)
-
-            txtServerName.Text = arrServer(1)
-            txtDatabaseName.Text = arrDB(1)
-            txtUsername.Text = arrUser(1)
-            txtPassword.Text = arrPass(1)
+            txtServerName.Text = scbServer.DataSource
+            txtDatabaseName.Text = scbServer.InitialCatalog
+            txtUsername.Text = scbServer.UserID
+            txtPassword.Text = scbServer.Password
 
 
         Catch ex As Exception
@@ -332,7 +299,7 @@ Public Class frmGeneralSetting
             strUsername = txtUsername.Text
             strPassword = txtPassword.Text
 
-            strConnectionString = "Data Source=" & strServernName & ";Initial Catalog=" & strDBName & ";Persist Security Info=True;User ID=" & strUsername & ";Password=" & strPassword
+            strConnectionString = (New SqlConnectionStringBuilder With {.DataSource = strServernName, .InitialCatalog = strDBName, .PersistSecurityInfo = True, .UserID = strUsername, .Password = strPassword}).ConnectionString
 
             clsAppConfigSettings.WriteSetting("ServerConnectionString", strConnectionString)
         Catch ex As Exception
@@ -373,7 +340,7 @@ Public Class frmGeneralSetting
             strUsername = txtUsername.Text
             strPassword = txtPassword.Text
 
-            strConnectionString = "Data Source=" & strServernName & ";Initial Catalog=" & strDBName & ";Persist Security Info=True;User ID=" & strUsername & ";Password=" & strPassword
+            strConnectionString = (New SqlConnectionStringBuilder With {.DataSource = strServernName, .InitialCatalog = strDBName, .PersistSecurityInfo = True, .UserID = strUsername, .Password = strPassword}).ConnectionString
             Try
 
                 ' Opening and closing is the whole test. The inner handler reports failure without

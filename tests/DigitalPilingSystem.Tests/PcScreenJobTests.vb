@@ -1,7 +1,7 @@
 ' Jobs of PC menu screens: two users added in one dialog from the user list, the seeded
-' administrator and location edited, a row deleted from the manufactory record book, pile tests removed from the
-' pile-testing list, a welder renamed on a second welder list after the first renamed it. Needs a display (xvfb-run)
-' and the test database.
+' administrator and location edited, the head-office password saved in the general settings, a row deleted from the
+' manufactory record book, pile tests removed from the pile-testing list, a welder renamed on a second welder list
+' after the first renamed it. Needs a display (xvfb-run) and the test database.
 Imports System.Data.SqlClient
 
 <Collection("StandInDb")>
@@ -93,6 +93,26 @@ Public Class PcScreenJobTests
             End Using
             Assert.Contains(strAddress, PcJobTests.GridTexts(frm.gridLocation))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub GeneralSetting_HQPasswordWithASemicolonSavedAndShownWholeAgain()
+        Dim strHQ As String = g_DPSConfiguration.HQSQLConnection
+        Try
+            Using frm As New frmGeneralSetting(Nothing)
+                frm.Show()
+                frm.txtPassword.Text = "Drive;2024"
+                Assert.Equal({"Saved successfully!"}, New TabletTests.Chain().Run(StandInDb.BarButton(frm.UltraExplorerBar1, "Save")).Messages)
+            End Using
+            LoadConfiguration()
+            Using frm As New frmGeneralSetting(Nothing)
+                frm.Show()
+                Assert.Equal({"sa", "Drive;2024"}, {frm.txtUsername.Text, frm.txtPassword.Text})
+            End Using
+        Finally
+            StandInDb.Exec(g_strConnectionString, "UPDATE [zConfiguration] SET [HQSQLConnection] = @HQ", New SqlParameter("@HQ", strHQ))
+            LoadConfiguration()
+        End Try
     End Sub
 
     <Fact>
