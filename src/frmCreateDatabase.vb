@@ -26,12 +26,12 @@ Public Class frmCreateDatabase
             Exit Sub
         End If
 
-        Dim strConnection As String = "Data Source=" & txtServerName.Text & ";Initial Catalog={0};Persist Security Info=True;User ID=" & txtLogin.Text & ";Password=" & txtPassword.Text
+        Dim scbConnection As New SqlClient.SqlConnectionStringBuilder With {.DataSource = txtServerName.Text, .InitialCatalog = "master", .PersistSecurityInfo = True, .UserID = txtLogin.Text, .Password = txtPassword.Text}
 
         Me.Cursor = Cursors.WaitCursor
         Try
             ' A database name cannot be a parameter, so it goes into the text as a quoted name.
-            Using sqlConnection As New SqlClient.SqlConnection(String.Format(strConnection, "master"))
+            Using sqlConnection As New SqlClient.SqlConnection(scbConnection.ConnectionString)
                 sqlConnection.Open()
                 Using sqlCmd As New SqlClient.SqlCommand("CREATE DATABASE [" & txtDatabaseName.Text.Replace("]", "]]") & "]", sqlConnection)
                     sqlCmd.ExecuteNonQuery()
@@ -40,7 +40,8 @@ Public Class frmCreateDatabase
 
             ' The script holds one batch per part between lines that read GO.
             Dim strScript() As String = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "DPSSchema.sql"))
-            Using sqlConnection As New SqlClient.SqlConnection(String.Format(strConnection, txtDatabaseName.Text))
+            scbConnection.InitialCatalog = txtDatabaseName.Text
+            Using sqlConnection As New SqlClient.SqlConnection(scbConnection.ConnectionString)
                 sqlConnection.Open()
                 Dim sbBatch As New System.Text.StringBuilder
                 For Each strLine As String In strScript.Concat({"GO"})
